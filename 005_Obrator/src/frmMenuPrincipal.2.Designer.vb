@@ -1,0 +1,67 @@
+Partial Class frmMenuPrincipal
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents pnlEsquerra As System.Windows.Forms.Panel
+    Friend WithEvents NavBarControl1 As DevExpress.XtraNavBar.NavBarControl
+    Friend WithEvents navBar6 As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents itmVehicles As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents ArchivoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SalirToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EdiciónToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HerramientasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents itmDetalls As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents navBar3 As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents navBar4 As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents itmKmPerConductor As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents itmMantFlotes As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents itmMantVehicles As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents itmmantConductores As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents itmIntegrarFitxer As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents itmFitxersEnviats As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents navBar2 As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents itmKmsPerVehicle As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents itmIncidencies As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents mSplitterControl As DevExpress.XtraEditors.SplitterControl
+    Friend WithEvents DefaultLookAndFeel1 As DevExpress.LookAndFeel.DefaultLookAndFeel
+    Friend WithEvents navBarLicense As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents itmInfraccions As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents itmHoresConductor As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents ImageStatus As System.Windows.Forms.ImageList
+    Friend WithEvents BarManager1 As DevExpress.XtraBars.BarManager
+    Friend WithEvents Bar2 As DevExpress.XtraBars.Bar
+    Friend WithEvents Bar3 As DevExpress.XtraBars.Bar
+    Friend WithEvents barDockControlTop As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlBottom As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlLeft As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlRight As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barImage As DevExpress.XtraBars.BarEditItem
+    Friend WithEvents RepositoryItemPictureEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemPictureEdit
+    Friend WithEvents BarText As DevExpress.XtraBars.BarStaticItem
+    Friend WithEvents BarStaticItem2 As DevExpress.XtraBars.BarStaticItem
+    Friend WithEvents BarSubItem1 As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents BarSubItem3 As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents BarSubItem4 As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents BarSubItem5 As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents BarSubItem2 As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents BarStaticItem1 As DevExpress.XtraBars.BarStaticItem
+    Friend WithEvents BarButtonItem1 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuCKmsConductor As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuCKmsVehiculo As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuCAnalisis As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarSubItem6 As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents BarSubItem7 As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents BarSubItem8 As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents mnuIKmsConductor As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuIKmsVehiculo As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuIIncidencias As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuIResumenTiempos As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuFGestion As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuFIntegrar As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuMConductores As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuMVehiculos As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuMFlotas As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuAParametros As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuAHistorial As DevExpress.XtraBars.BarButtonItem
+
+End Class

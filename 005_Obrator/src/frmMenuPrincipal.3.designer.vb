@@ -1,0 +1,53 @@
+Partial Class frmMenuPrincipal
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents mnuAAcerca As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuASalir As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RepositoryItemImageComboBox1 As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
+    Friend WithEvents mnuACopias As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuFReintegracio As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuACompactar As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents itmInfraccionesPrint As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents itmRepInfracciones As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents myTimer As System.Windows.Forms.Timer
+    Friend WithEvents mnuCInfracciones As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuIRInfracciones As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuASend As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem2 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents itmDiscosAnalogicos As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents BarSubItem9 As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents navBar1 As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents BarButtonItem3 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuUpdate As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents itmDiario As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents BarButtonItem4 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents LabelLicense As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents navBar5 As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents itmRevisionesMaster As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents itmRevisionesPendientes As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents itmRevisionesRealizadas As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents itmModelosVehiculo As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents BarSubItem10 As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents BarButtonItem5 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem6 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem7 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem8 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents navBar7 As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents itmProximasDescargas As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents itmProximasRevisiones As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents NavBarGroupControlContainer1 As DevExpress.XtraNavBar.NavBarGroupControlContainer
+    Friend WithEvents btnLicense As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents lblLicense As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents itmHistoricoDescargas As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents BarButtonItem9 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents itemContactos As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents itemModelosR As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents itemEnviosRealizados As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents itemSolicitarSaldo As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents progressBar As DevExpress.XtraBars.BarEditItem
+    Friend WithEvents RepositoryItemProgressBar1 As DevExpress.XtraEditors.Repository.RepositoryItemProgressBar
+    Friend WithEvents progessBarStatus As DevExpress.XtraBars.BarStaticItem
+    Friend WithEvents itemAvisosProximasRevisiones As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents mnuFicAdministracion As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents itmFitxersAdministracio As DevExpress.XtraNavBar.NavBarItem
+End Class

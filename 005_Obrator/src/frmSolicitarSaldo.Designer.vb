@@ -1,0 +1,46 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmSolicitarSaldo
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmSolicitarSaldo))
+        Me.WebBrowser = New System.Windows.Forms.WebBrowser
+        Me.SuspendLayout()
+        '
+        'WebBrowser
+        '
+        Me.WebBrowser.AccessibleDescription = Nothing
+        Me.WebBrowser.AccessibleName = Nothing
+        resources.ApplyResources(Me.WebBrowser, "WebBrowser")
+        Me.WebBrowser.MinimumSize = New System.Drawing.Size(20, 20)
+        Me.WebBrowser.Name = "WebBrowser"
+        '
+        'frmSolicitarSaldo
+        '
+        Me.AccessibleDescription = Nothing
+        Me.AccessibleName = Nothing
+        resources.ApplyResources(Me, "$this")
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Controls.Add(Me.WebBrowser)
+        Me.Name = "frmSolicitarSaldo"
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents WebBrowser As System.Windows.Forms.WebBrowser
+End Class
