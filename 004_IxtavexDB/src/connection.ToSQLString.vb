@@ -13,7 +13,7 @@ Partial Public Class Connection
     ''' Writes a value as an SQL literal in this connection's dialect. Nothing and unlisted
     ''' types throw through wf_DisplayError.
     ''' </summary>
-    Default Friend ReadOnly Property GetTextOf(ByVal oValue As Object) As String
+    Default Friend ReadOnly Property Item(ByVal oValue As Object) As String
         Get
             Dim sTextValue As String
             Dim nAño As Integer

@@ -1,0 +1,30 @@
+#!/bin/bash
+# Builds everything and runs every test under Mono. Last line: "N passed, N failed".
+cd "$(dirname "$0")"
+export MONO_IOMAP=all
+./scripts/db.sh || { echo "0 passed, 1 failed"; exit 1; }
+if [ -z "$DISPLAY" ]; then
+  export DISPLAY=:99
+  pgrep -f "Xvfb :99" >/dev/null || (Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 &)
+  sleep 1
+fi
+if ! dotnet build Obrator.sln -nologo -v q -clp:ErrorsOnly; then
+  echo "build failed"; echo "0 passed, 1 failed"; exit 1
+fi
+RUNNER=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
+mkdir -p tests/out
+passed=0; failed=0
+for dll in tests/*/bin/Debug/*.Tests.dll; do
+  name=$(basename "$dll" .dll)
+  timeout 1800 mono "$RUNNER" "$dll" -noshadow -parallel none -xml "tests/out/$name.xml" || true
+  if [ -f "tests/out/$name.xml" ]; then
+    p=$(grep -o '<assembly [^>]*' "tests/out/$name.xml" | grep -o ' passed="[0-9]*"' | grep -o '[0-9]*')
+    f=$(grep -o '<assembly [^>]*' "tests/out/$name.xml" | grep -o ' failed="[0-9]*"' | grep -o '[0-9]*')
+    passed=$((passed + ${p:-0})); failed=$((failed + ${f:-0}))
+  else
+    failed=$((failed + 1))
+  fi
+  rm -f "tests/out/$name.xml"
+done
+echo "$passed passed, $failed failed"
+[ "$failed" -eq 0 ]
