@@ -531,8 +531,8 @@ Public Class ImportFileTGD
             newDisk.BeginKms = subDisk.EndKms()
             newDisk.EndKms = subDisk.EndKms()
         Else
-            newDisk.BeginKms() = subDisk.BeginKms()
-            newDisk.EndKms() = subDisk.EndKms()
+            newDisk.BeginKms = subDisk.BeginKms()
+            newDisk.EndKms = subDisk.EndKms()
 
         End If
         newDisk.SimulateEndDate = IsSimulatedEndDate
@@ -1025,8 +1025,8 @@ Public Class ImportFileTGD
             End If
         End If
 
-        oDsk.BeginKms() = oCardIW.BeginKms()
-        oDsk.EndKms() = oCardIW.EndKms()
+        oDsk.BeginKms = oCardIW.BeginKms()
+        oDsk.EndKms = oCardIW.EndKms()
         oDsk.SimulateEndDate = False
         oDsk.BeginNation = oCardIW.BeginNation.NumericCode
         oDsk.BeginRegion = oCardIW.BeginRegion.NumericCode

@@ -5,13 +5,13 @@ Imports System.Data
 
 Public Class ctlModeloVehiculo
     Private m_user As UserInfo
-    Private m_modelo As DigitalData.Dominio.ModeloVehiculo
+    Private m_modelo As Global.DigitalData.Dominio.ModeloVehiculo
 
-    Public Property DataObject() As DigitalData.Dominio.ModeloVehiculo
+    Public Property DataObject() As Global.DigitalData.Dominio.ModeloVehiculo
         Get
             Return m_modelo
         End Get
-        Set(ByVal Value As DigitalData.Dominio.ModeloVehiculo)
+        Set(ByVal Value As Global.DigitalData.Dominio.ModeloVehiculo)
             m_modelo = Value
         End Set
     End Property
@@ -19,13 +19,13 @@ Public Class ctlModeloVehiculo
     Public Sub New(ByVal user As UserInfo)
         Me.New(user, Nothing)
     End Sub
-    Public Sub New(ByVal user As UserInfo, ByVal modelo As DigitalData.Dominio.ModeloVehiculo)
+    Public Sub New(ByVal user As UserInfo, ByVal modelo As Global.DigitalData.Dominio.ModeloVehiculo)
         m_modelo = modelo
         m_user = user
-        m_repository = New DigitalData.Repository.ModeloVehiculoRepository(user)
+        m_repository = New Global.DigitalData.Repository.ModeloVehiculoRepository(user)
     End Sub
 
-    Protected m_repository As DigitalData.Repository.ModeloVehiculoRepository
+    Protected m_repository As Global.DigitalData.Repository.ModeloVehiculoRepository
 
     Public Sub Validate_Marca()
         If DataObject.Marca.Trim.Length = 0 Then
@@ -66,16 +66,16 @@ Public Class ctlModeloVehiculo
         Return qry.ResultsRows.Count
     End Function
 
-    Private Function wf_GetData(ByVal userInfo As DigitalData.UserInfo) As List(Of DigitalData.Dominio.ModeloVehiculo)
+    Private Function wf_GetData(ByVal userInfo As Global.DigitalData.UserInfo) As List(Of Global.DigitalData.Dominio.ModeloVehiculo)
         Dim qry As QuerySQL = wf_GetQuery(userInfo)
         Return wf_GetData(userInfo, qry)
     End Function
-    Private Function wf_GetData(ByVal userInfo As DigitalData.UserInfo, ByVal qry As QuerySQL) As List(Of DigitalData.Dominio.ModeloVehiculo)
-        Dim rows As List(Of DigitalData.Dominio.ModeloVehiculo) = New List(Of Dominio.ModeloVehiculo)
+    Private Function wf_GetData(ByVal userInfo As Global.DigitalData.UserInfo, ByVal qry As QuerySQL) As List(Of Global.DigitalData.Dominio.ModeloVehiculo)
+        Dim rows As List(Of Global.DigitalData.Dominio.ModeloVehiculo) = New List(Of Dominio.ModeloVehiculo)
         qry = DoQuery(userInfo, qry)
         If Not qry Is Nothing Then
             For i As Integer = 0 To qry.ResultsRows.Count - 1
-                Dim m As New DigitalData.Dominio.ModeloVehiculo(qry.ResultsRows(i))
+                Dim m As New Global.DigitalData.Dominio.ModeloVehiculo(qry.ResultsRows(i))
                 rows.Add(m)
             Next
             qry.Results.Dispose()
@@ -83,7 +83,7 @@ Public Class ctlModeloVehiculo
         Return rows
     End Function
 
-    Private Function wf_GetQuery(ByVal userInfo As DigitalData.UserInfo) As QuerySQL
+    Private Function wf_GetQuery(ByVal userInfo As Global.DigitalData.UserInfo) As QuerySQL
         Dim qry As DB.QuerySQL = New DB.QuerySQL(userInfo.WorksDB)
         qry.Where.String = "%dtmodel%.Id > -1"
         qry.RecTop = 0

@@ -119,7 +119,7 @@ Friend Class DataDSK_GNSSCollection
 
 End Class
 
-Friend Class DataDSK_ActivityCollection
+Partial Friend Class DataDSK_ActivityCollection
 
     Friend Class DataDSK_Activity
 

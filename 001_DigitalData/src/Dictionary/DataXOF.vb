@@ -361,12 +361,12 @@ Public Class DataXOF
             Return m_Changed
         End Get
     End Property
-    Public Shared Function Find(ByVal userInfo As DigitalTacho.UserInfo, ByVal id As Integer) As DigitalData.Dictionary.DataXOF
+    Public Shared Function Find(ByVal userInfo As UserInfo, ByVal id As Integer) As Global.DigitalData.Dictionary.DataXOF
         Return Find(userInfo, id, False)
     End Function
-    Public Shared Function Find(ByVal userInfo As DigitalTacho.UserInfo, ByVal id As Integer, ByVal _ExecuteBackground As Boolean) As DigitalData.Dictionary.DataXOF
+    Public Shared Function Find(ByVal userInfo As UserInfo, ByVal id As Integer, ByVal _ExecuteBackground As Boolean) As Global.DigitalData.Dictionary.DataXOF
         ' No query is run for a new-record Id. The caller gets a blank object with default values.
-        If id = -1 Then Return New DigitalData.Dictionary.DataXOF
+        If id = -1 Then Return New Global.DigitalData.Dictionary.DataXOF
 
         Dim dbBase As Ixtavex.DB.WorksDB = Nothing
         If _ExecuteBackground Then
@@ -381,10 +381,10 @@ Public Class DataXOF
         Return wf_Find(oQuery)
     End Function
 
-    Public Shared Function Find(ByVal userInfo As DigitalTacho.UserInfo, ByVal _ExternalCode As String) As DigitalData.Dictionary.DataXOF
+    Public Shared Function Find(ByVal userInfo As UserInfo, ByVal _ExternalCode As String) As Global.DigitalData.Dictionary.DataXOF
         ' An empty code returns a blank object instead of matching rows with an empty
         ' ExternalCode. The lookup is not limited by IdORG.
-        If String.IsNullOrEmpty(_ExternalCode) Then Return New DigitalData.Dictionary.DataXOF
+        If String.IsNullOrEmpty(_ExternalCode) Then Return New Global.DigitalData.Dictionary.DataXOF
 
         Dim dBase As Ixtavex.DB.WorksDB = userInfo.WorksDB
         Dim oQuery As Ixtavex.DB.QuerySQL = New Ixtavex.DB.QuerySQL(dBase)
@@ -394,12 +394,12 @@ Public Class DataXOF
     End Function
 
     Private Shared Function getId(ByVal where As Ixtavex.DB.WhereSQL) As Integer
-        Dim oQuery As New Ixtavex.DB.QuerySQL(Dominio.Engine.Current.User.WorksDB)
+        Dim oQuery As New Ixtavex.DB.QuerySQL(Engine.Current.User.WorksDB)
         oQuery.Where = where
         oQuery.Select = "Id"
         oQuery.FromTable = "DTXOF"
         oQuery.RecTop = 1
-        If Dominio.Engine.Current.User.WorksDB.DoQuery(oQuery) Then
+        If Engine.Current.User.WorksDB.DoQuery(oQuery) Then
             ' Only the first matching Id is returned. -1 means the query returned False.
             Return fd.GetInt32(oQuery.ResultsRows(0), "Id")
         Else
@@ -415,24 +415,24 @@ Public Class DataXOF
         Return getId(wf_GetWhere(cardCode))
     End Function
 
-    Public Shared Function GetIdByName(ByVal userInfo As DigitalTacho.UserInfo, ByVal _IdORG As Integer, ByVal firstNames As String, ByVal surname As String) As Integer
+    Public Shared Function GetIdByName(ByVal userInfo As UserInfo, ByVal _IdORG As Integer, ByVal firstNames As String, ByVal surname As String) As Integer
         Return getId(wf_GetWhere(firstNames, surname))
     End Function
 
-    Public Shared Function FindByCardNumber(ByVal _FullCardNumber As DigitalTacho.FileTGD.Dictionary.FullCardNumber) As DigitalData.Dictionary.DataXOF
-        Dim oQuery As Ixtavex.DB.QuerySQL = New Ixtavex.DB.QuerySQL(Dominio.Engine.Current.User.WorksDB)
+    Public Shared Function FindByCardNumber(ByVal _FullCardNumber As DigitalTacho.FileTGD.Dictionary.FullCardNumber) As Global.DigitalData.Dictionary.DataXOF
+        Dim oQuery As Ixtavex.DB.QuerySQL = New Ixtavex.DB.QuerySQL(Engine.Current.User.WorksDB)
         oQuery.Where = wf_GetWhere(_FullCardNumber)
         Return wf_Find(oQuery)
     End Function
 
-    Public Shared Function FindByCardCode(ByVal _UserInfo As DigitalTacho.UserInfo, ByVal _CardNumber14 As String) As DigitalData.Dictionary.DataXOF
+    Public Shared Function FindByCardCode(ByVal _UserInfo As UserInfo, ByVal _CardNumber14 As String) As Global.DigitalData.Dictionary.DataXOF
         Dim oQuery As Ixtavex.DB.QuerySQL = New Ixtavex.DB.QuerySQL(_UserInfo.WorksDB)
         oQuery.Where = wf_GetWhere(_CardNumber14)
         Return wf_Find(oQuery)
     End Function
 
     Public Shared Function CountByFlota(ByVal _item As Dominio.Flota) As Integer
-        Dim oQuery As New Ixtavex.DB.QuerySQL(Dominio.Engine.Current.User.WorksDB)
+        Dim oQuery As New Ixtavex.DB.QuerySQL(Engine.Current.User.WorksDB)
 
         oQuery.Select = "count(*) as result"
         oQuery.RecTop = 0
@@ -454,7 +454,7 @@ Public Class DataXOF
         oWhere.String &= " and FirstNames=@pFirstNames"
         oWhere.String &= " and Surname=@pSurname"
 
-        oWhere.AddParam("pIdORG", Dominio.Engine.Current.User.IdOrg)
+        oWhere.AddParam("pIdORG", Engine.Current.User.IdOrg)
         oWhere.AddParam("pFirstNames", firstNames)
         oWhere.AddParam("pSurname", surname)
 
@@ -465,13 +465,13 @@ Public Class DataXOF
         oWhere.String = "IdORG=@pIdORG"
         oWhere.String &= " and CardNumber14=@pCardNumber14"
 
-        oWhere.AddParam("pIdORG", Dominio.Engine.Current.User.IdOrg)
+        oWhere.AddParam("pIdORG", Engine.Current.User.IdOrg)
         oWhere.AddParam("pCardNumber14", cardCode)
 
         Return oWhere
     End Function
     Private Shared Function wf_GetWhere(ByVal _FullCardNumber As DigitalTacho.FileTGD.Dictionary.FullCardNumber) As Ixtavex.DB.WhereSQL
-        Dim idOrg As Integer = Dominio.Engine.Current.User.IdOrg
+        Dim idOrg As Integer = Engine.Current.User.IdOrg
         Dim oWhere As New Ixtavex.DB.WhereSQL
         oWhere.String = "IdORG=@pIdORG"
         oWhere.String &= " and CountryCode=@pCountryCode"
@@ -487,16 +487,16 @@ Public Class DataXOF
     End Function
 
     ' Aques mètode basic per a la càrrega d'un registre de la taula DTXOF
-    Private Shared Function wf_Find(ByVal oQuery As Ixtavex.DB.QuerySQL) As DigitalData.Dictionary.DataXOF
+    Private Shared Function wf_Find(ByVal oQuery As Ixtavex.DB.QuerySQL) As Global.DigitalData.Dictionary.DataXOF
         Dim oXO As New DataXOF
         With oQuery
             ' carreguem dades generals del fitxer
             .Select = "*"
             .FromTable = "DTXOF"
             .RecTop = 1
-            ' The query always runs on Dominio.Engine.Current.User.WorksDB, whichever database the
+            ' The query always runs on Engine.Current.User.WorksDB, whichever database the
             ' QuerySQL was built with. This includes the background database chosen in Find.
-            If Dominio.Engine.Current.User.WorksDB.DoQuery(oQuery) Then
+            If Engine.Current.User.WorksDB.DoQuery(oQuery) Then
                 Dim row As DataRow = .ResultsRows(0)
                 oXO.m_Id = fd.GetInt32(row, "Id")
                 oXO.m_IdORG = fd.GetInt32(row, "IdORG")
@@ -562,7 +562,7 @@ Public Class DataXOF
 #End Region
 
 #Region "CheckDades"
-    Public Shared Sub CheckDades(ByVal userInfo As DigitalTacho.UserInfo, ByVal xof As DataXOF)
+    Public Shared Sub CheckDades(ByVal userInfo As UserInfo, ByVal xof As DataXOF)
 
         ' Comprovacio dades de entrada.
         ' 1) Checkeig de la data de naiximent:
@@ -676,7 +676,7 @@ Public Class DataXOF
     ''' Merges driver xoferId2 into xoferId1. Both Ids must be stored and different, otherwise it
     ''' returns False without doing anything.
     ''' </summary>
-    Public Shared Function Unify(ByVal pathXOF As String, ByVal userInfo As DigitalTacho.UserInfo, ByVal xoferId1 As Integer, ByVal xoferId2 As Integer) As Boolean
+    Public Shared Function Unify(ByVal pathXOF As String, ByVal userInfo As UserInfo, ByVal xoferId1 As Integer, ByVal xoferId2 As Integer) As Boolean
         If xoferId1 = -1 Then Return False
         If xoferId2 = -1 Then Return False
         If xoferId1 = xoferId2 Then Return False
@@ -688,7 +688,7 @@ Public Class DataXOF
         If Not UpdateXofer(userInfo, "DTFERRY", "IdXof", xoferId1, xoferId2) Then Return False
         ' The extra clause is appended to "IdXofVeh=@pXoferId" as it stands, so it must start with
         ' a space and AND. Only activity rows of DTFILE are repointed.
-        If Not UpdateXofer(userInfo, "DTFILE", "IdXofVeh", " AND TypeDV = " & CByte(eTipusFitxer.ACTIVITAT), xoferId1, xoferId2) Then Return False
+        If Not UpdateXofer(userInfo, "DTFILE", "IdXofVeh", " AND TypeDV = " & CByte(DigitalTacho.Dictionary.eTypeDV.Driver), xoferId1, xoferId2) Then Return False
         ' deleteOrigin is False here, so the second driver's files are copied and the originals
         ' stay in place.
         wf_MoveConductorFiles(userInfo, pathXOF, xoferId1, xoferId2, False)
@@ -701,7 +701,7 @@ Public Class DataXOF
         Return True
     End Function
 
-    Private Shared Sub wf_MoveConductorFiles(ByVal userInfo As DigitalTacho.UserInfo, _
+    Private Shared Sub wf_MoveConductorFiles(ByVal userInfo As UserInfo, _
                                ByVal pathXOF As String, _
                                ByVal xoferId1 As Integer, _
                                ByVal xoferId2 As Integer, _
@@ -762,14 +762,14 @@ Public Class DataXOF
         Loop
     End Sub
 
-    Private Shared Function UpdateXofer(ByVal userInfo As DigitalTacho.UserInfo, _
+    Private Shared Function UpdateXofer(ByVal userInfo As UserInfo, _
                                         ByVal tableName As String, _
                                         ByVal fieldName As String, _
                                         ByVal xoferId1 As Integer, _
                                         ByVal xoferId2 As Integer) As Boolean
         Return UpdateXofer(userInfo, tableName, fieldName, "", xoferId1, xoferId2)
     End Function
-    Private Shared Function UpdateXofer(ByVal userInfo As DigitalTacho.UserInfo, _
+    Private Shared Function UpdateXofer(ByVal userInfo As UserInfo, _
                                         ByVal tableName As String, _
                                         ByVal fieldName As String, _
                                         ByVal whereClause As String, _
@@ -798,7 +798,7 @@ Public Class DataXOF
 #End Region
 
 #Region "Save"
-    Public Shared Sub DoSave(ByVal userInfo As DigitalTacho.UserInfo, ByVal xof As DataXOF, ByVal isInsert As Boolean)
+    Public Shared Sub DoSave(ByVal userInfo As UserInfo, ByVal xof As DataXOF, ByVal isInsert As Boolean)
         ' Nothing is written unless m_Changed is set. The setters of Comments, AffiliationNumber,
         ' DigitalYN and CardNumber14 do not set it, so a change to only those fields is not saved.
         If Not xof.m_Changed Then Exit Sub
@@ -869,7 +869,7 @@ Public Class DataXOF
         End If
     End Sub
 
-    Public Shared Function GetNextAutomaticCardNumber(ByVal userInfo As DigitalTacho.UserInfo) As String
+    Public Shared Function GetNextAutomaticCardNumber(ByVal userInfo As UserInfo) As String
 
         Dim Query As New Ixtavex.DB.QuerySQL(userInfo.WorksDB)
 
@@ -909,10 +909,10 @@ Public Class DataXOF
     End Function
 #End Region
 
-    Public Shared Function DoSaveLastUpload(ByVal userInfo As DigitalTacho.UserInfo, ByVal id As Integer, ByVal saveDate As Date) As Boolean
+    Public Shared Function DoSaveLastUpload(ByVal userInfo As UserInfo, ByVal id As Integer, ByVal saveDate As Date) As Boolean
         Return DoSaveLastUpload(userInfo, id, saveDate, False)
     End Function
-    Public Shared Function DoSaveLastUpload(ByVal userInfo As DigitalTacho.UserInfo, ByVal id As Integer, ByVal saveDate As Date, ByVal _ExecuteBackground As Boolean) As Boolean
+    Public Shared Function DoSaveLastUpload(ByVal userInfo As UserInfo, ByVal id As Integer, ByVal saveDate As Date, ByVal _ExecuteBackground As Boolean) As Boolean
         If id = -1 Then Return False
 
         Dim dbBase As Ixtavex.DB.WorksDB = Nothing
@@ -947,7 +947,7 @@ Public Class DataXOF
     ''' <summary>
     ''' Writes straight to the table. Any loaded DataXOF keeps its old Comments.
     ''' </summary>
-    Public Shared Function ClearComments(ByVal userInfo As DigitalTacho.UserInfo, ByVal idXof As Integer) As Boolean
+    Public Shared Function ClearComments(ByVal userInfo As UserInfo, ByVal idXof As Integer) As Boolean
         Dim edit As New Ixtavex.DB.EditSQL(userInfo.WorksDB)
         edit.Table = "DTXOF"
         edit.Where = wf_GetWhereId(idXof)
@@ -955,7 +955,7 @@ Public Class DataXOF
         Return edit.DoUpdate()
     End Function
 
-    Public Shared Function DoDelete(ByVal userInfo As DigitalTacho.UserInfo, ByVal xof As DataXOF) As Boolean
+    Public Shared Function DoDelete(ByVal userInfo As UserInfo, ByVal xof As DataXOF) As Boolean
         If xof.Id = -1 Then Return False
         ' Indexing the object with userInfo calls the default property AllowDelete. Deletion is
         ' refused while any DTDSK row still has this Id in IdXof.
@@ -969,7 +969,7 @@ Public Class DataXOF
     End Function
 
 #Region "Allow"
-    Default Public ReadOnly Property AllowDelete(ByVal userInfo As DigitalTacho.UserInfo) As Boolean
+    Default Public ReadOnly Property AllowDelete(ByVal userInfo As UserInfo) As Boolean
         Get
             Dim oQuery As Ixtavex.DB.QuerySQL = New Ixtavex.DB.QuerySQL(userInfo.WorksDB)
 

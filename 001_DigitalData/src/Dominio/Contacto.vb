@@ -10,7 +10,7 @@ Namespace Dominio
         Private m_id As Integer = -1
         Private m_name As String = String.Empty
         Private m_phoneNumber As String = String.Empty
-        Private m_countryPhone As Country = DigitalData.Dictionary.Country.Ninguno
+        Private m_countryPhone As Country = Global.DigitalData.Dictionary.Country.Ninguno
         Private m_email As String = String.Empty
         Private m_isSelected As Boolean
         ''' <summary>
@@ -44,7 +44,7 @@ Namespace Dominio
                 cmd.Add(Contacto.Fields.EMail, _EMail)
                 cmd.Add(Contacto.Fields.PhoneNumber, _phoneNumber)
                 If Not cmd.DoInsert() Then Throw New Exception("cmd.DoInsert")
-                wdb.TransEnd()
+                wdb.TransEnd(True)
                 ' This runs after the commit. FindById swallows any query or read error and
                 ' returns Nothing, so a successful insert can still return Nothing.
                 Return FindById(newId)
@@ -179,7 +179,7 @@ Namespace Dominio
                     ' before it is rethrown.
                     wdb.TransBegin()
                     If Not .DoUpdate() Then Throw New Exception("cmd.DoUpdate()")
-                    wdb.TransEnd()
+                    wdb.TransEnd(True)
                 Catch ex As Exception
                     wdb.TransEnd(False)
                     Throw New ApplicationException("Update failed at " & .Table & ". " & ex.Message)
@@ -196,7 +196,7 @@ Namespace Dominio
                 Try
                     wdb.TransBegin()
                     If Not .DoDelete() Then Throw New Exception("cmd.DoDelete()")
-                    wdb.TransEnd()
+                    wdb.TransEnd(True)
                 Catch ex As Exception
                     wdb.TransEnd(False)
                     Throw New ApplicationException("Delete failed at " & .Table & ". " & ex.Message)
@@ -243,7 +243,7 @@ Namespace Dominio
             If _id <> -1 AndAlso other IsNot Nothing AndAlso other.Id <> _id Then Return False
             Return True
         End Function
-        Public Shared Function CheckPhoneNumber(ByVal _country As DigitalData.Dictionary.Country, ByVal _phoneNumber As String) As Boolean
+        Public Shared Function CheckPhoneNumber(ByVal _country As Global.DigitalData.Dictionary.Country, ByVal _phoneNumber As String) As Boolean
             ' An empty phone number always fails, so a contact cannot be saved without one.
             If empty(_phoneNumber) Then Return False
             If Not Validate.PhoneNumber(_country, _phoneNumber) Then Return False

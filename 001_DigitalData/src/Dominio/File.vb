@@ -1,9 +1,9 @@
 Imports DigitalData.Dictionary
-Imports DigitalTacho.FileTGD.IFileInfo
+Imports eFormats = DigitalTacho.FileTGD.IFileInfo.eFormats
 Imports DigitalTacho.FileTGD.Dictionary
 Imports System.IO
 Imports Ixtavex.DB
-Imports ICSharpCode.SharpZipLib.Checksums
+Imports ICSharpCode.SharpZipLib.Checksum
 Imports ICSharpCode.SharpZipLib.Zip
 Imports ICSharpCode.SharpZipLib.Core
 
@@ -147,7 +147,7 @@ Public Class File
         End If
 
         If Not DataFile.DoDelete(_logItem.Id, _logItem.TypeDV) Then
-            _resultMsg = Engine.Current(_logItem.FileName, "doDelete()")
+            _resultMsg = Engine.Current.MsgDesintegrationError(_logItem.FileName, "doDelete()")
             _result = ProcessResult.Failed
             Exit Sub
         End If

@@ -74,7 +74,7 @@ Namespace Dominio
             ' On failure the transaction is rolled back before throwing, so the stored counter is
             ' left unchanged.
             If myDb.DoUpdate Then
-                myWkDB.TransEnd()
+                myWkDB.TransEnd(True)
             Else
                 myWkDB.TransEnd(False)
                 Throw New Exception("DoUpdate")
@@ -119,7 +119,7 @@ Namespace Dominio
                 myDb.Where.String = Fields.Id & " = " & Engine.Current.User.IdOrg
 
                 If myDb.DoUpdate Then
-                    myWkDB.TransEnd()
+                    myWkDB.TransEnd(True)
                 Else
                     Throw New Exception("DoUpdate")
                 End If
@@ -168,7 +168,7 @@ Namespace Dominio
                 ' The cache changes only after the commit, so a failed write keeps the previously
                 ' cached country.
                 If myDb.DoUpdate Then
-                    myWkDB.TransEnd()
+                    myWkDB.TransEnd(True)
                     m_phoneJokerCountry = value
                 Else
                     myWkDB.TransEnd(False)
@@ -211,7 +211,7 @@ Namespace Dominio
                 myDb.Where.String = Fields.Id & " = " & Engine.Current.User.IdOrg
 
                 If myDb.DoUpdate Then
-                    myWkDB.TransEnd()
+                    myWkDB.TransEnd(True)
                     ' Setting an empty string leaves the cache empty, so the next read goes back
                     ' to the database.
                     m_phoneJokerNumber = value

@@ -454,7 +454,7 @@ Public Class SMS
 
     Private Shared ReadOnly Property smsService() As wsSMS.kProxy
         Get
-            Dim retVal As wsSMS.kProxy = New DigitalData.wsSMS.kProxy
+            Dim retVal As wsSMS.kProxy = New Global.DigitalData.wsSMS.kProxy
             retVal.Timeout = 20000
             Return retVal
         End Get

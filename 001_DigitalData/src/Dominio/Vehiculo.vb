@@ -145,8 +145,8 @@ Namespace Dominio
             ''' </summary>
             Public Shared Sub Refresh()
                 Clear()
-                Dim dao As Digitaldata.Repository.VehiculoRepository = New Digitaldata.Repository.VehiculoRepository(Engine.Current.User)
-                m_all = dao.RetrieveAll()
+                Dim dao As Global.DigitalData.Repository.VehiculoRepository = New Global.DigitalData.Repository.VehiculoRepository(Engine.Current.User)
+                m_all = dao.RetrieveAll(False)
             End Sub
 
             ''' <summary>

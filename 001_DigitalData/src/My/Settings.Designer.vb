@@ -43,7 +43,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://sms.example/kProxy.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:49840/kProxy.asmx")>  _
         Public ReadOnly Property DigitalData_wsSMS_kProxy() As String
             Get
                 Return CType(Me("DigitalData_wsSMS_kProxy"),String)

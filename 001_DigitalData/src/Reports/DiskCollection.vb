@@ -195,23 +195,23 @@ Namespace Reports
 		''' is passed, so night times are not calculated.
 		''' </summary>
 		Public Shared Function DoRead(ByVal userInfo As UserInfo, ByVal idDisco As Integer) As DiskCollection
-			Return pDoRead(userInfo, idDisco, False, Nothing, Nothing, Nothing, Flota.TODAS, -1, Flota.TODAS, -1, Nothing)
+			Return pDoRead(userInfo, idDisco, False, Nothing, Nothing, Nothing, Dominio.Flota.TODAS, -1, Dominio.Flota.TODAS, -1, Nothing)
 		End Function
-		Public Shared Function DoRead(ByVal _userInfo As UserInfo, ByVal _OnlyDiscosConTarjeta As Boolean, ByVal _Date1 As Date, ByVal _Date2 As Date, ByVal _flotaXofer As Flota, ByVal _idXof As Integer, ByVal _flotaVehicle As Flota, ByVal _idVeh As Integer) As DiskCollection
+		Public Shared Function DoRead(ByVal _userInfo As UserInfo, ByVal _OnlyDiscosConTarjeta As Boolean, ByVal _Date1 As Date, ByVal _Date2 As Date, ByVal _flotaXofer As Dominio.Flota, ByVal _idXof As Integer, ByVal _flotaVehicle As Dominio.Flota, ByVal _idVeh As Integer) As DiskCollection
 			Return DoRead(_userInfo, _OnlyDiscosConTarjeta, _Date1, _Date2, DirectCast(Nothing, Contacto), _flotaXofer, _idXof, _flotaVehicle, _idVeh)
 		End Function
-		Public Shared Function DoRead(ByVal userInfo As UserInfo, ByVal _OnlyDiscosConTarjeta As Boolean, ByVal _Date1 As Date, ByVal _Date2 As Date, ByVal _responsableFlota As Contacto, ByVal _flotaXofer As Flota, ByVal _idXof As Integer, ByVal _flotaVehicle As Flota, ByVal _idVeh As Integer) As DiskCollection
+		Public Shared Function DoRead(ByVal userInfo As UserInfo, ByVal _OnlyDiscosConTarjeta As Boolean, ByVal _Date1 As Date, ByVal _Date2 As Date, ByVal _responsableFlota As Contacto, ByVal _flotaXofer As Dominio.Flota, ByVal _idXof As Integer, ByVal _flotaVehicle As Dominio.Flota, ByVal _idVeh As Integer) As DiskCollection
 			Return pDoRead(userInfo, -1, _OnlyDiscosConTarjeta, _Date1, _Date2, _responsableFlota, _flotaXofer, _idXof, _flotaVehicle, _idVeh, Nothing)
 		End Function
-		Public Shared Function DoRead(ByVal userInfo As UserInfo, ByVal _OnlyDiscosConTarjeta As Boolean, ByVal _Date1 As Date, ByVal _Date2 As Date, ByVal _responsableFlota As Contacto, ByVal _flotaXofer As Flota, ByVal _idXof As Integer, ByVal _flotaVehicle As Flota, ByVal _idVeh As Integer, ByVal _showOnlyUnknownActivities As Boolean) As DiskCollection
+		Public Shared Function DoRead(ByVal userInfo As UserInfo, ByVal _OnlyDiscosConTarjeta As Boolean, ByVal _Date1 As Date, ByVal _Date2 As Date, ByVal _responsableFlota As Contacto, ByVal _flotaXofer As Dominio.Flota, ByVal _idXof As Integer, ByVal _flotaVehicle As Dominio.Flota, ByVal _idVeh As Integer, ByVal _showOnlyUnknownActivities As Boolean) As DiskCollection
 			Return pDoRead(userInfo, -1, _OnlyDiscosConTarjeta, _Date1, _Date2, _responsableFlota, _flotaXofer, _idXof, _flotaVehicle, _idVeh, Nothing, _showOnlyUnknownActivities)
 		End Function
-		Public Shared Function DoRead(ByVal _userInfo As UserInfo, ByVal _OnlyDiscosConTarjeta As Boolean, ByVal _date1 As Date, ByVal _date2 As Date, ByVal _flotaConductor As Flota, ByVal _idXof As Integer, ByVal _flotaVehicle As Flota, ByVal _idVeh As Integer, ByVal _timesNight As DigitalTacho.Dictionary.NightTimeCollection) As DiskCollection
+		Public Shared Function DoRead(ByVal _userInfo As UserInfo, ByVal _OnlyDiscosConTarjeta As Boolean, ByVal _date1 As Date, ByVal _date2 As Date, ByVal _flotaConductor As Dominio.Flota, ByVal _idXof As Integer, ByVal _flotaVehicle As Dominio.Flota, ByVal _idVeh As Integer, ByVal _timesNight As DigitalTacho.Dictionary.NightTimeCollection) As DiskCollection
 			Return pDoRead(_userInfo, -1, _OnlyDiscosConTarjeta, _date1, _date2, Nothing, _flotaConductor, _idXof, _flotaVehicle, _idVeh, _timesNight)
 		End Function
 
 		''' <param name="_flotaXofer">Si en el Where hay otras tablas diferentes de "%Xof%" y "%Veh%" (por ejemplo la tabla Items pasaremos el valor "TODAS".</param>
-		Private Shared Function pDoRead(ByVal _userInfo As UserInfo, ByVal _idDisco As Integer, ByVal _OnlyDiscosConTarjeta As Boolean, ByVal _beginDate As Date, ByVal _endDate As Date, ByVal _responsable As Contacto, ByVal _flotaXofer As Flota, ByVal _idXof As Integer, ByVal _flotaVehicle As Flota, ByVal _idVeh As Integer, ByVal _colActivitatsNocturnes As DigitalTacho.Dictionary.NightTimeCollection, Optional ByVal _viewOnlyUnknownActivities As Boolean = False) As DiskCollection
+		Private Shared Function pDoRead(ByVal _userInfo As UserInfo, ByVal _idDisco As Integer, ByVal _OnlyDiscosConTarjeta As Boolean, ByVal _beginDate As Date, ByVal _endDate As Date, ByVal _responsable As Contacto, ByVal _flotaXofer As Dominio.Flota, ByVal _idXof As Integer, ByVal _flotaVehicle As Dominio.Flota, ByVal _idVeh As Integer, ByVal _colActivitatsNocturnes As DigitalTacho.Dictionary.NightTimeCollection, Optional ByVal _viewOnlyUnknownActivities As Boolean = False) As DiskCollection
 			Dim q As New Ixtavex.DB.QuerySQL(_userInfo.WorksDB)
 
 			' Reading by Id skips pGetWhere, so neither the date, fleet nor company-period filters
@@ -306,7 +306,7 @@ Namespace Reports
 		''' for disk Ids 10 and 50 the query also spans 11 to 49. Activity groups without a matching
 		''' disk are ignored in pCalcTimesNight.
 		''' </summary>
-		Private Shared Sub pCompletarTimesNight(ByRef pDiskCollection As DiskCollection, ByVal userInfo As UserInfo, ByVal _Date1 As Date, ByVal _Date2 As Date, ByVal _flotaXofer As Flota, ByVal idXof As Integer, ByVal _flotaVehicle As Flota, ByVal idVeh As Integer, ByVal _TimesNight As DigitalTacho.Dictionary.NightTimeCollection)
+		Private Shared Sub pCompletarTimesNight(ByRef pDiskCollection As DiskCollection, ByVal userInfo As UserInfo, ByVal _Date1 As Date, ByVal _Date2 As Date, ByVal _flotaXofer As Dominio.Flota, ByVal idXof As Integer, ByVal _flotaVehicle As Dominio.Flota, ByVal idVeh As Integer, ByVal _TimesNight As DigitalTacho.Dictionary.NightTimeCollection)
 			Dim xMin As Integer = -1
 			Dim iMax As Integer = -1
 
@@ -399,7 +399,7 @@ Namespace Reports
 				End If
 			Next
 		End Sub
-		Private Shared Function pGetWhere(ByVal _beginDate As Date, ByVal _endDate As Date, ByVal _responsableFlota As Contacto, ByVal _flotaXofer As Flota, ByVal _idXof As Integer, ByVal _flotaVehicle As Flota, ByVal _idVeh As Integer) As Ixtavex.DB.WhereSQL
+		Private Shared Function pGetWhere(ByVal _beginDate As Date, ByVal _endDate As Date, ByVal _responsableFlota As Contacto, ByVal _flotaXofer As Dominio.Flota, ByVal _idXof As Integer, ByVal _flotaVehicle As Dominio.Flota, ByVal _idVeh As Integer) As Ixtavex.DB.WhereSQL
 			Dim w As New Ixtavex.DB.WhereSQL
 
 			w.String = DigitalData.DB_GetInterval("%dtdsk%.DateDisk", "pDate1", "pDate2")

@@ -130,7 +130,7 @@ Public Class FileCollection
                 oQuery.Where.String = "%temp%.IdOrg=@pIdOrg"
                 oQuery.Where.String &= " and %temp%.CreateByCompanyYN=@pCreateByCompanyYN"
                 oQuery.Where.AddParam("pIdOrg", userInfo.IdOrg)
-                oQuery.Where.AddParam("pCreateByCompanyYN", Eutilnet7.EtiBoolean.Yes)
+                oQuery.Where.AddParam("pCreateByCompanyYN", Constants.YES)
         End Select
 
         Select Case eCriteria

@@ -17,7 +17,7 @@ Namespace Reports
         ''' The fleet filter applies to the driver's fleet. The result is Nothing when DoQuery gives
         ''' Nothing. No matching rows gives an empty collection.
         ''' </summary>
-        Public Shared Function DoRead_FromXof(ByVal userInfo As UserInfo, ByVal _flota As Flota, ByVal idXof As Integer, ByVal beginDate As Date, ByVal endDate As Date) As UsedVehByXOFCollection
+        Public Shared Function DoRead_FromXof(ByVal userInfo As UserInfo, ByVal _flota As Dominio.Flota, ByVal idXof As Integer, ByVal beginDate As Date, ByVal endDate As Date) As UsedVehByXOFCollection
             Return wf_GetDataFromXof(userInfo, _flota, idXof, beginDate, endDate)
         End Function
 
@@ -26,7 +26,7 @@ Namespace Reports
         ''' The fleet filter applies to the vehicle's fleet. Nothing and empty mean the same as in
         ''' DoRead_FromXof.
         ''' </summary>
-        Public Shared Function DoRead_FromVeh(ByVal userInfo As UserInfo, ByVal _flota As Flota, ByVal idVeh As Integer, ByVal beginDate As Date, ByVal endDate As Date) As UsedVehByXOFCollection
+        Public Shared Function DoRead_FromVeh(ByVal userInfo As UserInfo, ByVal _flota As Dominio.Flota, ByVal idVeh As Integer, ByVal beginDate As Date, ByVal endDate As Date) As UsedVehByXOFCollection
             Return wf_GetDataFromVeh(userInfo, _flota, idVeh, beginDate, endDate)
         End Function
 
@@ -35,7 +35,7 @@ Namespace Reports
         ''' Matches when either the driver or the vehicle is in the chosen fleet. The fleet manager
         ''' is only used when all fleets are chosen.
         ''' </summary>
-        Public Shared Function DoRead(ByVal _userInfo As UserInfo, ByVal _responsable As Contacto, ByVal _flota As Flota, ByVal _idXof As Integer, ByVal _idVeh As Integer, ByVal _fechaInicial As Date, ByVal _fechaFinal As Date) As UsedVehByXOFCollection
+        Public Shared Function DoRead(ByVal _userInfo As UserInfo, ByVal _responsable As Contacto, ByVal _flota As Dominio.Flota, ByVal _idXof As Integer, ByVal _idVeh As Integer, ByVal _fechaInicial As Date, ByVal _fechaFinal As Date) As UsedVehByXOFCollection
             Return wf_GetData(_userInfo, _responsable, _flota, _idXof, _idVeh, _fechaInicial, _fechaFinal)
         End Function
 
@@ -44,7 +44,7 @@ Namespace Reports
         ''' For a property card only the card identity filters the rows. Fleet, idVeh and the
         ''' company date windows are ignored.
         ''' </summary>
-        Private Shared Function wf_GetQueryFromVeh(ByVal userInfo As UserInfo, ByVal _flota As Flota, ByVal idVeh As Integer, ByVal diskBeginDate As Date, ByVal diskEndDate As Date) As QuerySQL
+        Private Shared Function wf_GetQueryFromVeh(ByVal userInfo As UserInfo, ByVal _flota As Dominio.Flota, ByVal idVeh As Integer, ByVal diskBeginDate As Date, ByVal diskEndDate As Date) As QuerySQL
             Dim oQuery As New QuerySQL(userInfo.WorksDB)
 
             If userInfo.IsPropertyCard Then
@@ -111,7 +111,7 @@ Namespace Reports
         ''' Same as wf_GetQueryFromVeh, except that the fleet filter and the fleet join go through
         ''' the driver.
         ''' </summary>
-        Private Shared Function wf_GetQueryFromXof(ByVal userInfo As UserInfo, ByVal _flota As Flota, ByVal idXof As Integer, ByVal diskBeginDate As Date, ByVal diskEndDate As Date) As QuerySQL
+        Private Shared Function wf_GetQueryFromXof(ByVal userInfo As UserInfo, ByVal _flota As Dominio.Flota, ByVal idXof As Integer, ByVal diskBeginDate As Date, ByVal diskEndDate As Date) As QuerySQL
             Dim oQuery As New QuerySQL(userInfo.WorksDB)
 
             If userInfo.IsPropertyCard Then
@@ -167,12 +167,12 @@ Namespace Reports
         ''' <summary>
         ''' Passes Nothing as the manager, so no manager filter is applied.
         ''' </summary>
-        Private Shared Function wf_GetQuery(ByVal _userInfo As UserInfo, ByVal _flota As Flota, ByVal _idXof As Integer, ByVal _idVeh As Integer, ByVal _fechaInicial As Date, ByVal _fechaFinal As Date) As QuerySQL
+        Private Shared Function wf_GetQuery(ByVal _userInfo As UserInfo, ByVal _flota As Dominio.Flota, ByVal _idXof As Integer, ByVal _idVeh As Integer, ByVal _fechaInicial As Date, ByVal _fechaFinal As Date) As QuerySQL
             Return wf_GetQuery(_userInfo, Nothing, _flota, _idXof, _idVeh, _fechaInicial, _fechaFinal)
         End Function
 
 
-        Private Shared Function wf_GetQuery(ByVal _userInfo As UserInfo, ByVal _responsable As Contacto, ByVal _flota As Flota, ByVal _idXof As Integer, ByVal _idVeh As Integer, ByVal _fechaInicial As Date, ByVal _fechaFinal As Date) As QuerySQL
+        Private Shared Function wf_GetQuery(ByVal _userInfo As UserInfo, ByVal _responsable As Contacto, ByVal _flota As Dominio.Flota, ByVal _idXof As Integer, ByVal _idVeh As Integer, ByVal _fechaInicial As Date, ByVal _fechaFinal As Date) As QuerySQL
             Dim oQuery As New QuerySQL(_userInfo.WorksDB)
 
             If _userInfo.IsPropertyCard Then
@@ -243,7 +243,7 @@ Namespace Reports
         End Function
 
 
-        Private Shared Function wf_GetDataFromXof(ByVal userInfo As UserInfo, ByVal _flota As Flota, ByVal idXof As Integer, ByVal beginDate As Date, ByVal endDate As Date) As UsedVehByXOFCollection
+        Private Shared Function wf_GetDataFromXof(ByVal userInfo As UserInfo, ByVal _flota As Dominio.Flota, ByVal idXof As Integer, ByVal beginDate As Date, ByVal endDate As Date) As UsedVehByXOFCollection
             Dim oUsedVeh As UsedVehByXOF
             Dim oQuery As QuerySQL
 
@@ -266,7 +266,7 @@ Namespace Reports
 
             Return oVEHs
         End Function
-        Private Shared Function wf_GetDataFromVeh(ByVal userInfo As UserInfo, ByVal _flota As Flota, ByVal idVeh As Integer, ByVal beginDate As Date, ByVal endDate As Date) As UsedVehByXOFCollection
+        Private Shared Function wf_GetDataFromVeh(ByVal userInfo As UserInfo, ByVal _flota As Dominio.Flota, ByVal idVeh As Integer, ByVal beginDate As Date, ByVal endDate As Date) As UsedVehByXOFCollection
             Dim oUsedVeh As UsedVehByXOF
             Dim oQuery As QuerySQL
 
@@ -288,7 +288,7 @@ Namespace Reports
         End Function
 
 
-        Private Shared Function wf_GetData(ByVal _userInfo As UserInfo, ByVal _responsable As Contacto, ByVal _flota As Flota, ByVal _idXof As Integer, ByVal _idVeh As Integer, ByVal _fechaInicial As Date, ByVal _fechaFinal As Date) As UsedVehByXOFCollection
+        Private Shared Function wf_GetData(ByVal _userInfo As UserInfo, ByVal _responsable As Contacto, ByVal _flota As Dominio.Flota, ByVal _idXof As Integer, ByVal _idVeh As Integer, ByVal _fechaInicial As Date, ByVal _fechaFinal As Date) As UsedVehByXOFCollection
             Dim oUsedVeh As UsedVehByXOF
             Dim oQuery As QuerySQL
 

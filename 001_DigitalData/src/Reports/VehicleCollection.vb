@@ -17,7 +17,7 @@ Namespace Reports
         ''' Counts with only company-created vehicles and all types. Callers need IdOrg other than
         ''' -1, because wf_GetQuery then returns Nothing.
         ''' </summary>
-        Public Shared Function DoCount(ByVal userInfo As UserInfo, ByVal actualSituation As eActualSituation, ByVal _flota As Flota) As Integer
+        Public Shared Function DoCount(ByVal userInfo As UserInfo, ByVal actualSituation As eActualSituation, ByVal _flota As Dominio.Flota) As Integer
             Dim oQuery As QuerySQL
 
             oQuery = wf_GetQuery(userInfo, actualSituation, _flota, Vehiculo.eVehicleType.ALL, True, False, False)
@@ -30,23 +30,23 @@ Namespace Reports
         Public Shared Function DoCount(ByVal userInfo As UserInfo, ByVal actualSituation As eActualSituation) As Integer
             Dim oQuery As QuerySQL
 
-            oQuery = wf_GetQuery(userInfo, actualSituation, Flota.TODAS, Vehiculo.eVehicleType.ALL, True, False, False)
+            oQuery = wf_GetQuery(userInfo, actualSituation, Dominio.Flota.TODAS, Vehiculo.eVehicleType.ALL, True, False, False)
 
             Return DigitalData.DoCount(userInfo, oQuery.Where)
         End Function
 
 
-        Public Shared Function DoRead(ByVal userInfo As UserInfo, ByVal actualSituation As eActualSituation, ByVal _flota As Flota, ByVal vehicleType As Vehiculo.eVehicleType, ByVal verSoloPropios As Boolean, ByVal _OrdenarNomesMatricula As Boolean) As VehicleCollection
+        Public Shared Function DoRead(ByVal userInfo As UserInfo, ByVal actualSituation As eActualSituation, ByVal _flota As Dominio.Flota, ByVal vehicleType As Vehiculo.eVehicleType, ByVal verSoloPropios As Boolean, ByVal _OrdenarNomesMatricula As Boolean) As VehicleCollection
             Return DoRead(userInfo, actualSituation, _flota, vehicleType, verSoloPropios, _OrdenarNomesMatricula, False)
         End Function
 
 
-        Public Shared Function DoRead(ByVal _userInfo As UserInfo, ByVal _situacionActual As eActualSituation, ByVal _flota As Flota, ByVal _tipoVehiculo As Vehiculo.eVehicleType, ByVal _verSoloPropios As Boolean, ByVal _ordenarSoloMatricula As Boolean, ByVal _WithWarningLock As Boolean) As VehicleCollection
+        Public Shared Function DoRead(ByVal _userInfo As UserInfo, ByVal _situacionActual As eActualSituation, ByVal _flota As Dominio.Flota, ByVal _tipoVehiculo As Vehiculo.eVehicleType, ByVal _verSoloPropios As Boolean, ByVal _ordenarSoloMatricula As Boolean, ByVal _WithWarningLock As Boolean) As VehicleCollection
             Return DoRead(_userInfo, _situacionActual, Nothing, _flota, _tipoVehiculo, _verSoloPropios, _ordenarSoloMatricula, _WithWarningLock)
         End Function
 
 
-        Public Shared Function DoRead(ByVal _userInfo As UserInfo, ByVal _situacionActual As eActualSituation, ByVal _responsable As Contacto, ByVal _flota As Flota, ByVal _tipoVehiculo As Vehiculo.eVehicleType, ByVal _verSoloPropios As Boolean, ByVal _ordenarSoloMatricula As Boolean, ByVal _WithWarningLock As Boolean) As VehicleCollection
+        Public Shared Function DoRead(ByVal _userInfo As UserInfo, ByVal _situacionActual As eActualSituation, ByVal _responsable As Contacto, ByVal _flota As Dominio.Flota, ByVal _tipoVehiculo As Vehiculo.eVehicleType, ByVal _verSoloPropios As Boolean, ByVal _ordenarSoloMatricula As Boolean, ByVal _WithWarningLock As Boolean) As VehicleCollection
             Return wf_GetData(_userInfo, _situacionActual, _responsable, _flota, _tipoVehiculo, _verSoloPropios, _ordenarSoloMatricula, _WithWarningLock)
         End Function
 
@@ -55,14 +55,14 @@ Namespace Reports
         ''' code, then by plate.
         ''' </summary>
         Public Shared Function DoRead(ByVal userInfo As UserInfo, ByVal actualSituation As eActualSituation) As VehicleCollection
-            Return wf_GetData(userInfo, actualSituation, Nothing, Flota.TODAS, Vehiculo.eVehicleType.ALL, True, False, False)
+            Return wf_GetData(userInfo, actualSituation, Nothing, Dominio.Flota.TODAS, Vehiculo.eVehicleType.ALL, True, False, False)
         End Function
 
 
         ''' <summary>
         ''' Returns an empty collection, never Nothing, even when DoQuery gives Nothing.
         ''' </summary>
-        Private Shared Function wf_GetData(ByVal _userInfo As UserInfo, ByVal _situacionActual As eActualSituation, ByVal _responsable As Contacto, ByVal _flota As Flota, ByVal _tipoVehiculo As Vehiculo.eVehicleType, ByVal _verSoloPropios As Boolean, ByVal _ordenarSoloMatricula As Boolean, ByVal _avisarPorBloqueo As Boolean) As VehicleCollection
+        Private Shared Function wf_GetData(ByVal _userInfo As UserInfo, ByVal _situacionActual As eActualSituation, ByVal _responsable As Contacto, ByVal _flota As Dominio.Flota, ByVal _tipoVehiculo As Vehiculo.eVehicleType, ByVal _verSoloPropios As Boolean, ByVal _ordenarSoloMatricula As Boolean, ByVal _avisarPorBloqueo As Boolean) As VehicleCollection
             Dim oQuery As QuerySQL
             oQuery = wf_GetQuery(_userInfo, _situacionActual, _responsable, _flota, _tipoVehiculo, _verSoloPropios, _ordenarSoloMatricula, _avisarPorBloqueo)
 
@@ -83,11 +83,11 @@ Namespace Reports
             Return oVehicles
         End Function
 
-        Private Shared Function wf_GetQuery(ByVal _userInfo As UserInfo, ByVal _situacionActual As eActualSituation, ByVal _flota As Flota, ByVal _tipoVehiculo As Vehiculo.eVehicleType, ByVal _verSoloPropios As Boolean, ByVal _ordenarSoloMatricula As Boolean, ByVal _WithWarningLock As Boolean) As QuerySQL
+        Private Shared Function wf_GetQuery(ByVal _userInfo As UserInfo, ByVal _situacionActual As eActualSituation, ByVal _flota As Dominio.Flota, ByVal _tipoVehiculo As Vehiculo.eVehicleType, ByVal _verSoloPropios As Boolean, ByVal _ordenarSoloMatricula As Boolean, ByVal _WithWarningLock As Boolean) As QuerySQL
             Return wf_GetQuery(_userInfo, _situacionActual, Nothing, _flota, _tipoVehiculo, _verSoloPropios, _ordenarSoloMatricula, _WithWarningLock)
         End Function
 
-        Private Shared Function wf_GetQuery(ByVal _userInfo As UserInfo, ByVal _situacionActual As eActualSituation, ByVal _responsable As Contacto, ByVal _flota As Flota, ByVal _tipoVehiculo As Vehiculo.eVehicleType, ByVal _verSoloPropios As Boolean, ByVal _ordenarSoloMatricula As Boolean, ByVal _WithWarningLock As Boolean) As QuerySQL
+        Private Shared Function wf_GetQuery(ByVal _userInfo As UserInfo, ByVal _situacionActual As eActualSituation, ByVal _responsable As Contacto, ByVal _flota As Dominio.Flota, ByVal _tipoVehiculo As Vehiculo.eVehicleType, ByVal _verSoloPropios As Boolean, ByVal _ordenarSoloMatricula As Boolean, ByVal _WithWarningLock As Boolean) As QuerySQL
             Dim oQuery As QuerySQL
             Dim sSQL As String
 

@@ -36,7 +36,7 @@ Public Class VehiculoRepository
 
 		Try
 			Dim VehCol As VehicleCollection
-			VehCol = VehicleCollection.DoRead(User, eActualSituation.All, Flota.TODAS, _
+			VehCol = VehicleCollection.DoRead(User, eActualSituation.All, Dominio.Flota.TODAS, _
 											Vehiculo.eVehicleType.ALL, verSoloPropios, False, _WithWarningLock)
 
 			For c As Integer = 0 To VehCol.Count - 1
