@@ -124,7 +124,7 @@ Public Class Util
         Dim errorGettingCredit As Boolean
         If smsActivo Then
             Try
-                m_creditSMS = DigitalData.Dominio.SMS.GetCredit(My.Settings.AvisoSMSUsuario, Ixtavex.Security.Encryption.Base64_Decrypt("<ENCRYPTION_KEY>", My.Settings.AvisoSMSContrasena))
+                m_creditSMS = DigitalData.Dominio.SMS.GetCredit(My.Settings.AvisoSMSUsuario, Ixtavex.Security.Encryption.Base64_Decrypt("ENCRYPTION_KEY_PLACEHOLDER", My.Settings.AvisoSMSContrasena))
                 errorGettingCredit = False
             Catch ex As Exception
                 errorGettingCredit = True

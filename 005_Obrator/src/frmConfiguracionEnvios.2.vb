@@ -145,7 +145,7 @@ Partial Public Class frmConfiguracionEnvios
         iUsuarioNombre.Text = My.Settings.AvisoSMSUsuario
         ' The setting holds the password encrypted; it only decrypts with the same key used when
         ' it was stored.
-        iUsuarioContrasena.Text = Encryption.Base64_Decrypt("<ENCRYPTION_KEY>", My.Settings.AvisoSMSContrasena)
+        iUsuarioContrasena.Text = Encryption.Base64_Decrypt("ENCRYPTION_KEY_PLACEHOLDER", My.Settings.AvisoSMSContrasena)
         chkEMailActivo.Checked = My.Settings.AvisoCopiaEMailActivo
         ' The copy box is ticked only when both the copy setting and SMS alerts are on. With SMS
         ' off, it loads unticked even if the copy setting is true.

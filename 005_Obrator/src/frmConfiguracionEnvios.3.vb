@@ -169,7 +169,7 @@ Partial Public Class frmConfiguracionEnvios
         My.Settings.AvisoEMailFromAddress = iEMailRemitente.Text
         My.Settings.AvisoEMailHostName = iServidorSMTP.Text
         My.Settings.AvisoEMailNombreRemitente = iRemitente.Text
-        My.Settings.AvisoEMailPassword = Ixtavex.Security.Encryption.Base64_Encrypt("ENCRYPTION_KEY_PLACEHOLDER", iSMTPContrasena.Text)
+        My.Settings.AvisoEMailPassword = Ixtavex.Security.Encryption.Base64_Encrypt("<ENCRYPTION_KEY>", iSMTPContrasena.Text)
         My.Settings.AvisoEMailPortNumber = iSMTPPuerto.Value
         ' Both subject settings receive the same text from iEMailSubject.
         My.Settings.AvisoEMailSubject = iEMailSubject.Text

@@ -100,7 +100,7 @@ Partial Public Class frmConfiguracionEnvios
         My.Settings.AvisoSMSUsuario = iUsuarioNombre.Text
         ' The password is stored encrypted with the same key that pUserValidateRefresh and the
         ' cancel button use to decrypt it. The two must stay in step.
-        My.Settings.AvisoSMSContrasena = Ixtavex.Security.Encryption.Base64_Encrypt("YOUR_SMS_ENCRYPTION_KEY", iUsuarioContrasena.Text)
+        My.Settings.AvisoSMSContrasena = Ixtavex.Security.Encryption.Base64_Encrypt("ENCRYPTION_KEY_PLACEHOLDER", iUsuarioContrasena.Text)
         My.Settings.Save()
 
         ' The notice template is reloaded only after the new login has been saved.
@@ -163,7 +163,7 @@ Partial Public Class frmConfiguracionEnvios
         Else
             ' The stored password is decrypted before it is checked, because only the encrypted
             ' form is kept in settings.
-            m_isValidUser = DigitalData.Dominio.SMS.CheckUser(My.Settings.AvisoSMSUsuario, Ixtavex.Security.Encryption.Base64_Decrypt("YOUR_SMS_ENCRYPTION_KEY", My.Settings.AvisoSMSContrasena))
+            m_isValidUser = DigitalData.Dominio.SMS.CheckUser(My.Settings.AvisoSMSUsuario, Ixtavex.Security.Encryption.Base64_Decrypt("ENCRYPTION_KEY_PLACEHOLDER", My.Settings.AvisoSMSContrasena))
         End If
     End Sub
 
@@ -176,7 +176,7 @@ Partial Public Class frmConfiguracionEnvios
         m_editingUser = False
         ' Cancelling discards the typed values and shows the stored login again.
         iUsuarioNombre.Text = My.Settings.AvisoSMSUsuario
-        iUsuarioContrasena.Text = Ixtavex.Security.Encryption.Base64_Decrypt("YOUR_SMS_ENCRYPTION_KEY", My.Settings.AvisoSMSContrasena)
+        iUsuarioContrasena.Text = Ixtavex.Security.Encryption.Base64_Decrypt("ENCRYPTION_KEY_PLACEHOLDER", My.Settings.AvisoSMSContrasena)
         pActiveModus()
     End Sub
 

@@ -40,7 +40,7 @@ Public Class frmGestorEnvios
             Try
                 ' The stored password is decrypted before the check. Any exception here is
                 ' replaced by a resource message, which the event handlers show with MsgBox.
-                If (Not SMS.CheckUser(My.Settings.AvisoSMSUsuario, Ixtavex.Security.Encryption.Base64_Decrypt("YOUR_ENCRYPTION_KEY", My.Settings.AvisoSMSContrasena))) Then
+                If (Not SMS.CheckUser(My.Settings.AvisoSMSUsuario, Ixtavex.Security.Encryption.Base64_Decrypt("ENCRYPTION_KEY_PLACEHOLDER", My.Settings.AvisoSMSContrasena))) Then
                     MsgBox(My.Resources.resGestorEnvios.ValidacionUsuarioDefinidoSistemaEnvioSMSError)
                     Using frm As New frmConfiguracionEnvios
                         frm.ShowDialog()

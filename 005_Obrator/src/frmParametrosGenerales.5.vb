@@ -205,7 +205,7 @@ Partial Public Class frmParametrosGenerales
         My.Settings.ServerFTPCarpetesRecepcioDescRemota = iServerFTPCarpetesRecepcioDescRemota.Text
         My.Settings.ServerFTPPathDestiRecepcioDescRemota = iServerFTPPathDestiRecepcioDescRemota.Text
         ' The password is trimmed and then encrypted, so the setting never holds the typed text.
-        My.Settings.ServerFTPContrasenyaRecepcioDescRemota = Ixtavex.Security.Encryption.Base64_Encrypt("<ENCRYPTION_KEY>", iServerFTPContrasenyaRecepcioDescRemota.Text.Trim)
+        My.Settings.ServerFTPContrasenyaRecepcioDescRemota = Ixtavex.Security.Encryption.Base64_Encrypt("ENCRYPTION_KEY_PLACEHOLDER", iServerFTPContrasenyaRecepcioDescRemota.Text.Trim)
         My.Settings.ServerFTPIPRecepcioDescRemota = iServerFTPIPRecepcioDescRemota.Text
         ' Convert.ToInt32 rounds a fractional port value to the nearest even integer.
         My.Settings.ServerFTPPortRecepcioDescRemota = Convert.ToInt32(iServerFTPPortRecepcioDescRemota.Value)
@@ -223,7 +223,7 @@ Partial Public Class frmParametrosGenerales
         End If
 
         My.Settings.ServerFTPCarpetaEnviamentDescRemota = iServerFTPCarpetaEnviamentDescRemota.Text
-        My.Settings.ServerFTPContrasenyaEnviamentDescRemota = Ixtavex.Security.Encryption.Base64_Encrypt("<ENCRYPTION_KEY>", iServerFTPContrasenyaEnviamentDescRemota.Text.Trim)
+        My.Settings.ServerFTPContrasenyaEnviamentDescRemota = Ixtavex.Security.Encryption.Base64_Encrypt("ENCRYPTION_KEY_PLACEHOLDER", iServerFTPContrasenyaEnviamentDescRemota.Text.Trim)
         My.Settings.ServerFTPIPEnviamentDescRemota = iServerFTPIPEnviamentDescRemota.Text
         My.Settings.ServerFTPPortEnviamentDescRemota = Convert.ToInt32(iServerFTPPortEnviamentDescRemota.Value)
         My.Settings.ServerFTPUsuariEnviamentDescRemota = iServerFTPUsuariEnviamentDescRemota.Text

@@ -88,7 +88,9 @@ Namespace Ixtavex.Common.PageHTML
             If Not _ForeColor.IsEmpty Then sb.Append("color: ").Append(GetCssColor(_ForeColor)).Append("; ")
             If Not _BackColor.IsEmpty Then sb.Append("background-color: ").Append(GetCssColor(_BackColor)).Append("; ")
             If _Font IsNot Nothing Then
-                sb.Append("font-family: ").Append(_Font.FontFamily.Name).Append("; ")
+                ' The font asked for, not the one this machine substitutes for it: the browser picks its own.
+                Dim sFamily As String = If(String.IsNullOrEmpty(_Font.OriginalFontName), _Font.FontFamily.Name, _Font.OriginalFontName)
+                sb.Append("font-family: ").Append(sFamily).Append("; ")
                 sb.Append("font-size: ").Append(_Font.SizeInPoints.ToString(System.Globalization.CultureInfo.InvariantCulture)).Append("pt; ")
                 If _Font.Bold Then sb.Append("font-weight: bold; ")
                 If _Font.Italic Then sb.Append("font-style: italic; ")
