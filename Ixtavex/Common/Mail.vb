@@ -4,8 +4,8 @@ Namespace Ixtavex.Common.Mail
     ''' An e-mail address with an optional display name.
     ''' </summary>
     Public Class Address
-        Public Property Mail As String = String.Empty
-        Public Property Name As String = String.Empty
+        Friend Property Mail As String = String.Empty
+        Friend Property Name As String = String.Empty
 
         Public Sub New(ByVal _Mail As String)
             Me.New(_Mail, String.Empty)
@@ -65,11 +65,11 @@ Namespace Ixtavex.Common.Mail
         Public Property From As Address
         Public ReadOnly Property [To] As New AddressCollection
         Public ReadOnly Property CC As New AddressCollection
-        Public ReadOnly Property BCC As New AddressCollection
+        Friend ReadOnly Property BCC As New AddressCollection
         Public Property Subject As String = String.Empty
         Public Property BodyHTML As String = String.Empty
         Public Property Priority As ePriorityType = ePriorityType.Normal
-        Public ReadOnly Property Attachments As New List(Of String)
+        Friend ReadOnly Property Attachments As New List(Of String)
 
         Public Sub New()
         End Sub

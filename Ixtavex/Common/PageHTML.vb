@@ -13,7 +13,7 @@ Namespace Ixtavex.Common.PageHTML
         Public Property KeyId As String = String.Empty
         Public Property StringStyle As String = String.Empty
 
-        Public Sub New(ByVal _KeyId As String)
+        Friend Sub New(ByVal _KeyId As String)
             KeyId = _KeyId
         End Sub
     End Class
@@ -124,7 +124,7 @@ Namespace Ixtavex.Common.PageHTML
         Public Property StyleId As String = String.Empty
         Public Property CellPadding As Integer = 2
         Public Property CellSpacing As Integer = 0
-        Public ReadOnly Property Rows As New List(Of Row)
+        Friend ReadOnly Property Rows As New List(Of Row)
 
         Public Function GetNewRow(ByVal _StyleId As String) As Row
             Dim oRow As New Row
@@ -160,7 +160,7 @@ Namespace Ixtavex.Common.PageHTML
     Public Class Row
         Public Property StyleId As String = String.Empty
         Public Property VAlign As String = String.Empty
-        Public ReadOnly Property Cells As New List(Of Cell)
+        Friend ReadOnly Property Cells As New List(Of Cell)
 
         Public Function GetNewCell(ByVal _Text As String, Optional ByVal _Align As eAlign = eAlign.Left, Optional ByVal _StyleId As String = "") As Cell
             Dim oCell As New Cell
@@ -183,8 +183,8 @@ Namespace Ixtavex.Common.PageHTML
     End Class
 
     Public Class Cell
-        Public Property Text As String = String.Empty
-        Public Property Align As eAlign = eAlign.Left
+        Friend Property Text As String = String.Empty
+        Friend Property Align As eAlign = eAlign.Left
         Public Property StyleId As String = String.Empty
         Public Property ColSpan As Integer = 1
         Public Property Width As String = String.Empty
