@@ -3,6 +3,7 @@ Friend Class Constants
     Public Const NO As Byte = 0
     Public Const YES As Byte = 1
     Public Const MAXIM_KMS As Integer = 16000000
+    Public Const KilometratgeSensIncident As Integer = 100000 ' odometer below which a span above 10000 km in one use is an incident
     Public Const MAXIM_YEAR As Integer = 2100
     Public Const MINUTES_DAY As Integer = 1440
 

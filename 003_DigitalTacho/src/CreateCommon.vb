@@ -16,7 +16,7 @@ Public Class CreateCommon
         Dim dtoTiemActivities As New TimeActivityCollection(Constants.INVALID_ID)
         Dim iActivicties As Integer = 0
         For iDiscos As Integer = iActivicties To p_analizeDC.Discos.Count - 1
-            Dim DiscoAnterior As Analize_DiscoRecord = p_analizeDC.Discos.Items(iDiscos)
+            Dim DiscoAnterior As Analize_DiscoRecord = p_analizeDC.Discos(iDiscos)
             ' Provisional discs are skipped entirely, so none of their activities appear in the
             ' result.
             If DiscoAnterior.Provisional Then Continue For

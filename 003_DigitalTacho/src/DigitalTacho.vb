@@ -374,6 +374,9 @@ Public Enum eTypeDV As Byte
     Undefined = 0
     Driver = 1
     Vehicle = 2
+    Conductor = 1 : Xofer = 1 : Xof = 1 : TachoDriver = 1 : Card = 1 : CardDriver = 1
+    Vehiculo = 2 : VEH = 2
+    None = 0 : Desconocido = 0
 End Enum
 ''' <summary>
 ''' Members after Undefined take 1, 2 and 3 by position, so inserting a member shifts the values of
@@ -384,5 +387,6 @@ Public Enum OrigenActividad As Int32
     Tacografo
     Manual
     Obrator
+    Dades = Tacografo : desconegut = Undefined : OMETRE = Obrator
 End Enum
 End Namespace

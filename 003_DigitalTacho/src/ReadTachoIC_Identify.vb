@@ -11,7 +11,7 @@ Public Class ReadTachoIC_Identify
     Public Overrides Function ToString() As String
         Dim _value As String
         Dim _equipmentName As String = String.Empty
-        _equipmentName = Common.GetEquipmentName(Ixtavex.Common.Idioma.eLanguage.Spanish, m_EquipmentType)
+        _equipmentName = FileTGD.Common.GetEquipmentName(Ixtavex.Common.Idioma.eLanguage.Spanish, m_EquipmentType)
         _value = String.Empty
         If m_CardNumber IsNot Nothing Then
             _value = m_CardNumber.ToString

@@ -19,6 +19,10 @@ Namespace Dictionary
         ''' </summary>
         Private Shared UltimHoraDePausaDelDia As TimeSpan
 
+        ''' <summary>A collection with no owner id.</summary>
+        Public Sub New()
+            Me.New(Constants.INVALID_ID)
+        End Sub
         Public Sub New(ByVal _IdXOF As Integer)
             Me.m_IdXOF = _IdXOF
             m_MaxItems = 0

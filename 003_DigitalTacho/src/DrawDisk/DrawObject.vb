@@ -482,13 +482,13 @@ Public Class DrawObject
                 bManual = False
             Else
                 dData1 = oSubDisco.Activities(0).DateHour
-                oActivitat = oSubDisco.Activities(0).Activitat
+                oActivitat = oSubDisco.Activities(0).Activity
                 bManual = oSubDisco.Activities(0).IsManual
                 ' Each activity lasts until the next one's DateHour. The last one runs to the
                 ' period's EndDate.
                 For Ind As Integer = 1 To oSubDisco.Activities.Count - 1
                     wf_DrawActivityX(oActivitat, dData1, oSubDisco.Activities(Ind).DateHour, bManual)
-                    oActivitat = oSubDisco.Activities(Ind).Activitat
+                    oActivitat = oSubDisco.Activities(Ind).Activity
                     dData1 = oSubDisco.Activities(Ind).DateHour
                     bManual = oSubDisco.Activities(Ind).IsManual
                 Next
@@ -648,7 +648,7 @@ Public Class DrawObject
                     y = y + nSeparacioAct
                 End If
                 dData1 = oActivity.DateHour
-                oActivitat = oActivity.Activitat
+                oActivitat = oActivity.Activity
                 sText = String.Empty
             Next
 
@@ -920,7 +920,7 @@ Public Class DrawObject
                 oActivity = oSubDisco.Activities(Ind)
                 sHTML += pHTML_DetailedHoursX(oActivitat, dData1, oActivity.DateHour)
                 dData1 = oActivity.DateHour
-                oActivitat = oActivity.Activitat
+                oActivitat = oActivity.Activity
                 sText = String.Empty
             Next
 

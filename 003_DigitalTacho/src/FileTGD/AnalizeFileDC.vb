@@ -1674,7 +1674,7 @@ Public Class AnalizeFileDC
         ' the record's end km and the second zero distance there.
         If disco.Subdiscos.Count >= 2 AndAlso disco.Subdiscos(0).BeginKms > 0 AndAlso disco.Subdiscos(0).EndKms = -1 AndAlso disco.Subdiscos(1).BeginKms = -1 AndAlso disco.Subdiscos(1).EndKms = -1 Then
             'Si no hay final del disco kms final, buscaremos si en el coductor hay algo para poder utilizar
-            Dim oVehiculos As Dictionary.VehiclesUsedRecordCollection
+            Dim oVehiculos As Dictionary.VehiclesUsed
             oVehiculos = ficheroConductor.VehiclesUsed
             Dim kmsFinal As Integer
             Dim posLugar As Integer

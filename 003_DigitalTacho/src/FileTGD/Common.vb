@@ -216,7 +216,7 @@ Public Class Common
     End Function
 
     Public Shared Function GetLanguageFromCode2(_Code As String) As LanguageTGD
-        Return m_LanguageCollection.Item(_Code)
+        Return m_LanguageCollection(_Code)
     End Function
 
 

@@ -1051,6 +1051,9 @@ Public Class FileVU
         VuBorderCrossingRecord = 34
         VuLoadUnloadRecord = 35
         VehicleRegistrationIdentification = 36
+        ' Names the record classes use.
+        CalibrationRecordG2 = 12 : vuEvent = 21 : ITS_Consent_record_G2 = 23 : VuFaultBlock = 24 : VuOverSpeedingEventData = 27
+        vuTimeAdjustmentGNSS = 29 : vuTimeAdjustment = 30 : PowerSupplyInterruptionRecordG2 = 31 : SensorExternalGNSSCoupledRecordG2 = 33
     End Enum
 
 End Class

@@ -25,6 +25,20 @@ Partial Public Class FranceFileDC
     Public Sub New(_pathFileName As String)
         Me.New(_pathFileName, True)
     End Sub
+    ''' <summary>
+    ''' The name must pass IsValidFormat (otherwise ArgumentException); its parts are kept and the card
+    ''' file is read at once.
+    ''' </summary>
+    Public Sub New(_pathFileName As String, _VerifySignatureWebService As Boolean)
+        Dim _fileName As String = System.IO.Path.GetFileName(_pathFileName)
+        m_CreationDate = CatchCreationDateFromFileName(_fileName)
+        m_Country = pCatchCountry(_fileName)
+        m_DriverCard = pCatchDriverCard(_fileName)
+        m_Extension = pCatchExtension(_fileName)
+        m_FileCard = New FileCard()
+        m_FileCard.VerifySignatureWebService = _VerifySignatureWebService
+        m_FileCard.DoRead(_pathFileName)
+    End Sub
 
     'Esta funcio només serveix per fer els calls de DescargaDatosVehiculoREST.
     Public Shared Function GetDriverCard(_filename As String) As String

@@ -22,6 +22,9 @@ Public Interface IFileInfo
         RestOfEurope = 1
         Spain = 2
         France = 3
+        ' Extensions the callers search by: .DDD, .TGD and .V1B; 001 searches DDD, ESM_CTO_NI, V1B and 005 DDD, ESM, TGD,
+        ' each covering the three formats.
+        DDD = 1 : TGD = 2 : ESM_CTO_NI = 2 : V1B = 3 : ESM = 3
     End Enum
 
 End Interface

@@ -1,4 +1,4 @@
-Imports DigitalTacho.FileTGD.IFileInfo
+Imports eFormats = DigitalTacho.FileTGD.IFileInfo.eFormats
 Imports DigitalTacho.FileTGD.VU.CardManagement
 
 Namespace FileTGD

@@ -23,6 +23,21 @@ Partial Public Class RestOfEuropeFileDC
     Public Sub New(ByVal _pathFileName As String)
         Me.New(_pathFileName, True)
     End Sub
+    ''' <summary>
+    ''' The name must pass IsValidFormat (otherwise ArgumentException); its parts are kept and the card
+    ''' file is read at once.
+    ''' </summary>
+    Public Sub New(ByVal _pathFileName As String, ByVal _VerifySignatureWebService As Boolean)
+        Dim _fileName As String = System.IO.Path.GetFileName(_pathFileName)
+        m_CreationDate = CatchCreationDateFromFileName(_fileName)
+        m_CardNumber = pCatchCardNumber(_fileName)
+        m_FirstLetterOfFirstName = pCatchFirstLetterOfFirstName(_fileName)
+        m_Surname = pCatchSurname(_fileName)
+        m_Extension = pCatchExtension(_fileName)
+        m_FileCard = New FileCard()
+        m_FileCard.VerifySignatureWebService = _VerifySignatureWebService
+        m_FileCard.DoRead(_pathFileName)
+    End Sub
 #End Region
 
 #Region "Shared Methods"

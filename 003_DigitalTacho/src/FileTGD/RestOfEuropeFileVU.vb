@@ -312,6 +312,19 @@ Namespace FileTGD
 
         Private m_FileVU As FileVU
 
+        ''' <summary>
+        ''' The name must pass IsValidFormat (otherwise ArgumentException); its parts are kept and the
+        ''' vehicle-unit file is read at once.
+        ''' </summary>
+        Public Sub New(ByVal _pathFileName As String)
+            Dim _fileName As String = System.IO.Path.GetFileName(_pathFileName)
+            m_CreationDate = CatchCreationDateFromFileName(_fileName)
+            m_Matricula = pCatchMatricula(_fileName)
+            m_Bastidor = pCatchBastidor(_fileName)
+            m_Extension = pCatchExtension(_fileName)
+            m_FileVU = New FileVU(_pathFileName)
+        End Sub
+
     End Class
 
 

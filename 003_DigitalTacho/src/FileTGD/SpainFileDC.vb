@@ -25,6 +25,25 @@ Partial Public Class SpainFileDC
     Public Sub New(_pathFileName As String)
         Me.New(_pathFileName, True)
     End Sub
+    ''' <summary>
+    ''' The name must pass IsValidFormat (otherwise ArgumentException); its parts are kept and the card
+    ''' file is read at once.
+    ''' </summary>
+    Public Sub New(_pathFileName As String, _VerifySignatureWebService As Boolean)
+        Dim _fileName As String = pCleanFileName(System.IO.Path.GetFileName(_pathFileName))
+        m_CreationDate = CatchCreationDateFromFileName(_fileName)
+        m_FileType = pCatchFileType(_fileName)
+        m_DriverCard = pCatchDriverCard(_fileName)
+        If _fileName.Split("_"c)(1).Length = 16 Then
+            m_RenewalIndex = pCatchRenewalIndex(_fileName)
+            m_ReplacementIndex = pCatchReplacementIndex(_fileName)
+        End If
+        m_Country = pCatchCountry(_fileName)
+        m_Extension = pCatchExtension(_fileName)
+        m_FileCard = New FileCard()
+        m_FileCard.VerifySignatureWebService = _VerifySignatureWebService
+        m_FileCard.DoRead(_pathFileName)
+    End Sub
 
     'Esta funcio només serveix per fer els calls de DescargaDatosVehiculoREST.
     Public Shared Function GetDriverCard(_filename As String) As String
@@ -57,7 +76,7 @@ Partial Public Class SpainFileDC
     ''' country, date, extension. The section check must come first because every later catcher
     ''' indexes fixed positions inside the sections.
     ''' </summary>
-    Public Shared Function IsValidFormat(_fileName As String, _msgError As String) As Boolean
+    Public Shared Function IsValidFormat(_fileName As String, ByRef _msgError As String) As Boolean
         ' Collapse repeated underscores
         _fileName = pCleanFileName(_fileName)
         ' Exceptions from any catcher are caught below, so a malformed name returns False instead

@@ -681,7 +681,7 @@ OrElse True = Global.DigitalTacho.FileTGD.RestOfEuropeFileDC.IsValidFormat(_file
             ' pCheckLetter needs the converted first item to be exactly one letter after trimming;
             ' otherwise this throws.
             Return (RestOfEuropeFileDC(_item.Identification.FullCardNumber.CardNumber.Number14, _
-                            CStr(_item.Identification.Holder.FirstNames.Item(0)), _
+                            CStr(_item.Identification.Holder.FirstNames.Chars(0)), _
                             _item.Identification.Holder.Surname, _
                             _item.CreationDate))
         End Function

@@ -1,4 +1,4 @@
-Imports DigitalTacho.FileVU
+Imports DigitalTacho.FileTGD.FileVU
 
 Namespace FileTGD.Dictionary
 ''' <summary>

@@ -22,7 +22,7 @@ Public Class Analize_CardIWRecordCollection
     Friend Sub RemoveIndex(ByVal _Index As Integer)
         Me.m_items.RemoveAt(_Index)
     End Sub
-    Public ReadOnly Property item(ByVal nInd As Integer) As Analize_CardIWRecord
+    Default Public ReadOnly Property item(ByVal nInd As Integer) As Analize_CardIWRecord
         Get
             Return Me.m_items(nInd)
         End Get

@@ -16,7 +16,7 @@ Public Class Analize_DiscoRecordCollection
             Return Me.m_MaxItems
         End Get
     End Property
-    Public ReadOnly Property item(ByVal nInd As Integer) As Analize_DiscoRecord
+    Default Public ReadOnly Property item(ByVal nInd As Integer) As Analize_DiscoRecord
         Get
             Return Me.m_items(nInd)
         End Get

@@ -20,7 +20,7 @@ Public Class Analize_FaultEventRecord
     Public Overrides Function ToString() As String
         Dim ret As String
 
-        ret = m_FaultEvent.ToString & ": " & "(" & eventId & ")" & DigitalTacho.Common.getEventDescription(eventId)
+        ret = m_FaultEvent.ToString & ": " & "(" & eventId & ")" & DigitalTacho.FileTGD.Common.getEventDescription(eventId)
         ret = ret & ", " & m_BeginDate.ToString
         ret = ret & ", " & m_EndDate.ToString
         ret = ret & ", " & m_CardSlotNumber.ToString

@@ -201,11 +201,11 @@ Public Class Analize_SubDiscoRecord
     ''' Totals are worked out from the BeginDate to EndDate span and the activity list on each call;
     ''' nothing is cached here.
     ''' </summary>
-    Public Function GetActivityMinutes() As DigitalTacho.Common.ActivityTime
-        Return DigitalTacho.Common.GetActivityMinutes(m_BeginDate, m_EndDate, m_Activities)
+    Public Function GetActivityMinutes() As DigitalTacho.FileTGD.Common.ActivityTime
+        Return DigitalTacho.FileTGD.Common.GetActivityMinutes(m_BeginDate, m_EndDate, m_Activities)
     End Function
-    Public Function GetActivitySeconds() As DigitalTacho.Common.ActivityTime
-        Return DigitalTacho.Common.GetActivitySeconds(m_BeginDate, m_EndDate, m_Activities)
+    Public Function GetActivitySeconds() As DigitalTacho.FileTGD.Common.ActivityTime
+        Return DigitalTacho.FileTGD.Common.GetActivitySeconds(m_BeginDate, m_EndDate, m_Activities)
     End Function
 
 

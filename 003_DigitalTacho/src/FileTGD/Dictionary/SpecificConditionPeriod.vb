@@ -174,6 +174,19 @@ Namespace FileTGD.Dictionary
             Me.New(idXof, beginDate, endDate, type, String.Empty, String.Empty, String.Empty, String.Empty, 0, String.Empty)
         End Sub
 
+        Public Sub New(ByVal idXof As Integer, ByVal beginDate As Date, ByVal endDate As Date, ByVal type As Enum_SpecificConditionType, ByVal cardNumber14 As String, ByVal firstNames As String, ByVal surname As String, ByVal externalCode As String, ByVal idFlota As Integer, ByVal flotaName As String)
+            Me.m_idXof = idXof
+            Me.m_beginDate = beginDate
+            Me.m_endDate = endDate
+            Me.m_type = type
+            Me.m_CardNumber14 = cardNumber14
+            Me.m_FirstNames = firstNames
+            Me.m_Surname = surname
+            Me.m_ExternalCode = externalCode
+            Me.m_IdFlota = idFlota
+            Me.m_FlotaName = flotaName
+        End Sub
+
         Public Sub New(ByVal beginDate As Date, ByVal type As Enum_SpecificConditionType)
             ' IdXof is 0 for periods built this way.
             Me.New(0, beginDate, type)
@@ -191,6 +204,7 @@ Namespace FileTGD.Dictionary
             OutOfRangeFinish = 2
             Ferry = 3
             Final_Ferry = 4
+            OutOfScopeBegin = 1 : OutOfScopeEnd = 2 : FerryTrainCrossingBegin = 3 : FerryTrainCrossingEnd = 4
         End Enum
 #End Region
 

@@ -6,6 +6,7 @@ Public Enum eAnalizeCategoryEvent As Byte
     [Event] = 1
     Fault
     OverSpeed
+    EventList = 1 : FaultList = 2
 
     Undefined = 0
 End Enum

@@ -25,5 +25,9 @@ Public Enum eEquipmentType As Byte
     Vehicle_Unit_Sign = 19
 
     Undefined = 255
+    ' Names the callers in 001 and 005 use (005 searches "Truck" and "VuTruck" files: cards and vehicle units).
+    Driver = 1 : Card = 1 : Truck = 1
+    Vehicle = 6 : VuTruck = 6
+    Empty = 255
 End Enum
 End Namespace

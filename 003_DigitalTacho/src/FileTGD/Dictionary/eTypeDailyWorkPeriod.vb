@@ -12,5 +12,8 @@ Public Enum eTypeDailyWorkPeriod As Byte
     AssumedByVUEnd = 5
     AssumedbyObratorBegin = 6
     AssumedbyObratorEnd = 7
+    ' Names 002 uses: three kinds of begin and three kinds of end.
+    InicioTrabajo = 0 : PrincipioTraslado = 2 : IniciodeDescansodiario = 4
+    FinalTrabajo = 1 : FinalTraslado = 3 : FinalDiarioDescansoDiario = 5
 End Enum
 End Namespace

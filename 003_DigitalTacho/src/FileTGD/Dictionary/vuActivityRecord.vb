@@ -127,14 +127,14 @@ Public Class vuActivityRecord
         nLen = oReader.ReadUInt16()
 
 #Region "Prova"
-        Dim oFileInfoProva As IO.FileInfo = Nothing
-        Dim oStreamWriteProva As IO.StreamWriter = Nothing
+        Dim oFileInfoProva As System.IO.FileInfo = Nothing
+        Dim oStreamWriteProva As System.IO.StreamWriter = Nothing
         If IsDevProva Then
-            oFileInfoProva = New IO.FileInfo("D:\eliminar\veatd\165\" & FileNameProva)
+            oFileInfoProva = New System.IO.FileInfo("D:\eliminar\veatd\165\" & FileNameProva)
             If oFileInfoProva.Exists Then
                 oStreamWriteProva = oFileInfoProva.AppendText
             Else
-                IO.File.WriteAllText("D:\eliminar\veatd\165\" & FileNameProva, String.Format("{0};{1};{2};{3};{4};{5}{6}", "Byte posición fecha del día", "Fecha del día", "Byte posición fecha inserción", "Fecha inserción", "Byte posición fecha extracción", "Fecha extracción", vbNewLine), System.Text.Encoding.Default)
+                System.IO.File.WriteAllText("D:\eliminar\veatd\165\" & FileNameProva, String.Format("{0};{1};{2};{3};{4};{5}{6}", "Byte posición fecha del día", "Fecha del día", "Byte posición fecha inserción", "Fecha inserción", "Byte posición fecha extracción", "Fecha extracción", vbNewLine), System.Text.Encoding.Default)
                 oStreamWriteProva = oFileInfoProva.AppendText
             End If
         End If
@@ -337,7 +337,7 @@ Public Class vuActivityData
     ''' <summary>
     ''' Valid indexes are 0 to Count - 1. Before the first add m_items is Nothing.
     ''' </summary>
-    Public ReadOnly Property item(ByVal nInd As Integer) As vuActivityRecord
+    Default Public ReadOnly Property item(ByVal nInd As Integer) As vuActivityRecord
         Get
             Return (CType(m_items(nInd), vuActivityRecord))
         End Get

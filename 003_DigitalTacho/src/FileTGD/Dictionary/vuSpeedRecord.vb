@@ -511,7 +511,7 @@ Public Class vuDetailedSpeedData
 
     End Sub
 
-    Public ReadOnly Property item(ByVal nInd As Integer) As vuSpeedRecord
+    Default Public ReadOnly Property item(ByVal nInd As Integer) As vuSpeedRecord
         Get
             Return (CType(m_items(nInd), vuSpeedRecord))
         End Get

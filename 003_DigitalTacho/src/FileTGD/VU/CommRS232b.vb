@@ -22,6 +22,15 @@ Namespace FileTGD.VU
         Private m_LastSend As DateTime
         Private m_IsOpened As Boolean
 
+        Public Sub New(_PortName As String, _BaudRate As Integer, _Parity As System.IO.Ports.Parity, _DataBits As Integer, _StopBits As System.IO.Ports.StopBits)
+            m_Name = _PortName
+            m_BaudRate = _BaudRate
+            m_Parity = _Parity
+            m_DataBits = _DataBits
+            m_StopBits = _StopBits
+            m_SerialPort = New System.IO.Ports.SerialPort(_PortName, _BaudRate, _Parity, _DataBits, _StopBits)
+        End Sub
+
         Public ReadOnly Property Validate As Boolean
             Get
                 Return Not m_SerialPort Is Nothing

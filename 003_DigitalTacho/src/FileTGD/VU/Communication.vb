@@ -97,7 +97,7 @@ Namespace FileTGD.VU
         ''' </summary>
         Private Const RDATOS_PRIMER_DATO As Integer = 8
         Private m_PortName As String
-        Private m_SerialPort As Ixtavex.CommRS232b = Nothing
+        Private m_SerialPort As CommRS232b = Nothing
 
         Private m_indiceVelocidad As Integer = 0
         Private m_daysToDownload As Integer = 0
@@ -217,7 +217,7 @@ Namespace FileTGD.VU
             m_SendExit = False
             ' The port is only created here, at index 0's rate with even parity, 8 data bits and
             ' one stop bit. pOpen opens it.
-            m_SerialPort = New Ixtavex.CommRS232b(_PortName, m_PortSpeed(m_indiceVelocidad), System.IO.Ports.Parity.Even, 8, System.IO.Ports.StopBits.One)
+            m_SerialPort = New CommRS232b(_PortName, m_PortSpeed(m_indiceVelocidad), System.IO.Ports.Parity.Even, 8, System.IO.Ports.StopBits.One)
             m_ResumData = New Byte(436) {}
             m_ResumDataCount = 0
         End Sub

@@ -899,6 +899,12 @@ Namespace My.Resources
             End Get
         End Property
         
+        Friend Shared ReadOnly Property d() As String
+            Get
+                Return ResourceManager.GetString("d", resourceCulture)
+            End Get
+        End Property
+        
         Friend Shared ReadOnly Property DayUTC() As String
             Get
                 Return ResourceManager.GetString("DayUTC", resourceCulture)
