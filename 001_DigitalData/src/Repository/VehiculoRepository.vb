@@ -277,6 +277,8 @@ Public Class VehiculoRepository
 		qry.UpdateField("CreateByCompanyYN", ConvertBooleanToYN(True))
 		qry.UpdateField("CreateDate", Today())
 		qry.UpdateField("CreateIdUSU", 1)
+		' Set on the vehicle too, so AddCommonFields does not add the column a second time.
+		veh.UpdateLastKm = Today()
 		qry.UpdateField("UpdateLastKm", Today())
 		qry.UpdateField("PartNumber", String.Empty)
 		qry.UpdateField("SoftwareVersion", String.Empty)
