@@ -126,7 +126,7 @@ Public Class ConduccionBisemanalCollection
             For i As Integer = 0 To m_periodos.Count - 1
                 Dim tiempo As TimeSpan = m_periodos(i).TotalConduccion
                 If tiempo > TimeSpan.FromMinutes(Rules.getInstancia().ConduccionTiempoBisemanalMaximo) Then
-                    Dim InfAct As New Infraccion(Infraccion.CategoriaInfraccion.GRAVE, Infraccion.TipoInfraccion.ExcesoDeConduccionBisemanal, My.Resources.DigitalRules.ExcesoDeConduccionBisemanal, _
+                    Dim InfAct As New Infraccion(Infraccion.CategoriaInfraccion.Conduccion, Infraccion.TipoInfraccion.ExcesoDeConduccionBisemanal, My.Resources.DigitalRules.ExcesoDeConduccionBisemanal, _
                         Infraccion.DarFormatoDetalleInfraccion(My.Resources.DigitalRules.ExcesoDeConduccionBisemanalDetalle, Util.HHmm(tiempo.TotalMinutes), Util.HHmm(Rules.getInstancia().ConduccionTiempoBisemanalMaximo)), _
                          tiempo.TotalMinutes, Rules.getInstancia().ConduccionTiempoBisemanalMaximo, m_periodos(i).Inicio, m_periodos(i).Fin, String.Empty, m_gestor.FechaInicialBaremo, m_periodos(i).TipoActividad)
 

@@ -179,13 +179,13 @@ Public Class DescansoSemanalCollection
                             ' not-recovered text.
                             infDiariReduitNoRecuperatS = New Infraccion(Infraccion.CategoriaInfraccion.Grave, Infraccion.TipoInfraccion.ExcesoDescansosSemanalesReducidos,
                                                     My.Resources.DigitalRules.ExcesoDescansosSemanalesReducidos,
-                                            Infraccion.DarFormatoDetalleInfraccion(My.Resources.DigitalRules.DescansoSemanalReducidoNoRecuperado, DigitalRules.Util.HHMM(TiempoARecuperar.TotalMinutes),
+                                            Infraccion.DarFormatoDetalleInfraccion(My.Resources.DigitalRules.DescansoSemanalReducidoNoRecuperadoDetalle, DigitalRules.Util.HHMM(TiempoARecuperar.TotalMinutes),
                                                                                Rules.getInstancia.DescansoSemanalReducidoSemanasRecuperacion.ToString),
                                             _Periode.TotalDescanso.TotalMinutes, Rules.getInstancia.DescansoSemanalMinimo, _Periode.Inicio, _Periode.Fin, String.Empty, _gestor.FechaInicialBaremo, _Periode.TipoActividad)
                         Else
                             infDiariReduitNoRecuperatS = New Infraccion(Infraccion.CategoriaInfraccion.Grave, Infraccion.TipoInfraccion.DescansoSemanalReducidoNoRecuperado,
                                                                 My.Resources.DigitalRules.DescansoSemanalReducidoNoRecuperado,
-                                                                Infraccion.DarFormatoDetalleInfraccion(My.Resources.DigitalRules.DescansoSemanalReducidoNoRecuperado, DigitalRules.Util.HHMM(TiempoARecuperar.TotalMinutes),
+                                                                Infraccion.DarFormatoDetalleInfraccion(My.Resources.DigitalRules.DescansoSemanalReducidoNoRecuperadoDetalle, DigitalRules.Util.HHMM(TiempoARecuperar.TotalMinutes),
                                                                                        Rules.getInstancia.DescansoSemanalReducidoSemanasRecuperacion.ToString),
                                                                        _Periode.TotalDescanso.TotalMinutes, Rules.getInstancia.DescansoSemanalMinimo, _Periode.Inicio, _Periode.Fin, String.Empty, _gestor.FechaInicialBaremo, _Periode.TipoActividad)
 

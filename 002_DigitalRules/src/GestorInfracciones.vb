@@ -17,15 +17,16 @@ Public Class GestorInfracciones
     Private m_FechaMaxima As Date
 
     ''' <summary>
-    ''' None of these start dates is assigned in this class. The range split in getInfracciones and
-    ''' the gestor choice in pChargeGestor both assume they rise in the order declared.
+    ''' Start dates of each regulation version (as the Rules constants name them). The range split
+    ''' in getInfracciones and the gestor choice in pChargeGestor both assume they rise in the
+    ''' order declared.
     ''' </summary>
-    Friend Shared FECHA_INICIO_REGLAMENTO_561 As Date
-    Friend Shared FECHA_INICIO_REGLAMENTO_561_2010 As Date
-    Friend Shared FECHA_INICIO_REGLAMENTO_561_2013 As Date
-    Friend Shared FECHA_INICIO_REGLAMENTO_561_ISLASINFERIORES2300M2 As Date
-    Friend Shared FECHA_INICIO_REGLAMENTO_561_2019 As Date
-    Friend Shared FECHA_INICIO_REGLAMENTO_561_2020 As Date
+    Friend Shared FECHA_INICIO_REGLAMENTO_561 As Date = #4/11/2007#
+    Friend Shared FECHA_INICIO_REGLAMENTO_561_2010 As Date = #1/1/2010#
+    Friend Shared FECHA_INICIO_REGLAMENTO_561_2013 As Date = #7/25/2013#
+    Friend Shared FECHA_INICIO_REGLAMENTO_561_ISLASINFERIORES2300M2 As Date = #7/25/2013#
+    Friend Shared FECHA_INICIO_REGLAMENTO_561_2019 As Date = #2/25/2019#
+    Friend Shared FECHA_INICIO_REGLAMENTO_561_2020 As Date = #8/20/2020#
     Friend Shared FECHA_INICIO_REGLAMENTO_561_2022 As Date
 
     Private m_eventos As System.Collections.Generic.List(Of DigitalTacho.FileTGD.Dictionary.EventFaultRecord)

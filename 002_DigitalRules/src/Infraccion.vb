@@ -26,7 +26,10 @@ Public Class Infraccion
         Grave = 2
         Muy_Grave = 3
         Error_Tacografo = 4
-
+        ' Other names the callers use for the same levels.
+        MuyGrave = Muy_Grave
+        Media = Grave
+        None = Incidencia
     End Enum
 
     ''' <summary>
@@ -111,6 +114,22 @@ Public Class Infraccion
         Incidencia = 3
         Error_Tacografo = 4
         UNDEFINED = 255
+        ' Other names the callers use: rest, driving in excess, entries and speed (Incidencia),
+        ' and TODAS for no category filter.
+        Grave = Descanso
+        Se = Descanso
+        Descansos = Descanso
+        Minoracion = Descanso
+        CONTINUOUS_DRIVING = Descanso
+        GravementeSancionable = Conduccion
+        EnExceso = Conduccion
+        REAL_WORK_TIME = Conduccion
+        NO_IMPLANTADA = Incidencia
+        Anotacion = Incidencia
+        ConduccionConductor = Incidencia
+        Velocidad = Incidencia
+        SPEED = Incidencia
+        TODAS = UNDEFINED
     End Enum
 
     Private _categoria As CategoriaInfraccion
@@ -314,6 +333,16 @@ Public Class Infraccion
         RTD_ExcesoMediaTrabajoSemanal
         RTD_ExcesoTrabajo24horas
         ActividadDesconocida
+        ' Other names the callers use for the same types.
+        ExcesoConduccionEnUnPeriodo = ExcesoDeConduccionEnUnPeriodo
+        ExcesoConduccionDiaria = ExcesoDeConduccionDiaria
+        ExcesoConduccionSemanal = ExcesoDeConduccionSemanal
+        ExcesoConduccionBisemanal = ExcesoDeConduccionBisemanal
+        FaltaAnotacionInicioDeJornada = FaltaAnotacionInicioJornada
+        FaltaAnotacionFinalDeJornada = FaltaAnotacionFinalJornada
+        Velocidad = ExcesoVelocidad
+        Velocidad_Infringida = ExcesoVelocidad
+        SPEED_NOSTOP = ExcesoVelocidad
     End Enum
 
     Private _tipo As TipoInfraccion
