@@ -387,6 +387,8 @@ Public MustInherit Class GestorInfraccionesBase
         ' The card-file constructor always appends the trailing rest; the list constructors do it
         ' only when asked.
         AddDescansoFinal()
+        ' As in the list constructor, the appended activities get their finish here.
+        m_timeActCol.AsignarFechaFinYBorrarDuplicados()
 
         _eventos = New List(Of DigitalTacho.FileTGD.Dictionary.EventFaultRecord)
         For i As Integer = 0 To fileCard.EventsData.Items.Count - 1
