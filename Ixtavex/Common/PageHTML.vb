@@ -13,7 +13,7 @@ Namespace Ixtavex.Common.PageHTML
         Public Property KeyId As String = String.Empty
         Public Property StringStyle As String = String.Empty
 
-        Public Sub New(ByVal _KeyId As String)
+        Friend Sub New(ByVal _KeyId As String)
             KeyId = _KeyId
         End Sub
     End Class
@@ -88,7 +88,9 @@ Namespace Ixtavex.Common.PageHTML
             If Not _ForeColor.IsEmpty Then sb.Append("color: ").Append(GetCssColor(_ForeColor)).Append("; ")
             If Not _BackColor.IsEmpty Then sb.Append("background-color: ").Append(GetCssColor(_BackColor)).Append("; ")
             If _Font IsNot Nothing Then
-                sb.Append("font-family: ").Append(_Font.FontFamily.Name).Append("; ")
+                ' The font asked for, not the one this machine substitutes for it: the browser picks its own.
+                Dim sFamily As String = If(String.IsNullOrEmpty(_Font.OriginalFontName), _Font.FontFamily.Name, _Font.OriginalFontName)
+                sb.Append("font-family: ").Append(sFamily).Append("; ")
                 sb.Append("font-size: ").Append(_Font.SizeInPoints.ToString(System.Globalization.CultureInfo.InvariantCulture)).Append("pt; ")
                 If _Font.Bold Then sb.Append("font-weight: bold; ")
                 If _Font.Italic Then sb.Append("font-style: italic; ")
@@ -122,7 +124,7 @@ Namespace Ixtavex.Common.PageHTML
         Public Property StyleId As String = String.Empty
         Public Property CellPadding As Integer = 2
         Public Property CellSpacing As Integer = 0
-        Public ReadOnly Property Rows As New List(Of Row)
+        Friend ReadOnly Property Rows As New List(Of Row)
 
         Public Function GetNewRow(ByVal _StyleId As String) As Row
             Dim oRow As New Row
@@ -158,7 +160,7 @@ Namespace Ixtavex.Common.PageHTML
     Public Class Row
         Public Property StyleId As String = String.Empty
         Public Property VAlign As String = String.Empty
-        Public ReadOnly Property Cells As New List(Of Cell)
+        Friend ReadOnly Property Cells As New List(Of Cell)
 
         Public Function GetNewCell(ByVal _Text As String, Optional ByVal _Align As eAlign = eAlign.Left, Optional ByVal _StyleId As String = "") As Cell
             Dim oCell As New Cell
@@ -181,8 +183,8 @@ Namespace Ixtavex.Common.PageHTML
     End Class
 
     Public Class Cell
-        Public Property Text As String = String.Empty
-        Public Property Align As eAlign = eAlign.Left
+        Friend Property Text As String = String.Empty
+        Friend Property Align As eAlign = eAlign.Left
         Public Property StyleId As String = String.Empty
         Public Property ColSpan As Integer = 1
         Public Property Width As String = String.Empty
