@@ -15,7 +15,7 @@ Friend Class Conductor
     End Sub
 
     ''' <summary>
-    ''' A working day from inicio: driving and 45-minute breaks in the given minutes, alternating
+    ''' A working day from inicio: driving and breaks of the given minutes, alternating
     ''' (drive, break, drive, ...), then rest; one subdisc covers the day.
     ''' </summary>
     Friend Function Jornada(inicio As Date, ParamArray tramos() As Integer) As Date

@@ -5,7 +5,7 @@
 Public Class InfraccionesTests
     Private Shared ReadOnly Lunes As Date = #3/4/2024#
 
-    ''' <summary>Days from lunes starting at 07:00, each with the same driving/break pattern.</summary>
+    ''' <summary>Consecutive days from desde, each starting at 07:00 with the same driving/break pattern.</summary>
     Private Shared Sub Dias(c As Conductor, desde As Date, dias As Integer, ParamArray tramos() As Integer)
         For d As Integer = 0 To dias - 1
             c.Jornada(desde.AddDays(d).AddHours(7), tramos)
