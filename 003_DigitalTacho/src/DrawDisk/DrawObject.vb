@@ -111,6 +111,44 @@ Public Class DrawObject
         m_Path = New System.Drawing.Drawing2D.GraphicsPath
     End Sub
 
+    ''' <summary>
+    ''' Draws the disc in the given area: the head line (plate and driver) when the area is wide enough,
+    ''' the disc with its work zones, hours, activities and centre text, the activity totals below it
+    ''' (ViewSumatoryHours) and the list of activities on its right (ViewDetailedHours).
+    ''' </summary>
+    Public Sub Draw(ByVal _x0 As Integer, ByVal _y0 As Integer, ByVal _Width As Integer, ByVal _Height As Integer)
+        m_x0 = _x0
+        m_y0 = _y0
+        m_Width = _Width
+        m_Heigth = _Height
+        wf_CreatePens()
+        m_Graphics.FillRectangle(New System.Drawing.SolidBrush(ColorBackground), _x0, _y0, _Width, _Height)
+
+        Dim nWidthCercle As Integer = _Width
+        Dim nHeightCercle As Integer = _Height
+        Dim yCercle As Integer = _y0
+        If m_ViewDetailedHours Then nWidthCercle -= ANCHO_DETALLE + ESPACIO_SEPARACION
+        If m_ViewSumatoryHours Then nHeightCercle -= fHeightSumatoryHours + ESPACIO_SEPARACION
+        If nWidthCercle >= fMinimSize_VisibleCenterText Then
+            Dim nHead As Integer = CInt(m_Graphics.MeasureString("X", m_Font2).Height) + 8
+            wf_DrawHead(_x0, _y0, nWidthCercle, nHead)
+            yCercle += nHead
+            nHeightCercle -= nHead
+        End If
+
+        Dim nDiameter As Integer = Math.Max(0, Math.Min(nWidthCercle, nHeightCercle) - 2 * ESPACIO_SEPARACION)
+        m_DrawCercle = New Rectangle(_x0 + (nWidthCercle - nDiameter) \ 2, yCercle + (nHeightCercle - nDiameter) \ 2, nDiameter, nDiameter)
+        m_DrawCercleCenterX = m_DrawCercle.X + nDiameter \ 2
+        m_DrawCercleCenterY = m_DrawCercle.Y + nDiameter \ 2
+
+        wf_DrawWorkZones()
+        wf_DrawCaratulaHours()
+        wf_DrawActivityDisco()
+        wf_DrawCenterText()
+        If m_ViewSumatoryHours Then wf_DrawSumatoryHours(_x0, _y0 + _Height - fHeightSumatoryHours, nWidthCercle, fHeightSumatoryHours - 1)
+        If m_ViewDetailedHours Then wf_DrawDetailedHours(_x0 + _Width - ANCHO_DETALLE, _y0, ANCHO_DETALLE - 1, _Height - 1)
+    End Sub
+
 
     Private Sub wf_DrawHead(ByVal _x0 As Integer, ByVal _y0 As Integer, ByVal _Width As Integer, ByVal _Height As Integer)
         Dim x, y As Integer
