@@ -1,0 +1,97 @@
+Option Strict On
+Option Explicit On
+
+
+Namespace My.Resources
+    
+    '<summary>
+    '  A strongly-typed resource class, for looking up localized strings, etc.
+    '</summary>
+    <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Resources.Tools.StronglyTypedResourceBuilder", "4.0.0.0"),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()>  _
+    Public Class resmantModelosVehiculo
+        
+        Private Shared resourceMan As Global.System.Resources.ResourceManager
+        
+        Private Shared resourceCulture As Global.System.Globalization.CultureInfo
+        
+        <Global.System.Diagnostics.CodeAnalysis.SuppressMessageAttribute("Microsoft.Performance", "CA1811:AvoidUncalledPrivateCode")>  _
+        Friend Sub New()
+            MyBase.New
+        End Sub
+        
+        '<summary>
+        '  Returns the cached ResourceManager instance used by this class.
+        '</summary>
+        <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
+        Public Shared ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If Object.ReferenceEquals(resourceMan, Nothing) Then
+                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("Obrator.resmantModelosVehiculo", GetType(resmantModelosVehiculo).Assembly)
+                    resourceMan = temp
+                End If
+                Return resourceMan
+            End Get
+        End Property
+        
+        '<summary>
+        '  Overrides the current thread's CurrentUICulture property for all
+        '  resource lookups using this strongly typed resource class.
+        '</summary>
+        <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
+        Public Shared Property Culture() As Global.System.Globalization.CultureInfo
+            Get
+                Return resourceCulture
+            End Get
+            Set
+                resourceCulture = value
+            End Set
+        End Property
+        
+        '<summary>
+        '  Looks up a localized string similar to Modelos de vehículo.
+        '</summary>
+        Public Shared ReadOnly Property Caption() As String
+            Get
+                Return ResourceManager.GetString("Caption", resourceCulture)
+            End Get
+        End Property
+        
+        '<summary>
+        '  Looks up a localized string similar to Modelo guardado correctamente..
+        '</summary>
+        Public Shared ReadOnly Property InfoSaveOK() As String
+            Get
+                Return ResourceManager.GetString("InfoSaveOK", resourceCulture)
+            End Get
+        End Property
+        
+        '<summary>
+        '  Looks up a localized string similar to ¿Desea añadir un nuevo modelo?.
+        '</summary>
+        Public Shared ReadOnly Property QuestionAdd() As String
+            Get
+                Return ResourceManager.GetString("QuestionAdd", resourceCulture)
+            End Get
+        End Property
+        
+        '<summary>
+        '  Looks up a localized string similar to No se puede eliminar el modelo porque tiene vehículos asignados..
+        '</summary>
+        Public Shared ReadOnly Property msg_cannotDelete() As String
+            Get
+                Return ResourceManager.GetString("msg_cannotDelete", resourceCulture)
+            End Get
+        End Property
+        
+        '<summary>
+        '  Looks up a localized string similar to ¿Desea eliminar el modelo?.
+        '</summary>
+        Public Shared ReadOnly Property question_delete() As String
+            Get
+                Return ResourceManager.GetString("question_delete", resourceCulture)
+            End Get
+        End Property
+    End Class
+End Namespace

@@ -1,0 +1,115 @@
+Option Strict On
+Option Explicit On
+
+
+Namespace My.Resources
+    
+    '<summary>
+    '  A strongly-typed resource class, for looking up localized strings, etc.
+    '</summary>
+    <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Resources.Tools.StronglyTypedResourceBuilder", "4.0.0.0"),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()>  _
+    Public Class resmantTiposRevision
+        
+        Private Shared resourceMan As Global.System.Resources.ResourceManager
+        
+        Private Shared resourceCulture As Global.System.Globalization.CultureInfo
+        
+        <Global.System.Diagnostics.CodeAnalysis.SuppressMessageAttribute("Microsoft.Performance", "CA1811:AvoidUncalledPrivateCode")>  _
+        Friend Sub New()
+            MyBase.New
+        End Sub
+        
+        '<summary>
+        '  Returns the cached ResourceManager instance used by this class.
+        '</summary>
+        <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
+        Public Shared ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If Object.ReferenceEquals(resourceMan, Nothing) Then
+                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("Obrator.resmantTiposRevision", GetType(resmantTiposRevision).Assembly)
+                    resourceMan = temp
+                End If
+                Return resourceMan
+            End Get
+        End Property
+        
+        '<summary>
+        '  Overrides the current thread's CurrentUICulture property for all
+        '  resource lookups using this strongly typed resource class.
+        '</summary>
+        <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
+        Public Shared Property Culture() As Global.System.Globalization.CultureInfo
+            Get
+                Return resourceCulture
+            End Get
+            Set
+                resourceCulture = value
+            End Set
+        End Property
+        
+        '<summary>
+        '  Looks up a localized string similar to Tipos de revisión.
+        '</summary>
+        Public Shared ReadOnly Property Caption() As String
+            Get
+                Return ResourceManager.GetString("Caption", resourceCulture)
+            End Get
+        End Property
+        
+        '<summary>
+        '  Looks up a localized string similar to Error al guardar el tipo de revisión: {{0}}.
+        '</summary>
+        Public Shared ReadOnly Property ErrorSave() As String
+            Get
+                Return ResourceManager.GetString("ErrorSave", resourceCulture)
+            End Get
+        End Property
+        
+        '<summary>
+        '  Looks up a localized string similar to Seleccione un modelo para filtrar los vehículos..
+        '</summary>
+        Public Shared ReadOnly Property FiltroVehiculoPorMarcaSinSeleccion() As String
+            Get
+                Return ResourceManager.GetString("FiltroVehiculoPorMarcaSinSeleccion", resourceCulture)
+            End Get
+        End Property
+        
+        '<summary>
+        '  Looks up a localized string similar to Tipo de revisión guardado correctamente..
+        '</summary>
+        Public Shared ReadOnly Property InfoSaveOk() As String
+            Get
+                Return ResourceManager.GetString("InfoSaveOk", resourceCulture)
+            End Get
+        End Property
+        
+        '<summary>
+        '  Looks up a localized string similar to ¿Desea añadir un nuevo tipo de revisión?.
+        '</summary>
+        Public Shared ReadOnly Property QuestionAdd() As String
+            Get
+                Return ResourceManager.GetString("QuestionAdd", resourceCulture)
+            End Get
+        End Property
+        
+        '<summary>
+        '  Looks up a localized string similar to Hay cambios sin guardar. ¿Desea cerrar?.
+        '</summary>
+        Public Shared ReadOnly Property QuestionClose() As String
+            Get
+                Return ResourceManager.GetString("QuestionClose", resourceCulture)
+            End Get
+        End Property
+        
+        '<summary>
+        '  Looks up a localized string similar to ¿Desea eliminar el tipo de revisión?.
+        '</summary>
+        Public Shared ReadOnly Property QuestionDelete() As String
+            Get
+                Return ResourceManager.GetString("QuestionDelete", resourceCulture)
+            End Get
+        End Property
+    End Class
+End Namespace
