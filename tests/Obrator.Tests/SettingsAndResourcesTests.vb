@@ -4,20 +4,31 @@ Imports Obrator.My
 Public Class SettingsAndResourcesTests
 
     <Fact>
-    Public Sub ASettingIsSavedAndReadBack()
+    Public Sub SettingsSurviveTheStartupUpgradeAndASave()
         Dim settings As MySettings = MySettings.Default
         Dim previous As String = settings.LastImportFolder
         Dim value As String = IO.Path.Combine(IO.Path.GetTempPath(), "obrator-t-" & Guid.NewGuid.ToString("N"))
         Try
+            ' As MyApplication_Startup does.
+            If settings.CallUpgrade Then
+                settings.Upgrade()
+                settings.CallUpgrade = False
+            End If
             settings.LastImportFolder = value
             settings.Save()
             settings.LastImportFolder = "changed in memory"
             settings.Reload()
             Assert.Equal(value, settings.LastImportFolder)
+            Assert.False(settings.CallUpgrade)
+            ' Settings not touched in this session keep their values through the save.
+            Assert.Equal("es-ES", settings.Language)
+            Assert.Equal(Ixtavex.DB.eConnectionType.MySQL50, settings.ConnectionType)
+            Assert.Equal(3306, settings.ServerPort)
             ' Config.vb exports every setting through its serialized value.
             Assert.Equal(value, settings.PropertyValues("LastImportFolder").SerializedValue.ToString)
         Finally
             settings.LastImportFolder = previous
+            settings.CallUpgrade = True
             settings.Save()
         End Try
     End Sub
@@ -27,9 +38,9 @@ Public Class SettingsAndResourcesTests
         Dim settings As MySettings = MySettings.Default
         Assert.Equal("MySQL50", CStr(settings.Properties("ConnectionType").DefaultValue))
         Assert.Equal("127.0.0.1", CStr(settings.Properties("ServerName").DefaultValue))
-        Assert.Equal("es-ES", settings.Language)
         Assert.True(CBool(settings.Properties("CallUpgrade").DefaultValue))
         Assert.Equal("", CStr(settings.Properties("FileLicense").DefaultValue))
+        Assert.Equal("es-ES", CStr(settings.Properties("Language").DefaultValue))
         ' Folder settings default under the user's home: the "~" is expanded when they load.
         Assert.False(settings.Path_BuscarArXOF.StartsWith("~"))
         Assert.True(IO.Path.IsPathRooted(settings.path_XOF))

@@ -20,6 +20,19 @@ Namespace My
             Next
         End Sub
 
+        ''' <summary>
+        ''' Mono's settings provider writes an empty value for a text or date setting that still
+        ''' holds its default, which would blank it in user.config; setting each user setting to
+        ''' its own value first makes the provider write it.
+        ''' </summary>
+        Public Overrides Sub Save()
+            For Each _prop As System.Configuration.SettingsProperty In Me.Properties
+                If Not _prop.Attributes.ContainsKey(GetType(System.Configuration.UserScopedSettingAttribute)) Then Continue For
+                Me(_prop.Name) = Me(_prop.Name)
+            Next
+            MyBase.Save()
+        End Sub
+
     End Class
 
 End Namespace
