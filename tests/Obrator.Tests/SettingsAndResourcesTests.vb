@@ -24,6 +24,7 @@ Public Class SettingsAndResourcesTests
             Assert.Equal("es-ES", settings.Language)
             Assert.Equal(Ixtavex.DB.eConnectionType.MySQL50, settings.ConnectionType)
             Assert.Equal(3306, settings.ServerPort)
+            Assert.Equal(Global.DigitalRules.eBaremoSancionador.DEFAULT_ReglamentoCEE, settings.BaremoSancionador)
             ' Config.vb exports every setting through its serialized value.
             Assert.Equal(value, settings.PropertyValues("LastImportFolder").SerializedValue.ToString)
         Finally
