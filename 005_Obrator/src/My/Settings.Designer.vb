@@ -635,6 +635,18 @@ Namespace My
         
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("DEFAULT_ReglamentoCEE")>  _
+        Public Property BaremoSancionador() As Global.DigitalRules.eBaremoSancionador
+            Get
+                Return CType(Me("BaremoSancionador"),Global.DigitalRules.eBaremoSancionador)
+            End Get
+            Set
+                Me("BaremoSancionador") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("True")>  _
         Public Property UnificarDescansos() As Boolean
             Get
