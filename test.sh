@@ -11,6 +11,8 @@ fi
 if ! dotnet build Obrator.sln -nologo -v q -clp:ErrorsOnly; then
   echo "build failed"; echo "0 passed, 1 failed"; exit 1
 fi
+# The stand-in servers (DTService, kProxy, FTP, SMTP) the jobs' tests reach, after the build (it may rewrite their bin/).
+./scripts/servers.sh all || { echo "0 passed, 1 failed"; exit 1; }
 RUNNER=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
 mkdir -p tests/out
 passed=0; failed=0

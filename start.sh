@@ -1,0 +1,29 @@
+#!/bin/bash
+# Starts, on this machine only, what the program needs and then the program:
+#   the private MariaDB (scripts/db.sh) with the base schema when the database is empty (scripts/schema.sh),
+#   the stand-in servers DTService, kProxy, FTP and SMTP (scripts/servers.sh),
+#   the serial device stand-ins on pseudo-terminals (scripts/devices.sh),
+#   a display (Xvfb :99, scripts/display.sh) when DISPLAY is not set,
+#   then 005_Obrator/src/bin/Debug/Obrator.exe under Mono (MONO_IOMAP=all: the code writes Windows paths).
+# Data of the servers and devices: OBRATOR_DATA (default ~/.obrator).
+cd "$(dirname "$0")"
+export OBRATOR_DATA="${OBRATOR_DATA:-$HOME/.obrator}"
+./scripts/db.sh || { echo "start.sh: the database did not start" >&2; exit 1; }
+./scripts/schema.sh || exit 1
+./scripts/servers.sh all || exit 1
+[ -x scripts/devices.sh ] && { ./scripts/devices.sh all || exit 1; }
+if [ -z "$DISPLAY" ]; then
+  export DISPLAY=:99
+  ./scripts/display.sh "$DISPLAY"
+fi
+if grep -q '<Compile Remove="\*\*/\*.vb" />' 005_Obrator/src/Obrator.vbproj; then
+  echo "start.sh: 005_Obrator does not compile yet (its files wait for their issues); the servers are up, the program is not started." >&2
+  exit 1
+fi
+EXE=005_Obrator/src/bin/Debug/Obrator.exe
+if [ ! -f "$EXE" ]; then
+  dotnet build 005_Obrator/src/Obrator.vbproj -nologo -v q -clp:ErrorsOnly || { echo "start.sh: 005_Obrator does not build" >&2; exit 1; }
+fi
+cd "$(dirname "$EXE")"
+export MONO_IOMAP=all
+exec mono Obrator.exe "$@"
