@@ -2590,7 +2590,7 @@ Public Class AnalizeFileDC
         Next
         For i As Integer = 0 To oFileDC.EventsData.Items.Count - 1
             oFaultEvent = oFileDC.EventsData.Items(i)
-            wf_FaultsAdd(oRet, Dictionary.eAnalizeCategoryEvent.Fault, oFaultEvent.Type, oFaultEvent.BeginTime, oFaultEvent.EndTime, oFaultEvent.Vehicle, oFileDC.Identification.FullCardNumber)
+            wf_FaultsAdd(oRet, Dictionary.eAnalizeCategoryEvent.Event, oFaultEvent.Type, oFaultEvent.BeginTime, oFaultEvent.EndTime, oFaultEvent.Vehicle, oFileDC.Identification.FullCardNumber)
         Next
 
         Return True

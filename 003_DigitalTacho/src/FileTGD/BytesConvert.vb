@@ -10,8 +10,8 @@ Class BytesConvert
 
 #Region " Real és la representació semblant a TimeT, però usada pel tacògraf "
     ''' <summary>
-    ''' Big-endian seconds counted from Constants.DateBeginTacho, so 3600 gives DateBeginTacho plus
-    ''' one hour. A value of 0 maps to Constants.DateInfinite instead.
+    ''' Big-endian seconds counted from 1970-01-01 00:00 (UTC), so 3600 gives 01:00 of that day. A
+    ''' value of 0 maps to Constants.DateInfinite instead.
     ''' </summary>
     Friend Shared Function BytesToTimeReal(vDatos As Byte(), nPos As Integer) As DateTime
         Dim nAnyActual As UInt32
@@ -19,7 +19,7 @@ Class BytesConvert
         nAnyActual = BytesToUint32(vDatos, nPos)
         If nAnyActual = 0 Then Return Constants.DateInfinite
 
-        Dim oRetorn = CType(Constants.DateBeginTacho, DateTime)
+        Dim oRetorn = New DateTime(1970, 1, 1, 0, 0, 0)
 
         oRetorn = oRetorn.AddSeconds(nAnyActual)
 

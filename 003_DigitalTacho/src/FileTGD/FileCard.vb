@@ -78,6 +78,7 @@ Public Class FileCard
     Private m_Signatures As New System.Collections.Generic.Dictionary(Of Integer, Byte())
     Private m_Certificates As New System.Collections.Generic.Dictionary(Of Integer, Byte())
     Private m_errors As New List(Of ErrorItem)
+    Private m_SignatureErrors As New List(Of ErrorItem)
     Private m_IsCertificateValid As Boolean = False
     Private m_IsSignatureValid As Boolean = False
     Private m_ExistAllBlocks As Boolean = False
@@ -94,6 +95,12 @@ Public Class FileCard
     Public ReadOnly Property Errors As List(Of ErrorItem)
         Get
             Return m_errors
+        End Get
+    End Property
+    ''' <summary>Why IsSignatureValid is False: certificates or the blocks whose signature fails.</summary>
+    Public ReadOnly Property SignatureErrors As List(Of ErrorItem)
+        Get
+            Return m_SignatureErrors
         End Get
     End Property
     Public ReadOnly Property MessageError As String
@@ -354,6 +361,7 @@ Public Class FileCard
         m_Signatures = New System.Collections.Generic.Dictionary(Of Integer, Byte())
         m_Certificates = New System.Collections.Generic.Dictionary(Of Integer, Byte())
         m_errors = New List(Of ErrorItem)
+        m_SignatureErrors = New List(Of ErrorItem)
         m_IsCertificateValid = False
         m_IsSignatureValid = False
         m_ExistAllBlocks = False
@@ -421,7 +429,11 @@ Public Class FileCard
             wf_CheckWebService(vBytes)
         Else
             m_IsCertificateValid = wf_CheckCertificates()
-            m_IsSignatureValid = m_IsCertificateValid AndAlso wf_CheckSignature()
+            If m_IsCertificateValid Then
+                m_IsSignatureValid = wf_CheckSignature()
+            Else
+                m_SignatureErrors.Add(New ErrorItem(My.Resources.Errors.e4001))
+            End If
         End If
     End Sub
 
@@ -537,21 +549,20 @@ Public Class FileCard
 
     Private Function wf_CheckCertificates() As Boolean
         If Not m_Certificates.ContainsKey(FID_CACertificate) OrElse Not m_Certificates.ContainsKey(FID_CardCertificate) Then Return False
-        If Not m_Rsa.CheckCertificates(m_Certificates(FID_CACertificate), m_Certificates(FID_CardCertificate)) Then
-            m_errors.Add(New ErrorItem(My.Resources.Errors.e4001))
-            Return False
-        End If
-        Return True
+        Return m_Rsa.CheckCertificates(m_Certificates(FID_CACertificate), m_Certificates(FID_CardCertificate))
     End Function
     Private m_Rsa As New SecurityRSA
 
-    ''' <summary>Every first-generation data block but the chip identifications carries a signature of its own.</summary>
+    ''' <summary>
+    ''' Every first-generation data block but the chip identifications carries a signature of its own.
+    ''' The failures are listed in SignatureErrors; Errors keeps the reading errors.
+    ''' </summary>
     Private Function wf_CheckSignature() As Boolean
         Dim bResult As Boolean = True
         For Each tBlock As FileVU.BlockType In m_Blocks
             If tBlock.Generation <> Dictionary.eGenerationTacho.G1 OrElse tBlock.Header = FID_ICC OrElse tBlock.Header = FID_IC Then Continue For
             If Not m_Signatures.ContainsKey(tBlock.Header) Then
-                m_errors.Add(New ErrorItem(tBlock.possibleError, My.Resources.Errors.e4003Format(tBlock.possibleError)))
+                m_SignatureErrors.Add(New ErrorItem(My.Resources.Errors.e4003Format(tBlock.possibleError)))
                 bResult = False
                 Continue For
             End If
@@ -559,7 +570,7 @@ Public Class FileCard
             Dim sHash As String = String.Empty
             m_Rsa.CheckSignature(tBlock.vDatos, m_Signatures(tBlock.Header), bSame, sHash)
             If Not bSame Then
-                m_errors.Add(New ErrorItem(My.Resources.Errors.e4004Format(tBlock.possibleError), sHash))
+                m_SignatureErrors.Add(New ErrorItem(My.Resources.Errors.e4004Format(tBlock.possibleError), sHash))
                 bResult = False
             End If
         Next
