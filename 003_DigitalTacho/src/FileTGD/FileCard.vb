@@ -68,7 +68,6 @@ Public Class FileCard
 
     Private m_Generation As Dictionary.eGenerationTacho = Dictionary.eGenerationTacho.G1
     Private m_PathFileName As String = String.Empty
-    Private m_MessageError As String = String.Empty
     Private m_CreationDate As DateTime = DateNull
     Private m_ExcludeNonCriticalSections As Boolean = False
     ''' <summary>Set by the name wrappers (SpainFileDC...): second-generation files are checked through the web service.</summary>
@@ -78,7 +77,6 @@ Public Class FileCard
     Private m_Signatures As New System.Collections.Generic.Dictionary(Of Integer, Byte())
     Private m_Certificates As New System.Collections.Generic.Dictionary(Of Integer, Byte())
     Private m_errors As New List(Of ErrorItem)
-    Private m_SignatureErrors As New List(Of ErrorItem)
     Private m_IsCertificateValid As Boolean = False
     Private m_IsSignatureValid As Boolean = False
     Private m_ExistAllBlocks As Boolean = False
@@ -97,17 +95,6 @@ Public Class FileCard
             Return m_errors
         End Get
     End Property
-    ''' <summary>Why IsSignatureValid is False: certificates or the blocks whose signature fails.</summary>
-    Public ReadOnly Property SignatureErrors As List(Of ErrorItem)
-        Get
-            Return m_SignatureErrors
-        End Get
-    End Property
-    Public ReadOnly Property MessageError As String
-        Get
-            Return m_MessageError
-        End Get
-    End Property
     Public ReadOnly Property PathFileName As String
         Get
             Return m_PathFileName
@@ -122,16 +109,6 @@ Public Class FileCard
         Get
             If m_ApplicationIdentificationG2 IsNot Nothing Then Return m_ApplicationIdentificationG2
             Return m_ApplicationIdentification
-        End Get
-    End Property
-    Public ReadOnly Property CardIccIdentification As Dictionary.CardIccIdentification
-        Get
-            Return m_CardIccIdentification
-        End Get
-    End Property
-    Public ReadOnly Property CardChipIdentification As Dictionary.CardChipIdentification
-        Get
-            Return m_CardChipIdentification
         End Get
     End Property
     Public ReadOnly Property Identification As Dictionary.Identification
@@ -164,11 +141,6 @@ Public Class FileCard
             Return m_VehiclesUsed
         End Get
     End Property
-    Public ReadOnly Property VehicleUnitsUsed As Dictionary.VehicleUnitsUsed
-        Get
-            Return m_VehicleUnitsUsed
-        End Get
-    End Property
     ''' <summary>Writable: the analysis puts back the places it has completed.</summary>
     Public Property Places As Dictionary.Places
         Get
@@ -189,11 +161,6 @@ Public Class FileCard
             Return m_GNSSPlaces
         End Get
     End Property
-    Public ReadOnly Property CurrentUsage As Dictionary.CurrentUsage
-        Get
-            Return m_CurrentUsage
-        End Get
-    End Property
     Public ReadOnly Property ControlActivity As Dictionary.ControlActivity
         Get
             Return m_ControlActivity
@@ -202,31 +169,6 @@ Public Class FileCard
     Public ReadOnly Property CardDownload As Dictionary.CardDownload
         Get
             Return m_CardDownload
-        End Get
-    End Property
-    Public ReadOnly Property SpecificConditions As Dictionary.SpecificConditions
-        Get
-            Return m_SpecificConditions
-        End Get
-    End Property
-    Public ReadOnly Property BorderCrossings As Dictionary.BorderCrossings
-        Get
-            Return m_BorderCrossings
-        End Get
-    End Property
-    Public ReadOnly Property LoadUnloadOperations As Dictionary.LoadUnloadOperations
-        Get
-            Return m_LoadUnloadOperations
-        End Get
-    End Property
-    Public ReadOnly Property LoadTypeEntries As Dictionary.LoadTypeEntries
-        Get
-            Return m_LoadTypeEntries
-        End Get
-    End Property
-    Public ReadOnly Property CompanyActivityData As Dictionary.CompanyActivityData
-        Get
-            Return m_CompanyActivityData
         End Get
     End Property
     ''' <summary>The download time the file name carries; DateNull when the name follows no known format.</summary>
@@ -242,11 +184,6 @@ Public Class FileCard
             Return m_CardDownload.LastCardDownload
         End Get
     End Property
-    Public ReadOnly Property IsCertificateValid As Boolean
-        Get
-            Return m_IsCertificateValid
-        End Get
-    End Property
     Public ReadOnly Property IsSignatureValid As Boolean
         Get
             Return m_IsSignatureValid
@@ -255,11 +192,6 @@ Public Class FileCard
     Public ReadOnly Property ExistAllBlocks As Boolean
         Get
             Return m_ExistAllBlocks
-        End Get
-    End Property
-    Public ReadOnly Property IsFileValid As Boolean
-        Get
-            Return IsCertificateValid AndAlso IsSignatureValid AndAlso ExistAllBlocks
         End Get
     End Property
     ''' <summary>
@@ -355,13 +287,11 @@ Public Class FileCard
         m_LoadTypeEntries = Nothing : m_CompanyActivityData = Nothing
         m_Generation = Dictionary.eGenerationTacho.G1
         m_PathFileName = String.Empty
-        m_MessageError = String.Empty
         m_CreationDate = DateNull
         m_Blocks = New List(Of FileVU.BlockType)
         m_Signatures = New System.Collections.Generic.Dictionary(Of Integer, Byte())
         m_Certificates = New System.Collections.Generic.Dictionary(Of Integer, Byte())
         m_errors = New List(Of ErrorItem)
-        m_SignatureErrors = New List(Of ErrorItem)
         m_IsCertificateValid = False
         m_IsSignatureValid = False
         m_ExistAllBlocks = False
@@ -429,11 +359,7 @@ Public Class FileCard
             wf_CheckWebService(vBytes)
         Else
             m_IsCertificateValid = wf_CheckCertificates()
-            If m_IsCertificateValid Then
-                m_IsSignatureValid = wf_CheckSignature()
-            Else
-                m_SignatureErrors.Add(New ErrorItem(My.Resources.Errors.e4001))
-            End If
+            m_IsSignatureValid = m_IsCertificateValid AndAlso wf_CheckSignature()
         End If
     End Sub
 
@@ -496,6 +422,7 @@ Public Class FileCard
                     m_Places = oPlaces
                 Else
                     m_PlacesG2Original = oPlaces
+                    ' Read again: the analysis changes Places, the original stays as read.
                     If m_Places Is Nothing Then m_Places = Dictionary.Places.DoRead(vData, tAppDC, nGeneration, False)
                 End If
             Case FID_CurrentUsage
@@ -555,26 +482,17 @@ Public Class FileCard
 
     ''' <summary>
     ''' Every first-generation data block but the chip identifications carries a signature of its own.
-    ''' The failures are listed in SignatureErrors; Errors keeps the reading errors.
+    ''' A failed check makes IsSignatureValid False; Errors keeps the reading errors.
     ''' </summary>
     Private Function wf_CheckSignature() As Boolean
-        Dim bResult As Boolean = True
         For Each tBlock As FileVU.BlockType In m_Blocks
             If tBlock.Generation <> Dictionary.eGenerationTacho.G1 OrElse tBlock.Header = FID_ICC OrElse tBlock.Header = FID_IC Then Continue For
-            If Not m_Signatures.ContainsKey(tBlock.Header) Then
-                m_SignatureErrors.Add(New ErrorItem(My.Resources.Errors.e4003Format(tBlock.possibleError)))
-                bResult = False
-                Continue For
-            End If
+            If Not m_Signatures.ContainsKey(tBlock.Header) Then Return False
             Dim bSame As Boolean = False
-            Dim sHash As String = String.Empty
-            m_Rsa.CheckSignature(tBlock.vDatos, m_Signatures(tBlock.Header), bSame, sHash)
-            If Not bSame Then
-                m_SignatureErrors.Add(New ErrorItem(My.Resources.Errors.e4004Format(tBlock.possibleError), sHash))
-                bResult = False
-            End If
+            m_Rsa.CheckSignature(tBlock.vDatos, m_Signatures(tBlock.Header), bSame, String.Empty)
+            If Not bSame Then Return False
         Next
-        Return bResult
+        Return True
     End Function
 
     ''' <summary>
@@ -602,8 +520,7 @@ Public Class FileCard
     End Sub
 
     Private Sub wf_DisplayError(ByVal nNumError As Integer, ByVal sMessage As String)
-        m_MessageError = String.Format("Err: {0}. {1}", nNumError, sMessage)
-        Throw New Exception(m_MessageError)
+        Throw New Exception(String.Format("Err: {0}. {1}", nNumError, sMessage))
     End Sub
 #End Region
 
