@@ -19,63 +19,63 @@ Namespace wsSMS
         End Sub
 
         <SoapDocumentMethod("http://tempuri.org/SendSMS", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)> _
-        Public Function SendSMS(ByVal user As String, ByVal pwd As String, ByVal appId As String, ByVal countryCode As Integer, ByVal phone As String, ByVal content As String, ByVal msgRef As String, ByVal hardwareId As String, ByVal dateProgramed As Date, ByVal notifyPhone As String, ByVal emailNotify As String, ByVal notifyModelCode As Byte, ByVal cookie As String) As String
-            Return CStr(Me.Invoke("SendSMS", New Object() {user, pwd, appId, countryCode, phone, content, msgRef, hardwareId, dateProgramed, notifyPhone, emailNotify, notifyModelCode, cookie})(0))
+        Public Function SendSMS(ByVal userName As String, ByVal password As String, ByVal appClientId As String, ByVal countryId As Integer, ByVal phoneNumber As String, ByVal content As String, ByVal messageReference As String, ByVal hardwareId As String, ByVal dateSendProgramed As Date, ByVal notifyPhoneNumber As String, ByVal emailNotify As String, ByVal notifyModel As Byte, ByVal cookie As String) As String
+            Return CStr(Me.Invoke("SendSMS", New Object() {userName, password, appClientId, countryId, phoneNumber, content, messageReference, hardwareId, dateSendProgramed, notifyPhoneNumber, emailNotify, notifyModel, cookie})(0))
         End Function
 
         <SoapDocumentMethod("http://tempuri.org/IsValidUser", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)> _
-        Public Function IsValidUser(ByVal user As String, ByVal pwd As String, ByVal cookie As String) As String
-            Return CStr(Me.Invoke("IsValidUser", New Object() {user, pwd, cookie})(0))
+        Public Function IsValidUser(ByVal userName As String, ByVal password As String, ByVal cookie As String) As String
+            Return CStr(Me.Invoke("IsValidUser", New Object() {userName, password, cookie})(0))
         End Function
 
         <SoapDocumentMethod("http://tempuri.org/CustomerCredit", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)> _
-        Public Function CustomerCredit(ByVal user As String, ByVal pwd As String, ByVal cookie As String) As String
-            Return CStr(Me.Invoke("CustomerCredit", New Object() {user, pwd, cookie})(0))
+        Public Function CustomerCredit(ByVal userName As String, ByVal password As String, ByVal cookie As String) As String
+            Return CStr(Me.Invoke("CustomerCredit", New Object() {userName, password, cookie})(0))
         End Function
 
         <SoapDocumentMethod("http://tempuri.org/ChangeNotifyMsg", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)> _
-        Public Function ChangeNotifyMsg(ByVal user As String, ByVal pwd As String, ByVal hexContent As String, ByVal cookie As String) As String
-            Return CStr(Me.Invoke("ChangeNotifyMsg", New Object() {user, pwd, hexContent, cookie})(0))
+        Public Function ChangeNotifyMsg(ByVal userName As String, ByVal password As String, ByVal content As String, ByVal cookie As String) As String
+            Return CStr(Me.Invoke("ChangeNotifyMsg", New Object() {userName, password, content, cookie})(0))
         End Function
 
         <SoapDocumentMethod("http://tempuri.org/NotifyMsg", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)> _
-        Public Function NotifyMsg(ByVal user As String, ByVal pwd As String, ByVal cookie As String) As String
-            Return CStr(Me.Invoke("NotifyMsg", New Object() {user, pwd, cookie})(0))
+        Public Function NotifyMsg(ByVal userName As String, ByVal password As String, ByVal cookie As String) As String
+            Return CStr(Me.Invoke("NotifyMsg", New Object() {userName, password, cookie})(0))
         End Function
 
         <SoapDocumentMethod("http://tempuri.org/CancelSMS", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)> _
-        Public Function CancelSMS(ByVal user As String, ByVal pwd As String, ByVal avisoId As Integer, ByVal cookie As String) As String
-            Return CStr(Me.Invoke("CancelSMS", New Object() {user, pwd, avisoId, cookie})(0))
+        Public Function CancelSMS(ByVal userName As String, ByVal password As String, ByVal id As Integer, ByVal cookie As String) As String
+            Return CStr(Me.Invoke("CancelSMS", New Object() {userName, password, id, cookie})(0))
         End Function
 
         <SoapDocumentMethod("http://tempuri.org/MarkToDelete", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)> _
-        Public Function MarkToDelete(ByVal user As String, ByVal pwd As String, ByVal smsId As Integer, ByVal cookie As String) As String
-            Return CStr(Me.Invoke("MarkToDelete", New Object() {user, pwd, smsId, cookie})(0))
+        Public Function MarkToDelete(ByVal userName As String, ByVal password As String, ByVal smsId As Integer, ByVal cookie As String) As String
+            Return CStr(Me.Invoke("MarkToDelete", New Object() {userName, password, smsId, cookie})(0))
         End Function
 
         <SoapDocumentMethod("http://tempuri.org/GetUrlPayPal", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)> _
-        Public Function GetUrlPayPal(ByVal user As String, ByVal pwd As String, ByVal cookie As String) As String
-            Return CStr(Me.Invoke("GetUrlPayPal", New Object() {user, pwd, cookie})(0))
+        Public Function GetUrlPayPal(ByVal userName As String, ByVal password As String, ByVal cookie As String) As String
+            Return CStr(Me.Invoke("GetUrlPayPal", New Object() {userName, password, cookie})(0))
         End Function
 
         <SoapDocumentMethod("http://tempuri.org/ExistUserValues", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)> _
-        Public Function ExistUserValues(ByVal user As String, ByVal email As String, ByVal cookie As String) As String
-            Return CStr(Me.Invoke("ExistUserValues", New Object() {user, email, cookie})(0))
+        Public Function ExistUserValues(ByVal userName As String, ByVal eMail As String, ByVal cookie As String) As String
+            Return CStr(Me.Invoke("ExistUserValues", New Object() {userName, eMail, cookie})(0))
         End Function
 
         <SoapDocumentMethod("http://tempuri.org/SendCredentials", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)> _
-        Public Function SendCredentials(ByVal user As String, ByVal email As String, ByVal cookie As String) As String
-            Return CStr(Me.Invoke("SendCredentials", New Object() {user, email, cookie})(0))
+        Public Function SendCredentials(ByVal userName As String, ByVal eMail As String, ByVal cookie As String) As String
+            Return CStr(Me.Invoke("SendCredentials", New Object() {userName, eMail, cookie})(0))
         End Function
 
         <SoapDocumentMethod("http://tempuri.org/CreateCustomer", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)> _
-        Public Function CreateCustomer(ByVal user As String, ByVal pwd As String, ByVal email As String, ByVal phone As String, ByVal cookie As String) As String
-            Return CStr(Me.Invoke("CreateCustomer", New Object() {user, pwd, email, phone, cookie})(0))
+        Public Function CreateCustomer(ByVal userName As String, ByVal password As String, ByVal eMail As String, ByVal phoneNumber As String, ByVal cookie As String) As String
+            Return CStr(Me.Invoke("CreateCustomer", New Object() {userName, password, eMail, phoneNumber, cookie})(0))
         End Function
 
         <SoapDocumentMethod("http://tempuri.org/LoadSmsStatusCodeById", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)> _
-        Public Function LoadSmsStatusCodeById(ByVal user As String, ByVal pwd As String, ByVal idsDotSeparated As String, ByVal cookieOrIds As String) As String
-            Return CStr(Me.Invoke("LoadSmsStatusCodeById", New Object() {user, pwd, idsDotSeparated, cookieOrIds})(0))
+        Public Function LoadSmsStatusCodeById(ByVal userName As String, ByVal password As String, ByVal smsIds As String, ByVal cookie As String) As String
+            Return CStr(Me.Invoke("LoadSmsStatusCodeById", New Object() {userName, password, smsIds, cookie})(0))
         End Function
 
     End Class
