@@ -383,11 +383,13 @@ Public Class Migration
             End Try
             RaiseEventStep(2, TOTAL_STEPS)
 
-            strExec = "ALTER TABLE DTACT ADD CardSlotNumber tinyint"
+            ' Both columns hold 255 (undefined). On MySQL-type servers tinyint is signed (up to 127).
+            Dim byteType As String = If(m_userInfo.WorksDB.Connections(0).ConnectionType = eConnectionType.MySQL50 OrElse m_userInfo.WorksDB.Connections(0).ConnectionType = eConnectionType.MySQL8 OrElse m_userInfo.WorksDB.Connections(0).ConnectionType = eConnectionType.MySQL351, "tinyint unsigned", "tinyint")
+            strExec = "ALTER TABLE DTACT ADD CardSlotNumber " & byteType
             If Not m_userInfo.WorksDB.DoDirectExecute("DTACT", strExec) Then Return False
             RaiseEventStep(3, TOTAL_STEPS)
 
-            strExec = "ALTER TABLE DTACT ADD DrivingMode tinyint"
+            strExec = "ALTER TABLE DTACT ADD DrivingMode " & byteType
             If Not m_userInfo.WorksDB.DoDirectExecute("DTACT", strExec) Then Return False
             RaiseEventStep(4, TOTAL_STEPS)
 
