@@ -187,8 +187,8 @@ Public Class DigitalData
             Return 0
         End If
 
-        ' The table list still holds the %name% placeholders when it is passed to DoCount.
-        Dim sTables As String = pGetUsedTables(where)
+        ' The %name% placeholders of the table list are the tables' own names (see DoStartDB).
+        Dim sTables As String = pGetUsedTables(where).Replace("%", String.Empty)
 
         'Remplazos oportunos de tablas.
         '------------------------------------------------

@@ -53,6 +53,8 @@ Public Class AnalogDiscTests
         Assert.Equal(1, XoferCollection.DoRead(db.User, eActualSituation.Enabled).Count)
         Assert.Equal(0, XoferCollection.DoRead(db.User, eActualSituation.Disabled).Count)
         Assert.Equal(1, VehicleCollection.DoRead(db.User, eActualSituation.All).Count)
+        Assert.Equal(1, XoferCollection.DoCount(db.User, eActualSituation.Enabled))
+        Assert.Equal(1, VehicleCollection.DoCount(db.User, eActualSituation.All))
         Dim used As UsedVehByXOFCollection = UsedVehByXOFCollection.DoRead_FromXof(db.User, Dominio.Flota.TODAS, x.Id, Day, Day)
         Assert.Equal(1, used.Count)
         Dim kms As List(Of KmsVehicleAnual) = KmsVehicleAnual.DoRead(db.User, -1, New Date(2024, 1, 1), New Date(2024, 12, 31), False)
