@@ -1,4 +1,4 @@
-Imports DigitalTacho.Common
+Imports DigitalTacho.FileTGD.Common
 
 Namespace FileTGD.Dictionary
 
