@@ -2,7 +2,7 @@
 # Starts, on this machine only, what the program needs and then the program:
 #   the private MariaDB (scripts/db.sh) with the base schema when the database is empty (scripts/schema.sh),
 #   the stand-in servers DTService, kProxy, FTP and SMTP (scripts/servers.sh),
-#   the serial device stand-ins on pseudo-terminals (scripts/devices.sh),
+#   the serial device stand-ins on pseudo-terminals (scripts/devices.sh; MONO_CONFIG lets Mono open them),
 #   a display (Xvfb :99, scripts/display.sh) when DISPLAY is not set,
 #   then 005_Obrator/src/bin/Debug/Obrator.exe under Mono (MONO_IOMAP=all: the code writes Windows paths).
 # Data of the servers and devices: OBRATOR_DATA (default ~/.obrator).
@@ -11,7 +11,8 @@ export OBRATOR_DATA="${OBRATOR_DATA:-$HOME/.obrator}"
 ./scripts/db.sh || { echo "start.sh: the database did not start" >&2; exit 1; }
 ./scripts/schema.sh || exit 1
 ./scripts/servers.sh all || exit 1
-[ -x scripts/devices.sh ] && { ./scripts/devices.sh all || exit 1; }
+./scripts/devices.sh all || exit 1
+export MONO_CONFIG="$OBRATOR_DATA/run/mono-config"
 if [ -z "$DISPLAY" ]; then
   export DISPLAY=:99
   ./scripts/display.sh "$DISPLAY"

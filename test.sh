@@ -13,6 +13,9 @@ if ! dotnet build Obrator.sln -nologo -v q -clp:ErrorsOnly; then
 fi
 # The stand-in servers (DTService, kProxy, FTP, SMTP) the jobs' tests reach, after the build (it may rewrite their bin/).
 ./scripts/servers.sh all || { echo "0 passed, 1 failed"; exit 1; }
+# The serial device stand-ins on pseudo-terminals, and the Mono configuration that lets SerialPort open those.
+./scripts/devices.sh all || { echo "0 passed, 1 failed"; exit 1; }
+export MONO_CONFIG="${OBRATOR_DATA:-$HOME/.obrator}/run/mono-config"
 RUNNER=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
 mkdir -p tests/out
 passed=0; failed=0
