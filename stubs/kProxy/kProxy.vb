@@ -16,36 +16,36 @@ Public Class kProxy
     Private Const NoValidQuote As String = "no valid quote"
 
     <WebMethod()>
-    Public Function CreateCustomer(ByVal userName As String, ByVal password As String, ByVal eMail As String, ByVal phoneNumber As String, ByVal cookie As String) As String
-        If String.IsNullOrEmpty(userName) OrElse String.IsNullOrEmpty(password) Then Return "ko"
+    Public Function CreateCustomer(ByVal user As String, ByVal pwd As String, ByVal email As String, ByVal phone As String, ByVal cookie As String) As String
+        If String.IsNullOrEmpty(user) OrElse String.IsNullOrEmpty(pwd) Then Return "ko"
         SyncLock SmsStore.Lock
-            If SmsStore.FindCustomer(userName) IsNot Nothing Then Return "user name already exists"
-            Dim c As New SmsStore.Customer With {.UserName = userName, .Password = password, .EMail = eMail, .Phone = phoneNumber, .Credit = 0}
+            If SmsStore.FindCustomer(user) IsNot Nothing Then Return "user name already exists"
+            Dim c As New SmsStore.Customer With {.UserName = user, .Password = pwd, .EMail = email, .Phone = phone, .Credit = 0}
             SmsStore.SaveCustomer(c)
         End SyncLock
         Return "ok"
     End Function
 
     <WebMethod()>
-    Public Function IsValidUser(ByVal userName As String, ByVal password As String, ByVal cookie As String) As String
-        If SmsStore.Authenticate(userName, password) Is Nothing Then Return NoValidCustomer
+    Public Function IsValidUser(ByVal user As String, ByVal pwd As String, ByVal cookie As String) As String
+        If SmsStore.Authenticate(user, pwd) Is Nothing Then Return NoValidCustomer
         Return "ok"
     End Function
 
     <WebMethod()>
-    Public Function ExistUserValues(ByVal userName As String, ByVal eMail As String, ByVal cookie As String) As String
+    Public Function ExistUserValues(ByVal user As String, ByVal email As String, ByVal cookie As String) As String
         For Each c As SmsStore.Customer In SmsStore.AllCustomers()
-            If String.Equals(c.UserName, userName, StringComparison.OrdinalIgnoreCase) Then Return "true"
-            If Not String.IsNullOrEmpty(eMail) AndAlso String.Equals(c.EMail, eMail, StringComparison.OrdinalIgnoreCase) Then Return "true"
+            If String.Equals(c.UserName, user, StringComparison.OrdinalIgnoreCase) Then Return "true"
+            If Not String.IsNullOrEmpty(email) AndAlso String.Equals(c.EMail, email, StringComparison.OrdinalIgnoreCase) Then Return "true"
         Next
         Return "false"
     End Function
 
     ''' <summary>Mails the customer's credentials to the address kept for them, through the SMTP server on localhost.</summary>
     <WebMethod()>
-    Public Function SendCredentials(ByVal userName As String, ByVal eMail As String, ByVal cookie As String) As String
-        Dim c As SmsStore.Customer = SmsStore.FindCustomer(userName)
-        If c Is Nothing OrElse Not String.Equals(c.EMail, eMail, StringComparison.OrdinalIgnoreCase) Then Return NoValidCustomer
+    Public Function SendCredentials(ByVal user As String, ByVal email As String, ByVal cookie As String) As String
+        Dim c As SmsStore.Customer = SmsStore.FindCustomer(user)
+        If c Is Nothing OrElse Not String.Equals(c.EMail, email, StringComparison.OrdinalIgnoreCase) Then Return NoValidCustomer
         Try
             SmsStore.Mail(c.EMail, "SMS gateway credentials", "User: " & c.UserName & vbCrLf & "Password: " & c.Password)
         Catch ex As Exception
@@ -55,17 +55,17 @@ Public Class kProxy
     End Function
 
     <WebMethod()>
-    Public Function CustomerCredit(ByVal userName As String, ByVal password As String, ByVal cookie As String) As String
-        Dim c As SmsStore.Customer = SmsStore.Authenticate(userName, password)
+    Public Function CustomerCredit(ByVal user As String, ByVal pwd As String, ByVal cookie As String) As String
+        Dim c As SmsStore.Customer = SmsStore.Authenticate(user, pwd)
         If c Is Nothing Then Return NoValidCustomer
         Return c.Credit.ToString()
     End Function
 
     ''' <summary>Test hook: sets a customer's credit. The program never calls it; the billing answers unpaid otherwise.</summary>
     <WebMethod()>
-    Public Function SetCredit(ByVal userName As String, ByVal credit As Integer) As String
+    Public Function SetCredit(ByVal user As String, ByVal credit As Integer) As String
         SyncLock SmsStore.Lock
-            Dim c As SmsStore.Customer = SmsStore.FindCustomer(userName)
+            Dim c As SmsStore.Customer = SmsStore.FindCustomer(user)
             If c Is Nothing Then Return NoValidCustomer
             c.Credit = credit
             SmsStore.SaveCustomer(c)
@@ -75,48 +75,48 @@ Public Class kProxy
 
     ''' <summary>The notify template, kept as sent (hexadecimal text).</summary>
     <WebMethod()>
-    Public Function ChangeNotifyMsg(ByVal userName As String, ByVal password As String, ByVal content As String, ByVal cookie As String) As String
+    Public Function ChangeNotifyMsg(ByVal user As String, ByVal pwd As String, ByVal hexContent As String, ByVal cookie As String) As String
         SyncLock SmsStore.Lock
-            Dim c As SmsStore.Customer = SmsStore.Authenticate(userName, password)
+            Dim c As SmsStore.Customer = SmsStore.Authenticate(user, pwd)
             If c Is Nothing Then Return NoValidCustomer
-            c.NotifyMsg = If(content, String.Empty).Trim()
+            c.NotifyMsg = If(hexContent, String.Empty).Trim()
             SmsStore.SaveCustomer(c)
         End SyncLock
         Return "ok"
     End Function
 
     <WebMethod()>
-    Public Function NotifyMsg(ByVal userName As String, ByVal password As String, ByVal cookie As String) As String
-        Dim c As SmsStore.Customer = SmsStore.Authenticate(userName, password)
+    Public Function NotifyMsg(ByVal user As String, ByVal pwd As String, ByVal cookie As String) As String
+        Dim c As SmsStore.Customer = SmsStore.Authenticate(user, pwd)
         If c Is Nothing Then Return NoValidCustomer
         Return c.NotifyMsg
     End Function
 
     ''' <summary>
     ''' Queues a message and answers its id. Each message costs one credit (and one more for the delivery notice to
-    ''' notifyPhoneNumber); without credit the answer is "no valid quote".
+    ''' notifyPhone); without credit the answer is "no valid quote".
     ''' </summary>
     <WebMethod()>
-    Public Function SendSMS(ByVal userName As String, ByVal password As String, ByVal appClientId As String, ByVal countryId As String,
-                            ByVal phoneNumber As String, ByVal content As String, ByVal messageReference As String, ByVal hardwareId As String,
-                            ByVal dateSendProgramed As String, ByVal notifyPhoneNumber As String, ByVal emailNotify As String,
-                            ByVal notifyModel As String, ByVal cookie As String) As String
+    Public Function SendSMS(ByVal user As String, ByVal pwd As String, ByVal appId As String, ByVal countryCode As String,
+                            ByVal phone As String, ByVal content As String, ByVal msgRef As String, ByVal hardwareId As String,
+                            ByVal dateProgramed As String, ByVal notifyPhone As String, ByVal emailNotify As String,
+                            ByVal notifyModelCode As String, ByVal cookie As String) As String
         SyncLock SmsStore.Lock
-            Dim c As SmsStore.Customer = SmsStore.Authenticate(userName, password)
+            Dim c As SmsStore.Customer = SmsStore.Authenticate(user, pwd)
             If c Is Nothing Then Return NoValidCustomer
-            If String.IsNullOrEmpty(phoneNumber) Then Return "ko"
-            Dim cost As Integer = If(String.IsNullOrEmpty(notifyPhoneNumber), 1, 2)
+            If String.IsNullOrEmpty(phone) Then Return "ko"
+            Dim cost As Integer = If(String.IsNullOrEmpty(notifyPhone), 1, 2)
             If c.Credit < cost Then Return NoValidQuote
             c.Credit -= cost
             SmsStore.SaveCustomer(c)
 
-            Dim m As New SmsStore.Message With {.Id = SmsStore.NextId(), .UserName = c.UserName, .Country = countryId,
-                                                .Phone = phoneNumber, .Content = content, .Reference = messageReference,
-                                                .HardwareId = hardwareId, .Programmed = SmsStore.ParseDate(dateSendProgramed),
-                                                .EMailNotify = emailNotify, .NotifyModel = notifyModel, .Status = SmsStore.Enqueued}
-            If Not String.IsNullOrEmpty(notifyPhoneNumber) Then
-                Dim n As New SmsStore.Message With {.Id = SmsStore.NextId(), .UserName = c.UserName, .Phone = notifyPhoneNumber,
-                                                    .Content = SmsStore.FromHex(c.NotifyMsg), .Reference = messageReference,
+            Dim m As New SmsStore.Message With {.Id = SmsStore.NextId(), .UserName = c.UserName, .Country = countryCode,
+                                                .Phone = phone, .Content = content, .Reference = msgRef,
+                                                .HardwareId = hardwareId, .Programmed = SmsStore.ParseDate(dateProgramed),
+                                                .EMailNotify = emailNotify, .NotifyModel = notifyModelCode, .Status = SmsStore.Enqueued}
+            If Not String.IsNullOrEmpty(notifyPhone) Then
+                Dim n As New SmsStore.Message With {.Id = SmsStore.NextId(), .UserName = c.UserName, .Phone = notifyPhone,
+                                                    .Content = SmsStore.FromHex(c.NotifyMsg), .Reference = msgRef,
                                                     .HardwareId = hardwareId, .Programmed = m.Programmed, .Status = SmsStore.Enqueued}
                 SmsStore.SaveMessage(n)
                 m.NotifyId = n.Id
@@ -131,12 +131,12 @@ Public Class kProxy
     ''' (separated by '.'), joined by ';'.
     ''' </summary>
     <WebMethod()>
-    Public Function LoadSmsStatusCodeById(ByVal userName As String, ByVal password As String, ByVal smsIds As String, ByVal cookie As String) As String
+    Public Function LoadSmsStatusCodeById(ByVal user As String, ByVal pwd As String, ByVal idsDotSeparated As String, ByVal cookieOrIds As String) As String
         SyncLock SmsStore.Lock
-            Dim c As SmsStore.Customer = SmsStore.Authenticate(userName, password)
+            Dim c As SmsStore.Customer = SmsStore.Authenticate(user, pwd)
             If c Is Nothing Then Return NoValidCustomer
             Dim parts As New List(Of String)
-            For Each idText As String In If(smsIds, String.Empty).Split("."c)
+            For Each idText As String In If(idsDotSeparated, String.Empty).Split("."c)
                 Dim id As Integer
                 If Not Integer.TryParse(idText.Trim(), id) Then Continue For
                 Dim m As SmsStore.Message = SmsStore.FindMessage(id)
@@ -151,12 +151,12 @@ Public Class kProxy
 
     ''' <summary>Cancels a message still queued and gives its credit back.</summary>
     <WebMethod()>
-    Public Function CancelSMS(ByVal userName As String, ByVal password As String, ByVal id As String, ByVal cookie As String) As String
+    Public Function CancelSMS(ByVal user As String, ByVal pwd As String, ByVal avisoId As String, ByVal cookie As String) As String
         SyncLock SmsStore.Lock
-            Dim c As SmsStore.Customer = SmsStore.Authenticate(userName, password)
+            Dim c As SmsStore.Customer = SmsStore.Authenticate(user, pwd)
             If c Is Nothing Then Return NoValidCustomer
             Dim smsId As Integer
-            If Not Integer.TryParse(id, smsId) Then Return "ko"
+            If Not Integer.TryParse(avisoId, smsId) Then Return "ko"
             Dim m As SmsStore.Message = SmsStore.FindMessage(smsId)
             If m Is Nothing OrElse m.UserName <> c.UserName Then Return "ko"
             SmsStore.Deliver(m)
@@ -178,9 +178,9 @@ Public Class kProxy
     End Function
 
     <WebMethod()>
-    Public Function MarkToDelete(ByVal userName As String, ByVal password As String, ByVal smsId As String, ByVal cookie As String) As String
+    Public Function MarkToDelete(ByVal user As String, ByVal pwd As String, ByVal smsId As String, ByVal cookie As String) As String
         SyncLock SmsStore.Lock
-            Dim c As SmsStore.Customer = SmsStore.Authenticate(userName, password)
+            Dim c As SmsStore.Customer = SmsStore.Authenticate(user, pwd)
             If c Is Nothing Then Return NoValidCustomer
             Dim id As Integer
             If Not Integer.TryParse(smsId, id) Then Return "ko"
@@ -194,8 +194,8 @@ Public Class kProxy
 
     ''' <summary>The page where credit would be bought; here a page saying none can be.</summary>
     <WebMethod()>
-    Public Function GetUrlPayPal(ByVal userName As String, ByVal password As String, ByVal cookie As String) As String
-        If SmsStore.Authenticate(userName, password) Is Nothing Then Return NoValidCustomer
+    Public Function GetUrlPayPal(ByVal user As String, ByVal pwd As String, ByVal cookie As String) As String
+        If SmsStore.Authenticate(user, pwd) Is Nothing Then Return NoValidCustomer
         Return "http://" & Context.Request.Url.Authority & "/Pay.htm"
     End Function
 
