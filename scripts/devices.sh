@@ -1,12 +1,13 @@
 #!/bin/bash
 # Starts the serial device stand-ins, each on a pseudo-terminal made by socat (a new session each time the program
 # opens the port):
-#   analog  the analogue-disc reader (stubs/AnalogReaderDevice) on OBRATOR_ANALOG_PORT (/dev/ttyUSB81), sending the
-#           disc in OBRATOR_ANALOG_DISC (stubs/AnalogReaderDevice/data/disc.txt); the setting Serial_PortName names it
+#   analog  the analogue-disc reader (stubs/AnalogReaderDevice) on OBRATOR_ANALOG_PORT (/tmp/obrator-analogreader,
+#           the program's setting Serial_PortName), sending the disc in OBRATOR_ANALOG_DISC
+#           (stubs/AnalogReaderDevice/data/disc.txt)
 #   vu      a vehicle unit (stubs/VuDevice) on OBRATOR_VU_PORT (/dev/ttyUSB82), downloading the VU file
 #           OBRATOR_VU_FILE ($OBRATOR_DATA/devices/vu.ddd, read at each session; none there = no VU answers)
-# The ports are links in /dev (the program lists serial ports from /dev/ttyUSB*); where /dev is not writable they go
-# to $OBRATOR_DATA/devices. Mono 6.8 cannot open a pseudo-terminal as a serial port (setting DTR/RTS fails there):
+# The VU port is a link in /dev (the download checks the port among those Mono lists: /dev/ttyS*, ttyUSB*, ttyACM*);
+# where /dev is not writable it goes to $OBRATOR_DATA/devices. Mono 6.8 cannot open a pseudo-terminal as a serial port (setting DTR/RTS fails there):
 # $OBRATOR_DATA/run/mono-config, made here, is Mono's configuration with that call made a no-op; start.sh and
 # test.sh export it as MONO_CONFIG.
 # Usage: scripts/devices.sh [all|analog|vu ...]   or   scripts/devices.sh stop
@@ -48,7 +49,7 @@ one() {
   case "$1" in
     analog)
       build stubs/AnalogReaderDevice AnalogReaderDevice.vbproj AnalogReaderDevice.exe || return 1
-      device analog "${OBRATOR_ANALOG_PORT:-$PORTS/ttyUSB81}" mono "$PWD/stubs/AnalogReaderDevice/bin/Debug/AnalogReaderDevice.exe" \
+      device analog "${OBRATOR_ANALOG_PORT:-/tmp/obrator-analogreader}" mono "$PWD/stubs/AnalogReaderDevice/bin/Debug/AnalogReaderDevice.exe" \
         "${OBRATOR_ANALOG_DISC:-$PWD/stubs/AnalogReaderDevice/data/disc.txt}" ;;
     vu)
       build stubs/VuDevice VuDevice.vbproj VuDevice.exe || return 1

@@ -1,6 +1,6 @@
 #!/bin/bash
 # Starts the stand-in servers on localhost (each only when its port is not yet answering):
-#   dtservice  the maker's web service DTService (stubs/DTService) on port OBRATOR_DTSERVICE_PORT (49841)
+#   dtservice  the maker's web service DTService (stubs/DTService) on port OBRATOR_DTSERVICE_PORT (8081)
 #   kproxy     the SMS gateway kProxy (stubs/kProxy) on port OBRATOR_KPROXY_PORT (49840)
 #   ftp        FTP server (scripts/ftp-server.py, pyftpdlib) on port OBRATOR_FTP_PORT (2121)
 #   smtp       SMTP sink (scripts/smtp-sink.py, aiosmtpd) on port OBRATOR_SMTP_PORT (2525)
@@ -40,7 +40,7 @@ asmx() {
 
 one() {
   case "$1" in
-    dtservice) asmx dtservice stubs/DTService DTService.vbproj "${OBRATOR_DTSERVICE_PORT:-49841}" ;;
+    dtservice) asmx dtservice stubs/DTService DTService.vbproj "${OBRATOR_DTSERVICE_PORT:-8081}" ;;
     kproxy)    asmx kproxy stubs/kProxy kProxy.vbproj "${OBRATOR_KPROXY_PORT:-49840}" ;;
     ftp)       start ftp "${OBRATOR_FTP_PORT:-2121}" /usr/bin/python3 scripts/ftp-server.py "${OBRATOR_FTP_PORT:-2121}" ;;
     smtp)      start smtp "$OBRATOR_SMTP_PORT" /usr/bin/python3 scripts/smtp-sink.py "$OBRATOR_SMTP_PORT" ;;
