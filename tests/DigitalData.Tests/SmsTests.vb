@@ -51,7 +51,7 @@ Public Class SmsTests
             w.Headers("Content-Type") = "text/xml; charset=utf-8"
             w.Headers("SOAPAction") = """http://tempuri.org/SetCredit"""
             Dim answer As String = w.UploadString(Url, "<?xml version=""1.0"" encoding=""utf-8""?><soap:Envelope xmlns:soap=""http://schemas.xmlsoap.org/soap/envelope/""><soap:Body>" &
-                "<SetCredit xmlns=""http://tempuri.org/""><userName>" & user & "</userName><credit>" & credit & "</credit></SetCredit></soap:Body></soap:Envelope>")
+                "<SetCredit xmlns=""http://tempuri.org/""><user>" & user & "</user><credit>" & credit & "</credit></SetCredit></soap:Body></soap:Envelope>")
             Assert.Contains(">ok<", answer)
         End Using
     End Sub
