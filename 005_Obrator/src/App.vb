@@ -163,7 +163,7 @@ Public Class App
         c1.NameId = "C1"
         c1.ConnectionType = My.Settings.ConnectionType
         ' Access uses DatabaseName with parameters turned off. SQL Server OLE DB uses
-        ' DatabaseNameSQL with MARS. SQL Server Native Client and Firebird ODBC use
+        ' DatabaseNameSQL with MARS. SQL Server Native Client, Firebird ODBC and MySQL use
         ' DatabaseNameSQL with ServerPort.
         Select Case My.Settings.ConnectionType
             Case Ixtavex.DB.eConnectionType.MsAccess
@@ -172,7 +172,7 @@ Public Class App
             Case Ixtavex.DB.eConnectionType.MsSQLServerOLEDB
                 c1.DataBaseName = My.Settings.DatabaseNameSQL
                 c1.MultipleActiveResultSets = True
-            Case Ixtavex.DB.eConnectionType.MsSQLServerNativeClient, Ixtavex.DB.eConnectionType.OdbcFirebird
+            Case Ixtavex.DB.eConnectionType.MsSQLServerNativeClient, Ixtavex.DB.eConnectionType.OdbcFirebird, Ixtavex.DB.eConnectionType.MySql
                 c1.DataBaseName = My.Settings.DatabaseNameSQL
                 c1.Port = My.Settings.ServerPort
         End Select
@@ -194,7 +194,7 @@ Public Class App
             Case Ixtavex.DB.eConnectionType.MsSQLServerOLEDB
                 c2.DataBaseName = My.Settings.DatabaseNameSQL
                 c2.MultipleActiveResultSets = True
-            Case Ixtavex.DB.eConnectionType.MsSQLServerNativeClient, Ixtavex.DB.eConnectionType.OdbcFirebird
+            Case Ixtavex.DB.eConnectionType.MsSQLServerNativeClient, Ixtavex.DB.eConnectionType.OdbcFirebird, Ixtavex.DB.eConnectionType.MySql
                 c2.DataBaseName = My.Settings.DatabaseNameSQL
                 c2.Port = My.Settings.ServerPort
         End Select

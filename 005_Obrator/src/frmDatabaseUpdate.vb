@@ -90,6 +90,7 @@ Public Class frmDatabaseUpdate
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         ' Filled to 100 whatever the outcome.
         ProgressBarControl1.Position = 100
+        m_updateSuccessful = Not hasErrors
 
         If hasErrors Then
             labelStatus.Text = My.Resources.ObratorLocal.UpdateDatabaseFailed

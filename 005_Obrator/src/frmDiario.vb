@@ -269,9 +269,9 @@ Partial Public Class frmDiario
     Private Sub DefineScreen()
 
         ' Aspecto
-        FormObsolete(Me, True, False)
-        Look(Me.mDefaultLookAndFeel)
-        Combo(Me.cboConductores)
+        Estil.FormObsolete(Me, True, False)
+        Estil.Look(Me.mDefaultLookAndFeel)
+        Estil.Combo(Me.cboConductores)
 
         ' Emule iCal
         Me.schedulerStorage.Appointments.Labels(1).Color = My.Settings.Color_Work

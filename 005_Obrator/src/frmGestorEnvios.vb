@@ -123,7 +123,7 @@ Public Class frmGestorEnvios
 
     Private Sub btnPreviousSends_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreviousSends.Click
         'Carreguem la opció de progamació respecte els enviaments anteriors
-        carregaOpcio(frmProgramacionEnvios)
+        Util.carregaOpcio(frmProgramacionEnvios)
         Try
             pRefresh()
             pLoadDades()

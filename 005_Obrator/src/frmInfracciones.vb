@@ -35,11 +35,11 @@ Public Class frmInfracciones
         ' Exceptions are ignored, so a failing step silently skips the rest of the setup.
         Try
 
-            FormObsolete(Me, True)
-            Look(mDefaultLookAndFeel)
-            GridObsolete(gridInfracciones, gvInfracciones)
+            Estil.FormObsolete(Me, True)
+            Estil.Look(mDefaultLookAndFeel)
+            Estil.GridObsolete(gridInfracciones, gvInfracciones)
 
-            DateEdit(iDataInicial)
+            Estil.DateEdit(iDataInicial)
 
             ' GridView
             gvInfracciones.OptionsView.ShowGroupPanel = False
@@ -53,7 +53,7 @@ Public Class frmInfracciones
 
             ' The combo lists all fleets. The setting decides whether drivers outside the company
             ' are included.
-            FillComboName(iConductor, Flota.TODAS, Not My.Settings.VerSoloConductoresEmpresa, Xofer_Tag.Ninguno)
+            Xofer.FillComboName(iConductor, Flota.TODAS, Not My.Settings.VerSoloConductoresEmpresa, Xofer.Xofer_Tag.Ninguno)
 
             CanviaColors()
 
@@ -167,11 +167,11 @@ Public Class frmInfracciones
         ' The level cell gets the severity colour fading to white. Unknown levels stay white.
         Select Case CInt(gvInfracciones.GetRowCellValue(e.RowHandle, colNivel))
             Case CType(Infraccion.NivelInfraccion.Leve, Infraccion.NivelInfraccion)
-                myColor = getLowColor(1, My.Settings.Color_InfraLeve)
+                myColor = Common.getLowColor(1, My.Settings.Color_InfraLeve)
             Case CType(Infraccion.NivelInfraccion.Grave, Infraccion.NivelInfraccion)
-                myColor = getLowColor(1, My.Settings.Color_InfraGrave)
+                myColor = Common.getLowColor(1, My.Settings.Color_InfraGrave)
             Case CType(Infraccion.NivelInfraccion.MuyGrave, Infraccion.NivelInfraccion)
-                myColor = getLowColor(1, My.Settings.Color_InfraMGrave)
+                myColor = Common.getLowColor(1, My.Settings.Color_InfraMGrave)
             Case Else
                 myColor = Color.White
         End Select
@@ -394,17 +394,17 @@ Public Class frmInfracciones
         Me.GraficHores.Series(7).Points.Clear()
     End Sub
     Private Sub CanviaColors()
-        Dim Color1Pause As Color = getLowColor(0, My.Settings.Color_Pause)
-        Dim Color2Pause As Color = getLowColor(1, My.Settings.Color_Pause)
+        Dim Color1Pause As Color = Common.getLowColor(0, My.Settings.Color_Pause)
+        Dim Color2Pause As Color = Common.getLowColor(1, My.Settings.Color_Pause)
 
-        Dim Color1Available As Color = getLowColor(0, My.Settings.Color_Available)
-        Dim Color2Available As Color = getLowColor(1, My.Settings.Color_Available)
+        Dim Color1Available As Color = Common.getLowColor(0, My.Settings.Color_Available)
+        Dim Color2Available As Color = Common.getLowColor(1, My.Settings.Color_Available)
 
-        Dim Color1Work As Color = getLowColor(0, My.Settings.Color_Work)
-        Dim Color2Work As Color = getLowColor(1, My.Settings.Color_Work)
+        Dim Color1Work As Color = Common.getLowColor(0, My.Settings.Color_Work)
+        Dim Color2Work As Color = Common.getLowColor(1, My.Settings.Color_Work)
 
-        Dim Color1Drive As Color = getLowColor(0, My.Settings.Color_Drive)
-        Dim Color2Drive As Color = getLowColor(1, My.Settings.Color_Drive)
+        Dim Color1Drive As Color = Common.getLowColor(0, My.Settings.Color_Drive)
+        Dim Color2Drive As Color = Common.getLowColor(1, My.Settings.Color_Drive)
 
         pAssignaColors(0, Color1Pause, Color2Pause)
         pAssignaColors(1, Color1Available, Color2Available)

@@ -64,15 +64,15 @@ Partial Public Class frmInfraccionesDetail
             Case Infraccion.CategoriaInfraccion.REAL_WORK_TIME
                 layLimite.Text = My.Resources.frmInfraccionesLocal.sancioConduccioLinia2
                 layActual.Text = My.Resources.frmInfraccionesLocal.sancioConduccioLinia1
-                xLinia1.Text = String.Format(My.Resources.frmInfraccionesLocal.sancioHores, Format_hhmm(_infraccio.ValorActual))
-                xLinia2.Text = String.Format(My.Resources.frmInfraccionesLocal.sancioHores, Format_hhmm(_infraccio.ValorLimite))
+                xLinia1.Text = String.Format(My.Resources.frmInfraccionesLocal.sancioHores, Common.Format_hhmm(_infraccio.ValorActual))
+                xLinia2.Text = String.Format(My.Resources.frmInfraccionesLocal.sancioHores, Common.Format_hhmm(_infraccio.ValorLimite))
                 ' Porcentaje is a fraction, so 0.125 is shown as 12.50%.
                 xLinia3.Text = String.Format("{0:##0.00}%", _infraccio.Porcentaje * 100)
             Case Infraccion.CategoriaInfraccion.CONTINUOUS_DRIVING
                 layLimite.Text = My.Resources.frmInfraccionesLocal.sancioDescansLinia2
                 layActual.Text = My.Resources.frmInfraccionesLocal.sancioDescansLinia1
-                xLinia1.Text = String.Format(My.Resources.frmInfraccionesLocal.sancioHores, Format_hhmm(_infraccio.ValorActual))
-                xLinia2.Text = String.Format(My.Resources.frmInfraccionesLocal.sancioHores, Format_hhmm(_infraccio.ValorLimite))
+                xLinia1.Text = String.Format(My.Resources.frmInfraccionesLocal.sancioHores, Common.Format_hhmm(_infraccio.ValorActual))
+                xLinia2.Text = String.Format(My.Resources.frmInfraccionesLocal.sancioHores, Common.Format_hhmm(_infraccio.ValorLimite))
                 xLinia3.Text = String.Format("{0:##0.00}%", _infraccio.Porcentaje * 100)
             Case Infraccion.CategoriaInfraccion.SPEED
                 ' For SPEED, only SPEED_NOSTOP fills the three lines. Other speed types keep their
@@ -219,7 +219,7 @@ Partial Public Class frmInfraccionesDetail
                 Case colTemps.FieldName
                     ' Temps holds hh:mm text, so it is parsed back to minutes before adding. Any
                     ' change to the Temps format must still parse here.
-                    SummaryMinutesActivitat += getMinutesFromHHMM(e.FieldValue.ToString)
+                    SummaryMinutesActivitat += Common.getMinutesFromHHMM(e.FieldValue.ToString)
             End Select
         End If
 
@@ -227,7 +227,7 @@ Partial Public Class frmInfraccionesDetail
         If e.SummaryProcess = DevExpress.Data.CustomSummaryProcess.Finalize Then
             Select Case strCol
                 Case colTemps.FieldName
-                    e.TotalValue = Format_hhmm(SummaryMinutesActivitat)
+                    e.TotalValue = Common.Format_hhmm(SummaryMinutesActivitat)
             End Select
         End If
 
@@ -245,13 +245,13 @@ Partial Public Class frmInfraccionesDetail
                 Dim rowVal As Byte = CByte(gvActividades.GetRowCellValue(e.RowHandle, colIdActivitat))
                 Select Case rowVal
                     Case FileTGD.Dictionary.eActivitatInfo.Driving
-                        e.Appearance.BackColor = getLowColor(0, My.Settings.Color_Drive)
+                        e.Appearance.BackColor = Common.getLowColor(0, My.Settings.Color_Drive)
                     Case FileTGD.Dictionary.eActivitatInfo.Available
-                        e.Appearance.BackColor = getLowColor(0, My.Settings.Color_Available)
+                        e.Appearance.BackColor = Common.getLowColor(0, My.Settings.Color_Available)
                     Case FileTGD.Dictionary.eActivitatInfo.Rest
-                        e.Appearance.BackColor = getLowColor(0, My.Settings.Color_Pause)
+                        e.Appearance.BackColor = Common.getLowColor(0, My.Settings.Color_Pause)
                     Case FileTGD.Dictionary.eActivitatInfo.Work
-                        e.Appearance.BackColor = getLowColor(0, My.Settings.Color_Work)
+                        e.Appearance.BackColor = Common.getLowColor(0, My.Settings.Color_Work)
                 End Select
                 ' These two colours are set for every description cell, even when the activity has
                 ' no colour case.

@@ -56,9 +56,9 @@ Public Class frmIntegracion
         Dim pos As New Point
         Try
             ' Estil básic dels formularis
-            FormObsolete(Me, True)
-            Look(mDefaultLookAndFeel)
-            GridObsolete(grdForm, GridView1)
+            Estil.FormObsolete(Me, True)
+            Estil.Look(mDefaultLookAndFeel)
+            Estil.GridObsolete(grdForm, GridView1)
 
             grdForm.UseEmbeddedNavigator = False
             GridView1.OptionsView.ShowGroupPanel = False
@@ -362,7 +362,7 @@ Public Class frmIntegracion
 
 #Region "parametres"
     Private Sub linkParametres_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles linkParametres.MouseClick
-        If IsPasswordParOK() Then
+        If Util.IsPasswordParOK() Then
             With New frmParametrosGenerales
                 .LinkToUbicacioFitxers()
                 .ShowDialog()
@@ -412,7 +412,7 @@ Public Class frmIntegracion
                 ' check shows the message again.
                 While Not Config.CheckAcceleracionMS
                     MsgBox(My.Resources.Mensajes.Aviso_ParametroAcceleracionNoDefinido)
-                    If IsPasswordParOK() Then
+                    If Util.IsPasswordParOK() Then
                         myfrmparameters = New frmParametrosGenerales
                         Using myfrmparameters
                             myfrmparameters.ShowDialog()
@@ -456,7 +456,7 @@ Public Class frmIntegracion
 
                 While Not Config.CheckAcceleracionMS
                     MsgBox(My.Resources.Mensajes.Aviso_ParametroAcceleracionNoDefinido)
-                    If IsPasswordParOK() Then
+                    If Util.IsPasswordParOK() Then
                         myfrmparameters = New frmParametrosGenerales
                         Using myfrmparameters
                             myfrmparameters.ShowDialog()

@@ -82,12 +82,12 @@ Partial Public Class mantDiscosVeh
 
         ' Any exception ends setup silently, and the steps after it are skipped.
         Try
-            FormObsolete(Me, True)
-            Look(mDefaultLookAndFeel)
-            GridObsolete(Me.gridDies, Me.GridViewDies)
-            GridObsolete(Me.gridActividades, Me.GridViewActividades)
-            DateEdit(Me.iDataInicial)
-            DateEdit(Me.iDataFinal)
+            Estil.FormObsolete(Me, True)
+            Estil.Look(mDefaultLookAndFeel)
+            Estil.GridObsolete(Me.gridDies, Me.GridViewDies)
+            Estil.GridObsolete(Me.gridActividades, Me.GridViewActividades)
+            Estil.DateEdit(Me.iDataInicial)
+            Estil.DateEdit(Me.iDataFinal)
             GridViewDies.OptionsView.AutoCalcPreviewLineCount = True
             GridViewDies.OptionsView.ShowPreview = True
             GridViewDies.OptionsView.ShowVertLines = False

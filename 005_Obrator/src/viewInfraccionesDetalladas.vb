@@ -123,7 +123,7 @@ Public Class viewInfraccionesDetalladas
         ' Index 0 sorts by driver without page breaks, 1 sorts by driver with a page break per
         ' driver, and any other index turns off sorting by driver. In that last case
         ' SaltoDePaginaPorConductor keeps its previous value.
-        Select Case GetIntegerValueFromRadioGroup(optionSort)
+        Select Case Util.GetIntegerValueFromRadioGroup(optionSort)
             Case 0
                 wctl.DataObject.OrdenadoPorConductor = True
                 wctl.DataObject.SaltoDePaginaPorConductor = False

@@ -163,14 +163,14 @@ Partial Public Class wCtlTiposRevision
     End Sub
 
     Private Sub ValidateAll()
-        ValidateNombre()
-        ValidateDescripcion()
-        ValidateDiasPreaviso()
-        ValidateKmsPreaviso()
-        ValidateKmsProximaRevision()
-        ValidatePeriodosProximaRevision()
-        ValidateTipoPeriodoProximaRevision()
-        ValidateOpcionControlRevision()
+        Validate(AddressOf Validator.ValidateNombre, m_ctlNombre)
+        Validate(AddressOf Validator.ValidateDescripcion, m_ctlDescripcion)
+        Validate(AddressOf Validator.ValidateDiasPreaviso, m_ctlDiasPreaviso)
+        Validate(AddressOf Validator.ValidateKmsPreaviso, m_ctlKmsPreaviso)
+        Validate(AddressOf Validator.ValidateKmsProximaRevision, m_ctlKmProximaRevision)
+        Validate(AddressOf Validator.ValidatePeriodosProximaRevision, m_ctlPeriodosProximaRevision)
+        Validate(AddressOf Validator.ValidateTipoPeriodoProximaRevision, m_ctlTipoPeriodoProximaRevision)
+        Validate(AddressOf Validator.ValidateOpcionControlRevision, m_ctlActivarRevisionPorDistancia)
     End Sub
 
     ''' <summary>
