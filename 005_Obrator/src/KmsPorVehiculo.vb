@@ -92,6 +92,33 @@ Public Class KmsPorVehiculo
 
     End Sub
 
+    ''' <summary>
+    ''' Reads the filter controls into the m_ fields ReloadData uses. A typed external code
+    ''' stands for the driver or vehicle combo; a code that matches nobody throws.
+    ''' </summary>
+    Private Sub getParametersFromUser()
+
+        m_Responsable = DigitalData.Dominio.Contacto.Cache.All.FindById(Convert.ToInt32(Me.iResponsable.EditValue))
+        m_Flota = DigitalData.Dominio.Flota.Cache.All.FindById(Convert.ToInt32(Me.iFlota.EditValue))
+        m_Conductor = Convert.ToInt32(Me.iConductor.EditValue)
+        m_Vehiculo = Convert.ToInt32(Me.iVehiculo.EditValue)
+
+        If Not String.IsNullOrEmpty(Me.iExternalCodeD.Text) Then
+            Dim myXofer As DigitalData.Reports.Xofer = DigitalData.Reports.Xofer.DoRead(myApp.User, Me.iExternalCodeD.Text)
+            If myXofer Is Nothing Then Throw New ApplicationException(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte)
+            m_Conductor = myXofer.Id
+        End If
+        If Not String.IsNullOrEmpty(Me.iExternalCodeV.Text) Then
+            Dim myVehicle As DigitalData.Dominio.Vehiculo = DigitalData.Dominio.Vehiculo.FindByExternalCodeV(Me.iExternalCodeV.Text)
+            If myVehicle Is Nothing Then Throw New ApplicationException(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte)
+            m_Vehiculo = myVehicle.Id
+        End If
+
+        m_DataInicial = CDate(Me.iDataInicial.EditValue)
+        m_DataFinal = CDate(Me.iDataFinal.EditValue)
+
+    End Sub
+
     Private Sub FillComboFlota()
         Dim currentContacto As DigitalData.Dominio.Contacto = DigitalData.Dominio.Contacto.Cache.All.FindById(Me.iResponsable.EditValue)
         Dim showTodas As Boolean = currentContacto.IsTodos()

@@ -61,6 +61,18 @@ Public Class OutFerry
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Reads the filter controls into the m_ fields ReloadData uses. The external code is passed
+    ''' to the query as typed.
+    ''' </summary>
+    Private Sub getParametersFromUser()
+        m_Responsable = DigitalData.Dominio.Contacto.Cache.All(False).FindById(CInt(iResponsable.EditValue))
+        m_Flota = DigitalData.Dominio.Flota.Cache.All(False).FindById(CInt(iFlota.EditValue))
+        m_Conductor = CInt(iConductor.EditValue)
+        m_DataInicial = CDate(iDataInicial.EditValue)
+        m_DataFinal = CDate(iDataFinal.EditValue)
+    End Sub
+
     Private Sub FillComboFlota()
         Dim myResponsable As DigitalData.Dominio.Contacto = DigitalData.Dominio.Contacto.Cache.All(False).FindById(CInt(iResponsable.EditValue))
         ' A manager flagged IsTodos lists every fleet.

@@ -91,6 +91,21 @@ Partial Public Class TiemposEfectivos
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Reads the driver and the dates into the m_ fields. A typed external code stands for the
+    ''' driver combo; a code that matches no driver throws.
+    ''' </summary>
+    Private Sub getParametersFromUser()
+        m_Conductor = Convert.ToInt32(iConductor.EditValue)
+        If Not String.IsNullOrEmpty(iExternalCodeD.Text) Then
+            Dim myXofer As DigitalData.Reports.Xofer = DigitalData.Reports.Xofer.DoRead(myApp.User, iExternalCodeD.Text)
+            If myXofer Is Nothing Then Throw New ApplicationException(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte)
+            m_Conductor = myXofer.Id
+        End If
+        m_DataInicial = CDate(iDataInicial.EditValue)
+        m_DataFinal = CDate(iDataFinal.EditValue)
+    End Sub
+
 
     ''' <summary>
     ''' Also runs when iResponsable changes. It refills the driver list for the selected fleet.

@@ -65,6 +65,21 @@ Public Class viewOUTFerry
 
     End Sub
 
+    ''' <summary>
+    ''' Reads the driver and the dates. The query gets no external code, so a typed one is turned
+    ''' into its driver here; a code that matches no driver throws.
+    ''' </summary>
+    Private Sub getParametersFromUser()
+        m_Conductor = CInt(iConductor.EditValue)
+        If Not String.IsNullOrEmpty(iExternalCodeD.Text) Then
+            Dim myXofer As DigitalData.Reports.Xofer = DigitalData.Reports.Xofer.DoRead(myApp.User, iExternalCodeD.Text)
+            If myXofer Is Nothing Then Throw New ApplicationException(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte)
+            m_Conductor = myXofer.Id
+        End If
+        m_DataInicial = CDate(iDataInicial.EditValue)
+        m_dataFinal = CDate(iDataFinal.EditValue)
+    End Sub
+
     Private Sub iFlota_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles iFlota.SelectedIndexChanged
         Try
             Xofer.FillComboName(iConductor, UI.Flota.SelectedItem(iFlota), Not My.Settings.VerSoloConductoresEmpresa)

@@ -84,6 +84,23 @@ Public Class frmActividadesDesconocidas
 
     End Sub
     ''' <summary>
+    ''' Lee los filtros de la pantalla en los campos m_ que usa ReloadData. Un código externo
+    ''' escrito sustituye al combo de conductor; si no encuentra conductor, lanza el error.
+    ''' </summary>
+    ''' <remarks></remarks>
+    Private Sub getParametersFromUser()
+        m_Responsable = Contacto.Cache.All.FindById(CType(iResponsable.EditValue, Integer))
+        m_Flota = Flota.Cache.All.FindById(CType(iFlota.EditValue, Integer))
+        m_Conductor = CType(iConductor.EditValue, Integer)
+        If Not String.IsNullOrEmpty(iExternalCodeD.Text) Then
+            Dim _xofer As DigitalData.Reports.Xofer = DigitalData.Reports.Xofer.DoRead(myApp.User, iExternalCodeD.Text)
+            If _xofer Is Nothing Then Throw New ApplicationException(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte)
+            m_Conductor = _xofer.Id
+        End If
+        m_DataInicial = CDate(iDataInicial.EditValue)
+        m_DataFinal = CDate(iDataFinal.EditValue)
+    End Sub
+    ''' <summary>
     ''' Rellena el combo de flota tomando en cuenta el dato seleccionado en el combo de responsable
     ''' </summary>
     ''' <remarks></remarks>

@@ -113,6 +113,16 @@ Public Class frmFicherosAdministracion
         End Try
     End Sub
 
+    'Llegeix els filtres de la pantalla (flota, conductor, vehicle i dates) a les variables m_ que fa servir ReloadData.
+    'El primer element dels combos de conductor i vehicle val -1: cap element acotat
+    Private Sub getParametersFromUser()
+        m_flota = Obrator.UI.Flota.SelectedItem(Me.iFlota)
+        m_conductor = Convert.ToInt32(Me.iConductor.EditValue)
+        m_vehicle = Convert.ToInt32(Me.iVehiculo.EditValue)
+        m_DataInicial = CDate(Me.iDataDesde.EditValue)
+        m_DataFinal = CDate(Me.iDataHasta.EditValue)
+    End Sub
+
     'Retorna totes les id's de tots els Conductors i vehicles que han estat utilitzats durant les dates usuari
     'o els que s'han acotat seleccionar a l'usuari (vehicle o conductor). Per tant, si l'usuari ja ha acotat, enlloc de fer
     'una consulta nosaltres, usem els id's introduits per l"usuari

@@ -206,6 +206,39 @@ Public Class frmGestionFicheros
     End Sub
 
     ''' <summary>
+    ''' Reads the filters into the m_ fields: radTipusFitxer gives the file type, and the combo, or
+    ''' the external code typed in its place, the driver or vehicle id. A code that matches nobody
+    ''' throws.
+    ''' </summary>
+    Private Sub getParametersFromUser()
+        m_flota = Obrator.UI.Flota.SelectedItem(iFlota)
+        m_DataInicial = CDate(iDataInicial.EditValue)
+        m_DataFinal = CDate(iDataFinal.EditValue)
+        m_IdXofVeh = Convert.ToInt32(iXOFVEH.EditValue)
+
+        Select Case radTipusFitxer.SelectedIndex
+            Case 0
+                m_TipusDV = DigitalTacho.Dictionary.eTypeDV.Conductor
+                If Not String.IsNullOrEmpty(iExternalCodeDV.Text) Then
+                    Dim myXofer As DigitalData.Reports.Xofer = DigitalData.Reports.Xofer.DoRead(myApp.User, iExternalCodeDV.Text)
+                    If myXofer Is Nothing Then Throw New ApplicationException(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte)
+                    m_IdXofVeh = myXofer.Id
+                End If
+                m_Conductor = m_IdXofVeh
+            Case 1
+                m_TipusDV = DigitalTacho.Dictionary.eTypeDV.Vehiculo
+                If Not String.IsNullOrEmpty(iExternalCodeDV.Text) Then
+                    Dim myVehicle As DigitalData.Dominio.Vehiculo = DigitalData.Dominio.Vehiculo.FindByExternalCodeV(iExternalCodeDV.Text)
+                    If myVehicle Is Nothing Then Throw New ApplicationException(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte)
+                    m_IdXofVeh = myVehicle.Id
+                End If
+                m_Vehicle = m_IdXofVeh
+            Case Else
+                m_TipusDV = DigitalTacho.Dictionary.eTypeDV.Desconocido
+        End Select
+    End Sub
+
+    ''' <summary>
     ''' Changing the file type refills the combo for the current fleet, resets it to the first entry
     ''' and clears the external code. The speed button is shown only for vehicle files.
     ''' </summary>

@@ -126,6 +126,23 @@ Public Class frmInfracciones
     Private Sub ClearScreen()
         gridInfracciones.DataSource = Nothing
     End Sub
+    ''' <summary>
+    ''' The span runs from the start date for the track bar days, as in btnPrint_Click. A driver
+    ''' is required, from the combo or from the external code typed in its place.
+    ''' </summary>
+    Private Sub getParametersFromUser()
+        m_Conductor = Convert.ToInt32(iConductor.EditValue)
+        m_ExternalCode = iExternalCodeD.Text
+        If Not String.IsNullOrEmpty(m_ExternalCode) Then
+            Dim myXofer As DigitalData.Reports.Xofer = DigitalData.Reports.Xofer.DoRead(myApp.User, m_ExternalCode)
+            If myXofer Is Nothing Then Throw New ApplicationException(My.Resources.infraccionesDetalladas.SinConductorSeleccionado)
+            m_Conductor = myXofer.Id
+        End If
+        If m_Conductor < 1 Then Throw New ApplicationException(My.Resources.infraccionesDetalladas.SinConductorSeleccionado)
+
+        m_DataInicial = CDate(iDataInicial.EditValue)
+        m_DataFinal = m_DataInicial.AddDays(CDbl(iTrackBar.EditValue))
+    End Sub
     Private Sub TrackBarControl1_EditValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles iTrackBar.EditValueChanged
         ' One day gets its own singular label. Other values append the plural text to the number.
         If CInt(iTrackBar.EditValue) = 1 Then

@@ -178,6 +178,32 @@ Partial Public Class mantDiscos
 
     End Sub
 
+    ''' <summary>
+    ''' Reads the search criteria into the m_ fields ReloadData uses. A typed external code stands
+    ''' for the driver combo. When it matches no driver the message is shown here and False
+    ''' returned, so btnOk_Click stops without reading.
+    ''' </summary>
+    Private Function getParametersFromUser() As Boolean
+
+        m_Responsable = DigitalData.Dominio.Contacto.Cache.All.FindById(Convert.ToInt32(Me.iResponsable.EditValue))
+        m_Flota = DigitalData.Dominio.Flota.Cache.All.FindById(Convert.ToInt32(Me.iFlota.EditValue))
+        m_Conductor = Convert.ToInt32(Me.iConductor.EditValue)
+
+        If Not String.IsNullOrEmpty(Me.iExternalCodeD.Text) Then
+            Dim myXofer As DigitalData.Reports.Xofer = DigitalData.Reports.Xofer.DoRead(myApp.User, Me.iExternalCodeD.Text)
+            If myXofer Is Nothing Then
+                MsgBox(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte, MsgBoxStyle.Exclamation)
+                Return False
+            End If
+            m_Conductor = myXofer.Id
+        End If
+
+        m_DataInicial = CDate(Me.iDataInicial.EditValue)
+        m_DataFinal = CDate(Me.iDataFinal.EditValue)
+        Return True
+
+    End Function
+
     Private Sub btnPrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPrint.Click
 
         Dim myReporting As New EstilReportsGrid

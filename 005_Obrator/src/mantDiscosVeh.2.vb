@@ -16,8 +16,8 @@ Partial Public Class mantDiscosVeh
     Private myApp As App = App.GetInstance
   Private mode As Modes = Modes.Other
 
-    Private m_Flota As Integer = DigitalData.Dominio.Flota.TODAS
-    Private m_Responsable As Integer = DigitalData.Dominio.Contacto.TODOS
+    Private m_Flota As DigitalData.Dominio.Flota = DigitalData.Dominio.Flota.TODAS
+    Private m_Responsable As DigitalData.Dominio.Contacto = DigitalData.Dominio.Contacto.TODOS
     Private m_Vehicle As Integer = 0
 
     ''' <summary>
@@ -181,6 +181,27 @@ Partial Public Class mantDiscosVeh
         Me.Cursor = System.Windows.Forms.Cursors.Default
 
     End Sub
+
+    ''' <summary>
+    ''' Reads the filters into the m_ fields ReloadData uses. A typed external code stands for the
+    ''' vehicle combo; when it matches no vehicle the message is shown here and False returned.
+    ''' </summary>
+    Private Function getParametersFromUser() As Boolean
+        m_Responsable = Dominio.Contacto.Cache.All.FindById(CInt(Me.iResponsable.EditValue))
+        m_Flota = Dominio.Flota.Cache.All.FindById(CInt(Me.iFlota.EditValue))
+        m_Vehicle = CInt(Me.iVehiculo.EditValue)
+        If Not String.IsNullOrEmpty(Me.iExternalCodeV.Text) Then
+            Dim oVehiculo As DigitalData.Dominio.Vehiculo = DigitalData.Dominio.Vehiculo.FindByExternalCodeV(Me.iExternalCodeV.Text)
+            If oVehiculo Is Nothing Then
+                MsgBox(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte, MsgBoxStyle.Exclamation)
+                Return False
+            End If
+            m_Vehicle = oVehiculo.Id
+        End If
+        Me.m_DataInicial = CDate(Me.iDataInicial.EditValue)
+        Me.m_DataFinal = CDate(Me.iDataFinal.EditValue)
+        Return True
+    End Function
 
     Private Sub btnPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         Dim objEstil As New EstilReportsGrid

@@ -292,6 +292,21 @@ Public Class viewActividades
     End Sub
 
     ''' <summary>
+    ''' Reads the driver (through GetXofer), the activity, the document date and the period, each
+    ''' date with the time of its time editor. An empty end date leaves m_DataFinal at Nothing, so
+    ''' preparaReport asks for the form to be completed.
+    ''' </summary>
+    Private Sub getParametersFromUser()
+        GetXofer()
+        m_TipoActividad = GetTipoActividad()
+        m_FechaDocumento = CDate(iDataDocumento.EditValue)
+        m_DataInicial = CDate(iDataInicial.EditValue)
+        m_DataFinal = CDate(iDataFinal.EditValue)
+        If iTimeInicial.EditValue IsNot Nothing AndAlso m_DataInicial <> Nothing Then m_DataInicial = m_DataInicial.Date.Add(CDate(iTimeInicial.EditValue).TimeOfDay)
+        If iTimeFinal.EditValue IsNot Nothing AndAlso m_DataFinal <> Nothing Then m_DataFinal = m_DataFinal.Date.Add(CDate(iTimeFinal.EditValue).TimeOfDay)
+    End Sub
+
+    ''' <summary>
     ''' The first checked box in this order wins. Because of EnabledCheck at most one is checked, so
     ''' the order only matters if that rule is bypassed. Returns UNDEFINED when none is checked.
     ''' </summary>

@@ -109,6 +109,29 @@ Public Class viewHorasTrabajo
     End Sub
 
     ''' <summary>
+    ''' Reads the filters into the m_ fields. A typed external code stands for the driver combo;
+    ''' a code that matches no driver throws. The activity list gives the Sumar flags in its
+    ''' order: driving, availability, work, rest.
+    ''' </summary>
+    Private Sub getParametersFromUser()
+        m_Flota = DigitalData.Dominio.Flota.Cache.All.FindById(Convert.ToInt32(iFlota.EditValue))
+        m_Conductor = Convert.ToInt32(iConductor.EditValue)
+        m_ExternalCodeD = iExternalCodeD.Text
+        If Not String.IsNullOrEmpty(m_ExternalCodeD) Then
+            Dim oXofer As DigitalData.Reports.Xofer = DigitalData.Reports.Xofer.DoRead(myApp.User, m_ExternalCodeD)
+            If oXofer Is Nothing Then Throw New ApplicationException(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte)
+            m_Conductor = oXofer.Id
+        End If
+        m_DataInicial = iDataInicial.DateTime
+        m_DataFinal = iDataFinal.DateTime
+
+        m_SumarConduccion = chkActivities.Items(0).CheckState = CheckState.Checked
+        m_SumarDisponibilitat = chkActivities.Items(1).CheckState = CheckState.Checked
+        m_SumarTreball = chkActivities.Items(2).CheckState = CheckState.Checked
+        m_SumarPausa = chkActivities.Items(3).CheckState = CheckState.Checked
+    End Sub
+
+    ''' <summary>
     ''' Adds one night window per country, with start and end given in seconds of the day.
     ''' </summary>
     Private Sub carregaTimeNights(ByRef nightTime As NightTimeCollection)

@@ -145,6 +145,30 @@ Public Class viewIncidencies
 
     End Sub
 
+    ''' <summary>
+    ''' Reads the filters into the m_ fields preparaReport uses. A typed external code stands for
+    ''' its combo; a code that matches nobody throws.
+    ''' </summary>
+    Private Sub getParametersFromUser()
+        m_Conductor = Convert.ToInt32(iConductor.EditValue)
+        m_Vehicle = Convert.ToInt32(iVehiculo.EditValue)
+        m_Incidencia = Convert.ToInt32(iTipoIncidencia.EditValue)
+
+        If Not String.IsNullOrEmpty(iExternalCodeD.Text) Then
+            Dim myXofer As DigitalData.Reports.Xofer = DigitalData.Reports.Xofer.DoRead(myApp.User, iExternalCodeD.Text)
+            If myXofer Is Nothing Then Throw New ApplicationException(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte)
+            m_Conductor = myXofer.Id
+        End If
+        If Not String.IsNullOrEmpty(iExternalCodeV.Text) Then
+            Dim myVehicle As DigitalData.Dominio.Vehiculo = DigitalData.Dominio.Vehiculo.FindByExternalCodeV(iExternalCodeV.Text)
+            If myVehicle Is Nothing Then Throw New ApplicationException(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte)
+            m_Vehicle = myVehicle.Id
+        End If
+
+        m_DataInicial = CDate(iDataInicial.EditValue)
+        m_DataFinal = CDate(iDataFinal.EditValue)
+    End Sub
+
 
 #End Region
 

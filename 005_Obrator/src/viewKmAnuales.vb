@@ -112,6 +112,19 @@ Public Class viewKmAnuales
 
     End Sub
 
+    ''' <summary>
+    ''' grpPeriode item 0 takes the whole year chosen in cmbAny; item 1 the dates typed.
+    ''' </summary>
+    Private Sub getParametersFromUser()
+        If grpPeriode.SelectedIndex = 0 Then
+            m_DataInicial = New Date(CInt(cmbAny.Text), 1, 1)
+            m_dataFinal = New Date(CInt(cmbAny.Text), 12, 31)
+        Else
+            m_DataInicial = CDate(iDataInicial.EditValue)
+            m_dataFinal = CDate(iDataFinal.EditValue)
+        End If
+    End Sub
+
     Public Sub PreparaReport()
 
         Dim list As New List(Of KmsVehicleAnual)

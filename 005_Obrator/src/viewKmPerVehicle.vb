@@ -156,6 +156,21 @@ Public Class viewKmPerVehicle
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Reads the vehicle and the dates. A typed external code stands for the vehicle combo; a
+    ''' code that matches no vehicle throws.
+    ''' </summary>
+    Private Sub getParametersFromUser()
+        Me.m_Vehicle = Convert.ToInt32(Me.iVehiculo.EditValue)
+        If Not String.IsNullOrEmpty(Me.iExternalCodeV.Text) Then
+            Dim v As DigitalData.Dominio.Vehiculo = DigitalData.Dominio.Vehiculo.FindByExternalCodeV(Me.iExternalCodeV.Text)
+            If v Is Nothing Then Throw New ApplicationException(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte)
+            Me.m_Vehicle = v.Id
+        End If
+        Me.m_DataInicial = CDate(Me.iDataInicial.EditValue)
+        Me.m_DataFinal = CDate(Me.iDataFinal.EditValue)
+    End Sub
+
     Private Sub iResponsable_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles iResponsable.SelectedIndexChanged
         Me.FillComboFlota()
         Me.FillComboVehiculo()

@@ -114,6 +114,21 @@ Partial Public Class viewKmRecorridos
     End Sub
 
     ''' <summary>
+    ''' Reads the driver and the dates. A typed external code stands for the driver combo; a code
+    ''' that matches no driver throws.
+    ''' </summary>
+    Private Sub getParametersFromUser()
+        m_Conductor = Convert.ToInt32(iConductor.EditValue)
+        If Not String.IsNullOrEmpty(iExternalCodeD.Text) Then
+            Dim myXofer As DigitalData.Reports.Xofer = DigitalData.Reports.Xofer.DoRead(myApp.User, iExternalCodeD.Text)
+            If myXofer Is Nothing Then Throw New ApplicationException(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte)
+            m_Conductor = myXofer.Id
+        End If
+        m_DataInicial = CDate(iDataInicial.EditValue)
+        m_dataFinal = CDate(iDataFinal.EditValue)
+    End Sub
+
+    ''' <summary>
     ''' Also wired to iResponsable, which has a second handler of its own; both refill iConductor.
     ''' </summary>
     Private Sub iFlota_SelectedIndexChanged( _

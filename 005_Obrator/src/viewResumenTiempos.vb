@@ -851,6 +851,23 @@ Partial Public Class viewResumenTiempos
 
     End Sub
 
+    ''' <summary>
+    ''' Reads the fleet, the driver and the dates into the m_ fields PrintReport uses. A typed
+    ''' external code stands for the driver combo; a code that matches no driver throws.
+    ''' </summary>
+    Private Sub getParametersFromUser()
+        m_Flota = Dominio.Flota.Cache.All.FindById(CType(iFlota.EditValue, Integer))
+        m_Conductor = CType(iConductor.EditValue, Integer)
+        m_ExternalCodeD = iExternalCodeD.Text
+        If Not String.IsNullOrEmpty(m_ExternalCodeD) Then
+            Dim oXofer As DigitalData.Reports.Xofer = DigitalData.Reports.Xofer.DoRead(myApp.User, m_ExternalCodeD)
+            If oXofer Is Nothing Then Throw New ApplicationException(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte)
+            m_Conductor = oXofer.Id
+        End If
+        m_DataInicial = CDate(iDataInicial.EditValue)
+        m_DataFinal = CDate(iDataFinal.EditValue)
+    End Sub
+
     Private Sub FillComboFlota()
 
         ' #Aquest ajustme consisteix en que tal i com esta el tema

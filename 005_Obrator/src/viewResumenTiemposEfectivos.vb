@@ -144,6 +144,23 @@ Public Class viewResumenTiemposEfectivos
     End Sub
 
     ''' <summary>
+    ''' Reads the fleet, the driver and the dates into the m_ fields PrintReport uses. A typed
+    ''' external code stands for the driver combo; a code that matches no driver throws.
+    ''' </summary>
+    Private Sub getParametersFromUser()
+        Me.m_Flota = Flota.Cache.All.FindById(Convert.ToInt32(Me.iFlota.EditValue))
+        Me.m_Conductor = Convert.ToInt32(Me.iConductor.EditValue)
+        Me.m_ExternalCodeD = Me.iExternalCodeD.Text
+        If Not String.IsNullOrEmpty(Me.m_ExternalCodeD) Then
+            Dim x As DigitalData.Reports.Xofer = DigitalData.Reports.Xofer.DoRead(Me.myApp.User, Me.m_ExternalCodeD)
+            If x Is Nothing Then Throw New ApplicationException(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte)
+            Me.m_Conductor = x.Id
+        End If
+        Me.m_DataInicial = CDate(Me.iDataInicial.EditValue)
+        Me.m_DataFinal = CDate(Me.iDataFinal.EditValue)
+    End Sub
+
+    ''' <summary>
     ''' This adds one night window per entry: its country code and its start and end in seconds.
     ''' </summary>
     Private Sub carregaTimeNights(ByRef nightTime As NightTimeCollection)

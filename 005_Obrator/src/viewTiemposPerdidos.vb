@@ -74,6 +74,18 @@ Public Class viewTiemposPerdidos
     End Try
   End Sub
 
+  ''' <summary>
+  ''' Loads the fleet, driver, external code and dates into the private fields. The external code
+  ''' is only checked by Retrieve_Xofer, when no driver is chosen in the combo.
+  ''' </summary>
+  Private Sub getParametersFromUser()
+    m_Flota = DigitalData.Dominio.Flota.Cache.All.FindById(Convert.ToInt32(iFlota.EditValue))
+    m_Conductor = Convert.ToInt32(iConductor.EditValue)
+    m_ExternalCodeD = iExternalCodeD.Text
+    m_DataInicial = CDate(iDataInicial.EditValue)
+    m_DataFinal = CDate(iDataFinal.EditValue)
+  End Sub
+
   Private Sub FillComboFlota()
     Dim contacto As DigitalData.Dominio.Contacto = DigitalData.Dominio.Contacto.Cache.All.FindById(iResponsable.EditValue)
     ' The fleet combo offers the "all" entry only when the chosen contact is the "all" contact.
