@@ -64,7 +64,7 @@ Public Class CreateGridImageCombo
     End Sub
 
     Public Sub setColeccioPaisosAmbBandera(ByRef combo As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox)
-        Dim coleccio As CountryCollection = Common.Countries
+        Dim coleccio As CountryCollection = DigitalTacho.FileTGD.Common.Countries
 
         Dim longitud As Integer = coleccio.Count
         Dim nomPais As String

@@ -47,7 +47,7 @@ Public Class mantModelosR
         ' row position, not a model, so if the list changed, a different model may get focus and
         ' be loaded.
         Dim selectedRowModeloR As Integer = gridViewModeloR.FocusedRowHandle
-        gridModeloR.DataSource = DigitalData.Dominio.ModeloRefrijeracion.Cache().All().Items()
+        gridModeloR.DataSource = DigitalData.Dominio.ModeloRefrijeracion.Cache.All().Items()
         gridViewModeloR.FocusedRowHandle = selectedRowModeloR
     End Sub
 
@@ -287,7 +287,7 @@ Public Class mantModelosR
     Private Sub mantModelosR_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Clears the shared model cache, which also holds the space-bar marks, when the form
         ' closes.
-        DigitalData.Dominio.ModeloRefrijeracion.Cache().Clear()
+        DigitalData.Dominio.ModeloRefrijeracion.Cache.Clear()
     End Sub
 
 

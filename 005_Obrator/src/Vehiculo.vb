@@ -13,11 +13,11 @@ Public Class Vehiculo
         FillCombo(combo, DigitalData.Dominio.Flota.TODAS, 0, True)
     End Sub
 
-    Public Shared Sub FillCombo(ByVal _ctl As DevExpress.XtraEditors.ImageComboBoxEdit, ByVal _flota As DigitalData.Dominio.Flota, ByVal _tipoVehiculo As DigitalData.Dominio.Vehiculo.eVehicleType, ByVal _visualizarInactivos As Boolean)
+    Public Shared Sub FillCombo(ByVal _ctl As DevExpress.XtraEditors.ImageComboBoxEdit, ByVal _flota As DigitalData.Dominio.Flota, Optional ByVal _tipoVehiculo As DigitalData.Dominio.Vehiculo.eVehicleType = 0, Optional ByVal _visualizarInactivos As Boolean = True)
         FillCombo(_ctl, Nothing, _flota, _tipoVehiculo, _visualizarInactivos)
     End Sub
 
-    Public Shared Sub FillCombo(ByVal _ctl As DevExpress.XtraEditors.ImageComboBoxEdit, ByVal _responsable As DigitalData.Dominio.Contacto, ByVal _flota As DigitalData.Dominio.Flota, ByVal _tipoVehiculo As DigitalData.Dominio.Vehiculo.eVehicleType, ByVal _visualizarInactivos As Boolean)
+    Public Shared Sub FillCombo(ByVal _ctl As DevExpress.XtraEditors.ImageComboBoxEdit, ByVal _responsable As DigitalData.Dominio.Contacto, ByVal _flota As DigitalData.Dominio.Flota, Optional ByVal _tipoVehiculo As DigitalData.Dominio.Vehiculo.eVehicleType = 0, Optional ByVal _visualizarInactivos As Boolean = True)
         Dim _situationType As eActualSituation
         ' Inactive vehicles appear only when asked for.
         If _visualizarInactivos Then _situationType = eActualSituation.Todos Else _situationType = eActualSituation.Activos

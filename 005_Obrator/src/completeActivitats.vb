@@ -79,7 +79,7 @@ Public Class completeActivitats
         ActAmpliada.IdActivitat = act.IdActivitat
         If m_proxHora <> Nothing Then
             'calcularem el temps en miuts
-            ifi = DateDiff(DateInterval.Minute, ActAmpliada.HoraInici.ToString("HH:mm:ss"), m_proxHora.ToString("HH:mm:ss"))
+            ifi = DateDiff(DateInterval.Minute, CDate(ActAmpliada.HoraInici.ToString("HH:mm:ss")), CDate(m_proxHora.ToString("HH:mm:ss")))
             If ifi = 0 Then
                 Return Nothing
             End If
@@ -94,7 +94,7 @@ Public Class completeActivitats
             If ifi = (24 * 60) Then
                 ActAmpliada.Temps = "24:00"
             Else
-                ActAmpliada.Temps = Util.GethhmmFromMinutes(ifi)
+                ActAmpliada.Temps = DigitalTacho.Util.GethhmmFromMinutes(ifi)
             End If
         End If
 

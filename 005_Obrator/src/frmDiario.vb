@@ -313,7 +313,7 @@ Partial Public Class frmDiario
 
                 ' Si se ha escogido id negativo y además se ha puesto un código
                 ' de conductor externo, se busca el conductor por dicho código
-                Dim xofers As Xofer = Xofer.DoRead(DigitalData.Engine.Current.User, CStr(Me.iExternalCodeD.EditValue))
+                Dim xofers As DigitalData.Reports.Xofer = DigitalData.Reports.Xofer.DoRead(DigitalData.Engine.Current.User, CStr(Me.iExternalCodeD.EditValue))
                 If Not xofers Is Nothing Then
                     idXofer = xofers.Id
                 Else

@@ -70,14 +70,14 @@ Public Class frmGestionFicheros
         ' A failure in any step skips all later setup steps without notice.
         Try
 
-            Obrator.UI.Estil.FormObsolete(Me, True)
+            Estil.FormObsolete(Me, True)
             Estil.Look(mDefaultLookAndFeel)
-            Obrator.UI.Estil.GridObsolete(gridForm, GridView1)
+            Estil.GridObsolete(gridForm, GridView1)
             gridForm.UseEmbeddedNavigator = False
-            Obrator.UI.Estil.DateEdit(iDataInicial)
-            Obrator.UI.Estil.DateEdit(iDataFinal)
-            Obrator.UI.Estil.Combo(iFlota)
-            Obrator.UI.Estil.Combo(iXOFVEH)
+            Estil.DateEdit(iDataInicial)
+            Estil.DateEdit(iDataFinal)
+            Estil.Combo(iFlota)
+            Estil.Combo(iXOFVEH)
 
             radTipusFitxer.Properties.Items(0).Description = My.Resources.ObratorLocal.XOF
             radTipusFitxer.Properties.Items(1).Description = My.Resources.ObratorLocal.VEH

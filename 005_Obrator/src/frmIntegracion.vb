@@ -40,7 +40,7 @@ Public Class frmIntegracion
     End Sub
 
     Private Sub frmIntegracion_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Vehiculo.Cache.Clear()
+        Dominio.Vehiculo.Cache.Clear()
         DigitalData.Reports.Xofer.Cache.Clear()
     End Sub
 
@@ -423,7 +423,7 @@ Public Class frmIntegracion
                 _type = Tools.GetEquipmentTypeFromFile(IO.Path.GetFileName(_gridItem.FullName))
                 f = FactoryFileReport.getFileReport(_gridItem.FullName, _type, My.Settings.UnificarDescansos, True, My.Settings.AcceleracionMS)
 
-                f.RunReportAnalysis(My.Settings.BaremoSancionador, My.Settings.Color_Drive, My.Settings.Color_Pause, My.Settings.Color_Work, My.Settings.Color_Available, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue)
+                f.RunReportAnalysis(My.Settings.BaremoSancionador, My.Settings.Color_Drive, My.Settings.Color_Pause, My.Settings.Color_Work, My.Settings.Color_Available, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue)
 
                 Exit For
             End If

@@ -37,7 +37,7 @@ Public Class frmIntegracionAutomatica
 
         ' Clears the vehicle and Reports.Xofer caches filled during this run, so later screens
         ' reload them.
-        Vehiculo.Cache.Clear()
+        Dominio.Vehiculo.Cache.Clear()
         Reports.Xofer.Cache.Clear()
 
     End Sub

@@ -157,7 +157,7 @@ Public Class frmProximasDescargas
       ' would otherwise be filled twice.
       llistaDades.Clear()
 
-      vList = XoferCollection.DoRead(myApp.User, eActualSituation.Updated, Flota.TODAS, True, True)
+      vList = XoferCollection.DoRead(myApp.User, eActualSituation.Updated, Dominio.Flota.TODAS, True, True)
       If vList IsNot Nothing Then
          For i As Integer = 0 To vList.Count - 1
             Dim dr As DataRow = Me.getDadesFromXOF(vList(i))
@@ -168,7 +168,7 @@ Public Class frmProximasDescargas
 
       vLlistaVehicles = VehicleCollection.DoRead(myApp.User, _
                                                  eActualSituation.Updated, _
-                                                 Flota.TODAS, _
+                                                 Dominio.Flota.TODAS, _
                                                  Dominio.Vehiculo.eVehicleType.Camion, _
                                                  True, _
                                                  False)
@@ -188,7 +188,7 @@ Public Class frmProximasDescargas
 
    End Sub
 
-   Private Function getDadesFromXOF(ByVal xof As Xofer) As DataRow
+   Private Function getDadesFromXOF(ByVal xof As DigitalData.Reports.Xofer) As DataRow
       Dim dr As New DataRow
       dr.Id = xof.Id
       dr.LineType = My.Resources.ObratorLocal.XOF
@@ -201,13 +201,13 @@ Public Class frmProximasDescargas
       ' date 5 days from today gives 5; a date 3 days past gives -3.
       dr.Days = Convert.ToInt32(DateDiff(DateInterval.Day, Today, dr.NextDownloadDate))
       ' Drivers in the catch-all fleet keep an empty Fleet.
-      If xof.Flota.Id <> Flota.TODAS.Id Then
+      If xof.Flota.Id <> Dominio.Flota.TODAS.Id Then
          dr.Fleet = xof.Flota.Name
       End If
       Return dr
    End Function
 
-   Private Function getDadesFromVEH(ByVal vehicle As Vehiculo) As DataRow
+   Private Function getDadesFromVEH(ByVal vehicle As Dominio.Vehiculo) As DataRow
       Dim dr As New DataRow
       dr.Id = vehicle.Id
       dr.LineType = My.Resources.ObratorLocal.VEH
@@ -219,7 +219,7 @@ Public Class frmProximasDescargas
       dr.Days = Convert.ToInt32(DateDiff(DateInterval.Day, Today, dr.NextDownloadDate))
       ' -1 means no fleet, so Fleet stays empty.
       If vehicle.IdFlota <> -1 Then
-         Dim vehicleFleet As Flota = Flota.Cache.All.FindById(vehicle.IdFlota)
+         Dim vehicleFleet As Dominio.Flota = Dominio.Flota.Cache.All.FindById(vehicle.IdFlota)
          dr.Fleet = vehicleFleet.Name
       End If
       Return dr

@@ -12,7 +12,7 @@ Public Class frmRevision
         InitializeComponent()
 
     End Sub
-    Public Sub New(ByVal vehiculo As Vehiculo, ByVal revisiones As List(Of Revision))
+    Public Sub New(ByVal vehiculo As DigitalData.Dominio.Vehiculo, ByVal revisiones As List(Of Revision))
         Me.New()
         ' DefineScreen creates the check-mark selection, so it must run before SelectAll below;
         ' the parameterless constructor leaves it Nothing.

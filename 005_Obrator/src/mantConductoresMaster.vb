@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports DigitalData.Reports
 Imports DevExpress.XtraEditors.Repository
-Imports Toolbox = Ixtavex.Toolbox
+Imports Toolbox = Obrator.Toolbox
 
 Public Class mantConductoresMaster
 
@@ -101,7 +101,7 @@ Public Class mantConductoresMaster
 		Public ReadOnly _EMailContact As String
 		Public ReadOnly _PhoneContact As String
         Public ReadOnly _EnviarAvisos As Boolean
-        Private m_originalXofer As Xofer
+        Private m_originalXofer As DigitalData.Reports.Xofer
 
 		Public Sub New(ByVal _item As DigitalData.Reports.Xofer)
 			m_originalXofer = _item

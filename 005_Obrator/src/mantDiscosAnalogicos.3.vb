@@ -385,9 +385,9 @@ Partial Public Class mantDiscosAnalogicos
                     False, _
                     tres, _
                     dos, _
-                    CInt(DigitalData.Dominio.Flota.TODAS), _
+                    DigitalData.Dominio.Flota.TODAS, _
                     CInt(iXofer.EditValue), _
-                   CInt(DigitalData.Dominio.Flota.TODAS), _
+                   DigitalData.Dominio.Flota.TODAS, _
                     -1)
 
             For Each disco As DigitalData.Reports.Disk In discosCandidatos

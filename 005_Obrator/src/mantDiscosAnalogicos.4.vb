@@ -416,7 +416,7 @@ Partial Public Class mantDiscosAnalogicos
         frmV.StartPosition = FormStartPosition.CenterParent
         frmV.ShowDialog()
         ' Only analog vehicles from all fleets are listed.
-        Vehiculo.FillCombo(iVehiculo, Flota.TODAS, Vehiculo.eVehicleType.Analogico, False)
+        Vehiculo.FillCombo(iVehiculo, Flota.TODAS, DigitalData.Dominio.Vehiculo.eVehicleType.Analogico, False)
     End Sub
 
     Private Sub btnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelar.Click

@@ -109,7 +109,7 @@ Public Class mantTiposRevision
         If e.IsGetData Then
             ' campo unbound
             If e.Column.Equals(Me.colNombreMarca) Then
-                Dim vehiculo As Vehiculo = CType(gvVehiculos.GetRow(e.RowHandle), Vehiculo)
+                Dim vehiculo As DigitalData.Dominio.Vehiculo = CType(gvVehiculos.GetRow(e.RowHandle), DigitalData.Dominio.Vehiculo)
                 Try
                     ' A vehicle whose model cannot be turned into text gets an empty string, so it
                     ' never matches the brand filter.
@@ -151,14 +151,14 @@ Public Class mantTiposRevision
     End Sub
 
     Private Sub SetRevisiones(ByVal modelo As ModeloVehiculo, ByVal enable As Boolean)
-        Dim v As Vehiculo
+        Dim v As DigitalData.Dominio.Vehiculo
         gridVehiculos.BeginUpdate()
         ' This enumerates the binding source rather than the visible grid rows, so vehicles hidden
         ' by the brand filter are still updated. BeginUpdate and EndUpdate stop the grid from
         ' redrawing for every row.
         For Each v In bindingSourceVehiculos
             Try
-                If v.ModeloVehiculo.Equals1(modelo) Then
+                If v.ModeloVehiculo.Equals(modelo) Then
                     v.IsSelected = enable
                 End If
             Catch ex As Exception
@@ -243,7 +243,7 @@ Public Class mantTiposRevision
         Dim col As New DigitalData.Dominio.ModeloVehiculo.Collection
         col.Add(modelos)
         wctl.DataObject.Modelos = col
-        wctl.DataObject.Vehiculos = CType(bindingSourceVehiculos.DataSource, List(Of Vehiculo))
+        wctl.DataObject.Vehiculos = CType(bindingSourceVehiculos.DataSource, List(Of DigitalData.Dominio.Vehiculo))
     End Sub
 
     Private Sub RefreshTiposRevision()

@@ -16,7 +16,7 @@ Partial Public Class mantVehiculosDetalle
         Estil.Form(Me, Estil.eWindowState.AlmostFullScreen)
 
         wctl = New wCtlVehiculo(App.GetInstance.User)
-        wctl.DataObject = New Vehiculo
+        wctl.DataObject = New DigitalData.Dominio.Vehiculo
 
         m_dataLoaded = False
 
@@ -27,7 +27,7 @@ Partial Public Class mantVehiculosDetalle
         m_canChangeModeloRefrijeracion = True
     End Sub
 
-    Public Sub New(ByVal veh As Vehiculo)
+    Public Sub New(ByVal veh As DigitalData.Dominio.Vehiculo)
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
@@ -259,7 +259,7 @@ Partial Public Class mantVehiculosDetalle
         useResponsablePhoneNumber = rBtnEnviarResponsableFlota.Checked
         usePhoneNumber = usePhoneNumber OrElse useResponsablePhoneNumber
 
-        If Not Vehiculo.CheckPhone(usePhoneNumber, _
+        If Not DigitalData.Dominio.Vehiculo.CheckPhone(usePhoneNumber, _
                                    UI.Country.SelectedItem(cbCountryPhone), _
                                    Me.iPhoneNumber.Text, _
                                    useResponsablePhoneNumber, _
@@ -269,7 +269,7 @@ Partial Public Class mantVehiculosDetalle
             _errorMsg = My.Resources.resMantenimientos.TelefonoContactoInvalido
             Return False
         End If
-        If Not Vehiculo.CheckEMail(iEMail.Text) Then
+        If Not DigitalData.Dominio.Vehiculo.CheckEMail(iEMail.Text) Then
             _errorControl = iEMail
             _errorMsg = My.Resources.resMantenimientos.CorreoEInvalido
             Return False

@@ -32,7 +32,7 @@ Public Class mantVehiculosMaster
 
 #Region "Propiedades"
 
-    Private veh As Vehiculo
+    Private veh As DigitalData.Dominio.Vehiculo
 
 #End Region
 
@@ -238,7 +238,7 @@ Public Class mantVehiculosMaster
 
         Dim currentFocusedRowHandle As Integer = gridView.FocusedRowHandle
         Try
-            veh = DirectCast(gridView.GetFocusedRow, Vehiculo)
+            veh = DirectCast(gridView.GetFocusedRow, DigitalData.Dominio.Vehiculo)
 
             If veh Is Nothing Then Return
 

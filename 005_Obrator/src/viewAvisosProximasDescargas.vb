@@ -40,7 +40,7 @@ Public Class viewAvisosProximasDescargas
         ' time today counts.
         Return pRevisions.GetTimeRevisions(_flota, DateTime.Today.AddDays(1).AddMinutes(-1))
     End Function
-    Private Function pDescargasConductor(ByVal _flota As Flota) As Generic.List(Of Reports.Xofer)
+    Private Function pDescargasConductor(ByVal _flota As Dominio.Flota) As Generic.List(Of Reports.Xofer)
         ' Static locals keep the settings and driver cache from the first call for this form
         ' instance; later changes are not seen until the form is created again.
         Static _SoloConductoresConInfo As Integer = My.Settings.Option_ShowInfoXOF
@@ -61,13 +61,13 @@ Public Class viewAvisosProximasDescargas
         Next
         Return _revisedDrivers
     End Function
-    Private Function pDescargasVehiculo(ByVal _flota As Flota) As Generic.List(Of Vehiculo)
+    Private Function pDescargasVehiculo(ByVal _flota As Dominio.Flota) As Generic.List(Of Dominio.Vehiculo)
         Static _SoloVehiculosConInfo As Integer = My.Settings.Option_ShowInfoVEH
         Static _DiasPrevios As Integer = My.Settings.AvisoDescargaVehiculoDiasPrevios
-        Static _veh As Generic.List(Of Vehiculo) = Dominio.Vehiculo.Cache.All(False)
+        Static _veh As Generic.List(Of Dominio.Vehiculo) = Dominio.Vehiculo.Cache.All(False)
 
-        Dim _revisedVeh As New Generic.List(Of Vehiculo)
-        For Each _ve As Vehiculo In _veh
+        Dim _revisedVeh As New Generic.List(Of Dominio.Vehiculo)
+        For Each _ve As Dominio.Vehiculo In _veh
             If _ve.BelongsTo(_flota) Then
                 ' Vehicles not created by the company are skipped even when a download is due.
                 If Not _ve.IsCreatedByCompany Then
@@ -116,7 +116,7 @@ Public Class viewAvisosProximasDescargas
         ' clicks.
         Static _aviso As Aviso.Collection = Aviso.LoadAll
 
-        Dim _flota As Flota = UI.Flota.SelectedItem(iFlota)
+        Dim _flota As Dominio.Flota = UI.Flota.SelectedItem(iFlota)
         Dim _AvisosExist As Generic.List(Of Reports.Xofer) = pDescargasConductor(_flota)
         Dim _VehicExist As Generic.List(Of Dominio.Vehiculo) = pDescargasVehiculo(_flota)
         Dim _revPorKms As Dominio.Revision.Collection = pRevisionesPorKms(_flota)

@@ -83,7 +83,7 @@ Public Class viewHorasTrabajo
 
 #Region "Filtro"
 
-    Dim m_Flota As DigitalData.Dominio.Flota = Flota.TODAS
+    Dim m_Flota As DigitalData.Dominio.Flota = DigitalData.Dominio.Flota.TODAS
     Dim m_ExternalCodeD As String = String.Empty
     Dim m_Conductor As Integer = 0
     Dim m_DataInicial As DateTime = DateTime.MinValue
@@ -164,7 +164,7 @@ Public Class viewHorasTrabajo
                                                             m_DataFinal, _
                                                             m_Flota, _
                                                             m_Conductor, _
-                                                            Flota.TODAS, -1, nightTime)
+                                                            DigitalData.Dominio.Flota.TODAS, -1, nightTime)
 
         If Discos Is Nothing OrElse Discos.Count = 0 Then
             MsgBox(My.Resources.ObratorLocal.msgNoData, MsgBoxStyle.Exclamation)
@@ -559,7 +559,7 @@ Public Class viewHorasTrabajo
         Public ReadOnly Property Pais As String
             Get
                 ' An unknown country code gives an empty string.
-                Dim paisConductor As Country = Country.FindByCode(m_Conductor.CountryCode)
+                Dim paisConductor As DigitalData.Dictionary.Country = DigitalData.Dictionary.Country.FindByCode(m_Conductor.CountryCode)
                 If paisConductor Is Nothing Then Return String.Empty
                 Return paisConductor.Name
             End Get

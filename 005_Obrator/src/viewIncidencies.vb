@@ -85,7 +85,7 @@ Public Class viewIncidencies
         Try
             Vehiculo.FillCombo(iVehiculo, _
                      Contacto.Cache.All.FindById(iResponsable.EditValue), _
-                     Flota.Cache.All.FindById(iFlota.EditValue), _
+                     DigitalData.Dominio.Flota.Cache.All.FindById(iFlota.EditValue), _
                      DigitalData.Dominio.Vehiculo.eVehicleType.VEHICLE, _
                      Not My.Settings.VerSoloConductoresEmpresa _
                      )
@@ -109,7 +109,7 @@ Public Class viewIncidencies
         Try
             Xofer.FillComboName(iConductor, _
                 Contacto.Cache.All.FindById(iResponsable.EditValue), _
-                Flota.Cache.All.FindById(iFlota.EditValue), _
+                DigitalData.Dominio.Flota.Cache.All.FindById(iFlota.EditValue), _
                 Not My.Settings.VerSoloConductoresEmpresa _
                 )
         Catch ex As Exception
@@ -178,7 +178,7 @@ Public Class viewIncidencies
     Private Sub preparaReport()
 
         'Recuperem dades
-        Dim myFlota As Flota = UI.Flota.SelectedItem(iFlota)
+        Dim myFlota As DigitalData.Dominio.Flota = UI.Flota.SelectedItem(iFlota)
 
         Dim m_Dades As IncidenciaCollection = IncidenciaCollection.DoRead( _
                 myApp.User, _

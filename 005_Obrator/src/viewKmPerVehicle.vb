@@ -190,7 +190,7 @@ Public Class viewKmPerVehicle
         Try
             Vehiculo.FillCombo(Me.iVehiculo, _
                                Contacto.Cache.All.FindById(iResponsable.EditValue), _
-                               Flota.Cache.All.FindById(iFlota.EditValue), , _
+                               DigitalData.Dominio.Flota.Cache.All.FindById(iFlota.EditValue), , _
                                Not My.Settings.VerSoloConductoresEmpresa)
         Catch ex As Exception
             ' Any failure while filling the vehicle combo shows the same message.
@@ -217,7 +217,7 @@ Public Class viewKmPerVehicle
     Private Sub PreparaReport()
         'Obtiene los datos en el formato más adecuado
 
-        Dim selectedFlota As Flota = UI.Flota.SelectedItem(Me.iFlota)
+        Dim selectedFlota As DigitalData.Dominio.Flota = UI.Flota.SelectedItem(Me.iFlota)
         Dim report As UsedVehByXOFCollection
 
         report = UsedVehByXOFCollection.DoRead_FromVeh(Me.myApp.User, selectedFlota, m_Vehicle, m_DataInicial, m_DataFinal)

@@ -194,7 +194,7 @@ Public Class viewTiemposPerdidos
     Dim _NumDiesExtra As TimeSpan = DigitalRules.Rules.GetDiesExtraAnalitzarInfraccions(My.Settings.IslaNoSuperior2300M2)
 
     'comença la lectura de dades de treball
-    Dim frm As New Ixtavex.CommonTools.frmProgressBar(lXofers.Count)
+    Dim frm As New frmProgressBar(lXofers.Count)
     ' Two progress forms run one after the other, first for loading and then for analysis, each
     ' with one step per driver.
     frm.Show()
@@ -224,7 +224,7 @@ Public Class viewTiemposPerdidos
     frm.Close()
 
     'comença la analisis de dades
-    frm = New Ixtavex.CommonTools.frmProgressBar(lXofers.Count)
+    frm = New frmProgressBar(lXofers.Count)
     frm.Show()
 
     For j As Integer = 0 To lXofers.Count - 1

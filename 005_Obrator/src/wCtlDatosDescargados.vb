@@ -70,7 +70,7 @@ Public Class wCtlDatosDescargados
         Select Case typeFile
             Case eTypeDV.Xofer
                 For k As Integer = 0 To m_xoferCol.Count - 1
-                    Dim obj As Xofer = CType(m_xoferCol.Item(k), Xofer)
+                    Dim obj As DigitalData.Reports.Xofer = CType(m_xoferCol.Item(k), DigitalData.Reports.Xofer)
                     If obj.Id = id Then
                         Return obj.LargeName
                     End If
@@ -78,7 +78,7 @@ Public Class wCtlDatosDescargados
 
             Case eTypeDV.Vehicle
                 For k As Integer = 0 To m_vehCol.Count - 1
-                    Dim obj As Vehiculo = CType(m_vehCol.Item(k), Vehiculo)
+                    Dim obj As DigitalData.Dominio.Vehiculo = CType(m_vehCol.Item(k), DigitalData.Dominio.Vehiculo)
                     If obj.Id = id Then
                         Return obj.Matricula
                     End If
@@ -88,13 +88,13 @@ Public Class wCtlDatosDescargados
         Return String.Empty
     End Function
 
-    Public Sub LoadData(ByVal dateBegin As Date, ByVal dateEnd As Date, ByVal _flota As Flota, ByVal tipoDatos As eTypeDV)
+    Public Sub LoadData(ByVal dateBegin As Date, ByVal dateEnd As Date, ByVal _flota As Dominio.Flota, ByVal tipoDatos As eTypeDV)
 
         m_beginDate = dateBegin
         m_endDate = dateEnd
 
         m_xoferCol = XoferCollection.DoRead(m_user, eActualSituation.On, _flota, True)
-        m_vehCol = VehicleCollection.DoRead(m_user, eActualSituation.On, _flota, DigitalData.Dominio.Vehiculo.eVehicleType.ConDigitalTacho, True)
+        m_vehCol = VehicleCollection.DoRead(m_user, eActualSituation.On, _flota, DigitalData.Dominio.Vehiculo.eVehicleType.ConDigitalTacho, True, True)
 
         Dim filesWD As List(Of DataFile) = DataFile.RetrieveFilesWithData(m_user, m_beginDate, m_endDate, tipoDatos)
 
@@ -133,7 +133,7 @@ Public Class wCtlDatosDescargados
 
             ' Adds fleet members without any file as rows too; the search by id keeps out ids that
             ' already have a row.
-            For Each xof As Xofer In m_xoferCol
+            For Each xof As DigitalData.Reports.Xofer In m_xoferCol
                 Dim pX As DatosDescarga = New DatosDescarga(xof.Id, GetName(xof.Id, eTypeDV.Xofer), m_beginDate, m_endDate)
                 Dim cX As New DatosDescarga.Compare(pX)
 
@@ -142,7 +142,7 @@ Public Class wCtlDatosDescargados
                 End If
             Next
         Else
-            For Each veh As Vehiculo In m_vehCol
+            For Each veh As DigitalData.Dominio.Vehiculo In m_vehCol
                 Dim pV As DatosDescarga = New DatosDescarga(veh.Id, GetName(veh.Id, eTypeDV.Vehicle), m_beginDate, m_endDate)
                 Dim cV As New DatosDescarga.Compare(pV)
 

@@ -26,7 +26,7 @@ Public Class wCtlVehiculo
         ' Clearing first means repeated calls do not duplicate plates.
         oCombo.Properties.Items.Clear()
         With oCombo.Properties.Items
-            Dim entity As Vehiculo
+            Dim entity As DigitalData.Dominio.Vehiculo
             .BeginUpdate()
             Try
                 For Each entity In m_repository.RetrieveAll(True)
@@ -45,7 +45,7 @@ Public Class wCtlVehiculo
     '* Name      : FillComboFlota
     '************************************************************************
     Public Sub FillComboFlota(ByVal _control As ImageComboBoxEdit)
-        Flota.Fill(_control, True, False, True)
+        UI.Flota.Fill(_control, True, False, True)
     End Sub
     '************************************************************************
     '* Name      : FillComboPaisos
@@ -57,10 +57,10 @@ Public Class wCtlVehiculo
     '* Name      : FillComboModelosR
     '************************************************************************
     Public Sub FillComboModelosR(ByVal _control As ImageComboBoxEdit)
-        ModeloRefrijeracion.FillCombo(_control, True)
+        UI.ModeloRefrijeracion.FillCombo(_control, True)
     End Sub
     Public Sub FillComboModelosV(ByVal _control As ImageComboBoxEdit)
-        ModeloVehiculo.FillCombo(_control, True)
+        UI.ModeloVehiculo.FillCombo(_control, True)
     End Sub
     '************************************************************************
     '* Name      : ValidateAndSave

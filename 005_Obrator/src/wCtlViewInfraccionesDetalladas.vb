@@ -215,21 +215,21 @@ Public Class wCtlViewInfraccionesDetalladas
         If _TiposInfraccioFiltro.Count = 0 Then Return True
 
         Select Case _Infraccion.TipoPeriodo
-            Case Util.TipoActividad.ActividadDesconocida
+            Case DigitalRules.Util.TipoActividad.ActividadDesconocida
                 If Not pHasFiltroTipoInfraccion(_TiposInfraccioFiltro, Filtros.InfraccionesDetalladas.eTipoPeriodoActividad.ActividadDesconocida) Then Return False
-            Case Util.TipoActividad.ConduccionBisemanal
+            Case DigitalRules.Util.TipoActividad.ConduccionBisemanal
                 If Not pHasFiltroTipoInfraccion(_TiposInfraccioFiltro, Filtros.InfraccionesDetalladas.eTipoPeriodoActividad.ConduccionBisemanal) Then Return False
-            Case Util.TipoActividad.ConduccionDiurna, Util.TipoActividad.ConduccionNocturna
+            Case DigitalRules.Util.TipoActividad.ConduccionDiurna, DigitalRules.Util.TipoActividad.ConduccionNocturna
                 If Not pHasFiltroTipoInfraccion(_TiposInfraccioFiltro, Filtros.InfraccionesDetalladas.eTipoPeriodoActividad.ConduccionDiaria) Then Return False
-            Case Util.TipoActividad.ConduccionIninterrumpida
+            Case DigitalRules.Util.TipoActividad.ConduccionIninterrumpida
                 If Not pHasFiltroTipoInfraccion(_TiposInfraccioFiltro, Filtros.InfraccionesDetalladas.eTipoPeriodoActividad.ConduccionIninterrumpida) Then Return False
-            Case Util.TipoActividad.ConduccionSemanal
+            Case DigitalRules.Util.TipoActividad.ConduccionSemanal
                 If Not pHasFiltroTipoInfraccion(_TiposInfraccioFiltro, Filtros.InfraccionesDetalladas.eTipoPeriodoActividad.ConduccionSemanal) Then Return False
-            Case Util.TipoActividad.DescansoDiarioFractionadoDiurno, Util.TipoActividad.DescansoDiarioFractionadoNocturno, Util.TipoActividad.DescansoDiarioReducidoDiurno, Util.TipoActividad.DescansoDiarioReducidoNocturno
+            Case DigitalRules.Util.TipoActividad.DescansoDiarioFractionadoDiurno, DigitalRules.Util.TipoActividad.DescansoDiarioFractionadoNocturno, DigitalRules.Util.TipoActividad.DescansoDiarioReducidoDiurno, DigitalRules.Util.TipoActividad.DescansoDiarioReducidoNocturno
                 If Not pHasFiltroTipoInfraccion(_TiposInfraccioFiltro, Filtros.InfraccionesDetalladas.eTipoPeriodoActividad.DescansoDiario) Then Return False
-            Case Util.TipoActividad.DescansoSemanalCompleto, Util.TipoActividad.DescansoSemanalReducido
+            Case DigitalRules.Util.TipoActividad.DescansoSemanalCompleto, DigitalRules.Util.TipoActividad.DescansoSemanalReducido
                 If Not pHasFiltroTipoInfraccion(_TiposInfraccioFiltro, Filtros.InfraccionesDetalladas.eTipoPeriodoActividad.DescansoSemanal) Then Return False
-            Case Util.TipoActividad.InvalidActivity
+            Case DigitalRules.Util.TipoActividad.InvalidActivity
                 If _Infraccion.Tipo = Infraccion.TipoInfraccion.FaltaAnotacionInicioDeJornada Then
                     If Not pHasFiltroTipoInfraccion(_TiposInfraccioFiltro, Filtros.InfraccionesDetalladas.eTipoPeriodoActividad.AusensiaAnotacionInicioJornada) Then Return False
                 End If
@@ -321,7 +321,7 @@ Public Class wCtlViewInfraccionesDetalladas
                 Dim OldSubDisc As Subdisc = Nothing
 
                 For j As Integer = 0 To _SourceDisc(i).CountSubdiscos - 1
-                    OldSubDisc = _SourceDisc(i).Subdisc(j)
+                    OldSubDisc = _SourceDisc(i).Item(j)
                     DiscConf.AddSubdisc(New Subdisc(OldSubDisc.BeginDate, OldSubDisc.BeginNation, OldSubDisc.BeginRegion, OldSubDisc.EndDate, OldSubDisc.EndNation, OldSubDisc.EndRegion, OldSubDisc.Kmsrecorridos, OldSubDisc.HasPlaces))
                     ' DateEndDisc ends as the latest subdisc end across all discs, and stays
                     ' DateTime.MinValue when there are none.
@@ -347,7 +347,7 @@ Public Class wCtlViewInfraccionesDetalladas
 
         If Not _SourcePlaces Is Nothing Then
             For i As Integer = 0 To _SourcePlaces.Count - 1
-                _DestPlaces.Add(_SourcePlaces.Items(i).Date, _SourcePlaces.Items(i).Kms, _SourcePlaces.Items(i).Type, _SourcePlaces.Items(i).Nation, _SourcePlaces.Items(i).Region, _SourcePlaces.Items(i).DateGNSS, _SourcePlaces.Items(i).Accuracy, _SourcePlaces.Items(i).Latitude, _SourcePlaces.Items(i).Longitude, _SourcePlaces.Items(i).IdFile, _SourcePlaces.Items(i).IdXof)
+                _DestPlaces.Add(New Place(_SourcePlaces.Items(i).Date, _SourcePlaces.Items(i).Kms, _SourcePlaces.Items(i).Type, _SourcePlaces.Items(i).Nation, _SourcePlaces.Items(i).Region, _SourcePlaces.Items(i).DateGNSS, _SourcePlaces.Items(i).Accuracy, _SourcePlaces.Items(i).Latitude, _SourcePlaces.Items(i).Longitude, _SourcePlaces.Items(i).IdFile, _SourcePlaces.Items(i).IdXof))
             Next
         End If
     End Sub
@@ -582,7 +582,7 @@ Public Class wCtlViewInfraccionesDetalladas
                             ' filled. Adding a month and removing a day gives that month's
                             ' last day, so padding stops at day 28, 29, 30 or 31.
                             While fechaActualSeparacion <= FechaRealSeparacion.AddDays(1).AddMonths(1).AddDays(-1)
-                                periodosSeparadoBimensual.Add(New Periodo(0, fechaActualSeparacion, fechaActualSeparacion, New TimeSpan(0), New TimeSpan(0), Util.TipoActividad.DisponibilidadSinConductor, String.Empty, False))
+                                periodosSeparadoBimensual.Add(New Periodo(0, fechaActualSeparacion, fechaActualSeparacion, New TimeSpan(0), New TimeSpan(0), DigitalRules.Util.TipoActividad.DisponibilidadSinConductor, String.Empty, False))
                                 fechaActualSeparacion = fechaActualSeparacion.AddDays(1)
                             End While
                             FechaRealSeparacion = DateTime.MinValue
@@ -604,7 +604,7 @@ Public Class wCtlViewInfraccionesDetalladas
                     ' days without a rest period still get an entry.
                     If _periodoDescansoDiario.Inicio > fechaActualSeparacion Then
                         While fechaActualSeparacion <= _periodoDescansoDiario.Inicio.AddDays(-1)
-                            periodosSeparadoBimensual.Add(New Periodo(0, fechaActualSeparacion, fechaActualSeparacion, New TimeSpan(0), New TimeSpan(0), Util.TipoActividad.DisponibilidadSinConductor, String.Empty, False))
+                            periodosSeparadoBimensual.Add(New Periodo(0, fechaActualSeparacion, fechaActualSeparacion, New TimeSpan(0), New TimeSpan(0), DigitalRules.Util.TipoActividad.DisponibilidadSinConductor, String.Empty, False))
                             fechaActualSeparacion = fechaActualSeparacion.AddDays(1)
                         End While
                     End If
@@ -616,7 +616,7 @@ Public Class wCtlViewInfraccionesDetalladas
                     Else
                         ' The first piece runs from the real start to 23:59:00 of that day and
                         ' receives all the activities of the original period.
-                        periodosSeparadoBimensual.Add(New Periodo(0, _periodoDescansoDiario.Inicio, (_periodoDescansoDiario.Inicio.Date.AddDays(1).AddMinutes(-1)), New TimeSpan(0), New TimeSpan(0), Util.TipoActividad.DisponibilidadSinConductor, String.Empty, False))
+                        periodosSeparadoBimensual.Add(New Periodo(0, _periodoDescansoDiario.Inicio, (_periodoDescansoDiario.Inicio.Date.AddDays(1).AddMinutes(-1)), New TimeSpan(0), New TimeSpan(0), DigitalRules.Util.TipoActividad.DisponibilidadSinConductor, String.Empty, False))
                         Dim periodoBiMensualAnterior As Periodo = periodosSeparadoBimensual(periodosSeparadoBimensual.Count - 1)
                         pAfegirActivitats(periodoBiMensualAnterior, _periodoDescansoDiario)
                         ' Worked example: a start on day 5 at 22:00 and an end on day 7 at
@@ -630,14 +630,14 @@ Public Class wCtlViewInfraccionesDetalladas
                             ' before the real end. Only this piece and the first one get the
                             ' activities; the whole days in between have none.
                             If periodosSeparadoBimensual(periodosSeparadoBimensual.Count - 1).Fin.Date = _periodoDescansoDiario.Fin.Date.AddDays(-1) Then
-                                periodosSeparadoBimensual.Add(New Periodo(0, _periodoDescansoDiario.Inicio.Date.AddDays(diaDif + 1), _periodoDescansoDiario.Fin, New TimeSpan(0), New TimeSpan(0), Util.TipoActividad.DisponibilidadSinConductor, String.Empty, False))
+                                periodosSeparadoBimensual.Add(New Periodo(0, _periodoDescansoDiario.Inicio.Date.AddDays(diaDif + 1), _periodoDescansoDiario.Fin, New TimeSpan(0), New TimeSpan(0), DigitalRules.Util.TipoActividad.DisponibilidadSinConductor, String.Empty, False))
                                 periodoBiMensualAnterior = periodosSeparadoBimensual(periodosSeparadoBimensual.Count - 1)
                                 pAfegirActivitats(periodoBiMensualAnterior, _periodoDescansoDiario)
                                 Exit For
                             Else
                                 ' Whole intermediate days end at 23:59:59, while the first
                                 ' piece ends at 23:59:00.
-                                periodosSeparadoBimensual.Add(New Periodo(0, _periodoDescansoDiario.Inicio.Date.AddDays(diaDif + 1), _periodoDescansoDiario.Inicio.Date.AddDays(diaDif + 2).AddSeconds(-1), New TimeSpan(0), New TimeSpan(0), Util.TipoActividad.DisponibilidadSinConductor, String.Empty, False))
+                                periodosSeparadoBimensual.Add(New Periodo(0, _periodoDescansoDiario.Inicio.Date.AddDays(diaDif + 1), _periodoDescansoDiario.Inicio.Date.AddDays(diaDif + 2).AddSeconds(-1), New TimeSpan(0), New TimeSpan(0), DigitalRules.Util.TipoActividad.DisponibilidadSinConductor, String.Empty, False))
                             End If
                         Next
                     End If
@@ -655,7 +655,7 @@ Public Class wCtlViewInfraccionesDetalladas
 
                 Next
                 While fechaActualSeparacion <= FechaRealSeparacion.AddDays(1).AddMonths(1).AddDays(-1)
-                    periodosSeparadoBimensual.Add(New Periodo(0, fechaActualSeparacion, fechaActualSeparacion, New TimeSpan(0), New TimeSpan(0), Util.TipoActividad.DisponibilidadSinConductor, String.Empty, False))
+                    periodosSeparadoBimensual.Add(New Periodo(0, fechaActualSeparacion, fechaActualSeparacion, New TimeSpan(0), New TimeSpan(0), DigitalRules.Util.TipoActividad.DisponibilidadSinConductor, String.Empty, False))
                     fechaActualSeparacion = fechaActualSeparacion.AddDays(1)
                 End While
                 FechaRealSeparacion = DateTime.MinValue
@@ -871,7 +871,7 @@ Public Class wCtlViewInfraccionesDetalladas
     ''' and NumSetmanaFicticia is the depth in that chain: 1 at the root and one more per level.
     ''' </summary>
     Public Class IntentNovaSetmana
-        Private m_Tipus As Util.TipoActividad = Util.TipoActividad.DescansoSemanalCompleto
+        Private m_Tipus As DigitalRules.Util.TipoActividad = DigitalRules.Util.TipoActividad.DescansoSemanalCompleto
         Private m_MinutsDescansSetmanal As Integer = 0
         Private m_IntentsSeguentSetmana As New List(Of IntentNovaSetmana)
         Private m_Discs As DiscCollection
@@ -891,7 +891,7 @@ Public Class wCtlViewInfraccionesDetalladas
                 Return m_NumSetmanaFicticia
             End Get
         End Property
-        Public ReadOnly Property Tipus() As Util.TipoActividad
+        Public ReadOnly Property Tipus() As DigitalRules.Util.TipoActividad
             Get
                 Return m_Tipus
             End Get
@@ -1059,13 +1059,13 @@ Public Class wCtlViewInfraccionesDetalladas
             Me.AfegirSetmana(_IntentNovaSetmana.TipusSetmanal, _IntentNovaSetmana.SetmanaARecuperar, _UnificarDescansos, _IslaNoSuperior2300M2, _FechaMaxima)
         End Sub
 
-        Private Sub AfegirSetmana(ByVal _TipusDescansSetmanal As Util.TipoActividad, ByVal _SetmanaARecuperar As Byte, ByVal _UnificarDescansos As Boolean, ByVal _IslaNoSuperior2300M2 As Boolean, ByVal _FechaMaxima As DateTime)
+        Private Sub AfegirSetmana(ByVal _TipusDescansSetmanal As DigitalRules.Util.TipoActividad, ByVal _SetmanaARecuperar As Byte, ByVal _UnificarDescansos As Boolean, ByVal _IslaNoSuperior2300M2 As Boolean, ByVal _FechaMaxima As DateTime)
             Me.m_Tipus = _TipusDescansSetmanal
             Me.m_SetmanaARecuperar = _SetmanaARecuperar
 
             ' The minutes add to what this attempt already holds, so calling AfegirSetmana
             ' twice on one instance accumulates them.
-            If _TipusDescansSetmanal = Util.TipoActividad.DescansoSemanalReducido Then
+            If _TipusDescansSetmanal = DigitalRules.Util.TipoActividad.DescansoSemanalReducido Then
                 Me.m_MinutsDescansSetmanal += Rules.getInstancia.DescansoSemanalReducidoMinimo
             Else
                 Me.m_MinutsDescansSetmanal += Rules.getInstancia.DescansoSemanalMinimo
@@ -1099,7 +1099,7 @@ Public Class wCtlViewInfraccionesDetalladas
             ' abandoned when that week is already full, already has an infraction, was
             ' recovered before the last weekly rest began, or lies fewer weeks back than this
             ' attempt's depth.
-            If _SetmanaARecuperar > 0 AndAlso _TipusDescansSetmanal = Util.TipoActividad.DescansoSemanalCompleto Then
+            If _SetmanaARecuperar > 0 AndAlso _TipusDescansSetmanal = DigitalRules.Util.TipoActividad.DescansoSemanalCompleto Then
                 If _Gestor.PeriodosDescansoSemanal.Count - 1 < _SetmanaARecuperar Then
                     Exit Sub
                 Else
@@ -1107,7 +1107,7 @@ Public Class wCtlViewInfraccionesDetalladas
                     ' recover, index 5 − 1 − 2 = 2 is taken. The check above exits when there
                     ' are fewer than week + 1 periods.
                     Dim _Periode As Periodo = _Gestor.PeriodosDescansoSemanal(_Gestor.PeriodosDescansoSemanal.Count - 1 - _SetmanaARecuperar)
-                    If _Periode.TipoActividad = Util.TipoActividad.DescansoSemanalCompleto Then
+                    If _Periode.TipoActividad = DigitalRules.Util.TipoActividad.DescansoSemanalCompleto Then
                         Exit Sub
                     End If
                     If Not _Periode.InfraccionDetalle Is Nothing Then
@@ -1147,10 +1147,10 @@ Public Class wCtlViewInfraccionesDetalladas
         End Sub
 
         Public Class NovaSetmana
-            Private m_TipusSetmanal As Util.TipoActividad
+            Private m_TipusSetmanal As DigitalRules.Util.TipoActividad
             Private m_SetmanaARecuperar As Byte
 
-            Public ReadOnly Property TipusSetmanal() As Util.TipoActividad
+            Public ReadOnly Property TipusSetmanal() As DigitalRules.Util.TipoActividad
                 Get
                     Return m_TipusSetmanal
                 End Get
@@ -1164,7 +1164,7 @@ Public Class wCtlViewInfraccionesDetalladas
             ''' <summary>
             ''' Private, so the only instances come from GetParamsNovaSetmana.
             ''' </summary>
-            Private Sub New(ByVal _TipusSetmanal As Util.TipoActividad, ByVal _SetmanaARecuperar As Byte)
+            Private Sub New(ByVal _TipusSetmanal As DigitalRules.Util.TipoActividad, ByVal _SetmanaARecuperar As Byte)
                 Me.m_TipusSetmanal = _TipusSetmanal
                 Me.m_SetmanaARecuperar = _SetmanaARecuperar
             End Sub
@@ -1177,13 +1177,13 @@ Public Class wCtlViewInfraccionesDetalladas
                     Rules.getInstancia.AplicarValoresReglamento561_CIRCULAR_2020_08_20()
                 End If
                 Dim result As New List(Of NovaSetmana)
-                result.Add(New NovaSetmana(Util.TipoActividad.DescansoSemanalCompleto, 0))
-                result.Add(New NovaSetmana(Util.TipoActividad.DescansoSemanalReducido, 0))
+                result.Add(New NovaSetmana(DigitalRules.Util.TipoActividad.DescansoSemanalCompleto, 0))
+                result.Add(New NovaSetmana(DigitalRules.Util.TipoActividad.DescansoSemanalReducido, 0))
 
                 ' The options are a full rest, a reduced rest, then a full rest recovering
                 ' each of the last N weeks. With N = 3 that makes 5 entries.
                 For i As Byte = 1 To Rules.getInstancia.DescansoSemanalReducidoSemanasRecuperacion
-                    result.Add(New NovaSetmana(Util.TipoActividad.DescansoSemanalCompleto, i))
+                    result.Add(New NovaSetmana(DigitalRules.Util.TipoActividad.DescansoSemanalCompleto, i))
                 Next
 
                 Return result

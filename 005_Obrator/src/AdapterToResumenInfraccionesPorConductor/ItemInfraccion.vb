@@ -69,8 +69,8 @@ Namespace AdapterToResumenInfraccionesPorConductor
             m_infraccion = _infraccion.Nombre
             ' CInt rounds a fractional value to the nearest integer, with halves going to even,
             ' and throws OverflowException outside the Integer range.
-            m_descripcionLimite = Util.GethhmmFromMinutes(CInt(_infraccion.ValorLimite)) & "h"
-            m_descripcionTiempo = Util.GethhmmFromMinutes(CInt(_infraccion.ValorActual)) & "h"
+            m_descripcionLimite = DigitalTacho.Util.GethhmmFromMinutes(CInt(_infraccion.ValorLimite)) & "h"
+            m_descripcionTiempo = DigitalTacho.Util.GethhmmFromMinutes(CInt(_infraccion.ValorActual)) & "h"
             m_descripcionImporte = Me.pGetImporteResumido(_infraccion.ImporteSancion)
         End Sub
 

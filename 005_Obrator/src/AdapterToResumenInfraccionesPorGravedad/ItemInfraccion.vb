@@ -127,8 +127,8 @@ Namespace AdapterToResumenInfraccionesPorGravedad
             m_fechaInicio = _infraccion.FechaInicio
             m_fechaFin = _infraccion.FechaFin
             m_infraccion = _infraccion.Nombre
-            m_descripcionLimite = Util.GethhmmFromMinutes(CInt(_infraccion.ValorLimite)) & "h"
-            m_descripcionTiempo = Util.GethhmmFromMinutes(CInt(_infraccion.ValorActual)) & "h"
+            m_descripcionLimite = DigitalTacho.Util.GethhmmFromMinutes(CInt(_infraccion.ValorLimite)) & "h"
+            m_descripcionTiempo = DigitalTacho.Util.GethhmmFromMinutes(CInt(_infraccion.ValorActual)) & "h"
             m_descripcionImporte = Me.pGetImporteResumido(_infraccion.ImporteSancion)
             m_conductor = _conductor.LargeName & " " & _conductor.CardNumber14
             If Not String.IsNullOrEmpty(_conductor.ExternalCode) Then

@@ -3,7 +3,7 @@ Option Strict On
 
 Imports WelbeNex
 Imports Obrator.AnalogDisk
-Imports Obrator.Disk.Activity
+Imports Obrator.AnalogDisk.Disk.Activity
 
 Namespace AnalogDisk
 
@@ -57,8 +57,8 @@ Public Class TachoInfo
     ''' <summary>
     ''' Activities are appended and the list is never cleared, so repeated captures add duplicates.
     ''' </summary>
-    Private m_Activities As New List(Of Obrator.Disk.Activity)
-    Public ReadOnly Property Activities() As List(Of Obrator.Disk.Activity)
+    Private m_Activities As New List(Of Obrator.AnalogDisk.Disk.Activity)
+    Public ReadOnly Property Activities() As List(Of Obrator.AnalogDisk.Disk.Activity)
         Get
             Return m_Activities
         End Get

@@ -114,20 +114,20 @@ Public Class ctlViewInfraccionesDetalladas
     ''' each list belongs to _xofers(i). When no driver is found and the fleet query returns
     ''' Nothing, all lists come back empty.
     ''' </summary>
-    Protected Sub Retrieve_Data(ByRef _xofers As List(Of Xofer), ByRef _actividades As List(Of TimeActivityCollection), ByRef _discs As List(Of DiscCollection), ByRef _periodosFueraDeAmbito As List(Of List(Of SpecificConditionPeriod)), ByRef _places As List(Of PlaceCollection))
-        _xofers = New List(Of Xofer)
+    Protected Sub Retrieve_Data(ByRef _xofers As List(Of DigitalData.Reports.Xofer), ByRef _actividades As List(Of TimeActivityCollection), ByRef _discs As List(Of DiscCollection), ByRef _periodosFueraDeAmbito As List(Of List(Of SpecificConditionPeriod)), ByRef _places As List(Of PlaceCollection))
+        _xofers = New List(Of DigitalData.Reports.Xofer)
         _actividades = New List(Of TimeActivityCollection)
         _discs = New List(Of DiscCollection)
         _periodosFueraDeAmbito = New List(Of List(Of SpecificConditionPeriod))
         _places = New List(Of PlaceCollection)
 
         ' This can throw when an external code is given but matches no driver.
-        Dim selectedXofer As Xofer = Retrieve_Xofer()
+        Dim selectedXofer As DigitalData.Reports.Xofer = Retrieve_Xofer()
         ' With no single driver found, every driver of the selected fleet is loaded.
         If selectedXofer Is Nothing Then
             Dim xofers As XoferCollection = Xofer.getXofers(mParse.CFlota(m_dataObject.IdFlota))
             If Not xofers Is Nothing Then
-                Dim _xofer As Xofer
+                Dim _xofer As DigitalData.Reports.Xofer
                 For Each _xofer In xofers
                     _xofers.Add(_xofer)
                 Next
@@ -141,7 +141,7 @@ Public Class ctlViewInfraccionesDetalladas
         Dim NumDiesExtra As TimeSpan = DigitalRules.Rules.GetDiesExtraAnalitzarInfraccions(My.Settings.IslaNoSuperior2300M2)
 
         ' All four loads are added in the same pass to keep the lists aligned by index.
-        For Each currentXofer As Xofer In _xofers
+        For Each currentXofer As DigitalData.Reports.Xofer In _xofers
             _actividades.Add(Me.Retreive_Actividades(currentXofer.Id, NumDiesExtra))
             _periodosFueraDeAmbito.Add(Me.Retreive_PeriodosFueraDeAmbito(currentXofer.Id, NumDiesExtra))
             _discs.Add(Me.Retreive_Discs(currentXofer.Id, NumDiesExtra))
@@ -153,10 +153,10 @@ Public Class ctlViewInfraccionesDetalladas
     ''' Reads by IdXofer first. The external code is tried only when that read finds nothing and a
     ''' code is set. An unmatched code throws instead of falling back to the whole fleet.
     ''' </summary>
-    Private Function Retrieve_Xofer() As Xofer
-        Dim foundXofer As Xofer = Xofer.DoRead(Me.m_user, Me.m_dataObject.IdXofer)
+    Private Function Retrieve_Xofer() As DigitalData.Reports.Xofer
+        Dim foundXofer As DigitalData.Reports.Xofer = DigitalData.Reports.Xofer.DoRead(Me.m_user, Me.m_dataObject.IdXofer)
         If foundXofer Is Nothing AndAlso Me.m_dataObject.HasExternalCode Then
-            foundXofer = Xofer.DoRead(m_user, Me.m_dataObject.ExternalCodeD)
+            foundXofer = DigitalData.Reports.Xofer.DoRead(m_user, Me.m_dataObject.ExternalCodeD)
             If foundXofer Is Nothing Then
                 Throw New ApplicationException(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte)
             End If

@@ -45,9 +45,9 @@ Public Class Flota
     ''' </summary>
     Public Overloads Shared Sub Fill(ByVal _ctl As DevExpress.XtraEditors.ImageComboBoxEdit, _
                                            ByVal _displayNinguna As Boolean, _
-                                           ByVal _displayTodas As Boolean, _
-                                           ByVal _responsable As DigitalData.Dominio.Contacto, _
-                                           ByVal _onlyEnable As Boolean)
+                                           Optional ByVal _displayTodas As Boolean = True, _
+                                           Optional ByVal _responsable As DigitalData.Dominio.Contacto = Nothing, _
+                                           Optional ByVal _onlyEnable As Boolean = True)
         '
         Dim vLista As DigitalData.Dominio.Flota.Collection = Nothing
         Dim vItems As DevExpress.XtraEditors.Controls.ImageComboBoxItemCollection = _ctl.Properties.Items
