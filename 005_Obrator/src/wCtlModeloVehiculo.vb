@@ -125,7 +125,7 @@ Public Class wCtlModeloVehiculo : Inherits DigitalData.ctlModeloVehiculo
             ' If Save throws, the change flag stays set.
             Me.HasDataObjectChanged = False
         Else
-            Throw New ApplicationException(My.Resources.Validation.GenericError)
+            Throw New ApplicationException(Global.DigitalData.My.Resources.Validation.GenericError)
         End If
     End Sub
 

@@ -54,7 +54,7 @@ Public Class wCtlRevisiones
         ValidateFecha()
         ValidateKm()
         If myErrorProvider.HasErrors Then
-            Throw New ApplicationException(My.Resources.Validation.GenericError)
+            Throw New ApplicationException(Global.DigitalData.My.Resources.Validation.GenericError)
         End If
         Save(selectedItems)
     End Sub

@@ -158,7 +158,7 @@ Partial Public Class wCtlTiposRevision
             ' HasErrors is true here, so at least one control carries an error; focus moves to the
             ' first one, and the exception stops the caller from treating the record as saved.
             myErrorProvider.GetControlsWithError()(0).Focus()
-            Throw New ApplicationException(My.Resources.Validation.GenericError)
+            Throw New ApplicationException(Global.DigitalData.My.Resources.Validation.GenericError)
         End If
     End Sub
 

@@ -71,7 +71,7 @@ Public Class wCtlVehiculo
         If (Not myErrorProvider.HasErrors) Then
             Save()
         Else
-            Throw New ApplicationException(My.Resources.Validation.GenericError)
+            Throw New ApplicationException(Global.DigitalData.My.Resources.Validation.GenericError)
         End If
     End Sub
     '************************************************************************

@@ -462,12 +462,12 @@ Public Class Disk
         ReadOnly Property LocalizedActivityName() As String
             Get
                 Select Case ai
-                    Case Activity.eActivity.Drive : Return My.Resources.DigitalTacho.Conduccion_Largo
-                    Case Activity.eActivity.Pause : Return My.Resources.DigitalTacho.Descanso_Largo
-                    Case Activity.eActivity.Work : Return My.Resources.DigitalTacho.Trabajo_Largo
-                    Case Activity.eActivity.Availability : Return My.Resources.DigitalTacho.Disponibilidad_Largo
-                    Case Activity.eActivity.DiskStart : Return My.Resources.DigitalTacho.InicioDisco_Largo
-                    Case Activity.eActivity.DiskEnd : Return My.Resources.DigitalTacho.FinDisco_Largo
+                    Case Activity.eActivity.Drive : Return Global.DigitalTacho.My.Resources.DigitalTacho.Conduccion_Largo
+                    Case Activity.eActivity.Pause : Return Global.DigitalTacho.My.Resources.DigitalTacho.Descanso_Largo
+                    Case Activity.eActivity.Work : Return Global.DigitalTacho.My.Resources.DigitalTacho.Trabajo_Largo
+                    Case Activity.eActivity.Availability : Return Global.DigitalTacho.My.Resources.DigitalTacho.Disponibilidad_Largo
+                    Case Activity.eActivity.DiskStart : Return Global.DigitalTacho.My.Resources.DigitalTacho.InicioDisco_Largo
+                    Case Activity.eActivity.DiskEnd : Return Global.DigitalTacho.My.Resources.DigitalTacho.FinDisco_Largo
                     Case Else
                         Return "{Undefined}"
                 End Select

@@ -448,17 +448,17 @@ Public Class TipoInfraccion
         Dim mRet As New List(Of TipInfraccion)
         Select Case _Categoria
             Case DigitalRules.Infraccion.CategoriaInfraccion.Conduccion
-                mRet.Add(New TipInfraccion(DigitalRules.Infraccion.TipoInfraccion.ExcesoConduccionEnUnPeriodo, My.Resources.DigitalRules.ExcesoDeConduccionEnUnPeriodo))
-                mRet.Add(New TipInfraccion(DigitalRules.Infraccion.TipoInfraccion.ExcesoConduccionDiaria, My.Resources.DigitalRules.ExcesoDeConduccionDiaria))
-                mRet.Add(New TipInfraccion(DigitalRules.Infraccion.TipoInfraccion.ExcesoConduccionSemanal, My.Resources.DigitalRules.ExcesoDeConduccionSemanal))
-                mRet.Add(New TipInfraccion(DigitalRules.Infraccion.TipoInfraccion.ExcesoConduccionBisemanal, My.Resources.DigitalRules.ExcesoDeConduccionBisemanal))
+                mRet.Add(New TipInfraccion(DigitalRules.Infraccion.TipoInfraccion.ExcesoConduccionEnUnPeriodo, Global.DigitalRules.My.Resources.DigitalRules.ExcesoDeConduccionEnUnPeriodo))
+                mRet.Add(New TipInfraccion(DigitalRules.Infraccion.TipoInfraccion.ExcesoConduccionDiaria, Global.DigitalRules.My.Resources.DigitalRules.ExcesoDeConduccionDiaria))
+                mRet.Add(New TipInfraccion(DigitalRules.Infraccion.TipoInfraccion.ExcesoConduccionSemanal, Global.DigitalRules.My.Resources.DigitalRules.ExcesoDeConduccionSemanal))
+                mRet.Add(New TipInfraccion(DigitalRules.Infraccion.TipoInfraccion.ExcesoConduccionBisemanal, Global.DigitalRules.My.Resources.DigitalRules.ExcesoDeConduccionBisemanal))
             Case DigitalRules.Infraccion.CategoriaInfraccion.Descanso
-                mRet.Add(New TipInfraccion(DigitalRules.Infraccion.TipoInfraccion.DescansoDiarioInsuficiente, My.Resources.DigitalRules.DescansoDiarioInsuficiente))
-                mRet.Add(New TipInfraccion(DigitalRules.Infraccion.TipoInfraccion.DescansoSemanalInsuficiente, My.Resources.DigitalRules.DescansoSemanalInsuficiente))
+                mRet.Add(New TipInfraccion(DigitalRules.Infraccion.TipoInfraccion.DescansoDiarioInsuficiente, Global.DigitalRules.My.Resources.DigitalRules.DescansoDiarioInsuficiente))
+                mRet.Add(New TipInfraccion(DigitalRules.Infraccion.TipoInfraccion.DescansoSemanalInsuficiente, Global.DigitalRules.My.Resources.DigitalRules.DescansoSemanalInsuficiente))
             Case DigitalRules.Infraccion.CategoriaInfraccion.Anotacion
-                mRet.Add(New TipInfraccion(DigitalRules.Infraccion.TipoInfraccion.ActividadDesconocida, My.Resources.DigitalRules.ActividadDesconocida))
-                mRet.Add(New TipInfraccion(DigitalRules.Infraccion.TipoInfraccion.FaltaAnotacionInicioJornada, My.Resources.DigitalRules.FaltaAnotacionInicioJornada))
-                mRet.Add(New TipInfraccion(DigitalRules.Infraccion.TipoInfraccion.FaltaAnotacionFinalJornada, My.Resources.DigitalRules.FaltaAnotacionFinalJornada))
+                mRet.Add(New TipInfraccion(DigitalRules.Infraccion.TipoInfraccion.ActividadDesconocida, Global.DigitalRules.My.Resources.DigitalRules.ActividadDesconocida))
+                mRet.Add(New TipInfraccion(DigitalRules.Infraccion.TipoInfraccion.FaltaAnotacionInicioJornada, Global.DigitalRules.My.Resources.DigitalRules.FaltaAnotacionInicioJornada))
+                mRet.Add(New TipInfraccion(DigitalRules.Infraccion.TipoInfraccion.FaltaAnotacionFinalJornada, Global.DigitalRules.My.Resources.DigitalRules.FaltaAnotacionFinalJornada))
         End Select
         Return mRet
     End Function
