@@ -70,14 +70,14 @@ Public Class frmGestionFicheros
         ' A failure in any step skips all later setup steps without notice.
         Try
 
-            Obrator.UI.Estil.FormObsolete(Me, True)
+            Estil.FormObsolete(Me, True)
             Estil.Look(mDefaultLookAndFeel)
-            Obrator.UI.Estil.GridObsolete(gridForm, GridView1)
+            Estil.GridObsolete(gridForm, GridView1)
             gridForm.UseEmbeddedNavigator = False
-            Obrator.UI.Estil.DateEdit(iDataInicial)
-            Obrator.UI.Estil.DateEdit(iDataFinal)
-            Obrator.UI.Estil.Combo(iFlota)
-            Obrator.UI.Estil.Combo(iXOFVEH)
+            Estil.DateEdit(iDataInicial)
+            Estil.DateEdit(iDataFinal)
+            Estil.Combo(iFlota)
+            Estil.Combo(iXOFVEH)
 
             radTipusFitxer.Properties.Items(0).Description = My.Resources.ObratorLocal.XOF
             radTipusFitxer.Properties.Items(1).Description = My.Resources.ObratorLocal.VEH
@@ -203,6 +203,39 @@ Public Class frmGestionFicheros
 
         Me.gridForm.DataSource = newData
 
+    End Sub
+
+    ''' <summary>
+    ''' Reads the filters into the m_ fields: radTipusFitxer gives the file type, and the combo, or
+    ''' the external code typed in its place, the driver or vehicle id. A code that matches nobody
+    ''' throws.
+    ''' </summary>
+    Private Sub getParametersFromUser()
+        m_flota = Obrator.UI.Flota.SelectedItem(iFlota)
+        m_DataInicial = CDate(iDataInicial.EditValue)
+        m_DataFinal = CDate(iDataFinal.EditValue)
+        m_IdXofVeh = Convert.ToInt32(iXOFVEH.EditValue)
+
+        Select Case radTipusFitxer.SelectedIndex
+            Case 0
+                m_TipusDV = DigitalTacho.Dictionary.eTypeDV.Conductor
+                If Not String.IsNullOrEmpty(iExternalCodeDV.Text) Then
+                    Dim myXofer As DigitalData.Reports.Xofer = DigitalData.Reports.Xofer.DoRead(myApp.User, iExternalCodeDV.Text)
+                    If myXofer Is Nothing Then Throw New ApplicationException(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte)
+                    m_IdXofVeh = myXofer.Id
+                End If
+                m_Conductor = m_IdXofVeh
+            Case 1
+                m_TipusDV = DigitalTacho.Dictionary.eTypeDV.Vehiculo
+                If Not String.IsNullOrEmpty(iExternalCodeDV.Text) Then
+                    Dim myVehicle As DigitalData.Dominio.Vehiculo = DigitalData.Dominio.Vehiculo.FindByExternalCodeV(iExternalCodeDV.Text)
+                    If myVehicle Is Nothing Then Throw New ApplicationException(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte)
+                    m_IdXofVeh = myVehicle.Id
+                End If
+                m_Vehicle = m_IdXofVeh
+            Case Else
+                m_TipusDV = DigitalTacho.Dictionary.eTypeDV.Desconocido
+        End Select
     End Sub
 
     ''' <summary>
