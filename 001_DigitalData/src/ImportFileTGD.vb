@@ -16,6 +16,11 @@ Public Class ImportFileTGD
         NoneCompanyLock
         UnlockedCompanyLock
         ManyCompanyLock
+        ' Names the program uses for the same results.
+        IsInOk = UNDEFINED
+        MultipleEmpresaBloqueo = ManyCompanyLock
+        NingunaEmpresaBloqueo = NoneCompanyLock
+        EmpresaBloqueoNoDesbloqueada = UnlockedCompanyLock
     End Enum
 #End Region
 

@@ -17,6 +17,17 @@ Public Class Util
         ConduccionBisemanal
         ActividadDesconocida
         UNDEFINED
+        ' Zero-length periods that pad a day without driver (detailed infringements view).
+        DisponibilidadSinConductor
+        ' Names the program uses for the same kinds.
+        ConduccionDiurna = ConduccionDiariaNormal
+        ConduccionNocturna = ConduccionDiariaExtendida
+        DescansoDiarioFractionadoDiurno = DescansoDiarioFraccionado
+        DescansoDiarioFractionadoNocturno = DescansoDiarioNormal
+        DescansoDiarioReducidoDiurno = DescansoDiarioReducido
+        DescansoDiarioReducidoNocturno = DescansoDiarioEnEquipo
+        DescansoSemanalCompleto = DescansoSemanalNormal
+        InvalidActivity = UNDEFINED
     End Enum
     ''' <summary>
     ''' Hours run past 24: 1530 minutes gives "25:30".

@@ -29,6 +29,9 @@ Namespace Dominio
 			Semanas = 2
 			Meses = 3
 			Años = 4
+			' Names the program uses for "none".
+			Ninguno = UNDEFINED
+			NoActivar = UNDEFINED
 		End Enum
 #End Region
 

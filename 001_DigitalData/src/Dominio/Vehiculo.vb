@@ -217,6 +217,15 @@ Namespace Dominio
             ALL
             Digital
             Analogic
+            ' Names the program uses for the same kinds.
+            Todos = ALL
+            Null = ALL
+            Truck = ALL
+            TRACTOR = ALL
+            Camion = ALL
+            VEHICLE = ALL
+            ConDigitalTacho = Digital
+            Analogico = Analogic
         End Enum
 
         ''' <summary>

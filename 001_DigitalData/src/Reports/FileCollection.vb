@@ -32,6 +32,9 @@ Public Class FileCollection
         Integration
         Web
         Remote
+        ' Names the program uses for the same criteria.
+        INFO_DATE = Data
+        TIME = Creation
     End Enum
 
     ''' <summary>
