@@ -74,6 +74,18 @@ Public Class viewTiemposPerdidos
     End Try
   End Sub
 
+  ''' <summary>
+  ''' Loads the fleet, driver, external code and dates into the private fields. The external code
+  ''' is only checked by Retrieve_Xofer, when no driver is chosen in the combo.
+  ''' </summary>
+  Private Sub getParametersFromUser()
+    m_Flota = DigitalData.Dominio.Flota.Cache.All.FindById(Convert.ToInt32(iFlota.EditValue))
+    m_Conductor = Convert.ToInt32(iConductor.EditValue)
+    m_ExternalCodeD = iExternalCodeD.Text
+    m_DataInicial = CDate(iDataInicial.EditValue)
+    m_DataFinal = CDate(iDataFinal.EditValue)
+  End Sub
+
   Private Sub FillComboFlota()
     Dim contacto As DigitalData.Dominio.Contacto = DigitalData.Dominio.Contacto.Cache.All.FindById(iResponsable.EditValue)
     ' The fleet combo offers the "all" entry only when the chosen contact is the "all" contact.
@@ -182,7 +194,7 @@ Public Class viewTiemposPerdidos
     Dim _NumDiesExtra As TimeSpan = DigitalRules.Rules.GetDiesExtraAnalitzarInfraccions(My.Settings.IslaNoSuperior2300M2)
 
     'comença la lectura de dades de treball
-    Dim frm As New Ixtavex.CommonTools.frmProgressBar(lXofers.Count)
+    Dim frm As New frmProgressBar(lXofers.Count)
     ' Two progress forms run one after the other, first for loading and then for analysis, each
     ' with one step per driver.
     frm.Show()
@@ -212,7 +224,7 @@ Public Class viewTiemposPerdidos
     frm.Close()
 
     'comença la analisis de dades
-    frm = New Ixtavex.CommonTools.frmProgressBar(lXofers.Count)
+    frm = New frmProgressBar(lXofers.Count)
     frm.Show()
 
     For j As Integer = 0 To lXofers.Count - 1
