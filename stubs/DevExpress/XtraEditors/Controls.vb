@@ -202,6 +202,16 @@ Namespace DevExpress.XtraEditors.Controls
             Me.Kind = kind
         End Sub
 
+        Public Sub New(ByVal kind As ButtonPredefines, ByVal caption As String, ByVal width As Integer, ByVal enabled As Boolean, ByVal visible As Boolean, ByVal isLeft As Boolean, ByVal imageAlignment As DevExpress.Utils.HorzAlignment, ByVal image As Image)
+            Me.Kind = kind
+            Me.Caption = caption
+            Me.Width = width
+            Me.Enabled = enabled
+            Me.Visible = visible
+            Me.IsLeft = isLeft
+            Me.Image = image
+        End Sub
+
         Public Sub New(ByVal kind As ButtonPredefines, ByVal caption As String, ByVal width As Integer, ByVal enabled As Boolean, ByVal visible As Boolean, ByVal isLeft As Boolean, ByVal imageLocation As ImageLocation, ByVal image As Image, ByVal shortcut As DevExpress.Utils.KeyShortcut, ByVal appearance As DevExpress.Utils.AppearanceObject, ByVal toolTip As String, ByVal tag As Object, ByVal superTip As Object, ByVal enableImageTransparency As Boolean)
             Me.Kind = kind
             Me.Caption = caption
@@ -406,6 +416,10 @@ Namespace DevExpress.XtraEditors.Controls
             Me.Value = value
             Me.Description = description
         End Sub
+        Public Sub New(ByVal value As Object, ByVal checkState As CheckState, ByVal enabled As Boolean)
+            Me.New(value, checkState)
+            mEnabled = enabled
+        End Sub
 
         Public Property Value As Object
         Public Property Description As String
@@ -455,6 +469,10 @@ Namespace DevExpress.XtraEditors.Controls
 
         Public Overloads Sub Add(ByVal value As Object, ByVal description As String)
             MyBase.Add(New CheckedListBoxItem(value, description))
+        End Sub
+
+        Public Overloads Sub Add(ByVal value As Object, ByVal checkState As CheckState, ByVal enabled As Boolean)
+            MyBase.Add(New CheckedListBoxItem(value, checkState, enabled))
         End Sub
 
         Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As CheckedListBoxItem)

@@ -234,6 +234,7 @@ Namespace DevExpress.XtraEditors.Repository
         End Property
 
         Public Property DropDownRows As Integer = 7
+        Public Property GlyphAlignment As HorzAlignment
         Public Property Sorted As Boolean
         Public Property AutoComplete As Boolean = True
 
@@ -257,7 +258,6 @@ Namespace DevExpress.XtraEditors.Repository
 
         Public Property SmallImages As Object
         Public Property LargeImages As Object
-        Public Property GlyphAlignment As HorzAlignment
 
         Protected Overrides Function CreateEditControl() As BaseEdit
             Return New ImageComboBoxEdit

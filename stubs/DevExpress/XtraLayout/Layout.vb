@@ -1,0 +1,678 @@
+' Replaces DevExpress (DevExpress.XtraLayout) for this program: LayoutControl places each item's
+' control at the item's Location and Size (inside its groups) with its caption, draws groups as group
+' boxes and tabbed groups as tab controls, keeps empty space, lets splitters move the items beside
+' them, and hides items whose Visibility is Never. The designed layout is stretched to the control.
+Imports System.ComponentModel
+Imports DevExpress.Utils
+Imports DevExpress.XtraLayout.Utils
+
+Namespace DevExpress.XtraLayout.Utils
+
+    Public Enum LayoutVisibility
+        Always
+        Never
+        OnlyInCustomization
+        OnlyInRuntime
+    End Enum
+
+    Public Structure Padding
+        Public Sub New(ByVal all As Integer)
+            Me.New(all, all, all, all)
+        End Sub
+        Public Sub New(ByVal left As Integer, ByVal right As Integer, ByVal top As Integer, ByVal bottom As Integer)
+            Me.Left = left
+            Me.Right = right
+            Me.Top = top
+            Me.Bottom = bottom
+            IsSet = True
+        End Sub
+        Public Left, Right, Top, Bottom As Integer
+        Friend IsSet As Boolean
+    End Structure
+
+End Namespace
+
+Namespace DevExpress.XtraLayout
+
+    Public Enum SizeConstraintsType
+        [Default]
+        SupportHorzAlignment
+        Custom
+    End Enum
+
+    Public Enum TextAlignModeItem
+        UseParentOptions
+        AutoSize
+        CustomSize
+        AutoSizeInGroups
+    End Enum
+
+    Public Enum TextAlignModeGroup
+        UseParentOptions
+        AlignLocal
+        AlignWithChildren
+        AutoSize
+        CustomSize
+    End Enum
+
+    Public Enum MoveFocusDirection
+        AcrossThenDown
+        DownThenAcross
+    End Enum
+
+    Public Class OptionsItemText
+        Public Property TextAlignMode As TextAlignModeGroup
+        Public Property TextToControlDistance As Integer = 5
+    End Class
+
+    Public Class OptionsFocus
+        Public Property MoveFocusDirection As MoveFocusDirection
+    End Class
+
+    Public Class LayoutOptionsView
+        Public Property ItemBorderColor As Color
+    End Class
+
+    Public Class LayoutAppearanceCollection
+        Public ReadOnly Property Control As New AppearanceObject
+    End Class
+
+    ''' <summary>An item of a layout: where it sits in its group (Location, Size) and its caption.</summary>
+    Public Class BaseLayoutItem
+        Inherits Component
+        Implements ISupportInitialize
+
+        Private mLocation As Point
+        Private mSize As Size
+        Private mText As String = ""
+        Private mTextVisible As Boolean = True
+        Private mVisibility As LayoutVisibility
+        Private mHidden As Boolean
+
+        Friend Parent As BaseLayoutItem
+        Friend Owner As LayoutControl
+
+        Public Property Name As String = ""
+        Public Property TextSize As Size
+        Public Property TextLocation As Locations
+        Public Property TextAlignMode As TextAlignModeItem
+        Public Property MinSize As Size
+        Public Property MaxSize As Size
+        Public Property SizeConstraintsType As SizeConstraintsType
+        Public Property Padding As Padding
+        Public Property Spacing As Padding
+        Public Property AllowHide As Boolean = True
+        Public Property ShowInCustomizationForm As Boolean = True
+        Public ReadOnly Property AppearanceItemCaption As New AppearanceObject
+
+        Public Property Location As Point
+            Get
+                Return mLocation
+            End Get
+            Set(ByVal value As Point)
+                mLocation = value : Changed()
+            End Set
+        End Property
+
+        Public Property Size As Size
+            Get
+                Return mSize
+            End Get
+            Set(ByVal value As Size)
+                mSize = value : Changed()
+            End Set
+        End Property
+
+        Public ReadOnly Property Width As Integer
+            Get
+                Return mSize.Width
+            End Get
+        End Property
+
+        Public ReadOnly Property Height As Integer
+            Get
+                Return mSize.Height
+            End Get
+        End Property
+
+        Public Property Text As String
+            Get
+                Return mText
+            End Get
+            Set(ByVal value As String)
+                mText = If(value, "") : Changed()
+            End Set
+        End Property
+
+        Public Property TextVisible As Boolean
+            Get
+                Return mTextVisible
+            End Get
+            Set(ByVal value As Boolean)
+                mTextVisible = value : Changed()
+            End Set
+        End Property
+
+        Public Property Visibility As LayoutVisibility
+            Get
+                Return mVisibility
+            End Get
+            Set(ByVal value As LayoutVisibility)
+                mVisibility = value : Changed()
+            End Set
+        End Property
+
+        Public ReadOnly Property IsHidden As Boolean
+            Get
+                Return mHidden
+            End Get
+        End Property
+
+        Public Sub HideToCustomization()
+            mHidden = True : Changed()
+        End Sub
+
+        Public Sub RestoreFromCustomization(ByVal target As BaseLayoutItem)
+            mHidden = False : Changed()
+        End Sub
+
+        Public Sub RestoreFromCustomization()
+            RestoreFromCustomization(Nothing)
+        End Sub
+
+        ''' <summary>Shown at run time: Visibility allows it, it is not hidden, nor is its group.</summary>
+        Friend ReadOnly Property Shown As Boolean
+            Get
+                Return Not mHidden AndAlso (mVisibility = LayoutVisibility.Always OrElse mVisibility = LayoutVisibility.OnlyInRuntime)
+            End Get
+        End Property
+
+        Friend Function FindOwner() As LayoutControl
+            Dim i As BaseLayoutItem = Me
+            While i IsNot Nothing
+                If i.Owner IsNot Nothing Then Return i.Owner
+                i = i.Parent
+            End While
+            Return Nothing
+        End Function
+
+        Protected Sub Changed()
+            Dim o As LayoutControl = FindOwner()
+            If o IsNot Nothing Then o.RequestLayout()
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
+
+        ''' <summary>Places what the item shows into the host control, at the scaled rectangle.</summary>
+        Friend Overridable Sub Arrange(ByVal layout As LayoutControl, ByVal host As Control, ByVal designRect As Rectangle, ByVal visible As Boolean, ByVal enabled As Boolean)
+        End Sub
+    End Class
+
+    Public Class LayoutControlItem
+        Inherits BaseLayoutItem
+
+        Private mControl As Control
+        Friend Caption As Label
+
+        Public Sub New()
+            TextToControlDistance = 5
+        End Sub
+
+        Public Property TextToControlDistance As Integer
+        Public Property ControlAlignment As ContentAlignment
+        Public Property FillControlToClientArea As Boolean = True
+
+        Public Property Control As Control
+            Get
+                Return mControl
+            End Get
+            Set(ByVal value As Control)
+                mControl = value : Changed()
+            End Set
+        End Property
+
+        Friend Overrides Sub Arrange(ByVal layout As LayoutControl, ByVal host As Control, ByVal designRect As Rectangle, ByVal visible As Boolean, ByVal enabled As Boolean)
+            Dim r As Rectangle = layout.Scale(designRect)
+            Dim pad As Padding = If(Padding.IsSet, Padding, New Padding(2))
+            r = New Rectangle(r.X + pad.Left, r.Y + pad.Top, Math.Max(0, r.Width - pad.Left - pad.Right), Math.Max(0, r.Height - pad.Top - pad.Bottom))
+            Dim showText As Boolean = visible AndAlso TextVisible
+            If showText Then
+                If Caption Is Nothing Then Caption = New Label With {.AutoSize = False, .TextAlign = ContentAlignment.MiddleLeft, .UseMnemonic = False}
+                If Caption.Parent IsNot host Then host.Controls.Add(Caption)
+                Caption.Text = Text
+                AppearanceItemCaption.ApplyTo(Caption)
+                Dim ts As Size = TextSize
+                Dim measured As Size = TextRenderer.MeasureText(If(Text = "", " ", Text), Caption.Font)
+                If ts.Width <= 0 OrElse TextAlignMode = TextAlignModeItem.AutoSize Then ts.Width = measured.Width
+                If ts.Height <= 0 Then ts.Height = measured.Height
+                Dim gap As Integer = Math.Max(0, TextToControlDistance)
+                Select Case TextLocation
+                    Case Locations.Top
+                        Caption.SetBounds(r.X, r.Y, r.Width, ts.Height)
+                        r = New Rectangle(r.X, r.Y + ts.Height + gap, r.Width, Math.Max(0, r.Height - ts.Height - gap))
+                    Case Locations.Bottom
+                        Caption.SetBounds(r.X, r.Bottom - ts.Height, r.Width, ts.Height)
+                        r = New Rectangle(r.X, r.Y, r.Width, Math.Max(0, r.Height - ts.Height - gap))
+                    Case Locations.Right
+                        Caption.SetBounds(r.Right - ts.Width, r.Y, ts.Width, r.Height)
+                        r = New Rectangle(r.X, r.Y, Math.Max(0, r.Width - ts.Width - gap), r.Height)
+                    Case Else
+                        Caption.SetBounds(r.X, r.Y, ts.Width + 2, r.Height)
+                        r = New Rectangle(r.X + ts.Width + gap, r.Y, Math.Max(0, r.Width - ts.Width - gap), r.Height)
+                End Select
+                Caption.Visible = True
+                Caption.Enabled = enabled
+            ElseIf Caption IsNot Nothing Then
+                Caption.Visible = False
+            End If
+            If mControl Is Nothing Then Return
+            If mControl.Parent IsNot host Then host.Controls.Add(mControl)
+            mControl.Dock = DockStyle.None
+            mControl.Anchor = AnchorStyles.Top Or AnchorStyles.Left
+            mControl.AutoSize = False
+            If Not FillControlToClientArea AndAlso mControl.PreferredSize.Width > 0 Then
+                Dim ps As Size = mControl.PreferredSize
+                ps = New Size(Math.Min(ps.Width, r.Width), Math.Min(ps.Height, r.Height))
+                r = New Rectangle(r.X + (r.Width - ps.Width) \ 2, r.Bottom - ps.Height, ps.Width, ps.Height)
+            End If
+            mControl.Bounds = r
+            mControl.Visible = visible
+            If Not enabled Then mControl.Enabled = False Else If layout.DisabledByLayout.Remove(mControl) Then mControl.Enabled = True
+            If Not enabled Then layout.DisabledByLayout.Add(mControl)
+        End Sub
+    End Class
+
+    Public Class EmptySpaceItem
+        Inherits BaseLayoutItem
+
+        Public Sub New()
+            TextVisible = False
+        End Sub
+    End Class
+
+    Public Class SimpleLabelItem
+        Inherits BaseLayoutItem
+
+        Friend Caption As Label
+
+        Public Property ImageAlignment As ContentAlignment
+
+        Friend Overrides Sub Arrange(ByVal layout As LayoutControl, ByVal host As Control, ByVal designRect As Rectangle, ByVal visible As Boolean, ByVal enabled As Boolean)
+            If Caption Is Nothing Then Caption = New Label With {.AutoSize = False, .TextAlign = ContentAlignment.MiddleLeft, .UseMnemonic = False}
+            If Caption.Parent IsNot host Then host.Controls.Add(Caption)
+            Caption.Text = Text
+            AppearanceItemCaption.ApplyTo(Caption)
+            Caption.Bounds = layout.Scale(designRect)
+            Caption.Visible = visible AndAlso TextVisible
+        End Sub
+    End Class
+
+    ''' <summary>A bar between items; dragging it moves the edge the items on both sides share.</summary>
+    Public Class SplitterItem
+        Inherits BaseLayoutItem
+
+        Private mBar As Control
+        Private mDragStart As Point
+        Private mDragging As Boolean
+
+        Public Property AllowHotTrack As Boolean = True
+
+        Private ReadOnly Property IsVertical As Boolean
+            Get
+                Return Size.Height >= Size.Width
+            End Get
+        End Property
+
+        Friend Overrides Sub Arrange(ByVal layout As LayoutControl, ByVal host As Control, ByVal designRect As Rectangle, ByVal visible As Boolean, ByVal enabled As Boolean)
+            If mBar Is Nothing Then
+                mBar = New Panel With {.BackColor = SystemColors.ControlDark}
+                AddHandler mBar.MouseDown, Sub(s, e)
+                                               mDragging = True
+                                               mDragStart = Control.MousePosition
+                                           End Sub
+                AddHandler mBar.MouseUp, AddressOf EndDrag
+            End If
+            mBar.Cursor = If(IsVertical, Cursors.VSplit, Cursors.HSplit)
+            If mBar.Parent IsNot host Then host.Controls.Add(mBar)
+            Dim r As Rectangle = layout.Scale(designRect)
+            If IsVertical Then r = New Rectangle(r.X + r.Width \ 2 - 2, r.Y, 4, r.Height) Else r = New Rectangle(r.X, r.Y + r.Height \ 2 - 2, r.Width, 4)
+            mBar.Bounds = r
+            mBar.Visible = visible
+        End Sub
+
+        Private Sub EndDrag(ByVal sender As Object, ByVal e As MouseEventArgs)
+            If Not mDragging Then Return
+            mDragging = False
+            Dim owner As LayoutControl = FindOwner()
+            Dim group As LayoutGroup = TryCast(Parent, LayoutGroup)
+            If owner Is Nothing OrElse group Is Nothing Then Return
+            Dim moved As Point = Control.MousePosition - New Size(mDragStart)
+            Dim delta As Integer = If(IsVertical, CInt(moved.X / owner.ScaleX), CInt(moved.Y / owner.ScaleY))
+            If delta = 0 Then Return
+            Dim before As Integer = If(IsVertical, Location.X, Location.Y)
+            Dim after As Integer = If(IsVertical, Location.X + Size.Width, Location.Y + Size.Height)
+            For Each it As BaseLayoutItem In group.Items
+                If it Is Me Then Continue For
+                If IsVertical Then
+                    If it.Location.X + it.Size.Width = before AndAlso it.Size.Width + delta > 10 Then it.Size = New Size(it.Size.Width + delta, it.Size.Height)
+                    If it.Location.X = after AndAlso it.Size.Width - delta > 10 Then
+                        it.Location = New Point(it.Location.X + delta, it.Location.Y)
+                        it.Size = New Size(it.Size.Width - delta, it.Size.Height)
+                    End If
+                Else
+                    If it.Location.Y + it.Size.Height = before AndAlso it.Size.Height + delta > 10 Then it.Size = New Size(it.Size.Width, it.Size.Height + delta)
+                    If it.Location.Y = after AndAlso it.Size.Height - delta > 10 Then
+                        it.Location = New Point(it.Location.X, it.Location.Y + delta)
+                        it.Size = New Size(it.Size.Width, it.Size.Height - delta)
+                    End If
+                End If
+            Next
+            Location = If(IsVertical, New Point(Location.X + delta, Location.Y), New Point(Location.X, Location.Y + delta))
+        End Sub
+    End Class
+
+    Public Class LayoutItemCollection
+        Inherits System.Collections.ObjectModel.Collection(Of BaseLayoutItem)
+
+        Private ReadOnly mOwner As BaseLayoutItem
+
+        Friend Sub New(ByVal owner As BaseLayoutItem)
+            mOwner = owner
+        End Sub
+
+        Public Sub AddRange(ByVal items As BaseLayoutItem())
+            For Each i As BaseLayoutItem In items
+                Add(i)
+            Next
+        End Sub
+
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As BaseLayoutItem)
+            item.Parent = mOwner
+            MyBase.InsertItem(index, item)
+            Dim o As LayoutControl = mOwner.FindOwner()
+            If o IsNot Nothing Then o.RequestLayout()
+        End Sub
+    End Class
+
+    ''' <summary>A group of items: a group box with a caption (or no border), its items inside.</summary>
+    Public Class LayoutGroup
+        Inherits BaseLayoutItem
+
+        Private mExpanded As Boolean = True
+        Private mEnabled As Boolean = True
+        Private mBorders As Boolean = True
+        Friend Frame As GroupBox
+
+        Public Sub New()
+            mItems = New LayoutItemCollection(Me)
+        End Sub
+
+        Private ReadOnly mItems As LayoutItemCollection
+        Public ReadOnly Property Items As LayoutItemCollection
+            Get
+                Return mItems
+            End Get
+        End Property
+
+        Public Property GroupBordersVisible As Boolean
+            Get
+                Return mBorders
+            End Get
+            Set(ByVal value As Boolean)
+                mBorders = value : Changed()
+            End Set
+        End Property
+
+        Public Property Expanded As Boolean
+            Get
+                Return mExpanded
+            End Get
+            Set(ByVal value As Boolean)
+                mExpanded = value : Changed()
+            End Set
+        End Property
+
+        Public Property Enabled As Boolean
+            Get
+                Return mEnabled
+            End Get
+            Set(ByVal value As Boolean)
+                mEnabled = value : Changed()
+            End Set
+        End Property
+
+        Public Property EnableIndentsWithoutBorders As DefaultBoolean
+        Public Property ExpandButtonVisible As Boolean
+        Public Property ExpandButtonLocation As GroupElementLocation
+        Public Property ExpandOnDoubleClick As Boolean
+        Public Property AllowCustomizeChildren As Boolean = True
+        Public Property CaptionImage As Image
+        Public ReadOnly Property OptionsItemText As New OptionsItemText
+        Public ReadOnly Property AppearanceGroup As New AppearanceObject
+
+        ''' <summary>Where the items start inside the group: the margins left around the designed items.</summary>
+        Friend Function ClientOffset() As Point
+            Dim w As Integer = 0, h As Integer = 0
+            For Each it As BaseLayoutItem In mItems
+                w = Math.Max(w, it.Location.X + it.Size.Width)
+                h = Math.Max(h, it.Location.Y + it.Size.Height)
+            Next
+            Dim left As Integer = Math.Max(0, (Size.Width - w) \ 2)
+            Dim top As Integer = Math.Max(0, Size.Height - h - left)
+            Return New Point(left, top)
+        End Function
+
+        Friend Sub ArrangeItems(ByVal layout As LayoutControl, ByVal host As Control, ByVal origin As Point, ByVal visible As Boolean, ByVal enabled As Boolean)
+            Dim off As Point = ClientOffset()
+            For Each it As BaseLayoutItem In mItems
+                Dim r As New Rectangle(origin.X + off.X + it.Location.X, origin.Y + off.Y + it.Location.Y, it.Size.Width, it.Size.Height)
+                it.Arrange(layout, host, r, visible AndAlso mExpanded AndAlso it.Shown, enabled)
+            Next
+        End Sub
+
+        Friend Overrides Sub Arrange(ByVal layout As LayoutControl, ByVal host As Control, ByVal designRect As Rectangle, ByVal visible As Boolean, ByVal enabled As Boolean)
+            Dim framed As Boolean = visible AndAlso mBorders
+            If framed Then
+                If Frame Is Nothing Then Frame = New GroupBox With {.TabStop = False}
+                If Frame.Parent IsNot host Then host.Controls.Add(Frame)
+                Frame.Text = If(TextVisible, Text, "")
+                AppearanceGroup.ApplyTo(Frame)
+                Frame.Bounds = layout.Scale(designRect)
+                Frame.Visible = True
+                Frame.SendToBack()
+            ElseIf Frame IsNot Nothing Then
+                Frame.Visible = False
+            End If
+            ArrangeItems(layout, host, designRect.Location, visible, enabled AndAlso mEnabled)
+        End Sub
+    End Class
+
+    Public Class LayoutControlGroup
+        Inherits LayoutGroup
+    End Class
+
+    ''' <summary>Groups shown as the pages of a tab control.</summary>
+    Public Class TabbedGroup
+        Inherits BaseLayoutItem
+
+        Private mSelected As LayoutGroup
+        Friend Tabs As TabControl
+        Private ReadOnly mPages As New Dictionary(Of LayoutGroup, TabPage)
+
+        Public Sub New()
+            mTabPages = New LayoutItemCollection(Me)
+        End Sub
+
+        Private ReadOnly mTabPages As LayoutItemCollection
+        Public ReadOnly Property TabPages As LayoutItemCollection
+            Get
+                Return mTabPages
+            End Get
+        End Property
+
+        Public Property SelectedTabPage As LayoutControlGroup
+            Get
+                Return TryCast(mSelected, LayoutControlGroup)
+            End Get
+            Set(ByVal value As LayoutControlGroup)
+                mSelected = value
+                If Tabs IsNot Nothing AndAlso value IsNot Nothing AndAlso mPages.ContainsKey(value) AndAlso Tabs.TabPages.Contains(mPages(value)) Then
+                    Tabs.SelectedTab = mPages(value)
+                Else
+                    Changed()
+                End If
+            End Set
+        End Property
+
+        Public Property SelectedTabPageIndex As Integer
+            Get
+                Return If(mSelected Is Nothing, -1, mTabPages.IndexOf(mSelected))
+            End Get
+            Set(ByVal value As Integer)
+                If value >= 0 AndAlso value < mTabPages.Count Then SelectedTabPage = TryCast(mTabPages(value), LayoutControlGroup)
+            End Set
+        End Property
+
+        Friend Overrides Sub Arrange(ByVal layout As LayoutControl, ByVal host As Control, ByVal designRect As Rectangle, ByVal visible As Boolean, ByVal enabled As Boolean)
+            If Tabs Is Nothing Then
+                Tabs = New TabControl
+                AddHandler Tabs.SelectedIndexChanged, Sub(s, e)
+                                                          For Each kv In mPages
+                                                              If kv.Value Is Tabs.SelectedTab Then mSelected = kv.Key
+                                                          Next
+                                                      End Sub
+            End If
+            If Tabs.Parent IsNot host Then host.Controls.Add(Tabs)
+            Tabs.Bounds = layout.Scale(designRect)
+            Tabs.Visible = visible
+            Tabs.Enabled = enabled
+            Dim wanted As New List(Of TabPage)
+            For Each it As BaseLayoutItem In mTabPages
+                Dim g As LayoutGroup = TryCast(it, LayoutGroup)
+                If g Is Nothing Then Continue For
+                If Not mPages.ContainsKey(g) Then mPages(g) = New TabPage
+                Dim page As TabPage = mPages(g)
+                page.Text = g.Text
+                If g.Shown Then wanted.Add(page)
+            Next
+            Dim same As Boolean = wanted.Count = Tabs.TabPages.Count
+            For i As Integer = 0 To wanted.Count - 1
+                If same AndAlso Tabs.TabPages(i) IsNot wanted(i) Then same = False
+            Next
+            If Not same Then
+                Tabs.TabPages.Clear()
+                Tabs.TabPages.AddRange(wanted.ToArray())
+            End If
+            If mSelected IsNot Nothing AndAlso mPages.ContainsKey(mSelected) AndAlso wanted.Contains(mPages(mSelected)) Then Tabs.SelectedTab = mPages(mSelected)
+            For Each it As BaseLayoutItem In mTabPages
+                Dim g As LayoutGroup = TryCast(it, LayoutGroup)
+                If g Is Nothing Then Continue For
+                g.ArrangeItems(layout, mPages(g), Point.Empty, visible AndAlso g.Shown, enabled AndAlso g.Enabled)
+            Next
+        End Sub
+    End Class
+
+    Public Class TabbedControlGroup
+        Inherits TabbedGroup
+    End Class
+
+    ''' <summary>The control that shows a layout: Root is its outermost group.</summary>
+    Public Class LayoutControl
+        Inherits Control
+        Implements ISupportInitialize, DevExpress.XtraEditors.IStyleController
+
+        Private mRoot As LayoutControlGroup
+        Private mInLayout As Boolean
+        Private mInit As Integer
+        Friend ReadOnly DisabledByLayout As New HashSet(Of Control)
+        Friend ScaleX As Double = 1.0
+        Friend ScaleY As Double = 1.0
+
+        Public Sub New()
+            mHiddenItems = New LayoutItemCollection(New EmptySpaceItem)
+        End Sub
+
+        Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
+        Public ReadOnly Property Appearance As New LayoutAppearanceCollection
+        Public ReadOnly Property OptionsFocus As New OptionsFocus
+        Public ReadOnly Property OptionsView As New LayoutOptionsView
+        Public Property AllowCustomizationMenu As Boolean = True
+
+        Private ReadOnly mHiddenItems As LayoutItemCollection
+        Public ReadOnly Property HiddenItems As LayoutItemCollection
+            Get
+                Return mHiddenItems
+            End Get
+        End Property
+
+        Public Property Root As LayoutControlGroup
+            Get
+                Return mRoot
+            End Get
+            Set(ByVal value As LayoutControlGroup)
+                If mRoot IsNot Nothing Then mRoot.Owner = Nothing
+                mRoot = value
+                If mRoot IsNot Nothing Then mRoot.Owner = Me
+                RequestLayout()
+            End Set
+        End Property
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            mInit += 1
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+            mInit = Math.Max(0, mInit - 1)
+            RequestLayout()
+        End Sub
+
+        Friend Sub RequestLayout()
+            If mInit > 0 OrElse mInLayout Then Return
+            PerformLayout()
+        End Sub
+
+        ''' <summary>A designed rectangle in this control's pixels.</summary>
+        Friend Function Scale(ByVal r As Rectangle) As Rectangle
+            Dim h As Integer = If(r.Height > 40, CInt(r.Height * ScaleY), r.Height)
+            Return New Rectangle(CInt(r.X * ScaleX), CInt(r.Y * ScaleY), CInt(r.Width * ScaleX), h)
+        End Function
+
+        Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
+            MyBase.OnLayout(e)
+            If mRoot Is Nothing OrElse mInLayout OrElse mInit > 0 Then Return
+            mInLayout = True
+            SuspendLayout()
+            Try
+                ScaleX = If(mRoot.Size.Width > 0 AndAlso ClientSize.Width > 0, ClientSize.Width / mRoot.Size.Width, 1.0)
+                ScaleY = If(mRoot.Size.Height > 0 AndAlso ClientSize.Height > 0, ClientSize.Height / mRoot.Size.Height, 1.0)
+                mRoot.ArrangeItems(Me, Me, Point.Empty, mRoot.Shown, mRoot.Enabled)
+                For Each it As BaseLayoutItem In mHiddenItems
+                    it.Arrange(Me, Me, Rectangle.Empty, False, True)
+                Next
+            Finally
+                ResumeLayout(False)
+                mInLayout = False
+            End Try
+        End Sub
+    End Class
+
+End Namespace
+
+Namespace DevExpress.XtraLayout.Converter
+
+    Public Class LayoutConverter
+        Inherits Component
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal container As IContainer)
+            container.Add(Me)
+        End Sub
+    End Class
+
+End Namespace
