@@ -275,7 +275,13 @@ Namespace DevExpress.Utils
 
         ''' <summary>Sets the used settings on a control.</summary>
         Public Sub ApplyTo(ByVal c As Control)
-            If Options.UseBackColor AndAlso Not mBackColor.IsEmpty Then c.BackColor = mBackColor
+            If Options.UseBackColor AndAlso Not mBackColor.IsEmpty Then
+                Try
+                    c.BackColor = mBackColor
+                Catch ex As ArgumentException
+                    ' Controls without transparent backgrounds keep their own colour.
+                End Try
+            End If
             If Options.UseForeColor AndAlso Not mForeColor.IsEmpty Then c.ForeColor = mForeColor
             If Options.UseFont AndAlso mFont IsNot Nothing Then c.Font = mFont
         End Sub

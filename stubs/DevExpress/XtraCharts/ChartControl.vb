@@ -18,7 +18,7 @@ Namespace DevExpress.XtraCharts
         Private Shared ReadOnly Palette As Color() = {Color.FromArgb(79, 129, 189), Color.FromArgb(192, 80, 77), Color.FromArgb(155, 187, 89), Color.FromArgb(128, 100, 162), Color.FromArgb(75, 172, 198), Color.FromArgb(247, 150, 70), Color.FromArgb(44, 77, 117), Color.FromArgb(119, 44, 42)}
 
         Private mDiagram As Diagram
-        Private ReadOnly mHits As New List(Of Tuple(Of GraphicsPath, Series, SeriesPoint))
+        Private ReadOnly mHits As New List(Of Tuple(Of Func(Of Point, Boolean), Series, SeriesPoint))
         Private mHot As Tuple(Of Series, SeriesPoint)
 
         Public Sub New()
@@ -100,7 +100,7 @@ Namespace DevExpress.XtraCharts
 
         Public Function CalcHitInfo(ByVal p As Point) As ChartHitInfo
             For i As Integer = mHits.Count - 1 To 0 Step -1
-                If mHits(i).Item1.IsVisible(p) Then Return New ChartHitInfo(mHits(i).Item2, mHits(i).Item2, mHits(i).Item3)
+                If mHits(i).Item1(p) Then Return New ChartHitInfo(mHits(i).Item2, mHits(i).Item2, mHits(i).Item3)
             Next
             Return New ChartHitInfo(Diagram, Nothing, Nothing)
         End Function
@@ -137,9 +137,6 @@ Namespace DevExpress.XtraCharts
 
         Private Sub PaintChart(ByVal g As Graphics, ByVal bounds As Rectangle)
             g.SmoothingMode = SmoothingMode.AntiAlias
-            For Each h In mHits
-                h.Item1.Dispose()
-            Next
             mHits.Clear()
             Using b As Brush = FillStyle.CreateBrush(BackColor, bounds)
                 g.FillRectangle(b, bounds)
@@ -286,9 +283,8 @@ Namespace DevExpress.XtraCharts
                             g.DrawRectangle(pen, r.X, r.Y, r.Width, r.Height)
                         End Using
                     End If
-                    Dim path As New GraphicsPath
-                    path.AddRectangle(r)
-                    mHits.Add(Tuple.Create(path, s, p))
+                    Dim bar As RectangleF = r
+                    mHits.Add(Tuple.Create(Of Func(Of Point, Boolean), Series, SeriesPoint)(Function(pt) bar.Contains(pt), s, p))
                 Next
             Next
             g.Clip = oldClip
@@ -399,9 +395,8 @@ Namespace DevExpress.XtraCharts
                     g.FillPie(b, sl.Item1.X, sl.Item1.Y, sl.Item1.Width, sl.Item1.Height, sl.Item2, sl.Item3)
                 End Using
                 g.DrawPie(Pens.White, sl.Item1.X, sl.Item1.Y, sl.Item1.Width, sl.Item1.Height, sl.Item2, sl.Item3)
-                Dim path As New GraphicsPath
-                path.AddPie(sl.Item1.X, sl.Item1.Y, sl.Item1.Width, sl.Item1.Height, sl.Item2, sl.Item3)
-                mHits.Add(Tuple.Create(path, s, sl.Item5))
+                Dim slice = sl
+                mHits.Add(Tuple.Create(Of Func(Of Point, Boolean), Series, SeriesPoint)(Function(pt) InSlice(pt, slice.Item1, slice.Item2, slice.Item3), s, sl.Item5))
             Next
             If label Is Nothing OrElse Not label.Visible Then Return
             Dim po As PointOptions = If(s.PointOptions, New PointOptions)
@@ -423,6 +418,15 @@ Namespace DevExpress.XtraCharts
                 TextRenderer.DrawText(g, text, label.Font, box, If(label.TextColor.IsEmpty, Color.Black, label.TextColor), TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
             Next
         End Sub
+
+        ''' <summary>True when the point lies in the slice of the ellipse r from start through sweep degrees.</summary>
+        Private Shared Function InSlice(ByVal p As Point, ByVal r As RectangleF, ByVal start As Single, ByVal sweep As Single) As Boolean
+            Dim dx As Double = (p.X - (r.X + r.Width / 2)) / (r.Width / 2), dy As Double = (p.Y - (r.Y + r.Height / 2)) / (r.Height / 2)
+            If dx * dx + dy * dy > 1 Then Return False
+            Dim a As Double = Math.Atan2(dy, dx) * 180 / Math.PI
+            Dim rel As Double = ((a - start) Mod 360 + 360) Mod 360
+            Return rel <= sweep
+        End Function
 
         ''' <summary>A slice's label: Pattern ({A} argument, {V} value) or as PointView says.</summary>
         Private Function LabelText(ByVal po As PointOptions, ByVal p As SeriesPoint, ByVal value As Double, ByVal total As Double) As String

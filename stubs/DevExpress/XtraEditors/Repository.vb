@@ -145,7 +145,7 @@ Namespace DevExpress.XtraEditors.Repository
 
         Public Overrides Function GetDisplayText(ByVal value As Object) As String
             If value Is Nothing OrElse TypeOf value Is DBNull Then Return ""
-            If DisplayFormat.IsEmpty AndAlso Mask.UseMaskAsDisplayFormat AndAlso Mask.EditMask <> "" Then
+            If DisplayFormat.IsEmpty AndAlso Mask.EditMask <> "" AndAlso (Mask.UseMaskAsDisplayFormat OrElse TypeOf value Is DateTime) Then
                 Select Case Mask.MaskType
                     Case MaskType.Numeric, MaskType.DateTime, MaskType.DateTimeAdvancingCaret
                         Try

@@ -187,6 +187,17 @@ Namespace DevExpress.XtraLayout
             End Get
         End Property
 
+        ''' <summary>How many groups hold this item.</summary>
+        Friend Function Depth() As Integer
+            Dim d As Integer = 0
+            Dim i As BaseLayoutItem = Parent
+            While i IsNot Nothing
+                d += 1
+                i = i.Parent
+            End While
+            Return d
+        End Function
+
         Friend Function FindOwner() As LayoutControl
             Dim i As BaseLayoutItem = Me
             While i IsNot Nothing
@@ -217,6 +228,15 @@ Namespace DevExpress.XtraLayout
 
         Private mControl As Control
         Friend Caption As Label
+        ''' <summary>The caption width shared by the group's left-hand captions (0: use TextSize).</summary>
+        Friend SharedCaptionWidth As Integer
+
+        ''' <summary>True when the caption width follows the text rather than TextSize.</summary>
+        Friend ReadOnly Property AutoCaption As Boolean
+            Get
+                Return TextVisible AndAlso TextAlignMode <> TextAlignModeItem.CustomSize AndAlso (TextLocation = Locations.Default OrElse TextLocation = Locations.Left)
+            End Get
+        End Property
 
         Public Sub New()
             TextToControlDistance = 5
@@ -248,6 +268,7 @@ Namespace DevExpress.XtraLayout
                 Dim ts As Size = TextSize
                 Dim measured As Size = TextRenderer.MeasureText(If(Text = "", " ", Text), Caption.Font)
                 If ts.Width <= 0 OrElse TextAlignMode = TextAlignModeItem.AutoSize Then ts.Width = measured.Width
+                If AutoCaption AndAlso SharedCaptionWidth > 0 Then ts.Width = SharedCaptionWidth
                 If ts.Height <= 0 Then ts.Height = measured.Height
                 Dim gap As Integer = Math.Max(0, TextToControlDistance)
                 Select Case TextLocation
@@ -405,7 +426,6 @@ Namespace DevExpress.XtraLayout
         Private mExpanded As Boolean = True
         Private mEnabled As Boolean = True
         Private mBorders As Boolean = True
-        Friend Frame As GroupBox
 
         Public Sub New()
             mItems = New LayoutItemCollection(Me)
@@ -468,6 +488,18 @@ Namespace DevExpress.XtraLayout
 
         Friend Sub ArrangeItems(ByVal layout As LayoutControl, ByVal host As Control, ByVal origin As Point, ByVal visible As Boolean, ByVal enabled As Boolean)
             Dim off As Point = ClientOffset()
+            ' Left-hand captions of the group share one width: the widest text, at least the designed one.
+            Dim captionWidth As Integer = 0
+            For Each it As BaseLayoutItem In mItems
+                Dim lci As LayoutControlItem = TryCast(it, LayoutControlItem)
+                If lci Is Nothing OrElse Not lci.AutoCaption OrElse Not lci.Shown Then Continue For
+                Dim f As Font = If(lci.AppearanceItemCaption.Font, host.Font)
+                captionWidth = Math.Max(captionWidth, Math.Max(lci.TextSize.Width, TextRenderer.MeasureText(lci.Text, f).Width))
+            Next
+            For Each it As BaseLayoutItem In mItems
+                Dim lci As LayoutControlItem = TryCast(it, LayoutControlItem)
+                If lci IsNot Nothing Then lci.SharedCaptionWidth = captionWidth
+            Next
             For Each it As BaseLayoutItem In mItems
                 Dim r As New Rectangle(origin.X + off.X + it.Location.X, origin.Y + off.Y + it.Location.Y, it.Size.Width, it.Size.Height)
                 it.Arrange(layout, host, r, visible AndAlso mExpanded AndAlso it.Shown, enabled)
@@ -475,18 +507,7 @@ Namespace DevExpress.XtraLayout
         End Sub
 
         Friend Overrides Sub Arrange(ByVal layout As LayoutControl, ByVal host As Control, ByVal designRect As Rectangle, ByVal visible As Boolean, ByVal enabled As Boolean)
-            Dim framed As Boolean = visible AndAlso mBorders
-            If framed Then
-                If Frame Is Nothing Then Frame = New GroupBox With {.TabStop = False}
-                If Frame.Parent IsNot host Then host.Controls.Add(Frame)
-                Frame.Text = If(TextVisible, Text, "")
-                AppearanceGroup.ApplyTo(Frame)
-                Frame.Bounds = layout.Scale(designRect)
-                Frame.Visible = True
-                Frame.SendToBack()
-            ElseIf Frame IsNot Nothing Then
-                Frame.Visible = False
-            End If
+            If visible AndAlso mBorders Then layout.AddFrame(host, layout.Scale(designRect), If(TextVisible, Text, ""), AppearanceGroup)
             ArrangeItems(layout, host, designRect.Location, visible, enabled AndAlso mEnabled)
         End Sub
     End Class
@@ -589,11 +610,52 @@ Namespace DevExpress.XtraLayout
         Private mInLayout As Boolean
         Private mInit As Integer
         Friend ReadOnly DisabledByLayout As New HashSet(Of Control)
+        ''' <summary>The group frames to draw, per host control (this control or a tab page).</summary>
+        Private ReadOnly mFrames As New List(Of Tuple(Of Control, Rectangle, String, AppearanceObject))
+        Private ReadOnly mPaintedHosts As New HashSet(Of Control)
+
+        Friend Sub AddFrame(ByVal host As Control, ByVal r As Rectangle, ByVal caption As String, ByVal appearance As AppearanceObject)
+            mFrames.Add(Tuple.Create(host, r, caption, appearance))
+            If host IsNot Me AndAlso mPaintedHosts.Add(host) Then AddHandler host.Paint, Sub(s, e) PaintFrames(CType(s, Control), e.Graphics)
+            host.Invalidate()
+        End Sub
+
+        ''' <summary>Draws the group frames of one host: a border with the caption set into its top edge.</summary>
+        Private Sub PaintFrames(ByVal host As Control, ByVal g As Graphics)
+            For Each f In mFrames
+                If f.Item1 IsNot host Then Continue For
+                Dim r As Rectangle = f.Item2
+                Dim font As Font = If(f.Item4.Font, host.Font)
+                Dim th As Integer = font.Height
+                If f.Item4.Options.UseBackColor AndAlso Not f.Item4.BackColor.IsEmpty Then
+                    Using b As Brush = f.Item4.GetBackBrush(r)
+                        g.FillRectangle(b, r)
+                    End Using
+                End If
+                Dim top As Integer = r.Y + th \ 2
+                Using pen As New Pen(If(f.Item4.BorderColor.IsEmpty, SystemColors.ControlDark, f.Item4.BorderColor))
+                    g.DrawRectangle(pen, r.X, top, r.Width - 1, r.Bottom - top - 1)
+                End Using
+                If f.Item3 <> "" Then
+                    Dim sz As Size = TextRenderer.MeasureText(f.Item3, font)
+                    Using b As New SolidBrush(host.BackColor)
+                        g.FillRectangle(b, r.X + 6, r.Y, sz.Width, th)
+                    End Using
+                    TextRenderer.DrawText(g, f.Item3, font, New Point(r.X + 6, r.Y), If(f.Item4.Options.UseForeColor, f.Item4.ForeColor, host.ForeColor))
+                End If
+            Next
+        End Sub
+
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            PaintFrames(Me, e.Graphics)
+        End Sub
         Friend ScaleX As Double = 1.0
         Friend ScaleY As Double = 1.0
 
         Public Sub New()
             mHiddenItems = New LayoutItemCollection(New EmptySpaceItem)
+            SetStyle(ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer, True)
         End Sub
 
         Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
@@ -649,6 +711,8 @@ Namespace DevExpress.XtraLayout
             Try
                 ScaleX = If(mRoot.Size.Width > 0 AndAlso ClientSize.Width > 0, ClientSize.Width / mRoot.Size.Width, 1.0)
                 ScaleY = If(mRoot.Size.Height > 0 AndAlso ClientSize.Height > 0, ClientSize.Height / mRoot.Size.Height, 1.0)
+                mFrames.Clear()
+                Invalidate()
                 mRoot.ArrangeItems(Me, Me, Point.Empty, mRoot.Shown, mRoot.Enabled)
                 For Each it As BaseLayoutItem In mHiddenItems
                     it.Arrange(Me, Me, Rectangle.Empty, False, True)
