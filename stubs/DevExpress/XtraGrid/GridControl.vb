@@ -1,0 +1,852 @@
+' Replaces DevExpress for this program: the grid control, which shows its main view's rows
+' through a Windows Forms DataGridView, as 005_Obrator's files call it.
+Imports System.ComponentModel
+Imports System.Windows.Forms
+Imports DevExpress.Utils
+Imports DevExpress.Utils.Drawing
+Imports DevExpress.XtraGrid.Columns
+Imports DevExpress.XtraGrid.Views.Base
+Imports DevExpress.XtraGrid.Views.Grid
+Imports DevExpress.XtraGrid.Views.Grid.ViewInfo
+
+Namespace DevExpress.XtraGrid
+
+    ''' <summary>A level of a master-detail grid: the relation it shows and the view it shows it with.</summary>
+    Public Class GridLevelNode
+        Public Property RelationName As String = ""
+        Public Property LevelTemplate As BaseView
+        Public ReadOnly Property Nodes As New GridLevelNodeCollection
+    End Class
+
+    Public Class GridLevelNodeCollection
+        Inherits System.Collections.ObjectModel.Collection(Of GridLevelNode)
+        Public Sub AddRange(nodes As GridLevelNode())
+            For Each n In nodes
+                Add(n)
+            Next
+        End Sub
+    End Class
+
+    Public Class ViewRepositoryCollection
+        Inherits System.Collections.ObjectModel.Collection(Of BaseView)
+        Public Sub AddRange(views As BaseView())
+            For Each v In views
+                If Not Contains(v) Then Add(v)
+            Next
+        End Sub
+    End Class
+
+    Public Class NavigatorButton
+        Public Property Visible As Boolean = True
+        Public Property Enabled As Boolean = True
+        Public Property Hint As String = ""
+    End Class
+
+    Public Class NavigatorButtons
+        Public ReadOnly Property First As New NavigatorButton
+        Public ReadOnly Property Prev As New NavigatorButton
+        Public ReadOnly Property [Next] As New NavigatorButton
+        Public ReadOnly Property Last As New NavigatorButton
+        Public ReadOnly Property PrevPage As New NavigatorButton
+        Public ReadOnly Property NextPage As New NavigatorButton
+        Public ReadOnly Property Append As New NavigatorButton
+        Public ReadOnly Property Remove As New NavigatorButton
+        Public ReadOnly Property Edit As New NavigatorButton
+        Public ReadOnly Property EndEdit As New NavigatorButton
+        Public ReadOnly Property CancelEdit As New NavigatorButton
+    End Class
+
+    ''' <summary>The record navigator a grid can show under its rows (first, previous, next, last).</summary>
+    Public Class ControlNavigator
+        Public Property Name As String = ""
+        Public Property Anchor As AnchorStyles
+        Public Property BackgroundImage As Image
+        Public Property BackgroundImageLayout As ImageLayout
+        Public Property ImeMode As ImeMode
+        Public Property AccessibleDescription As String
+        Public Property AccessibleName As String
+        Public Property ToolTip As String
+        Public Property ToolTipTitle As String
+        Public Property ToolTipIconType As ToolTipIconType
+        Public Property TextLocation As DevExpress.XtraEditors.NavigatorButtonsTextLocation
+        Public Property AllowHtmlTextInToolTip As DefaultBoolean = DefaultBoolean.Default
+        Public ReadOnly Property Buttons As New NavigatorButtons
+    End Class
+
+    ''' <summary>
+    ''' Shows the rows of its MainView (a GridView) in a DataGridView: group rows, footer summaries,
+    ''' custom drawing and the view's events.
+    ''' </summary>
+    Public Class GridControl
+        Inherits DevExpress.XtraEditors.Container.EditorContainer
+
+        Public Const InvalidRowHandle As Integer = Integer.MinValue
+        Public Const NewItemRowHandle As Integer = Integer.MinValue + 1
+        Public Const AutoFilterRowHandle As Integer = Integer.MinValue + 2
+
+        Private WithEvents _dgv As New DataGridView
+        Private ReadOnly _footer As New Panel
+        Private ReadOnly _navigator As New FlowLayoutPanel
+        Private _mainView As BaseView
+        Private _dataSource As Object
+        Private _dataMember As String = ""
+        Private _updates As Integer
+        Private _syncing As Boolean
+        Private ReadOnly _gridColumns As New List(Of GridColumn)
+        Private _useNavigator As Boolean
+
+        Public ReadOnly Property ViewCollection As New ViewRepositoryCollection
+        Public ReadOnly Property LevelTree As New GridLevelNode
+        Public ReadOnly Property EmbeddedNavigator As New ControlNavigator
+        Public Property ToolTipController As ToolTipController
+
+        Public Sub New()
+            _dgv.Dock = DockStyle.Fill
+            _dgv.VirtualMode = True
+            _dgv.AllowUserToAddRows = False
+            _dgv.AllowUserToDeleteRows = False
+            _dgv.AllowUserToResizeRows = False
+            _dgv.AutoGenerateColumns = False
+            _dgv.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+            _dgv.MultiSelect = False
+            _dgv.BackgroundColor = SystemColors.Window
+            _dgv.RowHeadersWidth = 24
+            _dgv.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing
+            _dgv.EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2
+            _footer.Dock = DockStyle.Bottom
+            _footer.Height = 20
+            _footer.Visible = False
+            AddHandler _footer.Paint, AddressOf PaintFooter
+            _navigator.Dock = DockStyle.Bottom
+            _navigator.Height = 24
+            _navigator.Visible = False
+            For Each b In New String() {"|<", "<", ">", ">|"}
+                Dim btn As New Button With {.Text = b, .Width = 30, .Height = 20, .Tag = b}
+                AddHandler btn.Click, AddressOf NavigatorClick
+                _navigator.Controls.Add(btn)
+            Next
+            Controls.Add(_dgv)
+            Controls.Add(_footer)
+            Controls.Add(_navigator)
+            Size = New Size(400, 200)
+        End Sub
+
+#Region "Public members"
+        ''' <summary>The data shown: a DataTable, DataView, DataSet (with DataMember), IList or BindingSource.</summary>
+        Public Property DataSource As Object
+            Get
+                Return _dataSource
+            End Get
+            Set(value As Object)
+                If _dataSource IsNot Nothing Then UnhookSource(_dataSource)
+                _dataSource = value
+                If value IsNot Nothing Then HookSource(value)
+                RefreshDataSource()
+            End Set
+        End Property
+
+        Public Property DataMember As String
+            Get
+                Return _dataMember
+            End Get
+            Set(value As String)
+                _dataMember = If(value, "")
+                RefreshDataSource()
+            End Set
+        End Property
+
+        Public Property MainView As BaseView
+            Get
+                Return _mainView
+            End Get
+            Set(value As BaseView)
+                If _mainView Is value Then Return
+                _mainView = value
+                If value IsNot Nothing Then
+                    If Not ViewCollection.Contains(value) Then ViewCollection.Add(value)
+                    If value.GridControl IsNot Me Then value.GridControl = Me
+                End If
+                RefreshDataSource()
+            End Set
+        End Property
+
+        Public ReadOnly Property FocusedView As BaseView
+            Get
+                Return _mainView
+            End Get
+        End Property
+
+        Public ReadOnly Property DefaultView As BaseView
+            Get
+                Return _mainView
+            End Get
+        End Property
+
+        Public ReadOnly Property Views As ViewRepositoryCollection
+            Get
+                Return ViewCollection
+            End Get
+        End Property
+
+        Public Property UseEmbeddedNavigator As Boolean
+            Get
+                Return _useNavigator
+            End Get
+            Set(value As Boolean)
+                _useNavigator = value
+                _navigator.Visible = value
+            End Set
+        End Property
+
+        ''' <summary>Reads the rows of the data source again.</summary>
+        Public Sub RefreshDataSource()
+            If _updates > 0 Then Return
+            If _mainView IsNot Nothing Then _mainView.DataChanged()
+        End Sub
+
+        Public Sub BeginUpdate()
+            _updates += 1
+        End Sub
+
+        Public Sub EndUpdate()
+            If _updates > 0 Then _updates -= 1
+            If _updates = 0 Then RefreshDataSource()
+        End Sub
+
+        Public Sub ForceInitialize()
+            RefreshDataSource()
+        End Sub
+
+        Public Function GetViewAt(pt As Point) As BaseView
+            If Not ClientRectangle.Contains(pt) Then Return Nothing
+            Return _mainView
+        End Function
+
+        Public Overrides Sub BeginInit()
+            _updates += 1
+        End Sub
+
+        Public Overrides Sub EndInit()
+            EndUpdate()
+        End Sub
+
+        ''' <summary>The inner table that shows the rows.</summary>
+        Friend ReadOnly Property Table As DataGridView
+            Get
+                Return _dgv
+            End Get
+        End Property
+#End Region
+
+#Region "Data source change notification"
+        Private Sub HookSource(src As Object)
+            Dim bl = TryCast(ListBindingHelper.GetList(src, _dataMember), IBindingList)
+            If bl IsNot Nothing AndAlso bl.SupportsChangeNotification Then AddHandler bl.ListChanged, AddressOf SourceListChanged
+        End Sub
+
+        Private Sub UnhookSource(src As Object)
+            Dim bl = TryCast(ListBindingHelper.GetList(src, _dataMember), IBindingList)
+            If bl IsNot Nothing Then RemoveHandler bl.ListChanged, AddressOf SourceListChanged
+        End Sub
+
+        Private Sub SourceListChanged(sender As Object, e As ListChangedEventArgs)
+            If _syncing Then Return
+            If e.ListChangedType = ListChangedType.ItemChanged Then
+                _dgv.Invalidate()
+                _footer.Invalidate()
+            Else
+                RefreshDataSource()
+            End If
+        End Sub
+#End Region
+
+#Region "Sync with the view"
+        Private ReadOnly Property View As ColumnView
+            Get
+                Return TryCast(_mainView, ColumnView)
+            End Get
+        End Property
+
+        Private ReadOnly Property GView As GridView
+            Get
+                Return TryCast(_mainView, GridView)
+            End Get
+        End Property
+
+        ''' <summary>Rebuilds the columns and (when dataToo) the row count of the table from the view.</summary>
+        Friend Sub SyncFromView(v As ColumnView, dataToo As Boolean)
+            If v IsNot _mainView OrElse _syncing Then Return
+            _syncing = True
+            Try
+                Dim cols = v.VisibleColumns
+                Dim same = cols.Count = _gridColumns.Count
+                If same Then
+                    For i = 0 To cols.Count - 1
+                        If cols(i) IsNot _gridColumns(i) OrElse Not SameKind(cols(i), _dgv.Columns(i)) Then same = False : Exit For
+                    Next
+                End If
+                If Not same Then
+                    _dgv.RowCount = 0
+                    _dgv.Columns.Clear()
+                    _gridColumns.Clear()
+                    For Each c In cols
+                        _dgv.Columns.Add(MakeColumn(c))
+                        _gridColumns.Add(c)
+                    Next
+                    dataToo = True
+                End If
+                ApplyOptions()
+                If dataToo Then
+                    Dim focused = v.FocusedRowHandle
+                    If _dgv.IsCurrentCellInEditMode Then _dgv.CancelEdit()
+                    _dgv.RowCount = 0
+                    If _dgv.Columns.Count > 0 Then _dgv.RowCount = v.RowCount
+                    For i = 0 To _dgv.Rows.Count - 1
+                        If v.IsGroupRow(v.GetVisibleRowHandle(i)) Then _dgv.Rows(i).ReadOnly = True
+                    Next
+                    If v.RowCount > 0 AndAlso v.FocusedRowHandle = InvalidRowHandle Then
+                        v.SetFocusedCore(v.GetVisibleRowHandle(0), False)
+                    End If
+                    ShowFocusedRowCore(v)
+                End If
+                _dgv.Invalidate()
+                _footer.Invalidate()
+            Finally
+                _syncing = False
+            End Try
+        End Sub
+
+        Private Function Kind(c As GridColumn) As String
+            Dim ri = c.ColumnEdit
+            Dim riName = If(ri Is Nothing, "", ri.GetType().Name)
+            If riName.Contains("CheckEdit") Then Return "check"
+            Dim ic = TryCast(ri, DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox)
+            If ic IsNot Nothing AndAlso ic.SmallImages IsNot Nothing Then Return "image"
+            If TypeOf ri Is DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit AndAlso Not TypeOf ri Is DevExpress.XtraEditors.Repository.RepositoryItemPopupBase AndAlso c.ShowButtonMode = ShowButtonModeEnum.ShowAlways Then Return "button"
+            If ri Is Nothing Then
+                If c.UnboundType = DevExpress.Data.UnboundColumnType.Boolean Then Return "check"
+                If Not c.IsUnbound AndAlso View IsNot Nothing Then
+                    Dim t = FieldType(c)
+                    If t Is GetType(Boolean) OrElse t Is GetType(Boolean?) Then Return "check"
+                    If t IsNot Nothing AndAlso GetType(Image).IsAssignableFrom(t) Then Return "picture"
+                End If
+            End If
+            Return "text"
+        End Function
+
+        Private Function FieldType(c As GridColumn) As Type
+            If View Is Nothing Then Return Nothing
+            Return View.GetFieldType(c.FieldName)
+        End Function
+
+        Private Function SameKind(c As GridColumn, dc As DataGridViewColumn) As Boolean
+            Return Object.Equals(dc.Tag, Kind(c))
+        End Function
+
+        Private Function MakeColumn(c As GridColumn) As DataGridViewColumn
+            Dim k = Kind(c)
+            Dim dc As DataGridViewColumn
+            Select Case k
+                Case "check" : dc = New DataGridViewCheckBoxColumn With {.ThreeState = False}
+                Case "image", "picture" : dc = New DataGridViewImageColumn With {.ImageLayout = DataGridViewImageCellLayout.Zoom}
+                Case "button" : dc = New DataGridViewButtonColumn
+                Case Else : dc = New DataGridViewTextBoxColumn
+            End Select
+            dc.Tag = k
+            dc.Name = If(c.Name <> "", c.Name, c.FieldName)
+            dc.SortMode = DataGridViewColumnSortMode.Programmatic
+            Return dc
+        End Function
+
+        Private Sub ApplyOptions()
+            Dim gv = GView
+            If gv Is Nothing Then Return
+            _dgv.RowHeadersVisible = gv.OptionsView.ShowIndicator
+            _dgv.ColumnHeadersVisible = gv.OptionsView.ShowColumnHeaders
+            If gv.OptionsView.ShowVertLines AndAlso gv.OptionsView.ShowHorzLines Then
+                _dgv.CellBorderStyle = DataGridViewCellBorderStyle.Single
+            ElseIf gv.OptionsView.ShowVertLines Then
+                _dgv.CellBorderStyle = DataGridViewCellBorderStyle.SingleVertical
+            ElseIf gv.OptionsView.ShowHorzLines Then
+                _dgv.CellBorderStyle = DataGridViewCellBorderStyle.SingleHorizontal
+            Else
+                _dgv.CellBorderStyle = DataGridViewCellBorderStyle.None
+            End If
+            _dgv.MultiSelect = gv.OptionsSelection.MultiSelect
+            _dgv.SelectionMode = If(gv.OptionsSelection.MultiSelectMode = GridMultiSelectMode.CellSelect, DataGridViewSelectionMode.CellSelect, DataGridViewSelectionMode.FullRowSelect)
+            _dgv.ReadOnly = Not gv.OptionsBehavior.Editable OrElse gv.OptionsBehavior.ReadOnly
+            _dgv.AllowUserToResizeColumns = gv.OptionsCustomization.AllowColumnResizing
+            _dgv.AllowUserToOrderColumns = False
+            _dgv.AutoSizeColumnsMode = If(gv.OptionsView.ColumnAutoWidth, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.None)
+            _footer.Visible = gv.OptionsView.ShowFooter
+            If Not gv.Appearance.Empty.BackColor.IsEmpty Then _dgv.BackgroundColor = gv.Appearance.Empty.BackColor
+            For i = 0 To _gridColumns.Count - 1
+                Dim c = _gridColumns(i)
+                Dim dc = _dgv.Columns(i)
+                dc.HeaderText = If(c.OptionsColumn.ShowCaption, c.Caption, "")
+                If gv.OptionsView.ColumnAutoWidth Then
+                    dc.FillWeight = Math.Max(1, c.Width)
+                    dc.MinimumWidth = Math.Max(2, Math.Min(c.MinWidth, 500))
+                Else
+                    dc.Width = Math.Max(c.Width, 5)
+                End If
+                If c.OptionsColumn.FixedWidth OrElse Not c.OptionsColumn.AllowSize Then
+                    dc.Resizable = DataGridViewTriState.False
+                    If gv.OptionsView.ColumnAutoWidth Then dc.AutoSizeMode = DataGridViewAutoSizeColumnMode.None : dc.Width = Math.Max(c.Width, 5)
+                End If
+                dc.ReadOnly = c.OptionsColumn.ReadOnly OrElse Not c.OptionsColumn.AllowEdit
+                Dim al = c.AppearanceCell.TextOptions.HAlignment
+                dc.DefaultCellStyle.Alignment = If(al = HorzAlignment.Far, DataGridViewContentAlignment.MiddleRight, If(al = HorzAlignment.Center, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.MiddleLeft))
+                dc.HeaderCell.SortGlyphDirection = If(c.SortOrder = DevExpress.Data.ColumnSortOrder.Ascending, SortOrder.Ascending, If(c.SortOrder = DevExpress.Data.ColumnSortOrder.Descending, SortOrder.Descending, SortOrder.None))
+            Next
+        End Sub
+
+        Friend Sub ShowFocusedRow(v As ColumnView)
+            If v IsNot _mainView OrElse _syncing Then Return
+            _syncing = True
+            Try
+                ShowFocusedRowCore(v)
+            Finally
+                _syncing = False
+            End Try
+        End Sub
+
+        Private Sub ShowFocusedRowCore(v As ColumnView)
+            Dim idx = v.GetVisibleIndex(v.FocusedRowHandle)
+            If idx < 0 OrElse idx >= _dgv.RowCount OrElse _dgv.Columns.Count = 0 Then Return
+            Dim col = If(_dgv.CurrentCell IsNot Nothing, _dgv.CurrentCell.ColumnIndex, FirstVisibleColumn())
+            If col < 0 Then Return
+            Try
+                _dgv.CurrentCell = _dgv.Rows(idx).Cells(col)
+                If Not _dgv.MultiSelect Then _dgv.Rows(idx).Selected = True
+            Catch ex As InvalidOperationException
+            End Try
+        End Sub
+
+        Private Function FirstVisibleColumn() As Integer
+            For i = 0 To _dgv.Columns.Count - 1
+                If _dgv.Columns(i).Visible Then Return i
+            Next
+            Return -1
+        End Function
+
+        Friend Function GetFocusedColumn(v As ColumnView) As GridColumn
+            If v IsNot _mainView OrElse _dgv.CurrentCell Is Nothing Then Return Nothing
+            Dim i = _dgv.CurrentCell.ColumnIndex
+            Return If(i >= 0 AndAlso i < _gridColumns.Count, _gridColumns(i), Nothing)
+        End Function
+
+        Friend Sub SetFocusedColumn(v As ColumnView, c As GridColumn)
+            Dim i = _gridColumns.IndexOf(c)
+            If i < 0 OrElse _dgv.RowCount = 0 Then Return
+            Dim r = If(_dgv.CurrentCell IsNot Nothing, _dgv.CurrentCell.RowIndex, Math.Max(0, v.GetVisibleIndex(v.FocusedRowHandle)))
+            Try
+                _dgv.CurrentCell = _dgv.Rows(r).Cells(i)
+            Catch ex As InvalidOperationException
+            End Try
+        End Sub
+
+        Friend Function GetSelectedHandles(v As ColumnView) As Integer()
+            Dim l As New SortedSet(Of Integer)
+            For Each r As DataGridViewRow In _dgv.SelectedRows
+                Dim h = v.GetVisibleRowHandle(r.Index)
+                If v.IsDataRow(h) Then l.Add(h)
+            Next
+            For Each c As DataGridViewCell In _dgv.SelectedCells
+                Dim h = v.GetVisibleRowHandle(c.RowIndex)
+                If v.IsDataRow(h) Then l.Add(h)
+            Next
+            If l.Count = 0 AndAlso v.IsDataRow(v.FocusedRowHandle) Then l.Add(v.FocusedRowHandle)
+            Return l.ToArray()
+        End Function
+
+        Friend Sub SelectHandle(v As ColumnView, h As Integer, selected As Boolean)
+            Dim i = v.GetVisibleIndex(h)
+            If i >= 0 AndAlso i < _dgv.RowCount Then _dgv.Rows(i).Selected = selected
+        End Sub
+
+        Friend Sub SelectAllRows(v As ColumnView)
+            _dgv.SelectAll()
+        End Sub
+
+        Friend Sub ClearRowSelection(v As ColumnView)
+            _dgv.ClearSelection()
+        End Sub
+
+        Friend Sub InvalidateHandle(v As ColumnView, h As Integer)
+            Dim i = v.GetVisibleIndex(h)
+            If i >= 0 AndAlso i < _dgv.RowCount Then _dgv.InvalidateRow(i)
+            _footer.Invalidate()
+        End Sub
+
+        Friend Sub InvalidateView(v As ColumnView)
+            _dgv.Invalidate()
+            _footer.Invalidate()
+        End Sub
+
+        Friend Sub CommitCellEdit(v As ColumnView)
+            If _dgv.IsCurrentCellDirty Then _dgv.CommitEdit(DataGridViewDataErrorContexts.Commit)
+            If _dgv.IsCurrentCellInEditMode Then _dgv.EndEdit()
+        End Sub
+
+        Friend Sub BeginCellEdit(v As ColumnView)
+            _dgv.BeginEdit(True)
+        End Sub
+
+        ''' <summary>Row handle and column under a point of this control.</summary>
+        Friend Function HitTest(v As ColumnView, pt As Point) As GridHitInfo
+            Dim info As New GridHitInfo
+            Dim p = New Point(pt.X - _dgv.Left, pt.Y - _dgv.Top)
+            Dim ht = _dgv.HitTest(p.X, p.Y)
+            If ht.ColumnIndex >= 0 AndAlso ht.ColumnIndex < _gridColumns.Count Then info.Column = _gridColumns(ht.ColumnIndex)
+            Select Case ht.Type
+                Case DataGridViewHitTestType.ColumnHeader
+                    info.HitTest = GridHitTest.Column
+                Case DataGridViewHitTestType.Cell, DataGridViewHitTestType.RowHeader
+                    info.RowHandle = v.GetVisibleRowHandle(ht.RowIndex)
+                    If v.IsGroupRow(info.RowHandle) Then
+                        Dim r = _dgv.GetRowDisplayRectangle(ht.RowIndex, False)
+                        Dim btn = GroupButtonBounds(v, info.RowHandle, r)
+                        info.HitTest = If(btn.Contains(p), GridHitTest.RowGroupButton, GridHitTest.Row)
+                        info.Column = Nothing
+                    Else
+                        info.HitTest = If(ht.Type = DataGridViewHitTestType.Cell, GridHitTest.RowCell, GridHitTest.Row)
+                    End If
+                Case Else
+                    If _footer.Visible AndAlso _footer.Bounds.Contains(pt) Then info.HitTest = GridHitTest.Footer Else info.HitTest = GridHitTest.EmptyRow
+            End Select
+            Return info
+        End Function
+
+        Private Function GroupButtonBounds(v As ColumnView, h As Integer, rowRect As Rectangle) As Rectangle
+            Dim x = rowRect.X + If(_dgv.RowHeadersVisible, _dgv.RowHeadersWidth, 0) + 4 + v.GetRowLevel(h) * 16
+            Return New Rectangle(x, rowRect.Y + (rowRect.Height - 11) \ 2, 11, 11)
+        End Function
+#End Region
+
+#Region "Cells"
+        Private Function HandleOf(rowIndex As Integer) As Integer
+            Dim v = View
+            If v Is Nothing Then Return InvalidRowHandle
+            Return v.GetVisibleRowHandle(rowIndex)
+        End Function
+
+        Private Sub _dgv_CellValueNeeded(sender As Object, e As DataGridViewCellValueEventArgs) Handles _dgv.CellValueNeeded
+            Dim v = View
+            If v Is Nothing OrElse e.ColumnIndex >= _gridColumns.Count Then Return
+            Dim h = HandleOf(e.RowIndex)
+            Dim c = _gridColumns(e.ColumnIndex)
+            If v.IsGroupRow(h) Then
+                e.Value = If(Object.Equals(_dgv.Columns(e.ColumnIndex).Tag, "check"), CObj(False), Nothing)
+                Return
+            End If
+            Dim value = v.GetRowCellValue(h, c)
+            Select Case CStr(_dgv.Columns(e.ColumnIndex).Tag)
+                Case "check"
+                    Dim b As Boolean
+                    If value IsNot Nothing AndAlso value IsNot DBNull.Value Then Boolean.TryParse(value.ToString(), b)
+                    e.Value = b
+                Case "image"
+                    e.Value = DirectCast(c.ColumnEdit, DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox).GetImage(value)
+                Case "picture"
+                    e.Value = TryCast(value, Image)
+                Case Else
+                    e.Value = v.GetDisplayText(h, c, value)
+            End Select
+        End Sub
+
+        Private Sub _dgv_CellValuePushed(sender As Object, e As DataGridViewCellValueEventArgs) Handles _dgv.CellValuePushed
+            Dim v = View
+            If v Is Nothing OrElse e.ColumnIndex >= _gridColumns.Count Then Return
+            Dim h = HandleOf(e.RowIndex)
+            If Not v.IsDataRow(h) Then Return
+            Dim c = _gridColumns(e.ColumnIndex)
+            Dim value = e.Value
+            If TypeOf value Is String AndAlso Not c.IsUnbound Then
+                Dim t = FieldType(c)
+                If t IsNot Nothing AndAlso t IsNot GetType(String) AndAlso CStr(value) = "" Then value = Nothing
+            End If
+            _syncing = True
+            Try
+                v.SetRowCellValue(h, c, value)
+            Finally
+                _syncing = False
+            End Try
+            If c.ColumnEdit IsNot Nothing Then c.ColumnEdit.RaiseEditValueChanged(c.ColumnEdit, EventArgs.Empty)
+            v.OnRowUpdated(h)
+            _footer.Invalidate()
+        End Sub
+
+        Private Sub _dgv_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles _dgv.CurrentCellDirtyStateChanged
+            If Not _dgv.IsCurrentCellDirty OrElse _dgv.CurrentCell Is Nothing Then Return
+            Dim i = _dgv.CurrentCell.ColumnIndex
+            If i >= _gridColumns.Count OrElse View Is Nothing Then Return
+            View.OnCellValueChanging(HandleOf(_dgv.CurrentCell.RowIndex), _gridColumns(i), _dgv.CurrentCell.EditedFormattedValue)
+            If Not Object.Equals(_dgv.Columns(i).Tag, "text") Then _dgv.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        End Sub
+
+        Private Sub _dgv_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles _dgv.DataError
+            e.ThrowException = False
+        End Sub
+
+        ''' <summary>The colours of a cell: column appearance, even rows, then RowCellStyle.</summary>
+        Private Sub _dgv_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles _dgv.CellFormatting
+            Dim gv = GView
+            If gv Is Nothing OrElse e.ColumnIndex < 0 OrElse e.ColumnIndex >= _gridColumns.Count OrElse e.RowIndex < 0 Then Return
+            Dim h = HandleOf(e.RowIndex)
+            If gv.IsGroupRow(h) Then Return
+            Dim c = _gridColumns(e.ColumnIndex)
+            Dim ap = CellAppearance(gv, h, c)
+            If Not ap.BackColor.IsEmpty Then e.CellStyle.BackColor = ap.BackColor
+            If Not ap.ForeColor.IsEmpty Then e.CellStyle.ForeColor = ap.ForeColor : e.CellStyle.SelectionForeColor = ap.ForeColor
+            If ap.Font IsNot Nothing AndAlso ap.Options.UseFont Then e.CellStyle.Font = ap.Font
+            If Not gv.Appearance.FocusedRow.BackColor.IsEmpty Then e.CellStyle.SelectionBackColor = gv.Appearance.FocusedRow.BackColor
+            If Not gv.Appearance.FocusedRow.ForeColor.IsEmpty Then e.CellStyle.SelectionForeColor = gv.Appearance.FocusedRow.ForeColor
+            If Not gv.OptionsSelection.EnableAppearanceFocusedRow AndAlso Not gv.OptionsSelection.MultiSelect Then
+                e.CellStyle.SelectionBackColor = e.CellStyle.BackColor
+                e.CellStyle.SelectionForeColor = e.CellStyle.ForeColor
+            End If
+        End Sub
+
+        Friend Function CellAppearance(gv As GridView, h As Integer, c As GridColumn) As AppearanceObject
+            Dim ap As New AppearanceObject
+            Dim row = gv.Appearance.Row
+            If Not row.BackColor.IsEmpty Then ap.BackColor = row.BackColor
+            If Not row.ForeColor.IsEmpty Then ap.ForeColor = row.ForeColor
+            If h Mod 2 = 0 AndAlso Not gv.Appearance.EvenRow.BackColor.IsEmpty Then ap.BackColor = gv.Appearance.EvenRow.BackColor
+            Dim ac = c.AppearanceCell
+            If Not ac.BackColor.IsEmpty Then ap.BackColor = ac.BackColor
+            If Not ac.ForeColor.IsEmpty Then ap.ForeColor = ac.ForeColor
+            If ac.Font IsNot Nothing AndAlso ac.Options.UseFont Then ap.Font = ac.Font : ap.Options.UseFont = True
+            Dim state = If(h = gv.FocusedRowHandle, GridRowCellState.Focused Or GridRowCellState.Selected, GridRowCellState.Dirty)
+            Dim e As New RowCellStyleEventArgs(h, c, state, ap)
+            e.CellValue = gv.GetRowCellValue(h, c)
+            gv.OnRowCellStyle(e)
+            Return ap
+        End Function
+
+        Private Sub _dgv_CellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs) Handles _dgv.CellPainting
+            Dim v = View
+            If v Is Nothing Then Return
+            If e.RowIndex = -1 AndAlso e.ColumnIndex >= 0 AndAlso e.ColumnIndex < _gridColumns.Count Then
+                PaintHeader(v, e)
+                Return
+            End If
+            If e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse e.ColumnIndex >= _gridColumns.Count Then Return
+            Dim h = HandleOf(e.RowIndex)
+            If v.IsGroupRow(h) Then
+                PaintGroupCell(v, h, e)
+            ElseIf v.HasCustomDrawCell Then
+                PaintCustomCell(v, h, e)
+            End If
+        End Sub
+
+        Private Sub PaintHeader(v As ColumnView, e As DataGridViewCellPaintingEventArgs)
+            If Not v.HasCustomDrawColumnHeader Then Return
+            Dim c = _gridColumns(e.ColumnIndex)
+            Using cache As New GraphicsCache(e.Graphics)
+                Dim info As New HeaderObjectInfoArgs With {.Bounds = e.CellBounds, .Cache = cache}
+                info.InnerElements.Add(CStr(If(e.FormattedValue, "")))
+                Dim args As New ColumnHeaderCustomDrawEventArgs(cache, New ObjectPainter, info, c, c.AppearanceHeader)
+                v.OnCustomDrawColumnHeader(args)
+                If args.Handled Then e.Handled = True
+            End Using
+        End Sub
+
+        Private Sub PaintGroupCell(v As ColumnView, h As Integer, e As DataGridViewCellPaintingEventArgs)
+            Dim rowRect = _dgv.GetRowDisplayRectangle(e.RowIndex, False)
+            If _dgv.RowHeadersVisible Then rowRect = New Rectangle(rowRect.X + _dgv.RowHeadersWidth, rowRect.Y, rowRect.Width - _dgv.RowHeadersWidth, rowRect.Height)
+            Dim g = e.Graphics
+            Dim state = g.Save()
+            g.SetClip(e.CellBounds)
+            Dim gv = GView
+            Dim ap As New AppearanceObject
+            ap.BackColor = If(gv IsNot Nothing AndAlso Not gv.Appearance.GroupRow.BackColor.IsEmpty, gv.Appearance.GroupRow.BackColor, Color.FromArgb(230, 234, 240))
+            ap.ForeColor = If(gv IsNot Nothing AndAlso Not gv.Appearance.GroupRow.ForeColor.IsEmpty, gv.Appearance.GroupRow.ForeColor, Color.Black)
+            ap.Font = _dgv.Font
+            Dim selected = _dgv.Rows(e.RowIndex).Selected
+            Using cache As New GraphicsCache(g)
+                Dim info As New GridGroupRowInfo With {.Bounds = rowRect, .Cache = cache, .RowHandle = h, .Expanded = v.GetRowExpanded(h), .Selected = selected,
+                    .GroupText = v.GetGroupRowText(h), .ButtonBounds = GroupButtonBounds(v, h, _dgv.GetRowDisplayRectangle(e.RowIndex, False))}
+                info.Appearance.ForeColor = ap.ForeColor
+                info.Appearance.Font = ap.Font
+                If selected Then ap.BackColor = SystemColors.Highlight
+                Dim args As New RowObjectCustomDrawEventArgs(cache, h, New GridGroupRowPainter, info, ap)
+                If v.HasCustomDrawGroupRow Then v.OnCustomDrawGroupRow(args)
+                If Not args.Handled Then
+                    Using br As New SolidBrush(ap.BackColor)
+                        g.FillRectangle(br, rowRect)
+                    End Using
+                    args.Painter.DrawObject(info)
+                End If
+            End Using
+            g.DrawLine(Pens.Silver, e.CellBounds.Left, e.CellBounds.Bottom - 1, e.CellBounds.Right, e.CellBounds.Bottom - 1)
+            g.Restore(state)
+            e.Handled = True
+        End Sub
+
+        Private Sub PaintCustomCell(v As ColumnView, h As Integer, e As DataGridViewCellPaintingEventArgs)
+            Dim c = _gridColumns(e.ColumnIndex)
+            Dim ap As New AppearanceObject With {.BackColor = e.CellStyle.BackColor, .ForeColor = e.CellStyle.ForeColor}
+            Dim selected = (e.State And DataGridViewElementStates.Selected) <> 0
+            e.PaintBackground(e.ClipBounds, selected)
+            Using cache As New GraphicsCache(e.Graphics)
+                Dim args As New RowCellCustomDrawEventArgs(cache, e.CellBounds, ap, h, c, v.GetRowCellValue(h, c), CStr(If(TypeOf e.FormattedValue Is String, e.FormattedValue, "")))
+                v.OnCustomDrawCell(args)
+                If Not args.Handled Then
+                    If Not selected Then
+                        e.CellStyle.BackColor = ap.BackColor
+                        e.CellStyle.ForeColor = ap.ForeColor
+                        e.PaintBackground(e.ClipBounds, False)
+                    End If
+                    e.PaintContent(e.ClipBounds)
+                End If
+            End Using
+            e.Handled = True
+        End Sub
+
+        Private Sub PaintFooter(sender As Object, e As PaintEventArgs)
+            Dim v = View
+            If v Is Nothing Then Return
+            e.Graphics.Clear(SystemColors.Control)
+            For i = 0 To _gridColumns.Count - 1
+                Dim r = _dgv.GetColumnDisplayRectangle(i, False)
+                If r.Width <= 0 Then Continue For
+                Dim text = v.GetFooterText(_gridColumns(i))
+                If text = "" Then Continue For
+                Dim cell = New Rectangle(r.X, 1, r.Width - 1, _footer.Height - 3)
+                e.Graphics.DrawRectangle(SystemPens.ControlDark, cell)
+                TextRenderer.DrawText(e.Graphics, text, _dgv.Font, cell, SystemColors.ControlText, TextFormatFlags.Right Or TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
+            Next
+        End Sub
+#End Region
+
+#Region "Interaction"
+        Private Sub _dgv_CurrentCellChanged(sender As Object, e As EventArgs) Handles _dgv.CurrentCellChanged
+            If _syncing OrElse View Is Nothing OrElse _dgv.CurrentCell Is Nothing Then Return
+            _syncing = True
+            Try
+                View.SetFocusedCore(HandleOf(_dgv.CurrentCell.RowIndex), False)
+            Finally
+                _syncing = False
+            End Try
+        End Sub
+
+        Private Sub _dgv_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles _dgv.ColumnHeaderMouseClick
+            Dim gv = GView
+            If gv Is Nothing OrElse e.Button <> MouseButtons.Left OrElse e.ColumnIndex >= _gridColumns.Count Then Return
+            Dim c = _gridColumns(e.ColumnIndex)
+            If c.OptionsColumn.AllowSort = DefaultBoolean.False OrElse (c.OptionsColumn.AllowSort = DefaultBoolean.Default AndAlso Not gv.OptionsCustomization.AllowSort) Then Return
+            Dim order = If(c.SortOrder = DevExpress.Data.ColumnSortOrder.Ascending, DevExpress.Data.ColumnSortOrder.Descending, DevExpress.Data.ColumnSortOrder.Ascending)
+            gv.BeginSort()
+            Try
+                If (ModifierKeys And Keys.Shift) = 0 Then
+                    For Each si In gv.SortInfo.ToList()
+                        If si.Column IsNot c AndAlso si.Column.GroupIndex < 0 Then si.Column.SortOrder = DevExpress.Data.ColumnSortOrder.None
+                    Next
+                End If
+                c.SortOrder = order
+            Finally
+                gv.EndSort()
+            End Try
+        End Sub
+
+        Private Sub _dgv_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles _dgv.CellMouseClick
+            Dim v = View
+            If v Is Nothing OrElse e.RowIndex < 0 Then Return
+            Dim h = HandleOf(e.RowIndex)
+            If v.IsGroupRow(h) Then
+                Dim r = _dgv.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, False)
+                Dim p = New Point(r.X + e.X, r.Y + e.Y)
+                If GroupButtonBounds(v, h, _dgv.GetRowDisplayRectangle(e.RowIndex, False)).Contains(p) Then
+                    BeginInvoke(New Action(Sub() v.SetRowExpanded(h, Not v.GetRowExpanded(h))))
+                End If
+            ElseIf e.ColumnIndex >= 0 AndAlso e.ColumnIndex < _gridColumns.Count AndAlso Object.Equals(_dgv.Columns(e.ColumnIndex).Tag, "button") Then
+                Dim ri = DirectCast(_gridColumns(e.ColumnIndex).ColumnEdit, DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit)
+                ri.RaiseClick(ri, EventArgs.Empty)
+                If ri.Buttons.Count > 0 Then ri.RaiseButtonClick(ri, New DevExpress.XtraEditors.Controls.ButtonPressedEventArgs(ri.Buttons(0)))
+            End If
+        End Sub
+
+        Private Sub _dgv_CellMouseDoubleClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles _dgv.CellMouseDoubleClick
+            Dim v = View
+            If v Is Nothing OrElse e.RowIndex < 0 Then Return
+            Dim h = HandleOf(e.RowIndex)
+            If v.IsGroupRow(h) Then BeginInvoke(New Action(Sub() v.SetRowExpanded(h, Not v.GetRowExpanded(h))))
+        End Sub
+
+        Private Sub _dgv_Click(sender As Object, e As EventArgs) Handles _dgv.Click
+            View?.OnClick()
+            OnClick(e)
+        End Sub
+
+        Private Sub _dgv_DoubleClick(sender As Object, e As EventArgs) Handles _dgv.DoubleClick
+            View?.OnDoubleClick()
+            OnDoubleClick(e)
+        End Sub
+
+        Private Sub _dgv_KeyDown(sender As Object, e As KeyEventArgs) Handles _dgv.KeyDown
+            View?.OnKeyDown(e)
+            If Not e.Handled Then OnKeyDown(e)
+        End Sub
+
+        Private Sub _dgv_KeyUp(sender As Object, e As KeyEventArgs) Handles _dgv.KeyUp
+            View?.OnKeyUp(e)
+            If Not e.Handled Then OnKeyUp(e)
+        End Sub
+
+        Private Sub _dgv_KeyPress(sender As Object, e As KeyPressEventArgs) Handles _dgv.KeyPress
+            View?.OnKeyPress(e)
+            If Not e.Handled Then OnKeyPress(e)
+        End Sub
+
+        Private Sub _dgv_MouseDown(sender As Object, e As MouseEventArgs) Handles _dgv.MouseDown
+            OnMouseDown(New MouseEventArgs(e.Button, e.Clicks, e.X + _dgv.Left, e.Y + _dgv.Top, e.Delta))
+        End Sub
+
+        Private Sub _dgv_MouseUp(sender As Object, e As MouseEventArgs) Handles _dgv.MouseUp
+            OnMouseUp(New MouseEventArgs(e.Button, e.Clicks, e.X + _dgv.Left, e.Y + _dgv.Top, e.Delta))
+        End Sub
+
+        Private Sub _dgv_MouseMove(sender As Object, e As MouseEventArgs) Handles _dgv.MouseMove
+            OnMouseMove(New MouseEventArgs(e.Button, e.Clicks, e.X + _dgv.Left, e.Y + _dgv.Top, e.Delta))
+        End Sub
+
+        Private Sub _dgv_Scroll(sender As Object, e As ScrollEventArgs) Handles _dgv.Scroll
+            _footer.Invalidate()
+        End Sub
+
+        Private Sub _dgv_ColumnWidthChanged(sender As Object, e As DataGridViewColumnEventArgs) Handles _dgv.ColumnWidthChanged
+            _footer.Invalidate()
+            If Not _syncing AndAlso e.Column.Index < _gridColumns.Count AndAlso _dgv.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None Then _gridColumns(e.Column.Index).Width = e.Column.Width
+        End Sub
+
+        Private Sub _dgv_CellToolTipTextNeeded(sender As Object, e As DataGridViewCellToolTipTextNeededEventArgs) Handles _dgv.CellToolTipTextNeeded
+            Dim gv = GView
+            If gv Is Nothing OrElse e.RowIndex < 0 OrElse Not gv.OptionsView.ShowPreview Then Return
+            Dim h = HandleOf(e.RowIndex)
+            If gv.IsDataRow(h) Then e.ToolTipText = gv.GetPreviewText(h)
+        End Sub
+
+        Private Sub NavigatorClick(sender As Object, e As EventArgs)
+            Dim v = View
+            If v Is Nothing OrElse v.RowCount = 0 Then Return
+            Dim i = Math.Max(0, v.GetVisibleIndex(v.FocusedRowHandle))
+            Select Case CStr(DirectCast(sender, Button).Tag)
+                Case "|<" : i = 0
+                Case "<" : i = Math.Max(0, i - 1)
+                Case ">" : i = Math.Min(v.RowCount - 1, i + 1)
+                Case ">|" : i = v.RowCount - 1
+            End Select
+            v.FocusedRowHandle = v.GetVisibleRowHandle(i)
+        End Sub
+
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            RefreshDataSource()
+        End Sub
+#End Region
+
+    End Class
+
+End Namespace
