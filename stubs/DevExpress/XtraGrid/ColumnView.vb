@@ -336,10 +336,10 @@ Namespace DevExpress.XtraGrid.Views.Base
             Dim values(n - 1)() As Object
             Dim keep As New List(Of Integer)
             For i = 0 To n - 1
-                If filter IsNot Nothing AndAlso Not filter.Matches(Function(f) GetValueCore(i, FindColumnOrField(f))) Then Continue For
+                If filter IsNot Nothing AndAlso Not filter.Matches(Function(f) GetValueCore(i, FindColumnOrField(f), i)) Then Continue For
                 Dim v(keyCols.Count - 1) As Object
                 For k = 0 To keyCols.Count - 1
-                    v(k) = GetValueCore(i, keyCols(k))
+                    v(k) = GetValueCore(i, keyCols(k), i)
                     If keyCols(k).GroupIndex >= 0 Then v(k) = GroupKey(keyCols(k), v(k))
                 Next
                 values(i) = v
@@ -516,11 +516,11 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Const InvalidRowHandle As Integer = DevExpress.XtraGrid.GridControl.InvalidRowHandle
 
         ''' <summary>Value of a field in the list's row listIndex: unbound columns ask CustomUnboundColumnData.</summary>
-        Private Function GetValueCore(listIndex As Integer, col As GridColumn) As Object
+        Private Function GetValueCore(listIndex As Integer, col As GridColumn, Optional handle As Integer = -1) As Object
             If col Is Nothing Then Return Nothing
             Dim row = _list(listIndex)
             If col.IsUnbound Then
-                Dim handle = _rows.IndexOf(listIndex)
+                If handle < 0 Then handle = _rows.IndexOf(listIndex)
                 Dim e As New CustomColumnDataEventArgs(col, handle, row, Nothing, True, listIndex)
                 RaiseEvent CustomUnboundColumnData(Me, e)
                 Return e.Value
@@ -557,7 +557,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 Return Nothing
             End If
             If rowHandle >= _rows.Count Then Return Nothing
-            Return GetValueCore(_rows(rowHandle), column)
+            Return GetValueCore(_rows(rowHandle), column, rowHandle)
         End Function
 
         Public Function GetRowCellValue(rowHandle As Integer, fieldName As String) As Object

@@ -185,12 +185,12 @@ Namespace DevExpress.XtraPrinting
 
         Public Function RenderPage(index As Integer, dpi As Single) As Bitmap
             Dim bmp As New Bitmap(CInt(PageSize.Width * dpi / 100), CInt(PageSize.Height * dpi / 100))
-            bmp.SetResolution(dpi, dpi)
+            ' Fonts are sized at 100 dpi, so one pixel is a hundredth of an inch before the zoom.
+            bmp.SetResolution(100, 100)
             Using g = Graphics.FromImage(bmp)
                 g.Clear(Color.White)
-                g.PageUnit = GraphicsUnit.Display
-                g.PageScale = 1
-                g.ScaleTransform(dpi / 100.0F / (g.DpiX / 100.0F), dpi / 100.0F / (g.DpiY / 100.0F))
+                g.PageUnit = GraphicsUnit.Pixel
+                g.ScaleTransform(dpi / 100.0F, dpi / 100.0F)
                 g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
                 DrawPage(g, index)
             End Using
