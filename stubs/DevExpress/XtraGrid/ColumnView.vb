@@ -245,6 +245,14 @@ Namespace DevExpress.XtraGrid.Views.Base
             _updates += 1
         End Sub
 
+        Friend Overrides Sub InitLock(locked As Boolean)
+            If locked Then
+                _updates += 1
+            ElseIf _updates > 0 Then
+                _updates -= 1
+            End If
+        End Sub
+
         Public Sub EndUpdate()
             If _updates > 0 Then _updates -= 1
             If _updates = 0 Then

@@ -121,12 +121,53 @@ Namespace DevExpress.XtraGrid.Columns
         Private _caption As String
 
         Public Property Name As String = ""
-        Public Property FieldName As String = ""
-        Public Property Width As Integer = 75
+        Private _fieldName As String = ""
+        Private _width As Integer = 75
+        Private _unboundType As UnboundColumnType = UnboundColumnType.Bound
+        Private _columnEdit As DevExpress.XtraEditors.Repository.RepositoryItem
+
+        Public Property FieldName As String
+            Get
+                Return _fieldName
+            End Get
+            Set(value As String)
+                _fieldName = If(value, "")
+                If View IsNot Nothing Then View.DataChanged()
+            End Set
+        End Property
+
+        Public Property Width As Integer
+            Get
+                Return _width
+            End Get
+            Set(value As Integer)
+                _width = value
+                Changed()
+            End Set
+        End Property
+
+        Public Property UnboundType As UnboundColumnType
+            Get
+                Return _unboundType
+            End Get
+            Set(value As UnboundColumnType)
+                _unboundType = value
+                If View IsNot Nothing Then View.DataChanged()
+            End Set
+        End Property
+
+        ''' <summary>The repository editor that shows and edits this column's cells.</summary>
+        Public Property ColumnEdit As DevExpress.XtraEditors.Repository.RepositoryItem
+            Get
+                Return _columnEdit
+            End Get
+            Set(value As DevExpress.XtraEditors.Repository.RepositoryItem)
+                _columnEdit = value
+                Changed()
+            End Set
+        End Property
         Public Property MinWidth As Integer = 20
         Public Property MaxWidth As Integer
-        Public Property UnboundType As UnboundColumnType = UnboundColumnType.Bound
-        Public Property ColumnEdit As DevExpress.XtraEditors.Repository.RepositoryItem
         Public Property GroupInterval As DevExpress.XtraGrid.ColumnGroupInterval = DevExpress.XtraGrid.ColumnGroupInterval.Default
         Public Property SortMode As DevExpress.XtraGrid.ColumnSortMode = DevExpress.XtraGrid.ColumnSortMode.Default
         Public Property ImageAlignment As StringAlignment = StringAlignment.Near

@@ -275,7 +275,7 @@ Namespace DevExpress.XtraGrid
 
         ''' <summary>Rebuilds the columns and (when dataToo) the row count of the table from the view.</summary>
         Friend Sub SyncFromView(v As ColumnView, dataToo As Boolean)
-            If v IsNot _mainView OrElse _syncing Then Return
+            If v IsNot _mainView OrElse _syncing OrElse _updates > 0 Then Return
             _syncing = True
             Try
                 Dim cols = v.VisibleColumns
@@ -585,6 +585,14 @@ Namespace DevExpress.XtraGrid
             If Not Object.Equals(_dgv.Columns(i).Tag, "text") Then _dgv.CommitEdit(DataGridViewDataErrorContexts.Commit)
         End Sub
 
+        ''' <summary>Cells edit only where the view and the column allow it (options may change after the table was built).</summary>
+        Private Sub _dgv_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs) Handles _dgv.CellBeginEdit
+            Dim gv = GView
+            If gv Is Nothing OrElse e.ColumnIndex >= _gridColumns.Count Then Return
+            Dim c = _gridColumns(e.ColumnIndex)
+            If Not gv.IsDataRow(HandleOf(e.RowIndex)) OrElse Not gv.OptionsBehavior.Editable OrElse gv.OptionsBehavior.ReadOnly OrElse c.OptionsColumn.ReadOnly OrElse Not c.OptionsColumn.AllowEdit Then e.Cancel = True
+        End Sub
+
         Private Sub _dgv_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles _dgv.DataError
             e.ThrowException = False
         End Sub
@@ -801,6 +809,7 @@ Namespace DevExpress.XtraGrid
         End Sub
 
         Private Sub _dgv_MouseDown(sender As Object, e As MouseEventArgs) Handles _dgv.MouseDown
+            ApplyOptions()
             OnMouseDown(New MouseEventArgs(e.Button, e.Clicks, e.X + _dgv.Left, e.Y + _dgv.Top, e.Delta))
         End Sub
 

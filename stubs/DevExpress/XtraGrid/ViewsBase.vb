@@ -57,11 +57,15 @@ Namespace DevExpress.XtraGrid.Views.Base
         Friend MustOverride Sub LayoutChanged()
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            InitLock(True)
         End Sub
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            InitLock(False)
             DataChanged()
         End Sub
+
+        Friend MustOverride Sub InitLock(locked As Boolean)
     End Class
 
     Public Class CustomColumnDataEventArgs
