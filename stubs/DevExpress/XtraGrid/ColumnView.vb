@@ -286,6 +286,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             Dim prevRow As Object = Nothing
             If _focused >= 0 AndAlso _focused < _rows.Count Then prevRow = _list(_rows(_focused))
             Build()
+            If Not IsValidRowHandle(_focused) Then _focused = InvalidRowHandle
             If GridControl IsNot Nothing Then GridControl.SyncFromView(Me, True)
             If prevRow IsNot Nothing Then
                 Dim h = -1

@@ -301,8 +301,20 @@ Namespace DevExpress.XtraGrid
                     If _dgv.IsCurrentCellInEditMode Then _dgv.CancelEdit()
                     _dgv.RowCount = 0
                     If _dgv.Columns.Count > 0 Then _dgv.RowCount = v.RowCount
+                    Dim gvp = TryCast(v, GridView)
+                    Dim preview = gvp IsNot Nothing AndAlso gvp.OptionsView.ShowPreview
+                    Dim lineH = _dgv.Font.Height
                     For i = 0 To _dgv.Rows.Count - 1
-                        If v.IsGroupRow(v.GetVisibleRowHandle(i)) Then _dgv.Rows(i).ReadOnly = True
+                        Dim h = v.GetVisibleRowHandle(i)
+                        If v.IsGroupRow(h) Then
+                            _dgv.Rows(i).ReadOnly = True
+                        ElseIf preview Then
+                            ' The preview text takes as many lines under the cells as it has.
+                            Dim text = gvp.GetPreviewText(h)
+                            Dim lines = If(String.IsNullOrEmpty(text), 0, text.TrimEnd(ChrW(13), ChrW(10)).Split(ChrW(10)).Length)
+                            If Not gvp.OptionsView.AutoCalcPreviewLineCount Then lines = Math.Min(lines, 1)
+                            _dgv.Rows(i).Height = _dgv.RowTemplate.Height + lines * lineH + If(lines > 0, 4, 0)
+                        End If
                     Next
                     If v.RowCount > 0 AndAlso v.FocusedRowHandle = InvalidRowHandle Then
                         v.SetFocusedCore(v.GetVisibleRowHandle(0), False)
@@ -322,6 +334,7 @@ Namespace DevExpress.XtraGrid
             If riName.Contains("CheckEdit") Then Return "check"
             Dim ic = TryCast(ri, DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox)
             If ic IsNot Nothing AndAlso ic.SmallImages IsNot Nothing Then Return "image"
+            If TypeOf ri Is DevExpress.XtraEditors.Repository.RepositoryItemComboBox Then Return "combo"
             If TypeOf ri Is DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit AndAlso Not TypeOf ri Is DevExpress.XtraEditors.Repository.RepositoryItemPopupBase AndAlso c.ShowButtonMode = ShowButtonModeEnum.ShowAlways Then Return "button"
             If ri Is Nothing Then
                 If c.UnboundType = DevExpress.Data.UnboundColumnType.Boolean Then Return "check"
@@ -337,6 +350,32 @@ Namespace DevExpress.XtraGrid
         Private Function FieldType(c As GridColumn) As Type
             If View Is Nothing Then Return Nothing
             Return View.GetFieldType(c.FieldName)
+        End Function
+
+        ''' <summary>The values a list editor offers, each with the text it shows.</summary>
+        Private Shared Function ComboItems(ri As DevExpress.XtraEditors.Repository.RepositoryItem) As List(Of KeyValuePair(Of Object, String))
+            Dim l As New List(Of KeyValuePair(Of Object, String))
+            Dim lookup = TryCast(ri, DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit)
+            Dim image = TryCast(ri, DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox)
+            If lookup IsNot Nothing Then
+                Dim rows = lookup.GetRows()
+                If rows IsNot Nothing Then
+                    For Each row In rows
+                        l.Add(New KeyValuePair(Of Object, String)(DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit.GetField(row, lookup.ValueMember), Convert.ToString(DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit.GetField(row, lookup.DisplayMember))))
+                    Next
+                End If
+            ElseIf image IsNot Nothing Then
+                For Each it As DevExpress.XtraEditors.Controls.ImageComboBoxItem In image.Items
+                    l.Add(New KeyValuePair(Of Object, String)(it.Value, it.Description))
+                Next
+            Else
+                For Each it In DirectCast(ri, DevExpress.XtraEditors.Repository.RepositoryItemComboBox).Items
+                    Dim ci = TryCast(it, DevExpress.XtraEditors.Controls.ComboBoxItem)
+                    Dim v = If(ci Is Nothing, it, ci.Value)
+                    l.Add(New KeyValuePair(Of Object, String)(v, Convert.ToString(v)))
+                Next
+            End If
+            Return l
         End Function
 
         Private Function SameKind(c As GridColumn, dc As DataGridViewColumn) As Boolean
@@ -566,6 +605,12 @@ Namespace DevExpress.XtraGrid
                 Dim t = FieldType(c)
                 If t IsNot Nothing AndAlso t IsNot GetType(String) AndAlso CStr(value) = "" Then value = Nothing
             End If
+            ' A time editor changes the time of day and keeps the date the cell had.
+            Dim old = v.GetRowCellValue(h, c)
+            If TypeOf c.ColumnEdit Is DevExpress.XtraEditors.Repository.RepositoryItemTimeEdit AndAlso TypeOf old Is Date AndAlso TypeOf value Is String Then
+                Dim t As Date
+                If Date.TryParse(CStr(value), t) Then value = CDate(old).Date.Add(t.TimeOfDay)
+            End If
             _syncing = True
             Try
                 v.SetRowCellValue(h, c, value)
@@ -590,7 +635,55 @@ Namespace DevExpress.XtraGrid
             Dim gv = GView
             If gv Is Nothing OrElse e.ColumnIndex >= _gridColumns.Count Then Return
             Dim c = _gridColumns(e.ColumnIndex)
-            If Not gv.IsDataRow(HandleOf(e.RowIndex)) OrElse Not gv.OptionsBehavior.Editable OrElse gv.OptionsBehavior.ReadOnly OrElse c.OptionsColumn.ReadOnly OrElse Not c.OptionsColumn.AllowEdit Then e.Cancel = True
+            If Not gv.IsDataRow(HandleOf(e.RowIndex)) OrElse Not gv.OptionsBehavior.Editable OrElse gv.OptionsBehavior.ReadOnly OrElse c.OptionsColumn.ReadOnly OrElse Not c.OptionsColumn.AllowEdit Then
+                e.Cancel = True
+            ElseIf Object.Equals(_dgv.Columns(e.ColumnIndex).Tag, "combo") Then
+                e.Cancel = True
+                ShowComboEditor(e.RowIndex, e.ColumnIndex)
+            End If
+        End Sub
+
+        Private Sub _dgv_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles _dgv.CellClick
+            If e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse e.ColumnIndex >= _gridColumns.Count Then Return
+            If Object.Equals(_dgv.Columns(e.ColumnIndex).Tag, "combo") Then _dgv.BeginEdit(False)
+        End Sub
+
+        ''' <summary>A list editor (image combo, lookup, combo) opened over the cell; the chosen item's value goes into the row.</summary>
+        Private Sub ShowComboEditor(rowIndex As Integer, colIndex As Integer)
+            Dim v = View
+            Dim h = HandleOf(rowIndex)
+            Dim c = _gridColumns(colIndex)
+            Dim items = ComboItems(c.ColumnEdit)
+            Dim current = v.GetRowCellValue(h, c)
+            Dim cb As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .DisplayMember = "Value", .Bounds = _dgv.GetCellDisplayRectangle(colIndex, rowIndex, False)}
+            For Each kv In items
+                cb.Items.Add(kv)
+                If Object.Equals(kv.Key, current) OrElse (kv.Key IsNot Nothing AndAlso current IsNot Nothing AndAlso kv.Key.ToString() = current.ToString()) Then cb.SelectedIndex = cb.Items.Count - 1
+            Next
+            Dim done = False
+            Dim close = Sub(commit As Boolean)
+                            If done Then Return
+                            done = True
+                            If commit AndAlso cb.SelectedItem IsNot Nothing Then
+                                v.SetRowCellValue(h, c, DirectCast(cb.SelectedItem, KeyValuePair(Of Object, String)).Key)
+                                If c.ColumnEdit IsNot Nothing Then c.ColumnEdit.RaiseEditValueChanged(c.ColumnEdit, EventArgs.Empty)
+                                v.OnRowUpdated(h)
+                            End If
+                            BeginInvoke(New Action(Sub()
+                                                       _dgv.Controls.Remove(cb)
+                                                       cb.Dispose()
+                                                       _dgv.Focus()
+                                                   End Sub))
+                        End Sub
+            AddHandler cb.SelectionChangeCommitted, Sub() close(True)
+            AddHandler cb.Leave, Sub() close(False)
+            AddHandler cb.KeyDown, Sub(s, ke)
+                                       If ke.KeyCode = Keys.Escape Then close(False)
+                                       If ke.KeyCode = Keys.Enter Then close(True)
+                                   End Sub
+            _dgv.Controls.Add(cb)
+            cb.Focus()
+            cb.DroppedDown = True
         End Sub
 
         Private Sub _dgv_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles _dgv.DataError
@@ -608,6 +701,9 @@ Namespace DevExpress.XtraGrid
             If Not ap.BackColor.IsEmpty Then e.CellStyle.BackColor = ap.BackColor
             If Not ap.ForeColor.IsEmpty Then e.CellStyle.ForeColor = ap.ForeColor : e.CellStyle.SelectionForeColor = ap.ForeColor
             If ap.Font IsNot Nothing AndAlso ap.Options.UseFont Then e.CellStyle.Font = ap.Font
+            If gv.OptionsView.ShowPreview Then
+                e.CellStyle.Alignment = If(e.CellStyle.Alignment = DataGridViewContentAlignment.MiddleRight, DataGridViewContentAlignment.TopRight, If(e.CellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.TopCenter, DataGridViewContentAlignment.TopLeft))
+            End If
             If Not gv.Appearance.FocusedRow.BackColor.IsEmpty Then e.CellStyle.SelectionBackColor = gv.Appearance.FocusedRow.BackColor
             If Not gv.Appearance.FocusedRow.ForeColor.IsEmpty Then e.CellStyle.SelectionForeColor = gv.Appearance.FocusedRow.ForeColor
             If Not gv.OptionsSelection.EnableAppearanceFocusedRow AndAlso Not gv.OptionsSelection.MultiSelect Then
@@ -711,6 +807,20 @@ Namespace DevExpress.XtraGrid
                 End If
             End Using
             e.Handled = True
+        End Sub
+
+        ''' <summary>Writes a row's preview text under its cells.</summary>
+        Private Sub _dgv_RowPostPaint(sender As Object, e As DataGridViewRowPostPaintEventArgs) Handles _dgv.RowPostPaint
+            Dim gv = GView
+            If gv Is Nothing OrElse Not gv.OptionsView.ShowPreview Then Return
+            Dim h = HandleOf(e.RowIndex)
+            If Not gv.IsDataRow(h) Then Return
+            Dim extra = e.RowBounds.Height - _dgv.RowTemplate.Height
+            If extra <= 0 Then Return
+            Dim x = e.RowBounds.X + If(_dgv.RowHeadersVisible, _dgv.RowHeadersWidth, 0) + gv.PreviewIndent + 4
+            Dim r As New Rectangle(x, e.RowBounds.Y + _dgv.RowTemplate.Height - 2, e.RowBounds.Right - x, extra)
+            Dim fore = If(gv.Appearance.Preview.ForeColor.IsEmpty, Color.RoyalBlue, gv.Appearance.Preview.ForeColor)
+            TextRenderer.DrawText(e.Graphics, gv.GetPreviewText(h), _dgv.Font, r, fore, TextFormatFlags.Left Or TextFormatFlags.Top Or TextFormatFlags.WordBreak)
         End Sub
 
         Private Sub PaintFooter(sender As Object, e As PaintEventArgs)
@@ -828,13 +938,6 @@ Namespace DevExpress.XtraGrid
         Private Sub _dgv_ColumnWidthChanged(sender As Object, e As DataGridViewColumnEventArgs) Handles _dgv.ColumnWidthChanged
             _footer.Invalidate()
             If Not _syncing AndAlso e.Column.Index < _gridColumns.Count AndAlso _dgv.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None Then _gridColumns(e.Column.Index).Width = e.Column.Width
-        End Sub
-
-        Private Sub _dgv_CellToolTipTextNeeded(sender As Object, e As DataGridViewCellToolTipTextNeededEventArgs) Handles _dgv.CellToolTipTextNeeded
-            Dim gv = GView
-            If gv Is Nothing OrElse e.RowIndex < 0 OrElse Not gv.OptionsView.ShowPreview Then Return
-            Dim h = HandleOf(e.RowIndex)
-            If gv.IsDataRow(h) Then e.ToolTipText = gv.GetPreviewText(h)
         End Sub
 
         Private Sub NavigatorClick(sender As Object, e As EventArgs)
