@@ -300,7 +300,7 @@ Namespace DevExpress.XtraGrid
                     Dim focused = v.FocusedRowHandle
                     If _dgv.IsCurrentCellInEditMode Then _dgv.CancelEdit()
                     _dgv.RowCount = 0
-                    If _dgv.Columns.Count > 0 Then _dgv.RowCount = v.RowCount
+                    If _dgv.Columns.Count > 0 Then _dgv.RowCount = v.RowCount + If(HasNewItemRow, 1, 0)
                     Dim gvp = TryCast(v, GridView)
                     Dim preview = gvp IsNot Nothing AndAlso gvp.OptionsView.ShowPreview
                     Dim lineH = _dgv.Font.Height
@@ -439,6 +439,18 @@ Namespace DevExpress.XtraGrid
                 dc.HeaderCell.SortGlyphDirection = If(c.SortOrder = DevExpress.Data.ColumnSortOrder.Ascending, SortOrder.Ascending, If(c.SortOrder = DevExpress.Data.ColumnSortOrder.Descending, SortOrder.Descending, SortOrder.None))
             Next
         End Sub
+
+        ''' <summary>An editable view with NewItemRowPosition shows an empty row under the others that adds a row when edited.</summary>
+        Private ReadOnly Property HasNewItemRow As Boolean
+            Get
+                Dim gv = GView
+                Return gv IsNot Nothing AndAlso gv.OptionsView.NewItemRowPosition <> NewItemRowPosition.None AndAlso gv.OptionsBehavior.Editable AndAlso _dataSource IsNot Nothing
+            End Get
+        End Property
+
+        Private Function IsNewItemRow(rowIndex As Integer) As Boolean
+            Return HasNewItemRow AndAlso rowIndex = GView.RowCount
+        End Function
 
         Friend Sub ShowFocusedRow(v As ColumnView)
             If v IsNot _mainView OrElse _syncing Then Return
@@ -635,6 +647,20 @@ Namespace DevExpress.XtraGrid
             Dim gv = GView
             If gv Is Nothing OrElse e.ColumnIndex >= _gridColumns.Count Then Return
             Dim c = _gridColumns(e.ColumnIndex)
+            If IsNewItemRow(e.RowIndex) Then
+                ' Editing the new item row adds a row to the data (InitNewRow fills it) and edits that row.
+                e.Cancel = True
+                Dim col = e.ColumnIndex
+                BeginInvoke(New Action(Sub()
+                                           gv.AddNewRow()
+                                           Dim idx = gv.GetVisibleIndex(gv.FocusedRowHandle)
+                                           If idx >= 0 AndAlso idx < _dgv.RowCount Then
+                                               _dgv.CurrentCell = _dgv.Rows(idx).Cells(col)
+                                               _dgv.BeginEdit(True)
+                                           End If
+                                       End Sub))
+                Return
+            End If
             If Not gv.IsDataRow(HandleOf(e.RowIndex)) OrElse Not gv.OptionsBehavior.Editable OrElse gv.OptionsBehavior.ReadOnly OrElse c.OptionsColumn.ReadOnly OrElse Not c.OptionsColumn.AllowEdit Then
                 e.Cancel = True
             ElseIf Object.Equals(_dgv.Columns(e.ColumnIndex).Tag, "combo") Then
