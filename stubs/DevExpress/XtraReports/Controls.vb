@@ -313,7 +313,7 @@ Namespace DevExpress.XtraReports.UI
 
     Public Class XRLabel
         Inherits XRControl
-        Public ReadOnly Property Summary As New XRSummary
+        Public Property Summary As New XRSummary
         Public Property Multiline As Boolean
         Public Property Angle As Single
     End Class
