@@ -16,6 +16,7 @@ Namespace DigitalReports
         Protected Shared ReadOnly FuenteSubtitulo As New Font("Arial", 10.0!, FontStyle.Bold)
         Protected Shared ReadOnly FuenteCabecera As New Font("Arial", 8.0!, FontStyle.Bold)
         Protected Shared ReadOnly FuenteNormal As New Font("Arial", 8.0!)
+        Protected Shared ReadOnly FuentePequena As New Font("Arial", 7.0!)
         Protected Shared ReadOnly ColorCabecera As Color = Color.LightSteelBlue
         Protected Shared ReadOnly ColorGrupo As Color = Color.FromArgb(230, 236, 245)
 

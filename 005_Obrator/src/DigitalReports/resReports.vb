@@ -33,9 +33,177 @@ Namespace DigitalReports
             End Get
         End Property
 
+        Friend Shared ReadOnly Property ActBaja() As String
+            Get
+                Return ResourceManager.GetString("ActBaja", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActCargo() As String
+            Get
+                Return ResourceManager.GetString("ActCargo", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActConductor() As String
+            Get
+                Return ResourceManager.GetString("ActConductor", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActContratacion() As String
+            Get
+                Return ResourceManager.GetString("ActContratacion", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActCorreo() As String
+            Get
+                Return ResourceManager.GetString("ActCorreo", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActDesde() As String
+            Get
+                Return ResourceManager.GetString("ActDesde", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActDireccion() As String
+            Get
+                Return ResourceManager.GetString("ActDireccion", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActDisponible() As String
+            Get
+                Return ResourceManager.GetString("ActDisponible", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActExcluido() As String
+            Get
+                Return ResourceManager.GetString("ActExcluido", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActFax() As String
+            Get
+                Return ResourceManager.GetString("ActFax", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActFecha() As String
+            Get
+                Return ResourceManager.GetString("ActFecha", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActFirma() As String
+            Get
+                Return ResourceManager.GetString("ActFirma", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActFirmaConductor() As String
+            Get
+                Return ResourceManager.GetString("ActFirmaConductor", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActFirmaEmpresa() As String
+            Get
+                Return ResourceManager.GetString("ActFirmaEmpresa", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActFirmante() As String
+            Get
+                Return ResourceManager.GetString("ActFirmante", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActHasta() As String
+            Get
+                Return ResourceManager.GetString("ActHasta", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActIdentificacion() As String
+            Get
+                Return ResourceManager.GetString("ActIdentificacion", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActMotivo() As String
+            Get
+                Return ResourceManager.GetString("ActMotivo", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActNacimiento() As String
+            Get
+                Return ResourceManager.GetString("ActNacimiento", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActNombreEmpresa() As String
+            Get
+                Return ResourceManager.GetString("ActNombreEmpresa", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActOtroTrabajo() As String
+            Get
+                Return ResourceManager.GetString("ActOtroTrabajo", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActParte1() As String
+            Get
+                Return ResourceManager.GetString("ActParte1", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActPeriodo() As String
+            Get
+                Return ResourceManager.GetString("ActPeriodo", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActPermiso() As String
+            Get
+                Return ResourceManager.GetString("ActPermiso", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActTelefono() As String
+            Get
+                Return ResourceManager.GetString("ActTelefono", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property ActVacaciones() As String
+            Get
+                Return ResourceManager.GetString("ActVacaciones", Culture)
+            End Get
+        End Property
+
         Friend Shared ReadOnly Property Actividad() As String
             Get
                 Return ResourceManager.GetString("Actividad", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property Afiliacion() As String
+            Get
+                Return ResourceManager.GetString("Afiliacion", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property Ano() As String
+            Get
+                Return ResourceManager.GetString("Ano", Culture)
             End Get
         End Property
 
@@ -45,9 +213,63 @@ Namespace DigitalReports
             End Get
         End Property
 
+        Friend Shared ReadOnly Property CCC() As String
+            Get
+                Return ResourceManager.GetString("CCC", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property CIF() As String
+            Get
+                Return ResourceManager.GetString("CIF", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property CT() As String
+            Get
+                Return ResourceManager.GetString("CT", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property CTD() As String
+            Get
+                Return ResourceManager.GetString("CTD", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property CTPausas() As String
+            Get
+                Return ResourceManager.GetString("CTPausas", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property CentroTrabajo() As String
+            Get
+                Return ResourceManager.GetString("CentroTrabajo", Culture)
+            End Get
+        End Property
+
         Friend Shared ReadOnly Property Concepto() As String
             Get
                 Return ResourceManager.GetString("Concepto", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property Cond() As String
+            Get
+                Return ResourceManager.GetString("Cond", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property CondExtNoRealizada() As String
+            Get
+                Return ResourceManager.GetString("CondExtNoRealizada", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property CondPerdida() As String
+            Get
+                Return ResourceManager.GetString("CondPerdida", Culture)
             End Get
         End Property
 
@@ -69,6 +291,54 @@ Namespace DigitalReports
             End Get
         End Property
 
+        Friend Shared ReadOnly Property DescansoMinimo() As String
+            Get
+                Return ResourceManager.GetString("DescansoMinimo", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property Descripcion() As String
+            Get
+                Return ResourceManager.GetString("Descripcion", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property DesdeFecha() As String
+            Get
+                Return ResourceManager.GetString("DesdeFecha", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property DesdeUltimaCond() As String
+            Get
+                Return ResourceManager.GetString("DesdeUltimaCond", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property Dia() As String
+            Get
+                Return ResourceManager.GetString("Dia", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property Dis() As String
+            Get
+                Return ResourceManager.GetString("Dis", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property DisPausas() As String
+            Get
+                Return ResourceManager.GetString("DisPausas", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property Disp() As String
+            Get
+                Return ResourceManager.GetString("Disp", Culture)
+            End Get
+        End Property
+
         Friend Shared ReadOnly Property Disponibilidad() As String
             Get
                 Return ResourceManager.GetString("Disponibilidad", Culture)
@@ -78,6 +348,12 @@ Namespace DigitalReports
         Friend Shared ReadOnly Property Duracion() As String
             Get
                 Return ResourceManager.GetString("Duracion", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property Empresa() As String
+            Get
+                Return ResourceManager.GetString("Empresa", Culture)
             End Get
         End Property
 
@@ -135,6 +411,42 @@ Namespace DigitalReports
             End Get
         End Property
 
+        Friend Shared ReadOnly Property FechaPreaviso() As String
+            Get
+                Return ResourceManager.GetString("FechaPreaviso", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property FechaProxima() As String
+            Get
+                Return ResourceManager.GetString("FechaProxima", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property FechaUltima() As String
+            Get
+                Return ResourceManager.GetString("FechaUltima", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property FinLimite() As String
+            Get
+                Return ResourceManager.GetString("FinLimite", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property Flota() As String
+            Get
+                Return ResourceManager.GetString("Flota", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property FormatoMinutos() As String
+            Get
+                Return ResourceManager.GetString("FormatoMinutos", Culture)
+            End Get
+        End Property
+
         Friend Shared ReadOnly Property Gravedad() As String
             Get
                 Return ResourceManager.GetString("Gravedad", Culture)
@@ -171,9 +483,45 @@ Namespace DigitalReports
             End Get
         End Property
 
+        Friend Shared ReadOnly Property HastaFecha() As String
+            Get
+                Return ResourceManager.GetString("HastaFecha", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property HastaPrimeraCond() As String
+            Get
+                Return ResourceManager.GetString("HastaPrimeraCond", Culture)
+            End Get
+        End Property
+
         Friend Shared ReadOnly Property Hora() As String
             Get
                 Return ResourceManager.GetString("Hora", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property HoraFin() As String
+            Get
+                Return ResourceManager.GetString("HoraFin", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property HoraInicio() As String
+            Get
+                Return ResourceManager.GetString("HoraInicio", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property HorasMuertas() As String
+            Get
+                Return ResourceManager.GetString("HorasMuertas", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property HorasPorPausa() As String
+            Get
+                Return ResourceManager.GetString("HorasPorPausa", Culture)
             End Get
         End Property
 
@@ -195,9 +543,27 @@ Namespace DigitalReports
             End Get
         End Property
 
+        Friend Shared ReadOnly Property Jornada() As String
+            Get
+                Return ResourceManager.GetString("Jornada", Culture)
+            End Get
+        End Property
+
         Friend Shared ReadOnly Property Km() As String
             Get
                 Return ResourceManager.GetString("Km", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property KmActual() As String
+            Get
+                Return ResourceManager.GetString("KmActual", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property KmConductor() As String
+            Get
+                Return ResourceManager.GetString("KmConductor", Culture)
             End Get
         End Property
 
@@ -213,6 +579,36 @@ Namespace DigitalReports
             End Get
         End Property
 
+        Friend Shared ReadOnly Property KmSegundoConductor() As String
+            Get
+                Return ResourceManager.GetString("KmSegundoConductor", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property KmTotal() As String
+            Get
+                Return ResourceManager.GetString("KmTotal", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property KmsPreaviso() As String
+            Get
+                Return ResourceManager.GetString("KmsPreaviso", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property KmsProxima() As String
+            Get
+                Return ResourceManager.GetString("KmsProxima", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property KmsUltima() As String
+            Get
+                Return ResourceManager.GetString("KmsUltima", Culture)
+            End Get
+        End Property
+
         Friend Shared ReadOnly Property Limite() As String
             Get
                 Return ResourceManager.GetString("Limite", Culture)
@@ -225,9 +621,57 @@ Namespace DigitalReports
             End Get
         End Property
 
+        Friend Shared ReadOnly Property Matricula() As String
+            Get
+                Return ResourceManager.GetString("Matricula", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property MaxCond() As String
+            Get
+                Return ResourceManager.GetString("MaxCond", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property Mes() As String
+            Get
+                Return ResourceManager.GetString("Mes", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property Modelo() As String
+            Get
+                Return ResourceManager.GetString("Modelo", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property NIF() As String
+            Get
+                Return ResourceManager.GetString("NIF", Culture)
+            End Get
+        End Property
+
         Friend Shared ReadOnly Property Nivel() As String
             Get
                 Return ResourceManager.GetString("Nivel", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property Nocturno() As String
+            Get
+                Return ResourceManager.GetString("Nocturno", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property NumTarjeta() As String
+            Get
+                Return ResourceManager.GetString("NumTarjeta", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property Observaciones() As String
+            Get
+                Return ResourceManager.GetString("Observaciones", Culture)
             End Get
         End Property
 
@@ -243,9 +687,45 @@ Namespace DigitalReports
             End Get
         End Property
 
+        Friend Shared ReadOnly Property PaisFin() As String
+            Get
+                Return ResourceManager.GetString("PaisFin", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property PaisIni() As String
+            Get
+                Return ResourceManager.GetString("PaisIni", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property Pausa() As String
+            Get
+                Return ResourceManager.GetString("Pausa", Culture)
+            End Get
+        End Property
+
         Friend Shared ReadOnly Property PeriodoDesdeHasta() As String
             Get
                 Return ResourceManager.GetString("PeriodoDesdeHasta", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property PorcCond() As String
+            Get
+                Return ResourceManager.GetString("PorcCond", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property PorcDisp() As String
+            Get
+                Return ResourceManager.GetString("PorcDisp", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property PorcTrab() As String
+            Get
+                Return ResourceManager.GetString("PorcTrab", Culture)
             End Get
         End Property
 
@@ -291,6 +771,12 @@ Namespace DigitalReports
             End Get
         End Property
 
+        Friend Shared ReadOnly Property Semana() As String
+            Get
+                Return ResourceManager.GetString("Semana", Culture)
+            End Get
+        End Property
+
         Friend Shared ReadOnly Property Si() As String
             Get
                 Return ResourceManager.GetString("Si", Culture)
@@ -315,6 +801,30 @@ Namespace DigitalReports
             End Get
         End Property
 
+        Friend Shared ReadOnly Property TNoAprovechado() As String
+            Get
+                Return ResourceManager.GetString("TNoAprovechado", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property TNoProdSemana() As String
+            Get
+                Return ResourceManager.GetString("TNoProdSemana", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property TNoProductivo() As String
+            Get
+                Return ResourceManager.GetString("TNoProductivo", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property TProductivo() As String
+            Get
+                Return ResourceManager.GetString("TProductivo", Culture)
+            End Get
+        End Property
+
         Friend Shared ReadOnly Property Tarjeta() As String
             Get
                 Return ResourceManager.GetString("Tarjeta", Culture)
@@ -333,9 +843,27 @@ Namespace DigitalReports
             End Get
         End Property
 
+        Friend Shared ReadOnly Property TipoRevision() As String
+            Get
+                Return ResourceManager.GetString("TipoRevision", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property TituloActividades() As String
+            Get
+                Return ResourceManager.GetString("TituloActividades", Culture)
+            End Get
+        End Property
+
         Friend Shared ReadOnly Property TituloAnalisisConductor() As String
             Get
                 Return ResourceManager.GetString("TituloAnalisisConductor", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property TituloAnalisisTiempos() As String
+            Get
+                Return ResourceManager.GetString("TituloAnalisisTiempos", Culture)
             End Get
         End Property
 
@@ -357,6 +885,24 @@ Namespace DigitalReports
             End Get
         End Property
 
+        Friend Shared ReadOnly Property TituloHistoricoRevisiones() As String
+            Get
+                Return ResourceManager.GetString("TituloHistoricoRevisiones", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property TituloHoresTreballEfectives() As String
+            Get
+                Return ResourceManager.GetString("TituloHoresTreballEfectives", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property TituloIncidencies() As String
+            Get
+                Return ResourceManager.GetString("TituloIncidencies", Culture)
+            End Get
+        End Property
+
         Friend Shared ReadOnly Property TituloInfraccionesDetalladas() As String
             Get
                 Return ResourceManager.GetString("TituloInfraccionesDetalladas", Culture)
@@ -375,6 +921,42 @@ Namespace DigitalReports
             End Get
         End Property
 
+        Friend Shared ReadOnly Property TituloKmsAnuales() As String
+            Get
+                Return ResourceManager.GetString("TituloKmsAnuales", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property TituloKmsPerConductor() As String
+            Get
+                Return ResourceManager.GetString("TituloKmsPerConductor", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property TituloKmsPerVehicle() As String
+            Get
+                Return ResourceManager.GetString("TituloKmsPerVehicle", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property TituloProximasRevisiones() As String
+            Get
+                Return ResourceManager.GetString("TituloProximasRevisiones", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property TituloResumenTiempos() As String
+            Get
+                Return ResourceManager.GetString("TituloResumenTiempos", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property TituloResumenTiemposEfectivos() As String
+            Get
+                Return ResourceManager.GetString("TituloResumenTiemposEfectivos", Culture)
+            End Get
+        End Property
+
         Friend Shared ReadOnly Property TituloVelocidadDetallada() As String
             Get
                 Return ResourceManager.GetString("TituloVelocidadDetallada", Culture)
@@ -384,6 +966,42 @@ Namespace DigitalReports
         Friend Shared ReadOnly Property Total() As String
             Get
                 Return ResourceManager.GetString("Total", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property TotalConductor() As String
+            Get
+                Return ResourceManager.GetString("TotalConductor", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property TotalGeneral() As String
+            Get
+                Return ResourceManager.GetString("TotalGeneral", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property TotalMes() As String
+            Get
+                Return ResourceManager.GetString("TotalMes", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property TotalSemana() As String
+            Get
+                Return ResourceManager.GetString("TotalSemana", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property TotalVehiculo() As String
+            Get
+                Return ResourceManager.GetString("TotalVehiculo", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property Trab() As String
+            Get
+                Return ResourceManager.GetString("Trab", Culture)
             End Get
         End Property
 
@@ -402,6 +1020,18 @@ Namespace DigitalReports
         Friend Shared ReadOnly Property Vehiculo() As String
             Get
                 Return ResourceManager.GetString("Vehiculo", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property VelMaxima() As String
+            Get
+                Return ResourceManager.GetString("VelMaxima", Culture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property VelMedia() As String
+            Get
+                Return ResourceManager.GetString("VelMedia", Culture)
             End Get
         End Property
 

@@ -1,0 +1,141 @@
+Namespace DigitalReports
+
+    <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+    Partial Class repKmsPerVehicle
+        Inherits repBase
+
+        Friend WithEvents PageHeader As DevExpress.XtraReports.UI.PageHeaderBand
+        Friend WithEvents lblTitulo As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents GroupFlota As DevExpress.XtraReports.UI.GroupHeaderBand
+        Friend WithEvents lblFlotaGrup As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents GroupMatricula As DevExpress.XtraReports.UI.GroupHeaderBand
+        Friend WithEvents lblTexto1 As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents lblMatricula As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents lblTexto2 As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents lblFlota As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents lblTexto3 As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents lblTexto4 As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents lblTexto5 As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents lblTexto6 As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents lblTexto7 As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents lblTexto8 As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents lblTexto9 As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents lblTexto10 As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents GroupHeader As DevExpress.XtraReports.UI.GroupHeaderBand
+        Friend WithEvents txtSetmana As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents lblSetmana As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents lblMonth As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents lblYear As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents lblDay As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents Detail As DevExpress.XtraReports.UI.DetailBand
+        Friend WithEvents lblDia As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents lblConductor As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents xBKms As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents xBNation As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents xEKms As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents xENation As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents lblKmsDriver As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents lblKmsCodriver As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents GroupFooter As DevExpress.XtraReports.UI.GroupFooterBand
+        Friend WithEvents lblTexto11 As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents TotalKms As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents TotalKmsCodriver As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents GroupFooterMatricula As DevExpress.XtraReports.UI.GroupFooterBand
+        Friend WithEvents lblTexto12 As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents VEHKms As DevExpress.XtraReports.UI.XRLabel
+        Friend WithEvents PageFooter As DevExpress.XtraReports.UI.PageFooterBand
+
+        'The layout of the report: bands, labels and the fields its callers bind.
+        <System.Diagnostics.DebuggerStepThrough()> _
+        Private Sub InitializeComponent()
+            Me.Name = "repKmsPerVehicle"
+            Me.lblTitulo = New DevExpress.XtraReports.UI.XRLabel
+            'PageHeader
+            Me.PageHeader = New DevExpress.XtraReports.UI.PageHeaderBand
+            Cabecera(Me.PageHeader, Me.lblTitulo, resReports.TituloKmsPerVehicle)
+            Me.PageHeader.Name = "PageHeader"
+            'GroupFlota
+            Me.GroupFlota = New DevExpress.XtraReports.UI.GroupHeaderBand
+            Me.GroupFlota.Name = "GroupFlota"
+            Me.lblFlotaGrup = Campo("lblFlotaGrup", 0, 2, 707, Nothing, Nothing, FuenteCabecera)
+            Me.GroupFlota.Controls.AddRange(New DevExpress.XtraReports.UI.XRControl() {Me.lblFlotaGrup})
+            Me.GroupFlota.Height = 24
+            Me.GroupFlota.Level = 2
+            Me.GroupFlota.GroupFields.Add(New DevExpress.XtraReports.UI.GroupField("Flota", DevExpress.XtraReports.UI.XRColumnSortOrder.Ascending))
+            'GroupMatricula
+            Me.GroupMatricula = New DevExpress.XtraReports.UI.GroupHeaderBand
+            Me.GroupMatricula.Name = "GroupMatricula"
+            Me.lblTexto1 = Etiqueta("lblTexto1", resReports.Matricula, 0, 2, 90, 18, FuenteCabecera)
+            Me.lblMatricula = Campo("lblMatricula", 90, 2, 350, Nothing, Nothing, FuenteCabecera)
+            Me.lblTexto2 = Etiqueta("lblTexto2", resReports.Flota, 450, 2, 60, 18)
+            Me.lblFlota = Campo("lblFlota", 510, 2, 197)
+            Me.lblTexto3 = Titulo("lblTexto3", resReports.Dia, 0, 24, 90, 30)
+            Me.lblTexto4 = Titulo("lblTexto4", resReports.Conductor, 90, 24, 180, 30)
+            Me.lblTexto5 = Titulo("lblTexto5", resReports.KmInicio, 270, 24, 70, 30)
+            Me.lblTexto5.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
+            Me.lblTexto6 = Titulo("lblTexto6", resReports.PaisIni, 340, 24, 50, 30)
+            Me.lblTexto7 = Titulo("lblTexto7", resReports.KmFin, 390, 24, 70, 30)
+            Me.lblTexto7.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
+            Me.lblTexto8 = Titulo("lblTexto8", resReports.PaisFin, 460, 24, 50, 30)
+            Me.lblTexto9 = Titulo("lblTexto9", resReports.KmConductor, 510, 24, 100, 30)
+            Me.lblTexto9.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
+            Me.lblTexto10 = Titulo("lblTexto10", resReports.KmSegundoConductor, 610, 24, 97, 30)
+            Me.lblTexto10.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
+            Me.GroupMatricula.Controls.AddRange(New DevExpress.XtraReports.UI.XRControl() {Me.lblTexto1, Me.lblMatricula, Me.lblTexto2, Me.lblFlota, Me.lblTexto3, Me.lblTexto4, Me.lblTexto5, Me.lblTexto6, Me.lblTexto7, Me.lblTexto8, Me.lblTexto9, Me.lblTexto10})
+            Me.GroupMatricula.Height = 56
+            Me.GroupMatricula.Level = 1
+            Me.GroupMatricula.GroupFields.Add(New DevExpress.XtraReports.UI.GroupField("Matricula", DevExpress.XtraReports.UI.XRColumnSortOrder.Ascending))
+            'GroupHeader
+            Me.GroupHeader = New DevExpress.XtraReports.UI.GroupHeaderBand
+            Me.GroupHeader.Name = "GroupHeader"
+            Me.txtSetmana = Etiqueta("txtSetmana", resReports.Semana, 0, 2, 60, 18, FuenteCabecera)
+            Me.lblSetmana = Campo("lblSetmana", 60, 2, 200, Nothing, Nothing, FuenteCabecera)
+            Me.lblMonth = Campo("lblMonth", 0, 2, 260, Nothing, Nothing, FuenteCabecera)
+            Me.lblYear = Campo("lblYear", 0, 2, 260, Nothing, Nothing, FuenteCabecera)
+            Me.lblDay = Campo("lblDay", 0, 2, 260, Nothing, Nothing, FuenteCabecera)
+            Me.GroupHeader.Controls.AddRange(New DevExpress.XtraReports.UI.XRControl() {Me.txtSetmana, Me.lblSetmana, Me.lblMonth, Me.lblYear, Me.lblDay})
+            Me.GroupHeader.Height = 22
+            Me.GroupHeader.Level = 0
+            'Detail
+            Me.Detail = New DevExpress.XtraReports.UI.DetailBand
+            Me.Detail.Name = "Detail"
+            Me.lblDia = Campo("lblDia", 0, 0, 90)
+            Me.lblConductor = Campo("lblConductor", 90, 0, 180)
+            Me.xBKms = Campo("xBKms", 270, 0, 70)
+            Me.xBKms.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
+            Me.xBNation = Campo("xBNation", 340, 0, 50)
+            Me.xEKms = Campo("xEKms", 390, 0, 70)
+            Me.xEKms.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
+            Me.xENation = Campo("xENation", 460, 0, 50)
+            Me.lblKmsDriver = Campo("lblKmsDriver", 510, 0, 100)
+            Me.lblKmsDriver.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
+            Me.lblKmsCodriver = Campo("lblKmsCodriver", 610, 0, 97)
+            Me.lblKmsCodriver.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
+            Me.Detail.Controls.AddRange(New DevExpress.XtraReports.UI.XRControl() {Me.lblDia, Me.lblConductor, Me.xBKms, Me.xBNation, Me.xEKms, Me.xENation, Me.lblKmsDriver, Me.lblKmsCodriver})
+            Me.Detail.Height = 18
+            'GroupFooter
+            Me.GroupFooter = New DevExpress.XtraReports.UI.GroupFooterBand
+            Me.GroupFooter.Name = "GroupFooter"
+            Me.lblTexto11 = Etiqueta("lblTexto11", resReports.TotalSemana, 0, 2, 510, 18, FuenteCabecera)
+            Me.TotalKms = Total("TotalKms", 510, 2, 100, DevExpress.XtraReports.UI.SummaryRunning.Group)
+            Me.TotalKmsCodriver = Total("TotalKmsCodriver", 610, 2, 97, DevExpress.XtraReports.UI.SummaryRunning.Group)
+            Me.GroupFooter.Controls.AddRange(New DevExpress.XtraReports.UI.XRControl() {Me.lblTexto11, Me.TotalKms, Me.TotalKmsCodriver})
+            Me.GroupFooter.Height = 22
+            Me.GroupFooter.Level = 0
+            'GroupFooterMatricula
+            Me.GroupFooterMatricula = New DevExpress.XtraReports.UI.GroupFooterBand
+            Me.GroupFooterMatricula.Name = "GroupFooterMatricula"
+            Me.lblTexto12 = Etiqueta("lblTexto12", resReports.TotalVehiculo, 0, 2, 510, 18, FuenteCabecera)
+            Me.VEHKms = Total("VEHKms", 510, 2, 100, DevExpress.XtraReports.UI.SummaryRunning.Group)
+            Me.GroupFooterMatricula.Controls.AddRange(New DevExpress.XtraReports.UI.XRControl() {Me.lblTexto12, Me.VEHKms})
+            Me.GroupFooterMatricula.Height = 26
+            Me.GroupFooterMatricula.Level = 1
+            'PageFooter
+            Me.PageFooter = New DevExpress.XtraReports.UI.PageFooterBand
+            Pie(Me.PageFooter)
+            Me.Bands.AddRange(New DevExpress.XtraReports.UI.Band() {Me.PageHeader, Me.GroupFlota, Me.GroupMatricula, Me.GroupHeader, Me.Detail, Me.GroupFooter, Me.GroupFooterMatricula, Me.PageFooter})
+        End Sub
+
+    End Class
+
+End Namespace
