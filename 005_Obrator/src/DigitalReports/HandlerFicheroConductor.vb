@@ -44,26 +44,20 @@ Namespace DigitalReports
             Dim volcado As New VolcadoContenido(rep)
             Dim c As FileCard = Card
             volcado.Seccion(resReports.SeccionFichero, Function() New With {.Fichero = NombreFichero, .Generacion = c.Generation, .FechaCreacion = c.CreationDate, .FechaTransferencia = c.TransferDate, _
-                                                                            .FicheroValido = c.IsFileValid, .FirmaValida = c.IsSignatureValid, .CertificadoValido = c.IsCertificateValid, .Error = c.MessageError})
+                                                                            .FirmaValida = c.IsSignatureValid, .TodosLosBloques = c.ExistAllBlocks, .FechaMinimaValida = c.MinimumValidDate})
+            volcado.Seccion("Errors", Function() c.Errors)
             volcado.Seccion("ApplicationIdentification", Function() c.ApplicationIdentification)
-            volcado.Seccion("CardIccIdentification", Function() c.CardIccIdentification)
-            volcado.Seccion("CardChipIdentification", Function() c.CardChipIdentification)
             volcado.Seccion("Identification", Function() c.Identification)
             volcado.Seccion("DrivingLicenseInfo", Function() c.DrivingLicenseInfo)
             volcado.Seccion("EventsData", Function() c.EventsData)
             volcado.Seccion("FaultsData", Function() c.FaultsData)
             volcado.Seccion("ActivityData", Function() CreateCommon.LoadTimeActivities(c))
             volcado.Seccion("VehiclesUsed", Function() c.VehiclesUsed)
-            volcado.Seccion("VehicleUnitsUsed", Function() c.VehicleUnitsUsed)
             volcado.Seccion("Places", Function() c.Places)
             volcado.Seccion("GNSSPlaces", Function() c.GNSSPlaces)
-            volcado.Seccion("CurrentUsage", Function() c.CurrentUsage)
             volcado.Seccion("ControlActivity", Function() c.ControlActivity)
             volcado.Seccion("CardDownload", Function() c.CardDownload)
-            volcado.Seccion("SpecificConditions", Function() c.SpecificConditions)
-            volcado.Seccion("BorderCrossings", Function() c.BorderCrossings)
-            volcado.Seccion("LoadUnloadOperations", Function() c.LoadUnloadOperations)
-            volcado.Seccion("LoadTypeEntries", Function() c.LoadTypeEntries)
+            volcado.Seccion("SpecificConditions", Function() c.SpecificConditionsPeriods)
             rep.Construir()
             Return rep
         End Function
@@ -105,16 +99,21 @@ Namespace DigitalReports
                 Dim fila As FilaListado = AnalisisFichero.Fila(rep, 1, resReports.SeccionDias, resReports.Fecha, resReports.Vehiculo, resReports.KmInicio, resReports.KmFin, resReports.Km, _
                                                               resReports.Conduccion, resReports.Trabajo, resReports.Disponibilidad, resReports.Descanso)
                 Dim vehiculo As String = If(d.Vehicle Is Nothing, String.Empty, d.Vehicle.ToString)
-                fila.Valores(d.DateDay.ToString("ddd dd/MM/yyyy"), vehiculo, d.BeginKms, d.EndKms, d.GetKmsDriven, AnalisisFichero.Minutos(d.GetMinutesDrive), AnalisisFichero.Minutos(d.GetMinutesWork), _
-                             AnalisisFichero.Minutos(d.GetMinutesAvailable), AnalisisFichero.Minutos(d.GetMinutesPause))
+                fila.Valores(d.DateDay.ToString("ddd dd/MM/yyyy"), vehiculo, d.BeginKms, d.EndKms, d.GetKmsDriven, DigitalTacho.Util.GethhmmFromMinutes(d.GetMinutesDrive), DigitalTacho.Util.GethhmmFromMinutes(d.GetMinutesWork), _
+                             DigitalTacho.Util.GethhmmFromMinutes(d.GetMinutesAvailable), DigitalTacho.Util.GethhmmFromMinutes(d.GetMinutesPause))
             Next
 
             For i As Integer = 0 To actividades.Count - 1
                 Dim act As TimeActivity = actividades(i)
                 Dim fila As FilaListado = AnalisisFichero.Fila(rep, 2, resReports.SeccionActividades, resReports.FechaInicio, resReports.FechaFin, resReports.Actividad, resReports.Duracion, _
                                                               resReports.Ranura, resReports.Manual)
-                fila.Valores(act.DateStart.ToString("dd/MM/yyyy HH:mm"), act.DateFinish.ToString("dd/MM/yyyy HH:mm"), act.ActividadNombreLargo, ManagerRepInfracciones.Duracion(act.Duracion), _
-                             act.CardSlotNumber.ToString, If(act.IsManual, resReports.Si, String.Empty))
+                ' An activity lasts until the next one starts; the last one's end is not known.
+                Dim fin As String = String.Empty, duracion As String = String.Empty
+                If i < actividades.Count - 1 Then
+                    fin = actividades(i + 1).DateStart.ToString("dd/MM/yyyy HH:mm")
+                    duracion = ManagerRepInfracciones.Duracion(actividades(i + 1).DateStart - act.DateStart)
+                End If
+                fila.Valores(act.DateStart.ToString("dd/MM/yyyy HH:mm"), fin, act.ActividadNombreLargo, duracion, act.CardSlotNumber.ToString, If(act.IsManual, resReports.Si, String.Empty))
                 If colores IsNot Nothing Then fila.Color = colores.De(act)
             Next
 
@@ -127,7 +126,8 @@ Namespace DigitalReports
                 fila.Valores(inf.DescripcionNivel, inf.Nombre, inf.FechaInicio.ToString("dd/MM/yyyy HH:mm"), inf.FechaFin.ToString("dd/MM/yyyy HH:mm"), ManagerRepInfracciones.Duracion(inf.Duracion), inf.ImporteSancion)
             Next
             If infracciones.Count = 0 Then
-                AnalisisFichero.Fila(rep, 3, resReports.SeccionInfracciones, String.Empty).Valores(resReports.SinInfracciones)
+                AnalisisFichero.Fila(rep, 3, resReports.SeccionInfracciones, resReports.Nivel, resReports.Infraccion, resReports.FechaInicio, resReports.FechaFin, _
+                                     resReports.Duracion, resReports.Importe).Valores(resReports.SinInfracciones)
             End If
             rep.Construir()
             Return rep
@@ -173,11 +173,6 @@ Namespace DigitalReports
             f.Agrupar(1, seccion, nombre)
             f.Titulos(titulos)
             Return f
-        End Function
-
-        ''' <summary>Minutes as hours and minutes (h:mm).</summary>
-        Friend Shared Function Minutos(ByVal total As Integer) As String
-            Return String.Format("{0}:{1:00}", total \ 60, total Mod 60)
         End Function
 
     End Class

@@ -140,10 +140,10 @@ Namespace DigitalReports
             Next
 
             For Each a As ActivityComplete In If(v.getActivities, New List(Of ActivityComplete))
-                If a.DateActivity > fechaMaxima Then Continue For
+                If a.TimeActivity > fechaMaxima Then Continue For
                 Dim fila As FilaListado = AnalisisFichero.Fila(rep, 2, resReports.SeccionActividades, resReports.FechaInicio, resReports.Actividad, resReports.Duracion, resReports.Ranura, _
                                                               resReports.EstadoTarjeta, resReports.RegimenConduccion)
-                fila.Valores(a.DateActivity.ToString("dd/MM/yyyy HH:mm"), a.Activitat, a.Duration, a.CardSlotDescription, a.EstatTarjeta, a.NomRegimConduccio)
+                fila.Valores(a.TimeActivity.ToString("dd/MM/yyyy HH:mm"), a.Activitat, a.Duration, a.CardSlotDescription, a.EstatTarjeta, a.NomRegimConduccio)
                 If colores IsNot Nothing Then fila.Color = colores.De(a.Type)
             Next
 
@@ -162,7 +162,8 @@ Namespace DigitalReports
                              If(ex.DriverSlotBegin Is Nothing, String.Empty, ex.DriverSlotBegin.ToString), ex.SimilarEventsNumber)
             Next
             If excesos.Count = 0 Then
-                AnalisisFichero.Fila(rep, 4, resReports.SeccionInfracciones, String.Empty).Valores(resReports.SinInfracciones)
+                AnalisisFichero.Fila(rep, 4, resReports.SeccionInfracciones, resReports.FechaInicio, resReports.FechaFin, resReports.VelocidadMaxima, resReports.VelocidadMedia, _
+                                     resReports.Tarjeta, resReports.Eventos).Valores(resReports.SinInfracciones)
             End If
             rep.Construir()
             Return rep

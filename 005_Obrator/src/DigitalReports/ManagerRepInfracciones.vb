@@ -68,7 +68,12 @@ Namespace DigitalReports
                     If m_DetalleActividades AndAlso inf.ActividadesRelacionadas IsNot Nothing Then
                         For Each act As TimeActivity In inf.ActividadesRelacionadas
                             Dim filaAct As FilaListado = NuevaFila(rep, nFlota, item.Flota, nConductor, conductor)
-                            filaAct.Valores(String.Empty, "   " & act.ActividadNombreLargo, act.DateStart, act.DateFinish, Duracion(act.Duracion))
+                            ' An activity whose end is not set shows its start only.
+                            If act.DateFinish > act.DateStart Then
+                                filaAct.Valores(String.Empty, "   " & act.ActividadNombreLargo, act.DateStart, act.DateFinish, Duracion(act.DateFinish - act.DateStart))
+                            Else
+                                filaAct.Valores(String.Empty, "   " & act.ActividadNombreLargo, act.DateStart)
+                            End If
                             filaAct.Color = m_Colores.De(act)
                         Next
                     End If

@@ -32,9 +32,9 @@ Namespace DigitalReports
         Public Shared Sub PreviewReport(ByVal printingSystem As PrintingSystem, Optional ByVal dialog As Boolean = False)
             If printingSystem Is Nothing Then Exit Sub
             If dialog Then
-                printingSystem.PreviewRibbonFormEx.ShowDialog()
+                printingSystem.ShowPreviewDialog()
             Else
-                printingSystem.PreviewRibbonFormEx.Show()
+                printingSystem.ShowPreview()
             End If
         End Sub
 

@@ -33,17 +33,17 @@ Namespace DigitalReports
                 Linea(nombre, String.Empty, resReports.SinDatos)
             ElseIf EsSimple(valor) Then
                 Linea(nombre, nombre, Formatear(valor))
-            ElseIf TypeOf valor Is IEnumerable Then
-                Lista(nombre, String.Empty, DirectCast(valor, IEnumerable))
-            ElseIf TypeOf Leer(valor, "Items") Is IEnumerable Then
-                Lista(nombre, String.Empty, DirectCast(Leer(valor, "Items"), IEnumerable))
+            ElseIf Elementos(valor) IsNot Nothing Then
+                Lista(nombre, String.Empty, Elementos(valor))
+            ElseIf Leer(valor, "Items") IsNot Nothing AndAlso Elementos(Leer(valor, "Items")) IsNot Nothing Then
+                Lista(nombre, String.Empty, Elementos(Leer(valor, "Items")))
             Else
                 For Each p As PropertyInfo In Propiedades(valor)
                     Dim v As Object = Leer(valor, p.Name)
                     If v Is Nothing OrElse EsSimple(v) Then
                         Linea(nombre, p.Name, Formatear(v))
-                    ElseIf TypeOf v Is IEnumerable Then
-                        Lista(nombre, p.Name & " ", DirectCast(v, IEnumerable))
+                    ElseIf Elementos(v) IsNot Nothing Then
+                        Lista(nombre, p.Name & " ", Elementos(v))
                     Else
                         Linea(nombre, p.Name, Describir(v))
                     End If
@@ -73,13 +73,13 @@ Namespace DigitalReports
         Friend Shared Function Describir(ByVal obj As Object) As String
             If obj Is Nothing OrElse EsSimple(obj) Then Return Formatear(obj)
             Dim toStr As MethodInfo = obj.GetType.GetMethod("ToString", Type.EmptyTypes)
-            If toStr IsNot Nothing AndAlso toStr.DeclaringType IsNot GetType(Object) AndAlso Not TypeOf obj Is IEnumerable Then
+            If toStr IsNot Nothing AndAlso toStr.DeclaringType IsNot GetType(Object) AndAlso Elementos(obj) Is Nothing Then
                 Return obj.ToString
             End If
             Dim partes As New List(Of String)
             For Each p As PropertyInfo In Propiedades(obj)
                 Dim v As Object = Leer(obj, p.Name)
-                If v Is Nothing OrElse TypeOf v Is IEnumerable AndAlso Not TypeOf v Is String Then Continue For
+                If v Is Nothing OrElse Elementos(v) IsNot Nothing Then Continue For
                 If EsSimple(v) Then
                     partes.Add(p.Name & ": " & Formatear(v))
                 Else
@@ -88,6 +88,23 @@ Namespace DigitalReports
                 End If
             Next
             Return String.Join("; ", partes)
+        End Function
+
+        ''' <summary>
+        ''' The records of a list: an enumerable one, or one that has Count and an Item(index) (the
+        ''' file's own collections); Nothing for anything else.
+        ''' </summary>
+        Private Shared Function Elementos(ByVal obj As Object) As IEnumerable
+            If obj Is Nothing OrElse TypeOf obj Is String Then Return Nothing
+            If TypeOf obj Is IEnumerable Then Return DirectCast(obj, IEnumerable)
+            Dim item As PropertyInfo = obj.GetType.GetProperty("Item", BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase, Nothing, Nothing, New Type() {GetType(Integer)}, Nothing)
+            Dim cuenta As Object = Leer(obj, "Count")
+            If item Is Nothing OrElse Not TypeOf cuenta Is Integer Then Return Nothing
+            Dim lista As New List(Of Object)
+            For i As Integer = 0 To CInt(cuenta) - 1
+                lista.Add(item.GetValue(obj, New Object() {i}))
+            Next
+            Return lista
         End Function
 
         Private Shared Function Propiedades(ByVal obj As Object) As IEnumerable(Of PropertyInfo)
