@@ -55,7 +55,7 @@ Public Class CompresBackup
 
         Try
 
-            Dim crc As New ICSharpCode.SharpZipLib.Checksums.Crc32
+            Dim crc As New ICSharpCode.SharpZipLib.Checksum.Crc32
             Dim strmZipOutputStream As ICSharpCode.SharpZipLib.Zip.ZipOutputStream
 
             Dim zipEntry As ICSharpCode.SharpZipLib.Zip.ZipEntry

@@ -147,7 +147,7 @@ Public Class frmActivitatsMensuals
 
     Private Sub InitializeToolTipController()
         mToolTipController.Appearance.BackColor = Color.LightYellow
-        mToolTipController.Appearance.Font = New System.Drawing.Font("Trebuchet MS", 12.0!, Drawing.FontStyle.Bold, Drawing.GraphicsUnit.Point, CType(0, Byte))
+        mToolTipController.Appearance.Font = New System.Drawing.Font("Trebuchet MS", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         mToolTipController.Appearance.Options.UseBackColor = True
         mToolTipController.Appearance.Options.UseFont = True
         ' A delay of 1 ms shows the hint almost immediately on hover.

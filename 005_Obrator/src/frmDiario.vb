@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports DigitalData
 Imports DigitalData.Reports
-Imports Toolbox
+Imports Obrator.Toolbox
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraScheduler
 
