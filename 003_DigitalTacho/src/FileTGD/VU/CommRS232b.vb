@@ -197,7 +197,6 @@ Namespace FileTGD.VU
             _text &= m_SerialPort.StopBits.ToString
             _text &= " [BufferRead-Size:" & m_SerialPort.ReadBufferSize.ToString & "]"
             _text &= " [BufferWrite-Size:" & m_SerialPort.WriteBufferSize.ToString & "]"
-            _text &= " [ReceivedBytesThreshold: " & m_SerialPort.ReceivedBytesThreshold.ToString & "]"
             Return _text
         End Function
         Public Sub ClearBuffer()
