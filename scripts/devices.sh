@@ -33,12 +33,17 @@ build() {
 }
 
 # device <name> <port link> <command...>: socat joins the command to a new pseudo-terminal at <port link> each time
-# the program opens it.
+# the program opens it (socat looks every 50 ms). EARLY=1: the command starts before the program opens the port, and
+# what it has sent by then arrives at once (the disc reader announces itself within the 600 ms AnalogReader waits).
 device() {
   local name=$1 link=$2; shift 2
   if [ -f "$RUN/$name.pid" ] && kill -0 "$(cat "$RUN/$name.pid")" 2>/dev/null; then return 0; fi
-  setsid bash -c 'while true; do socat "pty,link=$0,raw,echo=0,wait-slave" "EXEC:$1" ; sleep 0.2; done' \
-    "$link" "$*" >"$RUN/$name.log" 2>&1 < /dev/null &
+  local pty="pty,link=$link,raw,echo=0,wait-slave,pty-interval=0.05"
+  if [ -n "$EARLY" ]; then
+    setsid bash -c 'while true; do socat "EXEC:$1" "$0" ; sleep 0.2; done' "$pty" "$*" >"$RUN/$name.log" 2>&1 < /dev/null &
+  else
+    setsid bash -c 'while true; do socat "$0" "EXEC:$1" ; sleep 0.2; done' "$pty" "$*" >"$RUN/$name.log" 2>&1 < /dev/null &
+  fi
   echo $! >"$RUN/$name.pid"
   for i in $(seq 1 20); do [ -e "$link" ] && return 0; sleep 0.25; done
   echo "devices.sh: $name did not make $link (see $RUN/$name.log)" >&2
@@ -49,7 +54,7 @@ one() {
   case "$1" in
     analog)
       build stubs/AnalogReaderDevice AnalogReaderDevice.vbproj AnalogReaderDevice.exe || return 1
-      device analog "${OBRATOR_ANALOG_PORT:-/tmp/obrator-analogreader}" mono "$PWD/stubs/AnalogReaderDevice/bin/Debug/AnalogReaderDevice.exe" \
+      EARLY=1 device analog "${OBRATOR_ANALOG_PORT:-/tmp/obrator-analogreader}" mono "$PWD/stubs/AnalogReaderDevice/bin/Debug/AnalogReaderDevice.exe" \
         "${OBRATOR_ANALOG_DISC:-$PWD/stubs/AnalogReaderDevice/data/disc.txt}" ;;
     vu)
       build stubs/VuDevice VuDevice.vbproj VuDevice.exe || return 1

@@ -41,7 +41,7 @@ Public Class AnalogReader
 #Region "Variables de instancia"
 
     ''' <summary>
-    ''' SerialPort raises DataReceived on a secondary thread, so ActivityReceived handlers and the
+    ''' The port is read on a thread of its own (OpenChannel), so ActivityReceived handlers and the
     ''' m_initialized update also run off the UI thread.
     ''' </summary>
     Private WithEvents sp As SerialPort
@@ -167,6 +167,18 @@ Public Class AnalogReader
             ' moves on to the next setting.
             sp.Open()
             sp.DtrEnable = True
+            ' Mono's SerialPort raises no DataReceived: this thread reads the data until the port closes.
+            Dim reading As New Threading.Thread(Sub()
+                                                    Try
+                                                        While sp.IsOpen
+                                                            ReadData()
+                                                            Threading.Thread.Sleep(20)
+                                                        End While
+                                                    Catch ex As Exception When Not sp.IsOpen
+                                                    End Try
+                                                End Sub)
+            reading.IsBackground = True
+            reading.Start()
             ' This wait gives the reader time to answer before AutoConfigure checks Initialized
             ' again.
             Threading.Thread.Sleep(100)
@@ -237,7 +249,7 @@ Public Class AnalogReader
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub _port_DataReceived(ByVal sender As Object, ByVal e As SerialDataReceivedEventArgs) Handles sp.DataReceived
+    Private Sub _port_DataReceived(ByVal sender As Object, ByVal e As SerialDataReceivedEventArgs)
         ReadData()
     End Sub
 

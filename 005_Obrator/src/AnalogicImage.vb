@@ -284,7 +284,7 @@ Public Class AnalogicImage
 
             bmpGenerete = Scanner.CleanImage.DoClean(bmpGenerete)
 
-            fichImagenGenerada = My.Settings.PathIMGTemp & "\" & System.IO.Path.GetFileNameWithoutExtension(Me.m_imgOriginal) & "_" & i.ToString & ".bmp"
+            fichImagenGenerada = System.IO.Path.Combine(My.Settings.PathIMGTemp, System.IO.Path.GetFileNameWithoutExtension(Me.m_imgOriginal) & "_" & i.ToString & ".bmp")
 
             bmpGenerete.Save(fichImagenGenerada, Imaging.ImageFormat.Bmp)
 

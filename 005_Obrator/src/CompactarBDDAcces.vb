@@ -22,7 +22,7 @@ Public Class CompactarBDDAcces
         ' outside the Try, so their errors reach the caller.
         File.Delete(tempBDD)
 
-        objJRO = Activator.CreateInstance(Type.GetTypeFromProgID("JRO.JetEngine"))
+        objJRO = CreateObject("JRO.JetEngine")
         args = New Object() {"Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & path_to_bdd & ";Jet OLEDB:Engine Type=5", _
                                 "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & tempBDD & ";Jet OLEDB:Engine Type=5"}
 
@@ -45,7 +45,7 @@ Public Class CompactarBDDAcces
             result = False
         End Try
 
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(objJRO)
+        If System.Runtime.InteropServices.Marshal.IsComObject(objJRO) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objJRO)
         objJRO = Nothing
         Return result
 

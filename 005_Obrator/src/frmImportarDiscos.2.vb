@@ -319,7 +319,7 @@ Partial Public Class frmImportarDiscos
             ' appended with no separator (img_<stamp>1, img_<stamp>2, and so on). Date.Now is read
             ' again on each pass, so the stamp can change between tries.
             fileNameWithoutExt = "img_" & String.Format("{0:yyyyMMdd_HHmmss}", Date.Now) & nextIdx
-            pathPresel = My.Settings.PathIMGTemp & "\" & fileNameWithoutExt & ".bmp"
+            pathPresel = System.IO.Path.Combine(My.Settings.PathIMGTemp, fileNameWithoutExt & ".bmp")
             If File.Exists(pathPresel) = False Then Exit Do
             cont += 1
             nextIdx = cont.ToString
@@ -393,8 +393,8 @@ Partial Public Class frmImportarDiscos
 
     Private Sub ListBoxImagenesPendientes_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBoxImagenesPendientes.SelectedIndexChanged
         ' The list holds file names only, so the folder is prefixed again here.
-        Dim imgPath As String = Me.iPathImg.Text & "\" & _
-           Me.ListBoxImagenesPendientes.SelectedItem.ToString
+        Dim imgPath As String = System.IO.Path.Combine(Me.iPathImg.Text, _
+           Me.ListBoxImagenesPendientes.SelectedItem.ToString)
         ShowImage(imgPath)
     End Sub
 

@@ -15,7 +15,8 @@ Public Class Manager
     Private m_AcquireImage As Obrator.AnalogDisk.Config.AcquireImageClass = Nothing
     Private m_DividerImage As Obrator.AnalogDisk.Config.DividerCutImageClass = Nothing
 
-    Private m_PathFileName As String = "C:\vb2005\ObratorAnalogic\Inbox\pepe.xml"
+    ' The configuration that ships beside the program.
+    Private m_PathFileName As String = System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AnalogDisk.xml")
 #End Region
 
 #Region "Constants"

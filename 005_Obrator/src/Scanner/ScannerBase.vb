@@ -270,7 +270,7 @@ Public MustInherit Class ScannerBase
 
     Friend Sub New()
         ' Fixed file name in the application folder, the same for every instance.
-        m_FileBitmapTemporal = My.Application.Info.DirectoryPath & "\$image.bmp"
+        m_FileBitmapTemporal = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "$image.bmp")
     End Sub
 
 #Region " Properties "

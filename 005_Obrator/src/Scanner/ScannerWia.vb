@@ -28,6 +28,80 @@ Public Class ScannerWIA
     Private Shared Function pGetDeviceID(ByVal oScannerDevice As WIA.Device) As String
         Return oScannerDevice.DeviceID
     End Function
+
+    ''' <summary>
+    ''' The scanners WIA lists, each with the ranges of its scanning item. Frame ranges are in mm,
+    ''' as FramePaperMM, from the item's extents in pixels at its resolution.
+    ''' </summary>
+    Friend Shared Function GetAllDevices() As DeviceCollection
+        Dim oDevices As New DeviceCollection()
+        For Each oInfo As WIA.DeviceInfo In New WIA.DeviceManager().DeviceInfos
+            If oInfo.Type <> WIA.WiaDeviceType.ScannerDeviceType Then Continue For
+            Dim oScannerDevice As WIA.Device = oInfo.Connect()
+            Dim oDevice As New Device(pGetDeviceID(oScannerDevice), TypeScanner, pGetText(oInfo.Properties, "Name"), _
+                                      pGetText(oInfo.Properties, "WIA Version"), pGetText(oInfo.Properties, "Manufacturer"), _
+                                      pGetText(oInfo.Properties, "Description"))
+            Dim oItem As WIA.Item = oScannerDevice.Items(1)
+            Dim dpi As Integer = CInt(oItem.Properties(fHorizontalResolution).Value)
+            With oDevice.Ranges
+                .ColorType = pGetRange(oItem, fCurrentIntent)
+                .HorizontalResolution = pGetRange(oItem, fHorizontalResolution)
+                .VerticalResolution = pGetRange(oItem, fVerticalResolution)
+                .Brightness = pGetRange(oItem, fBrightness)
+                .Contrast = pGetRange(oItem, fContrast)
+                .Threshold = pGetRange(oItem, fThreshold)
+                .FrameLeft = pGetRange(oItem, fFrameLeft, dpi)
+                .FrameTop = pGetRange(oItem, fFrameTop, dpi)
+                .FrameRight = pGetRange(oItem, fFrameRight, dpi)
+                .FrameBottom = pGetRange(oItem, fFrameBottom, dpi)
+            End With
+            oDevices.Add(oDevice)
+        Next
+        Return oDevices
+    End Function
+
+    Private Shared Function pGetText(ByVal _Properties As WIA.Properties, ByVal _Name As String) As String
+        If Not _Properties.Exists(_Name) Then Return String.Empty
+        Return CStr(_Properties(_Name).Value)
+    End Function
+
+    ''' <summary>
+    ''' Nothing when the item lacks the property. With _Dpi, pixels become whole mm, rounded
+    ''' inwards so that the mm converted back stay within the item's range.
+    ''' </summary>
+    Private Shared Function pGetRange(ByVal _Item As WIA.Item, ByVal _Name As String, Optional ByVal _Dpi As Integer = 0) As DeviceRangeProperty
+        If Not _Item.Properties.Exists(_Name) Then Return Nothing
+        Dim oProperty As WIA.Property = _Item.Properties(_Name)
+        Dim oMin As Integer = oProperty.SubTypeMin
+        Dim oMax As Integer = oProperty.SubTypeMax
+        Dim oDefault As Integer = CInt(oProperty.SubTypeDefault)
+        If _Dpi > 0 Then
+            oMin = CInt(Math.Ceiling(oMin * 25.4 / _Dpi))
+            oMax = CInt(Math.Floor(oMax * 25.4 / _Dpi))
+            oDefault = CInt(Math.Floor(oDefault * 25.4 / _Dpi))
+        End If
+        Return New DeviceRangeProperty(oMin, oMax, oDefault, oProperty.IsReadOnly, _Name)
+    End Function
+
+    ''' <summary>
+    ''' The scanning item of the WIA device with the device's ID; Nothing when that device is not
+    ''' connected.
+    ''' </summary>
+    Private Function pGetScannerItemWIA(ByVal _Device As Device) As WIA.Item
+        For Each oInfo As WIA.DeviceInfo In New WIA.DeviceManager().DeviceInfos
+            If oInfo.DeviceID = _Device.DeviceID Then Return oInfo.Connect().Items(1)
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Sets the item's property the range names; a property the device lacks or keeps read-only
+    ''' is left as it is.
+    ''' </summary>
+    Private Sub pSetPropertiesX(ByVal _Item As WIA.Item, ByVal _Range As DeviceRangeProperty, ByVal _Value As Integer)
+        If _Range Is Nothing OrElse _Range.IsReadOnly Then Exit Sub
+        _Item.Properties(_Range.PropertyWIA).Value = _Value
+    End Sub
 #End Region
 
 #Region "Adquirir imagenes"

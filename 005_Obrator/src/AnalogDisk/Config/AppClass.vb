@@ -11,8 +11,8 @@ Namespace AnalogDisk.Config
         ''' <summary>
         ''' These defaults stay until LoadXML finds the matching attributes.
         ''' </summary>
-        Public PathInboxDivider As String = "d:\ObratorAnalogic\Inbox_Divider\"
-        Public PathInboxDefinitive As String = "d:\ObratorAnalogic\Inbox\"
+        Public PathInboxDivider As String = My.Settings.PathIMGTemp & "\"
+        Public PathInboxDefinitive As String = My.Settings.PathIMGDef & "\"
 
         Private Const XML_GENERAL As String = "App"
 
