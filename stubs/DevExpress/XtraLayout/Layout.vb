@@ -474,20 +474,24 @@ Namespace DevExpress.XtraLayout
         Public ReadOnly Property OptionsItemText As New OptionsItemText
         Public ReadOnly Property AppearanceGroup As New AppearanceObject
 
-        ''' <summary>Where the items start inside the group: the margins left around the designed items.</summary>
-        Friend Function ClientOffset() As Point
+        ''' <summary>
+        ''' Where the items start inside the group: the side margin left around the designed items, and
+        ''' below a caption as much more as the group's height leaves room for.
+        ''' </summary>
+        Friend Function ClientOffset(ByVal isPage As Boolean) As Point
             Dim w As Integer = 0, h As Integer = 0
             For Each it As BaseLayoutItem In mItems
                 w = Math.Max(w, it.Location.X + it.Size.Width)
                 h = Math.Max(h, it.Location.Y + it.Size.Height)
             Next
             Dim left As Integer = Math.Max(0, (Size.Width - w) \ 2)
-            Dim top As Integer = Math.Max(0, Size.Height - h - left)
+            Dim caption As Integer = If(Not isPage AndAlso mBorders AndAlso TextVisible, 20, 0)
+            Dim top As Integer = Math.Min(left + caption, Math.Max(0, Size.Height - h - left))
             Return New Point(left, top)
         End Function
 
-        Friend Sub ArrangeItems(ByVal layout As LayoutControl, ByVal host As Control, ByVal origin As Point, ByVal visible As Boolean, ByVal enabled As Boolean)
-            Dim off As Point = ClientOffset()
+        Friend Sub ArrangeItems(ByVal layout As LayoutControl, ByVal host As Control, ByVal origin As Point, ByVal visible As Boolean, ByVal enabled As Boolean, Optional ByVal isPage As Boolean = False)
+            Dim off As Point = ClientOffset(isPage)
             ' Left-hand captions of the group share one width: the widest text, at least the designed one.
             Dim captionWidth As Integer = 0
             For Each it As BaseLayoutItem In mItems
@@ -592,7 +596,7 @@ Namespace DevExpress.XtraLayout
             For Each it As BaseLayoutItem In mTabPages
                 Dim g As LayoutGroup = TryCast(it, LayoutGroup)
                 If g Is Nothing Then Continue For
-                g.ArrangeItems(layout, mPages(g), Point.Empty, visible AndAlso g.Shown, enabled AndAlso g.Enabled)
+                g.ArrangeItems(layout, mPages(g), Point.Empty, visible AndAlso g.Shown, enabled AndAlso g.Enabled, True)
             Next
         End Sub
     End Class
