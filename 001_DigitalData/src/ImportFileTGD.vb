@@ -16,6 +16,11 @@ Public Class ImportFileTGD
         NoneCompanyLock
         UnlockedCompanyLock
         ManyCompanyLock
+        ' Names the program uses for the same results.
+        IsInOk = UNDEFINED
+        MultipleEmpresaBloqueo = ManyCompanyLock
+        NingunaEmpresaBloqueo = NoneCompanyLock
+        EmpresaBloqueoNoDesbloqueada = UnlockedCompanyLock
     End Enum
 #End Region
 
@@ -531,8 +536,8 @@ Public Class ImportFileTGD
             newDisk.BeginKms = subDisk.EndKms()
             newDisk.EndKms = subDisk.EndKms()
         Else
-            newDisk.BeginKms() = subDisk.BeginKms()
-            newDisk.EndKms() = subDisk.EndKms()
+            newDisk.BeginKms = subDisk.BeginKms()
+            newDisk.EndKms = subDisk.EndKms()
 
         End If
         newDisk.SimulateEndDate = IsSimulatedEndDate
@@ -1025,8 +1030,8 @@ Public Class ImportFileTGD
             End If
         End If
 
-        oDsk.BeginKms() = oCardIW.BeginKms()
-        oDsk.EndKms() = oCardIW.EndKms()
+        oDsk.BeginKms = oCardIW.BeginKms()
+        oDsk.EndKms = oCardIW.EndKms()
         oDsk.SimulateEndDate = False
         oDsk.BeginNation = oCardIW.BeginNation.NumericCode
         oDsk.BeginRegion = oCardIW.BeginRegion.NumericCode

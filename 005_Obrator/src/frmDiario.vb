@@ -269,9 +269,9 @@ Partial Public Class frmDiario
     Private Sub DefineScreen()
 
         ' Aspecto
-        FormObsolete(Me, True, False)
-        Look(Me.mDefaultLookAndFeel)
-        Combo(Me.cboConductores)
+        Estil.FormObsolete(Me, True, False)
+        Estil.Look(Me.mDefaultLookAndFeel)
+        Estil.Combo(Me.cboConductores)
 
         ' Emule iCal
         Me.schedulerStorage.Appointments.Labels(1).Color = My.Settings.Color_Work
@@ -313,7 +313,7 @@ Partial Public Class frmDiario
 
                 ' Si se ha escogido id negativo y además se ha puesto un código
                 ' de conductor externo, se busca el conductor por dicho código
-                Dim xofers As Xofer = Xofer.DoRead(DigitalData.Engine.Current.User, CStr(Me.iExternalCodeD.EditValue))
+                Dim xofers As DigitalData.Reports.Xofer = DigitalData.Reports.Xofer.DoRead(DigitalData.Engine.Current.User, CStr(Me.iExternalCodeD.EditValue))
                 If Not xofers Is Nothing Then
                     idXofer = xofers.Id
                 Else

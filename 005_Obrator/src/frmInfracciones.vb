@@ -35,11 +35,11 @@ Public Class frmInfracciones
         ' Exceptions are ignored, so a failing step silently skips the rest of the setup.
         Try
 
-            FormObsolete(Me, True)
-            Look(mDefaultLookAndFeel)
-            GridObsolete(gridInfracciones, gvInfracciones)
+            Estil.FormObsolete(Me, True)
+            Estil.Look(mDefaultLookAndFeel)
+            Estil.GridObsolete(gridInfracciones, gvInfracciones)
 
-            DateEdit(iDataInicial)
+            Estil.DateEdit(iDataInicial)
 
             ' GridView
             gvInfracciones.OptionsView.ShowGroupPanel = False
@@ -53,7 +53,7 @@ Public Class frmInfracciones
 
             ' The combo lists all fleets. The setting decides whether drivers outside the company
             ' are included.
-            FillComboName(iConductor, Flota.TODAS, Not My.Settings.VerSoloConductoresEmpresa, Xofer_Tag.Ninguno)
+            Xofer.FillComboName(iConductor, Flota.TODAS, Not My.Settings.VerSoloConductoresEmpresa, Xofer.Xofer_Tag.Ninguno)
 
             CanviaColors()
 
@@ -126,6 +126,23 @@ Public Class frmInfracciones
     Private Sub ClearScreen()
         gridInfracciones.DataSource = Nothing
     End Sub
+    ''' <summary>
+    ''' The span runs from the start date for the track bar days, as in btnPrint_Click. A driver
+    ''' is required, from the combo or from the external code typed in its place.
+    ''' </summary>
+    Private Sub getParametersFromUser()
+        m_Conductor = Convert.ToInt32(iConductor.EditValue)
+        m_ExternalCode = iExternalCodeD.Text
+        If Not String.IsNullOrEmpty(m_ExternalCode) Then
+            Dim myXofer As DigitalData.Reports.Xofer = DigitalData.Reports.Xofer.DoRead(myApp.User, m_ExternalCode)
+            If myXofer Is Nothing Then Throw New ApplicationException(My.Resources.infraccionesDetalladas.SinConductorSeleccionado)
+            m_Conductor = myXofer.Id
+        End If
+        If m_Conductor < 1 Then Throw New ApplicationException(My.Resources.infraccionesDetalladas.SinConductorSeleccionado)
+
+        m_DataInicial = CDate(iDataInicial.EditValue)
+        m_DataFinal = m_DataInicial.AddDays(CDbl(iTrackBar.EditValue))
+    End Sub
     Private Sub TrackBarControl1_EditValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles iTrackBar.EditValueChanged
         ' One day gets its own singular label. Other values append the plural text to the number.
         If CInt(iTrackBar.EditValue) = 1 Then
@@ -167,11 +184,11 @@ Public Class frmInfracciones
         ' The level cell gets the severity colour fading to white. Unknown levels stay white.
         Select Case CInt(gvInfracciones.GetRowCellValue(e.RowHandle, colNivel))
             Case CType(Infraccion.NivelInfraccion.Leve, Infraccion.NivelInfraccion)
-                myColor = getLowColor(1, My.Settings.Color_InfraLeve)
+                myColor = Common.getLowColor(1, My.Settings.Color_InfraLeve)
             Case CType(Infraccion.NivelInfraccion.Grave, Infraccion.NivelInfraccion)
-                myColor = getLowColor(1, My.Settings.Color_InfraGrave)
+                myColor = Common.getLowColor(1, My.Settings.Color_InfraGrave)
             Case CType(Infraccion.NivelInfraccion.MuyGrave, Infraccion.NivelInfraccion)
-                myColor = getLowColor(1, My.Settings.Color_InfraMGrave)
+                myColor = Common.getLowColor(1, My.Settings.Color_InfraMGrave)
             Case Else
                 myColor = Color.White
         End Select
@@ -394,17 +411,17 @@ Public Class frmInfracciones
         Me.GraficHores.Series(7).Points.Clear()
     End Sub
     Private Sub CanviaColors()
-        Dim Color1Pause As Color = getLowColor(0, My.Settings.Color_Pause)
-        Dim Color2Pause As Color = getLowColor(1, My.Settings.Color_Pause)
+        Dim Color1Pause As Color = Common.getLowColor(0, My.Settings.Color_Pause)
+        Dim Color2Pause As Color = Common.getLowColor(1, My.Settings.Color_Pause)
 
-        Dim Color1Available As Color = getLowColor(0, My.Settings.Color_Available)
-        Dim Color2Available As Color = getLowColor(1, My.Settings.Color_Available)
+        Dim Color1Available As Color = Common.getLowColor(0, My.Settings.Color_Available)
+        Dim Color2Available As Color = Common.getLowColor(1, My.Settings.Color_Available)
 
-        Dim Color1Work As Color = getLowColor(0, My.Settings.Color_Work)
-        Dim Color2Work As Color = getLowColor(1, My.Settings.Color_Work)
+        Dim Color1Work As Color = Common.getLowColor(0, My.Settings.Color_Work)
+        Dim Color2Work As Color = Common.getLowColor(1, My.Settings.Color_Work)
 
-        Dim Color1Drive As Color = getLowColor(0, My.Settings.Color_Drive)
-        Dim Color2Drive As Color = getLowColor(1, My.Settings.Color_Drive)
+        Dim Color1Drive As Color = Common.getLowColor(0, My.Settings.Color_Drive)
+        Dim Color2Drive As Color = Common.getLowColor(1, My.Settings.Color_Drive)
 
         pAssignaColors(0, Color1Pause, Color2Pause)
         pAssignaColors(1, Color1Available, Color2Available)

@@ -85,7 +85,7 @@ Public Class viewIncidencies
         Try
             Vehiculo.FillCombo(iVehiculo, _
                      Contacto.Cache.All.FindById(iResponsable.EditValue), _
-                     Flota.Cache.All.FindById(iFlota.EditValue), _
+                     DigitalData.Dominio.Flota.Cache.All.FindById(iFlota.EditValue), _
                      DigitalData.Dominio.Vehiculo.eVehicleType.VEHICLE, _
                      Not My.Settings.VerSoloConductoresEmpresa _
                      )
@@ -109,7 +109,7 @@ Public Class viewIncidencies
         Try
             Xofer.FillComboName(iConductor, _
                 Contacto.Cache.All.FindById(iResponsable.EditValue), _
-                Flota.Cache.All.FindById(iFlota.EditValue), _
+                DigitalData.Dominio.Flota.Cache.All.FindById(iFlota.EditValue), _
                 Not My.Settings.VerSoloConductoresEmpresa _
                 )
         Catch ex As Exception
@@ -145,6 +145,30 @@ Public Class viewIncidencies
 
     End Sub
 
+    ''' <summary>
+    ''' Reads the filters into the m_ fields preparaReport uses. A typed external code stands for
+    ''' its combo; a code that matches nobody throws.
+    ''' </summary>
+    Private Sub getParametersFromUser()
+        m_Conductor = Convert.ToInt32(iConductor.EditValue)
+        m_Vehicle = Convert.ToInt32(iVehiculo.EditValue)
+        m_Incidencia = Convert.ToInt32(iTipoIncidencia.EditValue)
+
+        If Not String.IsNullOrEmpty(iExternalCodeD.Text) Then
+            Dim myXofer As DigitalData.Reports.Xofer = DigitalData.Reports.Xofer.DoRead(myApp.User, iExternalCodeD.Text)
+            If myXofer Is Nothing Then Throw New ApplicationException(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte)
+            m_Conductor = myXofer.Id
+        End If
+        If Not String.IsNullOrEmpty(iExternalCodeV.Text) Then
+            Dim myVehicle As DigitalData.Dominio.Vehiculo = DigitalData.Dominio.Vehiculo.FindByExternalCodeV(iExternalCodeV.Text)
+            If myVehicle Is Nothing Then Throw New ApplicationException(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte)
+            m_Vehicle = myVehicle.Id
+        End If
+
+        m_DataInicial = CDate(iDataInicial.EditValue)
+        m_DataFinal = CDate(iDataFinal.EditValue)
+    End Sub
+
 
 #End Region
 
@@ -154,7 +178,7 @@ Public Class viewIncidencies
     Private Sub preparaReport()
 
         'Recuperem dades
-        Dim myFlota As Flota = UI.Flota.SelectedItem(iFlota)
+        Dim myFlota As DigitalData.Dominio.Flota = UI.Flota.SelectedItem(iFlota)
 
         Dim m_Dades As IncidenciaCollection = IncidenciaCollection.DoRead( _
                 myApp.User, _

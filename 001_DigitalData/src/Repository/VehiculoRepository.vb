@@ -36,7 +36,7 @@ Public Class VehiculoRepository
 
 		Try
 			Dim VehCol As VehicleCollection
-			VehCol = VehicleCollection.DoRead(User, eActualSituation.All, Flota.TODAS, _
+			VehCol = VehicleCollection.DoRead(User, eActualSituation.All, Dominio.Flota.TODAS, _
 											Vehiculo.eVehicleType.ALL, verSoloPropios, False, _WithWarningLock)
 
 			For c As Integer = 0 To VehCol.Count - 1
@@ -277,6 +277,8 @@ Public Class VehiculoRepository
 		qry.UpdateField("CreateByCompanyYN", ConvertBooleanToYN(True))
 		qry.UpdateField("CreateDate", Today())
 		qry.UpdateField("CreateIdUSU", 1)
+		' Set on the vehicle too, so AddCommonFields does not add the column a second time.
+		veh.UpdateLastKm = Today()
 		qry.UpdateField("UpdateLastKm", Today())
 		qry.UpdateField("PartNumber", String.Empty)
 		qry.UpdateField("SoftwareVersion", String.Empty)
