@@ -399,7 +399,6 @@ Namespace DevExpress.Utils
         Private ReadOnly mTexts As New Dictionary(Of Control, String)
         Private mShownOn As Control
         Private mShownText As String
-        Private mShownObject As Object
         Private mTitle As String
 
         Public Event BeforeShow As ToolTipControllerBeforeShowEventHandler
@@ -430,22 +429,32 @@ Namespace DevExpress.Utils
             Attach(control)
         End Sub
 
-        ''' <summary>Makes the controller follow the mouse over a control (grids attach themselves here).</summary>
-        Friend Sub Attach(ByVal control As Control)
-            RemoveHandler control.MouseMove, AddressOf ControlMouseMove
-            RemoveHandler control.MouseLeave, AddressOf ControlMouseLeave
-            AddHandler control.MouseMove, AddressOf ControlMouseMove
-            AddHandler control.MouseLeave, AddressOf ControlMouseLeave
+        ''' <summary>
+        ''' Makes the controller follow the mouse over a control. A control that shows its content in a
+        ''' hosted control (the grid) passes that one as source; hints then name the outer control and
+        ''' give the mouse position in its coordinates.
+        ''' </summary>
+        Friend Sub Attach(ByVal control As Control, Optional ByVal source As Control = Nothing)
+            If source Is Nothing Then source = control
+            Detach(source)
+            mOwners(source) = control
+            AddHandler source.MouseMove, AddressOf ControlMouseMove
+            AddHandler source.MouseLeave, AddressOf ControlMouseLeave
         End Sub
 
-        Friend Sub Detach(ByVal control As Control)
-            RemoveHandler control.MouseMove, AddressOf ControlMouseMove
-            RemoveHandler control.MouseLeave, AddressOf ControlMouseLeave
+        Friend Sub Detach(ByVal source As Control)
+            RemoveHandler source.MouseMove, AddressOf ControlMouseMove
+            RemoveHandler source.MouseLeave, AddressOf ControlMouseLeave
+            mOwners.Remove(source)
         End Sub
+
+        Private ReadOnly mOwners As New Dictionary(Of Control, Control)
 
         Private Sub ControlMouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
-            Dim c As Control = CType(sender, Control)
-            Dim ask As New ToolTipControllerGetActiveObjectInfoEventArgs(c, e.Location)
+            Dim source As Control = CType(sender, Control)
+            Dim c As Control = If(mOwners.ContainsKey(source), mOwners(source), source)
+            Dim at As Point = If(c Is source, e.Location, c.PointToClient(source.PointToScreen(e.Location)))
+            Dim ask As New ToolTipControllerGetActiveObjectInfoEventArgs(c, at)
             RaiseEvent GetActiveObjectInfo(Me, ask)
             Dim text As String = Nothing
             Dim obj As Object = c
@@ -461,9 +470,8 @@ Namespace DevExpress.Utils
             End If
             Dim args As New ToolTipControllerShowEventArgs With {.SelectedControl = c, .ToolTip = text, .SelectedObject = obj}
             RaiseEvent BeforeShow(Me, args)
-            If mShownOn Is c AndAlso args.ToolTip = mShownText AndAlso Equals(obj, mShownObject) Then Return
-            mShownObject = obj
-            Show(args, New Point(e.X + 12, e.Y + 18))
+            If mShownOn Is c AndAlso args.ToolTip = mShownText Then Return
+            Show(args, New Point(at.X + 12, at.Y + 18))
         End Sub
 
         Private Sub ControlMouseLeave(ByVal sender As Object, ByVal e As EventArgs)
@@ -494,7 +502,6 @@ Namespace DevExpress.Utils
             If mShownOn IsNot Nothing Then mTip.Hide(mShownOn)
             mShownOn = Nothing
             mShownText = Nothing
-            mShownObject = Nothing
         End Sub
 
         Private Function TipFont() As Font
