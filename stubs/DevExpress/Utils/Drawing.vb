@@ -1,6 +1,30 @@
 ' Replaces DevExpress (DevExpress.Utils.Drawing) for this program: the drawing context and header
-' painter its grid check-mark column draws through, on GDI+.
+' painter its grid check-mark column draws through, on GDI+, and the font enums its files reach here.
 Namespace DevExpress.Utils.Drawing
+
+    ''' <summary>
+    ''' Font styles by the values of System.Drawing.FontStyle: files importing DevExpress.Utils reach
+    ''' this namespace when they write Drawing.FontStyle.
+    ''' </summary>
+    <Flags()>
+    Public Enum FontStyle
+        Regular = 0
+        Bold = 1
+        Italic = 2
+        Underline = 4
+        Strikeout = 8
+    End Enum
+
+    ''' <summary>Units by the values of System.Drawing.GraphicsUnit (see FontStyle).</summary>
+    Public Enum GraphicsUnit
+        World = 0
+        Display = 1
+        Pixel = 2
+        Point = 3
+        Inch = 4
+        Document = 5
+        Millimeter = 6
+    End Enum
 
     ''' <summary>A Graphics with the bounds being painted.</summary>
     Public Class GraphicsCache

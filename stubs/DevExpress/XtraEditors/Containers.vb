@@ -252,10 +252,6 @@ Namespace DevExpress.XtraEditors
         End Sub
     End Class
 
-    Public Class XtraPanel
-        Inherits Panel
-    End Class
-
     ''' <summary>Two panels side by side (Horizontal) or one above the other, with a movable splitter.</summary>
     Public Class SplitContainerControl
         Inherits SplitContainer
