@@ -255,22 +255,43 @@ Namespace DevExpress.XtraEditors
     ''' <summary>Two panels side by side (Horizontal) or one above the other, with a movable splitter.</summary>
     Public Class SplitContainerControl
         Inherits SplitContainer
+        Implements ISupportInitialize
+
+        ''' <summary>SplitterPosition is the width (or height) of Panel1, which keeps it when the control resizes.</summary>
+        Public Sub New()
+            FixedPanel = FixedPanel.Panel1
+        End Sub
+
+        Private Sub BeginInitSplit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Private Sub EndInitSplit() Implements ISupportInitialize.EndInit
+        End Sub
 
         Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
 
+        ''' <summary>Panel1's size; kept until the control is big enough to show it.</summary>
         Public Property SplitterPosition As Integer
             Get
-                Return SplitterDistance
+                Return If(mPending >= 0, mPending, SplitterDistance)
             End Get
             Set(ByVal value As Integer)
-                Try
-                    SplitterDistance = value
-                Catch ex As ArgumentException
-                    mPending = value
-                End Try
+                mPending = value
+                ApplyPending()
             End Set
         End Property
         Private mPending As Integer = -1
+
+        Private Sub ApplyPending()
+            If mPending < 0 Then Return
+            Dim room As Integer = If(Orientation = Orientation.Vertical, Width, Height) - Panel2MinSize - SplitterWidth
+            If mPending > room Then Return
+            Try
+                SplitterDistance = mPending
+                mPending = -1
+            Catch ex As ArgumentException
+            End Try
+        End Sub
 
         Public Property Horizontal As Boolean
             Get
@@ -283,11 +304,7 @@ Namespace DevExpress.XtraEditors
 
         Protected Overrides Sub OnSizeChanged(ByVal e As EventArgs)
             MyBase.OnSizeChanged(e)
-            If mPending >= 0 Then
-                Dim p As Integer = mPending
-                mPending = -1
-                SplitterPosition = p
-            End If
+            ApplyPending()
         End Sub
     End Class
 

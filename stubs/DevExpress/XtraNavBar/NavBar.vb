@@ -310,7 +310,7 @@ Namespace DevExpress.XtraNavBar
                     For Each l As NavBarItemLink In g.ItemLinks
                         If Not l.Item.Visible Then Continue For
                         Dim link As NavBarItemLink = l
-                        Dim label As New LinkLabel With {.Text = l.Item.Caption, .AutoSize = False, .Location = New Point(8, by), .Width = w - 16, .Height = 20, .Enabled = l.Item.Enabled, .LinkBehavior = LinkBehavior.HoverUnderline, .Anchor = AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Right, .Image = l.Item.SmallImage, .ImageAlign = ContentAlignment.MiddleLeft}
+                        Dim label As New LinkLabel With {.Text = l.Item.Caption, .AutoSize = False, .AutoEllipsis = True, .Location = New Point(8, by), .Width = w - 16, .Height = 20, .Enabled = l.Item.Enabled, .LinkBehavior = LinkBehavior.HoverUnderline, .Anchor = AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Right, .Image = l.Item.SmallImage, .ImageAlign = ContentAlignment.MiddleLeft}
                         If l.Item.Appearance.Options.UseForeColor Then label.LinkColor = l.Item.Appearance.ForeColor
                         If l.Item.AppearanceHotTracked.Options.UseForeColor Then label.ActiveLinkColor = l.Item.AppearanceHotTracked.ForeColor
                         AddHandler label.LinkClicked, Sub(s, e) link.Item.OnLinkClicked(link)
