@@ -479,10 +479,6 @@ Namespace DevExpress.XtraEditors
     Public Class TimeEdit
         Inherits BaseSpinEdit
 
-        Public Sub New()
-            Properties.Buttons.Clear()
-        End Sub
-
         Protected Overrides Function CreateProperties() As RepositoryItem
             Return New RepositoryItemTimeEdit
         End Function
@@ -507,10 +503,6 @@ Namespace DevExpress.XtraEditors
                 Return ButtonPredefines.SpinUp
             End Get
         End Property
-
-        Protected Overrides Sub OnPropertiesChanged()
-            MyBase.OnPropertiesChanged()
-        End Sub
 
         Protected Overrides Sub OnButtonPressed(ByVal button As EditorButton)
             Dim t As DateTime = If(TypeOf EditValue Is DateTime, CDate(EditValue), DateTime.Today)
