@@ -284,7 +284,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             End If
             _dirty = False
             Dim prevRow As Object = Nothing
-            If _focused >= 0 AndAlso _focused < _rows.Count Then prevRow = _list(_rows(_focused))
+            If _focused >= 0 AndAlso _focused < _rows.Count AndAlso _list IsNot Nothing AndAlso _rows(_focused) < _list.Count Then prevRow = _list(_rows(_focused))
             Build()
             If Not IsValidRowHandle(_focused) Then _focused = InvalidRowHandle
             If GridControl IsNot Nothing Then GridControl.SyncFromView(Me, True)
