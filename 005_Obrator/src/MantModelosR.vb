@@ -47,7 +47,7 @@ Public Class mantModelosR
         ' row position, not a model, so if the list changed, a different model may get focus and
         ' be loaded.
         Dim selectedRowModeloR As Integer = gridViewModeloR.FocusedRowHandle
-        gridModeloR.DataSource = DigitalData.Dominio.ModeloRefrijeracion.Cache.All().Items()
+        gridModeloR.DataSource = DigitalData.Dominio.ModeloRefrijeracion.Cache.All(True).Items()
         gridViewModeloR.FocusedRowHandle = selectedRowModeloR
     End Sub
 
