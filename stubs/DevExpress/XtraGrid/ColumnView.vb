@@ -552,6 +552,13 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return obj
         End Function
 
+        ''' <summary>True when the form supplies unbound values itself.</summary>
+        Friend ReadOnly Property HasUnboundData As Boolean
+            Get
+                Return CustomUnboundColumnDataEvent IsNot Nothing
+            End Get
+        End Property
+
         Friend Function GetFieldType(fieldName As String) As Type
             If _props Is Nothing OrElse String.IsNullOrEmpty(fieldName) OrElse fieldName.Contains(".") Then Return Nothing
             Dim p = _props.Find(fieldName, True)

@@ -266,9 +266,10 @@ Namespace DevExpress.XtraGrid.Columns
             End Get
         End Property
 
+        ''' <summary>An unbound type on a column whose field the rows have (and no unbound data handler) still reads and writes that field.</summary>
         Friend ReadOnly Property IsUnbound As Boolean
             Get
-                Return UnboundType <> UnboundColumnType.Bound
+                Return UnboundType <> UnboundColumnType.Bound AndAlso (View Is Nothing OrElse View.HasUnboundData OrElse View.GetFieldType(FieldName) Is Nothing)
             End Get
         End Property
 
