@@ -1,15 +1,14 @@
 Namespace Ixtavex.Security
 
     ''' <summary>
-    ''' Stored passwords: AES-256 (CBC, random IV) with an HMAC-SHA256 seal, both keys derived from the
-    ''' caller's key string, written as Base64. A value only decrypts with the key it was encrypted
-    ''' with.
+    ''' Stored passwords: AES-256 (CBC) with a 4-byte HMAC-SHA256 seal, keys and IV derived from the
+    ''' caller's key string, written as Base64; short enough for the callers' columns (a password of up
+    ''' to 15 bytes gives 28 characters). A value only decrypts with the key it was encrypted with.
     ''' </summary>
     Public Class Encryption
 
         Private Shared ReadOnly m_Salt As Byte() = System.Text.Encoding.ASCII.GetBytes("Ixtavex.Security.Encryption")
-        Private Const IV_SIZE As Integer = 16
-        Private Const MAC_SIZE As Integer = 32
+        Private Const MAC_SIZE As Integer = 4
 
         ''' <summary>
         ''' Encrypts the text; an empty text stays empty (the callers read an empty setting as "no
@@ -19,20 +18,18 @@ Namespace Ixtavex.Security
             If String.IsNullOrEmpty(_Text) Then Return String.Empty
             Dim aCipherKey As Byte() = Nothing
             Dim aMacKey As Byte() = Nothing
-            DeriveKeys(_Key, aCipherKey, aMacKey)
+            Dim aIV As Byte() = Nothing
+            DeriveKeys(_Key, aCipherKey, aMacKey, aIV)
 
             Using oAes As System.Security.Cryptography.Aes = System.Security.Cryptography.Aes.Create()
                 oAes.Key = aCipherKey
-                oAes.GenerateIV()
+                oAes.IV = aIV
                 Dim aPlain As Byte() = System.Text.Encoding.UTF8.GetBytes(_Text)
-                Dim aCipher As Byte()
+                Dim aData As Byte()
                 Using oEncryptor As System.Security.Cryptography.ICryptoTransform = oAes.CreateEncryptor()
-                    aCipher = oEncryptor.TransformFinalBlock(aPlain, 0, aPlain.Length)
+                    aData = oEncryptor.TransformFinalBlock(aPlain, 0, aPlain.Length)
                 End Using
 
-                Dim aData(IV_SIZE + aCipher.Length - 1) As Byte
-                Buffer.BlockCopy(oAes.IV, 0, aData, 0, IV_SIZE)
-                Buffer.BlockCopy(aCipher, 0, aData, IV_SIZE, aCipher.Length)
                 Dim aMac As Byte() = ComputeMac(aMacKey, aData, aData.Length)
 
                 Dim aResult(aData.Length + MAC_SIZE - 1) As Byte
@@ -50,11 +47,12 @@ Namespace Ixtavex.Security
             If String.IsNullOrEmpty(_Text) Then Return String.Empty
             Try
                 Dim aResult As Byte() = Convert.FromBase64String(_Text.Trim())
-                If aResult.Length < IV_SIZE + 16 + MAC_SIZE Then Return String.Empty
+                If aResult.Length < 16 + MAC_SIZE Then Return String.Empty
 
                 Dim aCipherKey As Byte() = Nothing
                 Dim aMacKey As Byte() = Nothing
-                DeriveKeys(_Key, aCipherKey, aMacKey)
+                Dim aIV As Byte() = Nothing
+                DeriveKeys(_Key, aCipherKey, aMacKey, aIV)
 
                 Dim nData As Integer = aResult.Length - MAC_SIZE
                 Dim aMac As Byte() = ComputeMac(aMacKey, aResult, nData)
@@ -66,11 +64,9 @@ Namespace Ixtavex.Security
 
                 Using oAes As System.Security.Cryptography.Aes = System.Security.Cryptography.Aes.Create()
                     oAes.Key = aCipherKey
-                    Dim aIV(IV_SIZE - 1) As Byte
-                    Buffer.BlockCopy(aResult, 0, aIV, 0, IV_SIZE)
                     oAes.IV = aIV
                     Using oDecryptor As System.Security.Cryptography.ICryptoTransform = oAes.CreateDecryptor()
-                        Dim aPlain As Byte() = oDecryptor.TransformFinalBlock(aResult, IV_SIZE, nData - IV_SIZE)
+                        Dim aPlain As Byte() = oDecryptor.TransformFinalBlock(aResult, 0, nData)
                         Return System.Text.Encoding.UTF8.GetString(aPlain)
                     End Using
                 End Using
@@ -90,10 +86,11 @@ Namespace Ixtavex.Security
             Return Ixtavex.Encrypt.SHA1.GetEncriptedValue("DTService" & DateTime.UtcNow.ToString("yyyyMMddHHmm", System.Globalization.CultureInfo.InvariantCulture))
         End Function
 
-        Private Shared Sub DeriveKeys(ByVal _Key As String, ByRef _CipherKey As Byte(), ByRef _MacKey As Byte())
+        Private Shared Sub DeriveKeys(ByVal _Key As String, ByRef _CipherKey As Byte(), ByRef _MacKey As Byte(), ByRef _IV As Byte())
             Using oDerive As New System.Security.Cryptography.Rfc2898DeriveBytes(If(_Key, String.Empty), m_Salt, 1000)
                 _CipherKey = oDerive.GetBytes(32)
                 _MacKey = oDerive.GetBytes(32)
+                _IV = oDerive.GetBytes(16)
             End Using
         End Sub
 
