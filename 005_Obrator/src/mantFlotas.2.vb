@@ -552,7 +552,7 @@ Partial Public Class mantFlotas
             ' does not depend on the stored encrypted password.
             Dim ftpConexio As New FTPServer(Me.iServidorFTP.Text, Me.iUsuarioObratorWeb.Text, Me.iPwdObratorWeb.Text)
             If ftpConexio.IsFTPConnectionOk() Then
-                MsgBox(My.Resources.resmantFlotas.ConexionIncorrecta, , String.Empty)
+                MsgBox(My.Resources.resParametrosGenerales.VerificacionOk, , String.Empty)
             Else
                 MsgBox(My.Resources.resmantFlotas.SinEstablecerConexionConfiguracion, MsgBoxStyle.Exclamation, My.Resources.resmantFlotas.ConexionIncorrecta)
             End If

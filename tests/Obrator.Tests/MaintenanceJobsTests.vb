@@ -243,4 +243,130 @@ Public Class MaintenanceJobsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Runs a step that opens a modal form of type T, acting on that form once it shows and then
+    ''' closing it, as the user would.
+    ''' </summary>
+    Friend Shared Sub OnModal(Of T As Form)(ByVal opens As Action, ByVal act As Action(Of T))
+        Dim seen As Boolean = False
+        Dim tm As New Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                    If TypeOf f Is T AndAlso f.Visible AndAlso f.Modal AndAlso Not seen Then
+                                        seen = True
+                                        tm.Stop()
+                                        Try
+                                            act(DirectCast(f, T))
+                                        Finally
+                                            f.Close()
+                                        End Try
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+        Try
+            opens()
+        Finally
+            tm.Dispose()
+        End Try
+        Assert.True(seen, GetType(T).Name & " did not open")
+    End Sub
+
+    <Fact>
+    Public Sub J34_FleetsAreSavedEditedDeletedAndTheirFtpVerified()
+        ProgramHarness.Start()
+        Dialogs.Clear()
+        Dim contact As Global.DigitalData.Dominio.Contacto = Global.DigitalData.Dominio.Contacto.CreateNew("Jefe " & Tag, Spain(), "655443322", "")
+        Dim nameA As String = "Flota A " & Tag, nameB As String = "Flota B " & Tag, nameC As String = "Flota C " & Tag
+        Dim idC As Integer
+
+        Using frm As New Obrator.mantFlotas
+            frm.Show()
+            ProgramHarness.Pump()
+            Dim iName As TextEdit = ProgramHarness.Field(Of TextEdit)(frm, "iName")
+            Dim cbContacts As ImageComboBoxEdit = ProgramHarness.Field(Of ImageComboBoxEdit)(frm, "cbContacts")
+            Dim iServer As TextEdit = ProgramHarness.Field(Of TextEdit)(frm, "iServidorFTP")
+            Dim iUser As TextEdit = ProgramHarness.Field(Of TextEdit)(frm, "iUsuarioObratorWeb")
+            Dim iPwd As TextEdit = ProgramHarness.Field(Of TextEdit)(frm, "iPwdObratorWeb")
+            Dim view As GridView = ProgramHarness.Field(Of GridView)(frm, "gridViewFlotas")
+
+            ProgramHarness.Raise(frm, "btnFlotaNuevo_Click")
+            Obrator.UI.Contacto.SelectItem(cbContacts, contact)
+            ProgramHarness.Raise(frm, "btnSave_Click")
+            Assert.Equal(Obrator.My.Resources.resmantFlotas.NombreFlotaInvalido, LastMessage())
+            iName.Text = nameA
+            ProgramHarness.Field(Of CheckEdit)(frm, "chk_ActivarObratorWeb").Checked = True
+            iServer.Text = "127.0.0.1:2121"
+            iUser.Text = "obrator"
+            iPwd.Text = "wrong"
+            ProgramHarness.Raise(frm, "btnVerificarFTP_Click")
+            Assert.Equal(Obrator.My.Resources.resmantFlotas.SinEstablecerConexionConfiguracion, LastMessage())
+            iPwd.Text = "obrator"
+            ProgramHarness.Raise(frm, "btnVerificarFTP_Click")
+            Assert.Equal(Obrator.My.Resources.resParametrosGenerales.VerificacionOk, LastMessage())
+            ' A fleet's server is saved as a bare address: the port is refused.
+            ProgramHarness.Raise(frm, "btnSaveAndNew_Click")
+            Assert.Equal(Obrator.My.Resources.resmantFlotas.ServidorFTPIncorrecto, LastMessage())
+            iServer.Text = "127.0.0.1"
+            ProgramHarness.Raise(frm, "btnSaveAndNew_Click")
+            Dim idA As Object = Scalar("SELECT Id FROM DTFLOTA WHERE Name=@p0 AND IdContact=@p1", nameA, contact.Id)
+            Assert.NotNull(idA)
+            ' The FTP password is kept encrypted.
+            Dim stored As String = CStr(Scalar("SELECT PasswordFTP FROM DTFLOTA WHERE Id=@p0", idA))
+            Assert.NotEqual("obrator", stored)
+            Assert.Equal("obrator", Ixtavex.Security.Encryption.Base64_Decrypt("ENCRYPTION_KEY_PLACEHOLDER", stored))
+            ' Save and new left the form ready for the next one.
+            Assert.Equal("", iName.Text)
+            iName.Text = nameB
+            Obrator.UI.Contacto.SelectItem(cbContacts, contact)
+            ProgramHarness.Raise(frm, "btnSave_Click")
+            Dim idB As Object = Scalar("SELECT Id FROM DTFLOTA WHERE Name=@p0", nameB)
+            Assert.NotNull(idB)
+            ProgramHarness.Raise(frm, "btnFlotaNuevo_Click")
+            iName.Text = nameC
+            Obrator.UI.Contacto.SelectItem(cbContacts, contact)
+            ProgramHarness.Raise(frm, "btnSave_Click")
+            idC = CInt(Scalar("SELECT Id FROM DTFLOTA WHERE Name=@p0", nameC))
+
+            ' Edit A; its password comes back decrypted.
+            FocusRow(view, Function(f As Global.DigitalData.Dominio.Flota) f.Name = nameA)
+            Assert.Equal("obrator", iPwd.Text)
+            ProgramHarness.Raise(frm, "btnEdit_Click")
+            ProgramHarness.Field(Of TextEdit)(frm, "iCIF").Text = "B12345678"
+            ProgramHarness.Raise(frm, "btnSave_Click")
+            Assert.Equal("B12345678", CStr(Scalar("SELECT CIF FROM DTFLOTA WHERE Id=@p0", idA)))
+
+            ' The contacts button opens the contacts' maintenance and refills the list.
+            FocusRow(view, Function(f As Global.DigitalData.Dominio.Flota) f.Name = nameA)
+            ProgramHarness.Raise(frm, "btnEdit_Click")
+            OnModal(Of Obrator.mantContactos)(Sub() ProgramHarness.Raise(frm, "btnContactos_Click"), Sub(c) Assert.True(c.Visible))
+            ProgramHarness.Raise(frm, "btnCancel_Click")
+
+            ' B is deleted.
+            FocusRow(view, Function(f As Global.DigitalData.Dominio.Flota) f.Name = nameB)
+            view.SetRowCellValue(view.FocusedRowHandle, "IsSelected", True)
+            Assert.True(ProgramHarness.Field(Of Control)(frm, "btnDelete").Enabled)
+            Dialogs.Answers.Enqueue(DialogResult.OK)
+            ProgramHarness.Raise(frm, "btnDelete_Click")
+            Assert.Null(Scalar("SELECT Id FROM DTFLOTA WHERE Id=@p0", idB))
+            frm.Close()
+        End Using
+
+        ' Later C gets a vehicle with a notice still to send: C can no longer be deleted.
+        Dim idVeh As Integer = CInt(Scalar("SELECT COALESCE(MAX(Id),0)+1 FROM DTVEH"))
+        Scalar("INSERT INTO DTVEH (Id, IdORG, IdFlota, CountryCode, Matricula, Bastidor, CompanyInDate, CompanyOutDate, CreateDate) VALUES (@p0, 1, @p1, 17, @p2, '', '2020-01-01', '2000-01-01', NOW())", idVeh, idC, "C" & Tag)
+        Scalar("INSERT INTO DTAVISOS (Id, Content, SmsPhoneNumber, SmsCountryCode, DateCreated, DateSmsSended, MotivoAvisoCode, UseFlotaContactToNotify) " & _
+               "SELECT COALESCE(MAX(Id),0)+1, 'descarga', '655443322', 34, NOW(), '2000-01-01', @p0, 1 FROM DTAVISOS", "download.tacho." & idVeh & ".2026.1.1")
+        Using frm As New Obrator.mantFlotas
+            frm.Show()
+            ProgramHarness.Pump()
+            Dim view As GridView = ProgramHarness.Field(Of GridView)(frm, "gridViewFlotas")
+            FocusRow(view, Function(f As Global.DigitalData.Dominio.Flota) f.Name = nameC)
+            view.SetRowCellValue(view.FocusedRowHandle, "IsSelected", True)
+            Assert.False(ProgramHarness.Field(Of Control)(frm, "btnDelete").Enabled)
+            Assert.Equal(Obrator.My.Resources.resMantenimientos.AvisosPendientesEnvioSinCiertasModificaciones, ProgramHarness.Field(Of Control)(frm, "iStatus").Text)
+            frm.Close()
+        End Using
+    End Sub
+
 End Class
