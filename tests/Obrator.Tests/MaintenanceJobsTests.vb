@@ -243,40 +243,10 @@ Public Class MaintenanceJobsTests
         End Using
     End Sub
 
-    ''' <summary>
-    ''' Runs a step that opens a modal form of type T, acting on that form once it shows and then
-    ''' closing it, as the user would.
-    ''' </summary>
-    Friend Shared Sub OnModal(Of T As Form)(ByVal opens As Action, ByVal act As Action(Of T))
-        Dim seen As Boolean = False
-        Dim tm As New Timer With {.Interval = 100}
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                    If TypeOf f Is T AndAlso f.Visible AndAlso f.Modal AndAlso Not seen Then
-                                        seen = True
-                                        tm.Stop()
-                                        Try
-                                            act(DirectCast(f, T))
-                                        Finally
-                                            f.Close()
-                                        End Try
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
-        Try
-            opens()
-        Finally
-            tm.Dispose()
-        End Try
-        Assert.True(seen, GetType(T).Name & " did not open")
-    End Sub
-
     <Fact>
     Public Sub J34_FleetsAreSavedEditedDeletedAndTheirFtpVerified()
         ProgramHarness.Start()
         Dialogs.Clear()
-        Dim contact As Global.DigitalData.Dominio.Contacto = Global.DigitalData.Dominio.Contacto.CreateNew("Jefe " & Tag, Spain(), "655443322", "")
         Dim nameA As String = "Flota A " & Tag, nameB As String = "Flota B " & Tag, nameC As String = "Flota C " & Tag
         Dim idC As Integer
 
@@ -291,7 +261,18 @@ Public Class MaintenanceJobsTests
             Dim view As GridView = ProgramHarness.Field(Of GridView)(frm, "gridViewFlotas")
 
             ProgramHarness.Raise(frm, "btnFlotaNuevo_Click")
+            ' The fleet's contact is added through the contacts button.
+            OnModal(Of Obrator.mantContactos)(Sub() ProgramHarness.Raise(frm, "btnContactos_Click"), _
+                Sub(c)
+                    ProgramHarness.Raise(c, "btnContactoNuevo_Click")
+                    ProgramHarness.Field(Of TextEdit)(c, "iName").Text = "Jefe " & Tag
+                    Obrator.UI.Country.SelectItem(ProgramHarness.Field(Of ImageComboBoxEdit)(c, "cbCountries"), Spain())
+                    ProgramHarness.Field(Of TextEdit)(c, "iPhoneNumber").Text = "655443322"
+                    ProgramHarness.Raise(c, "btnSave_Click")
+                End Sub)
+            Dim contact As Global.DigitalData.Dominio.Contacto = Global.DigitalData.Dominio.Contacto.Cache.All.Items.Single(Function(c) c.Name = "Jefe " & Tag)
             Obrator.UI.Contacto.SelectItem(cbContacts, contact)
+            Assert.Equal(contact.Id, CInt(cbContacts.EditValue))
             ProgramHarness.Raise(frm, "btnSave_Click")
             Assert.Equal(Obrator.My.Resources.resmantFlotas.NombreFlotaInvalido, LastMessage())
             iName.Text = nameA
@@ -336,12 +317,6 @@ Public Class MaintenanceJobsTests
             ProgramHarness.Raise(frm, "btnSave_Click")
             Assert.Equal("B12345678", CStr(Scalar("SELECT CIF FROM DTFLOTA WHERE Id=@p0", idA)))
 
-            ' The contacts button opens the contacts' maintenance and refills the list.
-            FocusRow(view, Function(f As Global.DigitalData.Dominio.Flota) f.Name = nameA)
-            ProgramHarness.Raise(frm, "btnEdit_Click")
-            OnModal(Of Obrator.mantContactos)(Sub() ProgramHarness.Raise(frm, "btnContactos_Click"), Sub(c) Assert.True(c.Visible))
-            ProgramHarness.Raise(frm, "btnCancel_Click")
-
             ' B is deleted.
             FocusRow(view, Function(f As Global.DigitalData.Dominio.Flota) f.Name = nameB)
             view.SetRowCellValue(view.FocusedRowHandle, "IsSelected", True)
@@ -354,9 +329,9 @@ Public Class MaintenanceJobsTests
 
         ' Later C gets a vehicle with a notice still to send: C can no longer be deleted.
         Dim idVeh As Integer = CInt(Scalar("SELECT COALESCE(MAX(Id),0)+1 FROM DTVEH"))
-        Scalar("INSERT INTO DTVEH (Id, IdORG, IdFlota, CountryCode, Matricula, Bastidor, CompanyInDate, CompanyOutDate, CreateDate) VALUES (@p0, 1, @p1, 17, @p2, '', '2020-01-01', '2000-01-01', NOW())", idVeh, idC, "C" & Tag)
+        Scalar("INSERT INTO DTVEH (Id, IdORG, IdFlota, CountryCode, Matricula, Bastidor, CompanyInDate, CompanyOutDate, CreateDate) VALUES (@p0, 1, @p1, 17, @p2, '', '2020-01-01', '2100-01-01', NOW())", idVeh, idC, "C" & Tag)
         Scalar("INSERT INTO DTAVISOS (Id, Content, SmsPhoneNumber, SmsCountryCode, DateCreated, DateSmsSended, MotivoAvisoCode, UseFlotaContactToNotify) " & _
-               "SELECT COALESCE(MAX(Id),0)+1, 'descarga', '655443322', 34, NOW(), '2000-01-01', @p0, 1 FROM DTAVISOS", "download.tacho." & idVeh & ".2026.1.1")
+               "SELECT COALESCE(MAX(Id),0)+1, 'descarga', '655443322', 34, NOW(), @p1, @p0, 1 FROM DTAVISOS", "download.tacho." & idVeh & ".2026.1.1", Global.DigitalData.Constants.DateNull)
         Using frm As New Obrator.mantFlotas
             frm.Show()
             ProgramHarness.Pump()
@@ -368,5 +343,169 @@ Public Class MaintenanceJobsTests
             frm.Close()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Runs a step that opens modal forms one after another (message boxes aside), handing each to
+    ''' the next action in turn; a form the action leaves open is closed, as Cancel would.
+    ''' </summary>
+    Friend Shared Sub OnModals(ByVal opens As Action, ParamArray steps() As Action(Of Form))
+        Dim seen As New List(Of Form)
+        Dim failure As Exception = Nothing
+        Dim busy As Boolean = False
+        Dim tm As New Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                If busy OrElse seen.Count >= steps.Length Then Return
+                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                    If f.Modal AndAlso f.Visible AndAlso f.GetType().Name <> "MessageBoxForm" AndAlso Not seen.Contains(f) Then
+                                        seen.Add(f)
+                                        busy = True
+                                        Try
+                                            steps(seen.Count - 1)(f)
+                                        Catch ex As Exception
+                                            If failure Is Nothing Then failure = ex
+                                        Finally
+                                            busy = False
+                                            If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+                                        End Try
+                                        Return
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+        Try
+            opens()
+        Finally
+            tm.Dispose()
+        End Try
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+        Assert.Equal(steps.Length, seen.Count)
+    End Sub
+
+    Friend Shared Sub OnModal(Of T As Form)(ByVal opens As Action, ByVal act As Action(Of T))
+        OnModals(opens, Sub(f) act(Assert.IsAssignableFrom(Of T)(f)))
+    End Sub
+
+    ''' <summary>Chooses how the new driver's card is numbered, as the selection dialog's OK does.</summary>
+    Private Shared Function PickCardType(ByVal type As Integer) As Action(Of Form)
+        Return Sub(f)
+                   ProgramHarness.Field(Of BaseEdit)(f, "radTipo").EditValue = type
+                   ProgramHarness.Field(Of Button)(f, "btnOk").PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>Fills a driver's detail form and accepts it.</summary>
+    Private Shared Function FillDriver(ByVal surname As String, ByVal card As String, Optional ByVal mail As String = "") As Action(Of Form)
+        Return Sub(f)
+                   If card IsNot Nothing Then ProgramHarness.Field(Of TextEdit)(f, "iCardNumber").EditValue = card
+                   ProgramHarness.Field(Of TextEdit)(f, "iSurname").EditValue = surname
+                   ProgramHarness.Field(Of TextEdit)(f, "iFirstNames").EditValue = "Pepe"
+                   ProgramHarness.Field(Of BaseEdit)(f, "iBirthDate").EditValue = New Date(1980, 5, 1)
+                   ProgramHarness.Field(Of BaseEdit)(f, "iExpireDate").EditValue = New Date(2031, 5, 1)
+                   ProgramHarness.Field(Of BaseEdit)(f, "iCompanyInDate").EditValue = New Date(2020, 1, 1)
+                   ProgramHarness.Field(Of TextEdit)(f, "iCorreoE").EditValue = mail
+                   ProgramHarness.Field(Of Button)(f, "btnAccept").PerformClick()
+               End Sub
+    End Function
+
+    <Fact>
+    Public Sub J32_DriversAreCreatedEditedGroupedUnifiedDeletedAndPrinted()
+        ProgramHarness.Start()
+        Dialogs.Clear()
+        Dim fleet As Global.DigitalData.Dominio.Flota = NewFleet("Flota X " & Tag)
+        Dim card As String = "T" & Tag.ToUpper & "0000001"
+        Dim s1 As String = "Uno " & Tag, s2 As String = "Dos " & Tag, s3 As String = "Tres " & Tag
+        Using frm As New Obrator.mantConductoresMaster
+            frm.Show()
+            ProgramHarness.Pump()
+            Dim view As GridView = ProgramHarness.Field(Of GridView)(frm, "gridView")
+            Dim marks As Obrator.GridCheckMarksSelection = ProgramHarness.Field(Of Obrator.GridCheckMarksSelection)(frm, "gridCheckMarks")
+            Dim newDriver As Action = Sub() ProgramHarness.Raise(frm, "btnNuevo_Click")
+
+            ' With the number of a real card; a bad e-mail, then the same card again, are refused.
+            OnModals(newDriver, PickCardType(0), FillDriver(s1, card, "no-es-correo"))
+            Assert.Equal(Obrator.My.Resources.resMantenimientos.CorreoEInvalido, LastMessage())
+            OnModals(newDriver, PickCardType(0), FillDriver(s1, card))
+            Dim id1 As Integer = CInt(Scalar("SELECT Id FROM DTXOF WHERE CardNumber14=@p0 AND Surname=@p1", card, s1))
+            OnModals(newDriver, PickCardType(0), FillDriver(s2, card))
+            Assert.Contains(DataText("Errors", "NumeroTarjetaRepetido"), LastMessage())
+            ' With temporary numbers.
+            OnModals(newDriver, PickCardType(1), FillDriver(s2, Nothing))
+            OnModals(newDriver, PickCardType(1), FillDriver(s3, Nothing))
+            Dim card2 As String = CStr(Scalar("SELECT CardNumber14 FROM DTXOF WHERE Surname=@p0", s2))
+            Assert.StartsWith("AUTO-", card2)
+            Dim id2 As Integer = CInt(Scalar("SELECT Id FROM DTXOF WHERE Surname=@p0", s2))
+
+            ' Edit the first from the list.
+            FocusRow(view, Function(x As Object) CInt(Cell(x, "Id")) = id1)
+            OnModals(Sub() ProgramHarness.Raise(frm, "gridView_DoubleClick"), _
+                     Sub(f)
+                         ProgramHarness.Field(Of TextEdit)(f, "iCodigoExterno").EditValue = "EXT1"
+                         ProgramHarness.Field(Of Button)(f, "btnAccept").PerformClick()
+                     End Sub)
+            Assert.Equal("EXT1", CStr(Scalar("SELECT ExternalCode FROM DTXOF WHERE Id=@p0", id1)))
+
+            ' Delete the third.
+            Dim id3 As Integer = CInt(Scalar("SELECT Id FROM DTXOF WHERE Surname=@p0", s3))
+            FocusRow(view, Function(x As Object) CInt(Cell(x, "Id")) = id3)
+            OnModals(Sub() ProgramHarness.Raise(frm, "gridView_DoubleClick"), Sub(f) ProgramHarness.Field(Of Button)(f, "btnDelete").PerformClick())
+            Assert.Null(Scalar("SELECT Id FROM DTXOF WHERE Id=@p0", id3))
+
+            ' The fleet of the two selected.
+            Dim h1 As Integer = HandleOf(view, Function(x As Object) CInt(Cell(x, "Id")) = id1)
+            Dim h2 As Integer = HandleOf(view, Function(x As Object) CInt(Cell(x, "Id")) = id2)
+            marks.SelectRow(h1, True)
+            marks.SelectRow(h2, True)
+            OnModals(Sub() ProgramHarness.Raise(frm, "btnEstablecerFlota_Click"), _
+                     Sub(f)
+                         ProgramHarness.Field(Of BaseEdit)(f, "iFlotaConductor").EditValue = fleet.Id
+                         ProgramHarness.Field(Of Button)(f, "btnAceptar").PerformClick()
+                     End Sub)
+            Assert.Equal(2L, CLng(Scalar("SELECT COUNT(*) FROM DTXOF WHERE IdFlota=@p0", fleet.Id)))
+
+            ' Unify: the second's days and files go to the first.
+            Dim day As New Date(2025, 3, 4)
+            Scalar("INSERT INTO DTDSK (Id, IdORG, IdXOF, IdVEH, DateDisk) SELECT COALESCE(MAX(Id),0)+1, 1, @p0, 0, @p1 FROM DTDSK", id2, day)
+            Dim dir2 As String = Global.DigitalData.GestorPaths.GetDestinationPathXOF(Obrator.My.Settings.path_XOF, day, card2)
+            IO.Directory.CreateDirectory(dir2)
+            IO.File.WriteAllText(IO.Path.Combine(dir2, "C_" & Tag & ".DDD"), "x")
+            Dialogs.Answers.Enqueue(DialogResult.Yes)
+            Dialogs.Answers.Enqueue(DialogResult.Yes)
+            ProgramHarness.Raise(frm, "btnUnify_Click")
+            Assert.Equal(Obrator.My.Resources.resmantConductores.InfoUnify, LastMessage())
+            Assert.Null(Scalar("SELECT Id FROM DTXOF WHERE Id=@p0", id2))
+            Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM DTDSK WHERE IdXOF=@p0 AND DateDisk=@p1", id1, day)))
+            Dim dir1 As String = Global.DigitalData.GestorPaths.GetDestinationPathXOF(Obrator.My.Settings.path_XOF, day, card)
+            Assert.True(IO.File.Exists(IO.Path.Combine(dir1, "C_" & Tag & ".DDD")))
+
+            ' Print: the preview holds the drivers' rows.
+            OnModals(Sub() ProgramHarness.Raise(frm, "btnImprimir_Click"), _
+                     Sub(f)
+                         Dim csv As String = IO.Path.GetTempFileName()
+                         ProgramHarness.Field(Of DevExpress.XtraPrinting.PrintingSystem)(frm, "localPrintingSystem").ExportToCsv(csv)
+                         Dim text As String = IO.File.ReadAllText(csv)
+                         IO.File.Delete(csv)
+                         Assert.Contains(card, text)
+                         Assert.Contains(s1, text, StringComparison.OrdinalIgnoreCase)
+                     End Sub)
+            frm.Close()
+        End Using
+    End Sub
+
+    ''' <summary>A fleet without contact (kept out of the test's body: Mono runs the type's initializer, which needs the engine, when it compiles the method).</summary>
+    Private Shared Function NewFleet(ByVal name As String) As Global.DigitalData.Dominio.Flota
+        Return Global.DigitalData.Dominio.Flota.CreateNew(name, True, Global.DigitalData.Dominio.Contacto.NINGUNO)
+    End Function
+
+    ''' <summary>A property of a row whose class the form keeps private.</summary>
+    Private Shared Function Cell(ByVal row As Object, ByVal name As String) As Object
+        Return row.GetType().GetProperty(name).GetValue(row, Nothing)
+    End Function
+
+    Private Shared Function HandleOf(ByVal view As GridView, ByVal pick As Func(Of Object, Boolean)) As Integer
+        For h As Integer = 0 To view.RowCount - 1
+            If pick(view.GetRow(h)) Then Return h
+        Next
+        Throw New InvalidOperationException("No such row")
+    End Function
 
 End Class
