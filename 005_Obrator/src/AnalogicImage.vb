@@ -269,7 +269,7 @@ Public Class AnalogicImage
             bmpGenerete = New Bitmap(rectOrig.Width, rectOrig.Height, pixelFormatStd)
 
 
-            bmpGenerete.SetResolution(entrada.HorizontalResolution, entrada.VerticalResolution)
+            If entrada.HorizontalResolution > 0 Then bmpGenerete.SetResolution(entrada.HorizontalResolution, entrada.VerticalResolution)
 
             'Crear una gráfica y dibujar los puntos.
             Dim _G As Graphics = Graphics.FromImage(bmpGenerete)

@@ -22,7 +22,7 @@ Public Class ImageTools
 				Dim dupBitmap As Bitmap = New Bitmap(pOriginal.Width, pOriginal.Height, PixelFormat.Format32bppArgb)
 				' Copying the resolution keeps the millimetre size from TranslateDimensionsMM
 				' equal to the original's.
-				dupBitmap.SetResolution(pOriginal.HorizontalResolution, pOriginal.VerticalResolution)
+				If pOriginal.HorizontalResolution > 0 Then dupBitmap.SetResolution(pOriginal.HorizontalResolution, pOriginal.VerticalResolution)
 				Dim g As Graphics = Graphics.FromImage(dupBitmap)
 				g.DrawImageUnscaled(pOriginal, 0, 0)
 				g.Dispose()
@@ -49,7 +49,7 @@ Public Class ImageTools
 
 		' The pixel count changes but the resolution does not, so the millimetre size scales
 		' too. 200 px at 100 dpi is 50.8 mm, and after scale 0.5 it is 25.4 mm.
-		dupBitmap.SetResolution(pOriginal.HorizontalResolution, pOriginal.VerticalResolution)
+		If pOriginal.HorizontalResolution > 0 Then dupBitmap.SetResolution(pOriginal.HorizontalResolution, pOriginal.VerticalResolution)
 		Dim g As Graphics = Graphics.FromImage(dupBitmap)
 		g.DrawImage(pOriginal, 0, 0, new_scaleWidth, new_scaleHeight)
 		g.Dispose()
@@ -75,7 +75,7 @@ Public Class ImageTools
 		' 32 bpp by default
 		Dim dupBitmap As Bitmap = New Bitmap(pRectangle.Width, pRectangle.Height)
  
-		dupBitmap.SetResolution(pOriginal.HorizontalResolution, pOriginal.VerticalResolution)
+		If pOriginal.HorizontalResolution > 0 Then dupBitmap.SetResolution(pOriginal.HorizontalResolution, pOriginal.VerticalResolution)
 		Dim g As Graphics = Graphics.FromImage(dupBitmap)
 		' pRectangle is the source area in pixels, drawn at the top-left of the new bitmap.
 		g.DrawImage(pOriginal, 0, 0, pRectangle, GraphicsUnit.Pixel)

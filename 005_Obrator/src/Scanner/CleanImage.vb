@@ -49,7 +49,7 @@ Namespace Scanner
 
             Dim bmp As New Bitmap(nWidth, nHeight, Imaging.PixelFormat.Format32bppArgb)
             ' Keeps the DPI so sizes converted to millimetres match the input.
-            bmp.SetResolution(_Bitmap.HorizontalResolution, _Bitmap.VerticalResolution)
+            If _Bitmap.HorizontalResolution > 0 Then bmp.SetResolution(_Bitmap.HorizontalResolution, _Bitmap.VerticalResolution)
             Dim _G As Graphics = Graphics.FromImage(bmp)
             Dim rectOrig As New Rectangle(0, 0, nWidth, nHeight)
 
