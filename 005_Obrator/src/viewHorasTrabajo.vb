@@ -83,7 +83,7 @@ Public Class viewHorasTrabajo
 
 #Region "Filtro"
 
-    Dim m_Flota As DigitalData.Dominio.Flota = Flota.TODAS
+    Dim m_Flota As DigitalData.Dominio.Flota = DigitalData.Dominio.Flota.TODAS
     Dim m_ExternalCodeD As String = String.Empty
     Dim m_Conductor As Integer = 0
     Dim m_DataInicial As DateTime = DateTime.MinValue
@@ -106,6 +106,29 @@ Public Class viewHorasTrabajo
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Obrator")
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Reads the filters into the m_ fields. A typed external code stands for the driver combo;
+    ''' a code that matches no driver throws. The activity list gives the Sumar flags in its
+    ''' order: driving, availability, work, rest.
+    ''' </summary>
+    Private Sub getParametersFromUser()
+        m_Flota = DigitalData.Dominio.Flota.Cache.All.FindById(Convert.ToInt32(iFlota.EditValue))
+        m_Conductor = Convert.ToInt32(iConductor.EditValue)
+        m_ExternalCodeD = iExternalCodeD.Text
+        If Not String.IsNullOrEmpty(m_ExternalCodeD) Then
+            Dim oXofer As DigitalData.Reports.Xofer = DigitalData.Reports.Xofer.DoRead(myApp.User, m_ExternalCodeD)
+            If oXofer Is Nothing Then Throw New ApplicationException(My.Resources.mensajesValidacion.ExternalCodeC_Incorrecte)
+            m_Conductor = oXofer.Id
+        End If
+        m_DataInicial = iDataInicial.DateTime
+        m_DataFinal = iDataFinal.DateTime
+
+        m_SumarConduccion = chkActivities.Items(0).CheckState = CheckState.Checked
+        m_SumarDisponibilitat = chkActivities.Items(1).CheckState = CheckState.Checked
+        m_SumarTreball = chkActivities.Items(2).CheckState = CheckState.Checked
+        m_SumarPausa = chkActivities.Items(3).CheckState = CheckState.Checked
     End Sub
 
     ''' <summary>
@@ -141,7 +164,7 @@ Public Class viewHorasTrabajo
                                                             m_DataFinal, _
                                                             m_Flota, _
                                                             m_Conductor, _
-                                                            Flota.TODAS, -1, nightTime)
+                                                            DigitalData.Dominio.Flota.TODAS, -1, nightTime)
 
         If Discos Is Nothing OrElse Discos.Count = 0 Then
             MsgBox(My.Resources.ObratorLocal.msgNoData, MsgBoxStyle.Exclamation)
@@ -536,7 +559,7 @@ Public Class viewHorasTrabajo
         Public ReadOnly Property Pais As String
             Get
                 ' An unknown country code gives an empty string.
-                Dim paisConductor As Country = Country.FindByCode(m_Conductor.CountryCode)
+                Dim paisConductor As DigitalData.Dictionary.Country = DigitalData.Dictionary.Country.FindByCode(m_Conductor.CountryCode)
                 If paisConductor Is Nothing Then Return String.Empty
                 Return paisConductor.Name
             End Get

@@ -158,19 +158,19 @@ Partial Public Class wCtlTiposRevision
             ' HasErrors is true here, so at least one control carries an error; focus moves to the
             ' first one, and the exception stops the caller from treating the record as saved.
             myErrorProvider.GetControlsWithError()(0).Focus()
-            Throw New ApplicationException(My.Resources.Validation.GenericError)
+            Throw New ApplicationException(Global.DigitalData.My.Resources.Validation.GenericError)
         End If
     End Sub
 
     Private Sub ValidateAll()
-        ValidateNombre()
-        ValidateDescripcion()
-        ValidateDiasPreaviso()
-        ValidateKmsPreaviso()
-        ValidateKmsProximaRevision()
-        ValidatePeriodosProximaRevision()
-        ValidateTipoPeriodoProximaRevision()
-        ValidateOpcionControlRevision()
+        Validate(AddressOf Validator.ValidateNombre, m_ctlNombre)
+        Validate(AddressOf Validator.ValidateDescripcion, m_ctlDescripcion)
+        Validate(AddressOf Validator.ValidateDiasPreaviso, m_ctlDiasPreaviso)
+        Validate(AddressOf Validator.ValidateKmsPreaviso, m_ctlKmsPreaviso)
+        Validate(AddressOf Validator.ValidateKmsProximaRevision, m_ctlKmProximaRevision)
+        Validate(AddressOf Validator.ValidatePeriodosProximaRevision, m_ctlPeriodosProximaRevision)
+        Validate(AddressOf Validator.ValidateTipoPeriodoProximaRevision, m_ctlTipoPeriodoProximaRevision)
+        Validate(AddressOf Validator.ValidateOpcionControlRevision, m_ctlActivarRevisionPorDistancia)
     End Sub
 
     ''' <summary>
