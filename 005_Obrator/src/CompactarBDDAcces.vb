@@ -22,7 +22,7 @@ Public Class CompactarBDDAcces
         ' outside the Try, so their errors reach the caller.
         File.Delete(tempBDD)
 
-        objJRO = CreateObject("JRO.JetEngine")
+        objJRO = Activator.CreateInstance(JRO.ComClasses.GetTypeFromProgID("JRO.JetEngine"))
         args = New Object() {"Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & path_to_bdd & ";Jet OLEDB:Engine Type=5", _
                                 "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & tempBDD & ";Jet OLEDB:Engine Type=5"}
 
