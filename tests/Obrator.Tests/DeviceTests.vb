@@ -34,8 +34,43 @@ Public Class DeviceTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' As frmImportarDiscos.GrabarDisco: the disc with the wizard's data and the activities read,
+    ''' saved by AnalogDiskController (ImportAnalogDisc). Its own method, so that the types it uses
+    ''' meet an engine already started (Mono runs their initializers when it compiles the method).
+    ''' </summary>
+    Private Shared Function SaveDisc(ByVal _Activities As List(Of Disk.Activity)) As Integer
+        Dim user As Global.DigitalData.UserInfo = ProgramDb.User
+        Dim driver As New Global.DigitalData.Dictionary.DataXOF
+        driver.IdORG = user.IdOrg
+        driver.CountryCode = 14
+        driver.EquipmentType = Global.DigitalTacho.FileTGD.Dictionary.eEquipmentType.Driver
+        driver.CardNumber14 = "E0000000000016"
+        driver.Surname = "Disco"
+        driver.FirstNames = "Juan"
+        driver.BirthDate = New Date(1980, 5, 1)
+        driver.ExpireDate = New Date(2030, 1, 1)
+        driver.CompanyInDate = New Date(2020, 1, 1)
+        driver.CompanyOutDate = New Date(2099, 12, 31)
+        user.WorksDB.TransBegin()
+        Global.DigitalData.Dictionary.DataXOF.DoSave(user, driver, True)
+        user.WorksDB.TransEnd(True)
+        Dim vehicle As New Global.DigitalData.Dominio.Vehiculo
+        vehicle.Matricula = "1616DSK"
+        vehicle.CountryCode = 14
+        vehicle.CompanyInDate = New Date(2020, 1, 1)
+        vehicle.CompanyOutDate = New Date(2099, 12, 31)
+        Call New Global.DigitalData.Repository.VehiculoRepository(user).Save(vehicle)
+
+        Dim d As New Disk(New Date(2024, 6, 10), 14, 14, 0, 0, 100000, 100300, driver.Id, vehicle.Id)
+        d.Actividades = _Activities
+        Call New AnalogDiskController(d).GrabarDisco(d)
+        Return CInt(ProgramDb.Scalar("SELECT Id FROM DTDSK WHERE IdXOF=" & driver.Id))
+    End Function
+
     <Fact>
-    Public Sub AScannedPageIsReadIntoTheActivitiesOfItsDisc()
+    Public Sub AScannedPageIsReadIntoTheActivitiesOfItsDiscAndSaved()
+        Dim user As Global.DigitalData.UserInfo = ProgramDb.User
         Dim page As String = Path.Combine(m_Folder, "page.png")
         DrawDisc(page)
         Environment.SetEnvironmentVariable("OBRATOR_WIA_IMAGE", page)
@@ -59,6 +94,11 @@ Public Class DeviceTests
         Dim activities As List(Of Disk.Activity) = image.GetActividades(New Date(2024, 6, 10), 180)
         Dim found As String = String.Join(" ", activities.Select(Function(a) a.ai.ToString() & ":" & a.DurationMinutes))
         Assert.Equal("DiskStart:0 Drive:120 Pause:80 Drive:90 DiskEnd:0", found)
+
+        Dim id As Integer = SaveDisc(activities)
+        Assert.True(Global.DigitalData.ImportFileTGD.IsDiskAnalogic(user, id))
+        Assert.Equal(210, CInt(ProgramDb.Scalar("SELECT TotalMinutesDrive FROM DTDSK WHERE Id=" & id)))
+        Assert.Equal(100300, CInt(ProgramDb.Scalar("SELECT EndKms FROM DTDSK WHERE Id=" & id)))
     End Sub
 
     <Fact>
