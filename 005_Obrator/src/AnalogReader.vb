@@ -143,7 +143,7 @@ Public Class AnalogReader
         ' leer de nuevo el disco analogico
         Dim idConfig As Integer = 0
         ' The bound is 2*5*2*4*64 = 5120 port settings, one per stop bits, parity, data bits, baud
-        ' rate and port. The loop ends early only when a reply on the DataReceived thread sets
+        ' rate and port. The loop ends early only when a reply on the reading thread sets
         ' m_initialized, so a reader that never answers costs a full scan.
         While idConfig < (2 * 5 * 2 * 4 * 64) AndAlso Not Initialized
             setNewPortConfiguration(idConfig)
@@ -377,7 +377,7 @@ Public Class AnalogReader
     Private Sub ReadData()
         If sp.BytesToRead > 0 Then
             Try
-                ' Each DataReceived event reads at most one CR-terminated line, and a line that
+                ' Each pass of the reading thread reads at most one CR-terminated line, and a line that
                 ' takes longer than ReadTimeout to arrive is dropped.
                 Me.ProcessMessage(sp.ReadLine())
             Catch ex As System.Reflection.TargetInvocationException
