@@ -154,7 +154,8 @@ Public Class AnalogDiskControllerWin
             matricula = New DigitalData.Dictionary.DataVEH()
             matricula = DigitalData.Dictionary.DataVEH.Find(App.GetInstance.User, dsk.IdVehiculo)
 
-            path = DigitalData.GestorPaths.GetDestinationImageDisc(My.Settings.path_XOF, dsk.FechaInicial, matricula.Matricula, tarjeta.CardNumber14)
+            ' In this system's path form: the image codec opens the file natively, past MONO_IOMAP.
+            path = DigitalData.GestorPaths.GetDestinationImageDisc(My.Settings.path_XOF, dsk.FechaInicial, matricula.Matricula, tarjeta.CardNumber14).Replace("\"c, System.IO.Path.DirectorySeparatorChar)
 
             ' Creates the target folder the first time an image is saved there.
             If Not System.IO.Directory.Exists(System.IO.Path.GetDirectoryName(path)) Then

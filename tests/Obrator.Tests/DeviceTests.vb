@@ -39,7 +39,7 @@ Public Class DeviceTests
     ''' saved by AnalogDiskController (ImportAnalogDisc). Its own method, so that the types it uses
     ''' meet an engine already started (Mono runs their initializers when it compiles the method).
     ''' </summary>
-    Private Shared Function SaveDisc(ByVal _Activities As List(Of Disk.Activity)) As Integer
+    Private Shared Function SaveDisc(ByVal _Image As AnalogicImage, ByVal _Activities As List(Of Disk.Activity)) As Integer
         Dim user As Global.DigitalData.UserInfo = ProgramDb.User
         Dim driver As New Global.DigitalData.Dictionary.DataXOF
         driver.IdORG = user.IdOrg
@@ -65,6 +65,7 @@ Public Class DeviceTests
         Dim d As New Disk(New Date(2024, 6, 10), 14, 14, 0, 0, 100000, 100300, driver.Id, vehicle.Id)
         d.Actividades = _Activities
         Call New AnalogDiskController(d).GrabarDisco(d)
+        Call New AnalogDiskControllerWin().GrabarImagen(_Image.ImgDisc, d)
         Return CInt(ProgramDb.Scalar("SELECT Id FROM DTDSK WHERE IdXOF=" & driver.Id))
     End Function
 
@@ -95,10 +96,19 @@ Public Class DeviceTests
         Dim found As String = String.Join(" ", activities.Select(Function(a) a.ai.ToString() & ":" & a.DurationMinutes))
         Assert.Equal("DiskStart:0 Drive:120 Pause:80 Drive:90 DiskEnd:0", found)
 
-        Dim id As Integer = SaveDisc(activities)
+        Dim previous As String = Global.Obrator.My.MySettings.Default.path_XOF
+        Global.Obrator.My.MySettings.Default.path_XOF = Path.Combine(m_Folder, "xof", "%year%", "%drivercard%")
+        Dim id As Integer
+        Try
+            id = SaveDisc(image, activities)
+        Finally
+            Global.Obrator.My.MySettings.Default.path_XOF = previous
+        End Try
         Assert.True(Global.DigitalData.ImportFileTGD.IsDiskAnalogic(user, id))
         Assert.Equal(210, CInt(ProgramDb.Scalar("SELECT TotalMinutesDrive FROM DTDSK WHERE Id=" & id)))
         Assert.Equal(100300, CInt(ProgramDb.Scalar("SELECT EndKms FROM DTDSK WHERE Id=" & id)))
+        ' The disc's image, in the driver's folder.
+        Assert.Single(Directory.GetFiles(Path.Combine(m_Folder, "xof", "2024", "E0000000000016"), "1616DSK_E0000000000016_*.jpg"))
     End Sub
 
     <Fact>
