@@ -383,8 +383,8 @@ Partial Public Class mantDiscosAnalogicos
                 DigitalData.Reports.DiskCollection.DoRead( _
                     App.GetInstance.User, _
                     False, _
-                    tres, _
                     dos, _
+                    tres, _
                     DigitalData.Dominio.Flota.TODAS, _
                     CInt(iXofer.EditValue), _
                    DigitalData.Dominio.Flota.TODAS, _
