@@ -94,31 +94,31 @@ Partial Public Class frmMenuPrincipal
                         ' The analysis options come from the current My.Settings values at the
                         ' moment of the call. Changing a setting changes every later analysis
                         ' export.
-                        _vehicleHandler.getReportAnalysis(DigitalRules.eBaremoSancionador.GetBaremoSancionadorByIdeonet, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue).ExportToCsv(_ExportFile)
+                        _vehicleHandler.getReportAnalysis(DigitalRules.eBaremoSancionador.DEFAULT_ReglamentoCEE, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue).ExportToCsv(_ExportFile)
                     End If
                 Case "html"
                     If _Content Then
                         _vehicleHandler.getReportContents.ExportToHtml(_ExportFile)
                     Else
-                        _vehicleHandler.getReportAnalysis(DigitalRules.eBaremoSancionador.GetBaremoSancionadorByIdeonet, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue).ExportToHtml(_ExportFile)
+                        _vehicleHandler.getReportAnalysis(DigitalRules.eBaremoSancionador.DEFAULT_ReglamentoCEE, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue).ExportToHtml(_ExportFile)
                     End If
                 Case "pdf"
                     If _Content Then
                         _vehicleHandler.getReportContents.ExportToPdf(_ExportFile)
                     Else
-                        _vehicleHandler.getReportAnalysis(DigitalRules.eBaremoSancionador.GetBaremoSancionadorByIdeonet, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue).ExportToPdf(_ExportFile)
+                        _vehicleHandler.getReportAnalysis(DigitalRules.eBaremoSancionador.DEFAULT_ReglamentoCEE, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue).ExportToPdf(_ExportFile)
                     End If
                 Case "xls"
                     If _Content Then
                         _vehicleHandler.getReportContents.ExportToXls(_ExportFile)
                     Else
-                        _vehicleHandler.getReportAnalysis(DigitalRules.eBaremoSancionador.GetBaremoSancionadorByIdeonet, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue).ExportToXls(_ExportFile)
+                        _vehicleHandler.getReportAnalysis(DigitalRules.eBaremoSancionador.DEFAULT_ReglamentoCEE, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue).ExportToXls(_ExportFile)
                     End If
                 Case "xlsx"
                     If _Content Then
                         _vehicleHandler.getReportContents.ExportToXlsx(_ExportFile)
                     Else
-                        _vehicleHandler.getReportAnalysis(DigitalRules.eBaremoSancionador.GetBaremoSancionadorByIdeonet, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue).ExportToXlsx(_ExportFile)
+                        _vehicleHandler.getReportAnalysis(DigitalRules.eBaremoSancionador.DEFAULT_ReglamentoCEE, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue).ExportToXlsx(_ExportFile)
                     End If
             End Select
         End If
@@ -153,31 +153,31 @@ Partial Public Class frmMenuPrincipal
                     If _Content Then
                         _driverHandler.getReportContents.ExportToCsv(_ExportFile)
                     Else
-                        _driverHandler.getReportAnalysis(DigitalRules.eBaremoSancionador.GetBaremoSancionadorByIdeonet, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue).ExportToCsv(_ExportFile)
+                        _driverHandler.getReportAnalysis(DigitalRules.eBaremoSancionador.DEFAULT_ReglamentoCEE, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue).ExportToCsv(_ExportFile)
                     End If
                 Case "html"
                     If _Content Then
                         _driverHandler.getReportContents.ExportToHtml(_ExportFile)
                     Else
-                        _driverHandler.getReportAnalysis(DigitalRules.eBaremoSancionador.GetBaremoSancionadorByIdeonet, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue).ExportToHtml(_ExportFile)
+                        _driverHandler.getReportAnalysis(DigitalRules.eBaremoSancionador.DEFAULT_ReglamentoCEE, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue).ExportToHtml(_ExportFile)
                     End If
                 Case "pdf"
                     If _Content Then
                         _driverHandler.getReportContents.ExportToPdf(_ExportFile)
                     Else
-                        _driverHandler.getReportAnalysis(DigitalRules.eBaremoSancionador.GetBaremoSancionadorByIdeonet, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue).ExportToPdf(_ExportFile)
+                        _driverHandler.getReportAnalysis(DigitalRules.eBaremoSancionador.DEFAULT_ReglamentoCEE, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue).ExportToPdf(_ExportFile)
                     End If
                 Case "xls"
                     If _Content Then
                         _driverHandler.getReportContents.ExportToXls(_ExportFile)
                     Else
-                        _driverHandler.getReportAnalysis(DigitalRules.eBaremoSancionador.GetBaremoSancionadorByIdeonet, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue).ExportToXls(_ExportFile)
+                        _driverHandler.getReportAnalysis(DigitalRules.eBaremoSancionador.DEFAULT_ReglamentoCEE, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue).ExportToXls(_ExportFile)
                     End If
                 Case "xlsx"
                     If _Content Then
                         _driverHandler.getReportContents.ExportToXlsx(_ExportFile)
                     Else
-                        _driverHandler.getReportAnalysis(DigitalRules.eBaremoSancionador.GetBaremoSancionadorByIdeonet, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue).ExportToXlsx(_ExportFile)
+                        _driverHandler.getReportAnalysis(DigitalRules.eBaremoSancionador.DEFAULT_ReglamentoCEE, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue).ExportToXlsx(_ExportFile)
                     End If
             End Select
         End If

@@ -238,7 +238,7 @@ Public Class viewTiemposPerdidos
 
         ' The rules manager gets the widened end date, matching the loading window, while the
         ' weekly manager below gets the range exactly as the user entered it.
-        Dim ges_infr As New DigitalRules.GestorInfracciones(col_Activities.Item(j), col_Discs.Item(j), My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), _col_PeriodosFueraDeAmbito.Item(j), _col_Paces.Item(j), DigitalRules.eBaremoSancionador.Presencia, Me.m_DataFinal.Add(_NumDiesExtra))
+        Dim ges_infr As New DigitalRules.GestorInfracciones(col_Activities.Item(j), col_Discs.Item(j), My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), _col_PeriodosFueraDeAmbito.Item(j), _col_Paces.Item(j), DigitalRules.eBaremoSancionador.DEFAULT_ReglamentoCEE, Me.m_DataFinal.Add(_NumDiesExtra))
         Dim lActivitats As New List(Of DigitalTacho.FileTGD.Dictionary.eActivitatInfo)
         For i As Integer = 0 To Me.chkActivities.Items.Count - 1
           If Me.chkActivities.Items.Item(i).CheckState = CheckState.Checked Then

@@ -153,7 +153,7 @@ Public Class wCtlViewInfraccionesDetalladas
 
 
                 flota = _xofers(i).Flota
-                _gestorInfraccionesAux = New GestorInfracciones(_actividades(i), _discos(i), My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), _periodosFueraDeAmbito(i), _places(i), eBaremoSancionador.Grave, Me.m_validator.FechaMaxima).getInfracciones()
+                _gestorInfraccionesAux = New GestorInfracciones(_actividades(i), _discos(i), My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), _periodosFueraDeAmbito(i), _places(i), eBaremoSancionador.DEFAULT_ReglamentoCEE, Me.m_validator.FechaMaxima).getInfracciones()
                 _gestorInfraccionesAux = pFiltrarInfraccions(_gestorInfraccionesAux)
 
                 adapter.Add(flota, _xofers(i), _gestorInfraccionesAux)
@@ -285,7 +285,7 @@ Public Class wCtlViewInfraccionesDetalladas
 
             Else
                 flota = xofers(i).Flota
-                _gestorInfraccionesAux = New GestorInfracciones(actividades(i), discs(i), My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), periodosFueraDeAmbito(i), _Places(i), eBaremoSancionador.Grave, Me.m_validator.FechaMaxima).getInfracciones()
+                _gestorInfraccionesAux = New GestorInfracciones(actividades(i), discs(i), My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), periodosFueraDeAmbito(i), _Places(i), eBaremoSancionador.DEFAULT_ReglamentoCEE, Me.m_validator.FechaMaxima).getInfracciones()
                 _gestorInfraccionesAux = pFiltrarInfraccions(_gestorInfraccionesAux)
                 adapter.Add(flota, xofers(i), _gestorInfraccionesAux)
             End If
@@ -373,7 +373,7 @@ Public Class wCtlViewInfraccionesDetalladas
             Else
                 flota = xofers(i).Flota
 
-                gestor = New GestorInfracciones(actividades(i), discs(i), My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), periodosFueraDeAmbito(i), _Places(i), eBaremoSancionador.Grave, Me.m_validator.FechaMaxima)
+                gestor = New GestorInfracciones(actividades(i), discs(i), My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), periodosFueraDeAmbito(i), _Places(i), eBaremoSancionador.DEFAULT_ReglamentoCEE, Me.m_validator.FechaMaxima)
 
                 iotemResum = New DigitalReports.ItemInfraccionAdapter(xofers(i).Flota.Id, flota.Name, xofers(i).LargeName, xofers(i).ExternalCode, xofers(i).CardNumber14, gestor)
                 ' With NoShowReportInfraccionsEmpty set, drivers without infractions are left
@@ -491,7 +491,7 @@ Public Class wCtlViewInfraccionesDetalladas
             Else
                 flota = xofers(i).Flota
 
-                gestor = New GestorInfracciones(actividades(i), discs(i), My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), periodosFueraDeAmbito(i), _Places(i), eBaremoSancionador.Grave, Validator.FechaMaxima)
+                gestor = New GestorInfracciones(actividades(i), discs(i), My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), periodosFueraDeAmbito(i), _Places(i), eBaremoSancionador.DEFAULT_ReglamentoCEE, Validator.FechaMaxima)
                 iotemResum = New DigitalReports.ItemInfraccionAdapter(xofers(i).Flota.Id, flota.Name, xofers(i).LargeName, xofers(i).ExternalCode, xofers(i).CardNumber14, gestor)
                 _HorasTrabajoEfectivoSinExceso.Add(iotemResum.PeriodosDescansoDiario)
 
@@ -1070,7 +1070,7 @@ Public Class wCtlViewInfraccionesDetalladas
             Else
                 Me.m_MinutsDescansSetmanal += Rules.getInstancia.DescansoSemanalMinimo
             End If
-            Dim _Gestor As New GestorInfracciones(Me.m_Activities, Me.m_Discs, _UnificarDescansos, _IslaNoSuperior2300M2, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Me.m_SpecificConditionPeriod, Me.m_Places, eBaremoSancionador.Grave, _FechaMaxima)
+            Dim _Gestor As New GestorInfracciones(Me.m_Activities, Me.m_Discs, _UnificarDescansos, _IslaNoSuperior2300M2, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Me.m_SpecificConditionPeriod, Me.m_Places, eBaremoSancionador.DEFAULT_ReglamentoCEE, _FechaMaxima)
             ' With no weekly rest periods nothing is recorded, and the attempt keeps whatever
             ' GestorInfracciones an earlier call left, which is Nothing on the first call.
             If _Gestor.PeriodosDescansoSemanal Is Nothing Then Exit Sub
@@ -1141,7 +1141,7 @@ Public Class wCtlViewInfraccionesDetalladas
             ' are already updated even when an early exit above skips this step.
             If GestorInfraccionesBase.AfegirActivitatAlFinal(Me.m_Discs, Me.m_Activities, eActivitatInfo.Pausa, Me.m_MinutsDescansSetmanal) Then
                 If GestorInfraccionesBase.AfegirSetmanaFicticia(Me.m_Discs, Me.m_Activities) Then
-                    Me.m_GestorInfracciones = New GestorInfracciones(Me.m_Activities, Me.m_Discs, _UnificarDescansos, _IslaNoSuperior2300M2, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Me.m_SpecificConditionPeriod, Me.m_Places, eBaremoSancionador.Grave, _FechaMaxima)
+                    Me.m_GestorInfracciones = New GestorInfracciones(Me.m_Activities, Me.m_Discs, _UnificarDescansos, _IslaNoSuperior2300M2, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Me.m_SpecificConditionPeriod, Me.m_Places, eBaremoSancionador.DEFAULT_ReglamentoCEE, _FechaMaxima)
                 End If
             End If
         End Sub

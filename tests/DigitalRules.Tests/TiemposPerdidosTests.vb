@@ -12,7 +12,7 @@ Public Class TiemposPerdidosTests
         For d As Integer = 1 To 4
             c.Jornada(lunes.AddDays(d).AddHours(7), 270, 45, 200) ' 7h50 driving
         Next
-        Dim gestor As GestorInfracciones = c.Gestor(eBaremoSancionador.Presencia, lunes.AddDays(6))
+        Dim gestor As GestorInfracciones = c.Gestor(eBaremoSancionador.DEFAULT_ReglamentoCEE, lunes.AddDays(6))
         Dim productivas As New List(Of eActivitatInfo) From {eActivitatInfo.Conduccio, eActivitatInfo.Treball}
 
         Dim jornadas = New Analisis.GestorSemanaConduccion(1, "Conductor", "E000000000000100", "España", productivas, gestor, lunes, lunes.AddDays(4)).GetPeriodos()
