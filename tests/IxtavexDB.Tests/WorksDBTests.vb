@@ -5,7 +5,7 @@ Imports MySql.Data.MySqlClient
 Public Class WorksDBTests
     Implements IDisposable
 
-    Private Const DbName As String = "obrator_t_ixtavexdb"
+    Private ReadOnly DbName As String = "obrator_t_ixtavexdb_" & Guid.NewGuid.ToString("N").Substring(0, 8)
     Private ReadOnly Admin As String = "Server=127.0.0.1;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None"
     Private ReadOnly Wk As WorksDB
 
