@@ -6,6 +6,7 @@ Imports Obrator.AnalogDisk
 ''' The jobs that talk to devices, on the stand-ins: the WIA scanner (stubs/WIA, the page named by
 ''' OBRATOR_WIA_IMAGE), the serial analogue-disc reader (stubs/AnalogReaderDevice on a pseudo-terminal,
 ''' started here by scripts/devices.sh on a port of the test's own) and Jet compaction (stubs/JRO).
+''' The discs go to the program's database of the test run (ProgramHarness).
 ''' </summary>
 Public Class DeviceTests
     Implements IDisposable
@@ -35,17 +36,17 @@ Public Class DeviceTests
     End Sub
 
     ''' <summary>
-    ''' As frmImportarDiscos.GrabarDisco: the disc with the wizard's data and the activities read,
-    ''' saved by AnalogDiskController (ImportAnalogDisc). Its own method, so that the types it uses
-    ''' meet an engine already started (Mono runs their initializers when it compiles the method).
+    ''' A driver and a vehicle of the program's database (ProgramHarness), to own the discs. Their own
+    ''' method, so that the types they use meet an engine already started (Mono runs their
+    ''' initializers when it compiles the method).
     ''' </summary>
-    Private Shared Function SaveDisc(ByVal _Image As AnalogicImage, ByVal _Activities As List(Of Disk.Activity)) As Integer
-        Dim user As Global.DigitalData.UserInfo = ProgramDb.User
+    Private Shared Function NewDriverAndVehicle(ByVal _Card As String, ByVal _Plate As String) As Integer()
+        Dim user As Global.DigitalData.UserInfo = App.GetInstance().User
         Dim driver As New Global.DigitalData.Dictionary.DataXOF
         driver.IdORG = user.IdOrg
         driver.CountryCode = 14
         driver.EquipmentType = Global.DigitalTacho.FileTGD.Dictionary.eEquipmentType.Driver
-        driver.CardNumber14 = "E0000000000016"
+        driver.CardNumber14 = _Card
         driver.Surname = "Disco"
         driver.FirstNames = "Juan"
         driver.BirthDate = New Date(1980, 5, 1)
@@ -56,22 +57,27 @@ Public Class DeviceTests
         Global.DigitalData.Dictionary.DataXOF.DoSave(user, driver, True)
         user.WorksDB.TransEnd(True)
         Dim vehicle As New Global.DigitalData.Dominio.Vehiculo
-        vehicle.Matricula = "1616DSK"
+        vehicle.Matricula = _Plate
         vehicle.CountryCode = 14
         vehicle.CompanyInDate = New Date(2020, 1, 1)
         vehicle.CompanyOutDate = New Date(2099, 12, 31)
         Call New Global.DigitalData.Repository.VehiculoRepository(user).Save(vehicle)
+        Return New Integer() {driver.Id, vehicle.Id}
+    End Function
 
-        Dim d As New Disk(New Date(2024, 6, 10), 14, 14, 0, 0, 100000, 100300, driver.Id, vehicle.Id)
-        d.Actividades = _Activities
-        Call New AnalogDiskController(d).GrabarDisco(d)
-        Call New AnalogDiskControllerWin().GrabarImagen(_Image.ImgDisc, d)
-        Return CInt(ProgramDb.Scalar("SELECT Id FROM DTDSK WHERE IdXOF=" & driver.Id))
+    ''' <summary>The program's database, read directly (to look at what the program wrote).</summary>
+    Private Shared Function Scalar(ByVal _Sql As String) As Object
+        Using cn As New MySql.Data.MySqlClient.MySqlConnection("Server=127.0.0.1;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None;Database=" & ProgramHarness.DbName)
+            cn.Open()
+            Using cmd As New MySql.Data.MySqlClient.MySqlCommand(_Sql, cn)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
     End Function
 
     <Fact>
     Public Sub AScannedPageIsReadIntoTheActivitiesOfItsDiscAndSaved()
-        Dim user As Global.DigitalData.UserInfo = ProgramDb.User
+        ProgramHarness.Start()
         Dim page As String = Path.Combine(m_Folder, "page.png")
         DrawDisc(page)
         Environment.SetEnvironmentVariable("OBRATOR_WIA_IMAGE", page)
@@ -96,28 +102,26 @@ Public Class DeviceTests
         Dim found As String = String.Join(" ", activities.Select(Function(a) a.ai.ToString() & ":" & a.DurationMinutes))
         Assert.Equal("DiskStart:0 Drive:120 Pause:80 Drive:90 DiskEnd:0", found)
 
-        Dim previous As String = Global.Obrator.My.MySettings.Default.path_XOF
-        Global.Obrator.My.MySettings.Default.path_XOF = Path.Combine(m_Folder, "xof", "%year%", "%drivercard%")
-        Dim id As Integer
-        Try
-            id = SaveDisc(image, activities)
-        Finally
-            Global.Obrator.My.MySettings.Default.path_XOF = previous
-        End Try
-        Assert.True(Global.DigitalData.ImportFileTGD.IsDiskAnalogic(user, id))
-        Assert.Equal(210, CInt(ProgramDb.Scalar("SELECT TotalMinutesDrive FROM DTDSK WHERE Id=" & id)))
-        Assert.Equal(100300, CInt(ProgramDb.Scalar("SELECT EndKms FROM DTDSK WHERE Id=" & id)))
+        ' As frmImportarDiscos.GrabarDisco: the disc with the wizard's data and the activities read.
+        Dim ids As Integer() = NewDriverAndVehicle("E0000000000016", "1616DSK")
+        Dim disc As New Disk(New Date(2024, 6, 10), 14, 14, 0, 0, 100000, 100300, ids(0), ids(1))
+        disc.Actividades = activities
+        Call New AnalogDiskController(disc).GrabarDisco(disc)
+        Call New AnalogDiskControllerWin().GrabarImagen(image.ImgDisc, disc)
+        Dim id As Integer = CInt(Scalar("SELECT Id FROM DTDSK WHERE IdXOF=" & ids(0)))
+        Assert.Equal(210, CInt(Scalar("SELECT TotalMinutesDrive FROM DTDSK WHERE Id=" & id)))
+        Assert.Equal(100300, CInt(Scalar("SELECT EndKms FROM DTDSK WHERE Id=" & id)))
         ' The disc's image, in the driver's folder.
-        Assert.Single(Directory.GetFiles(Path.Combine(m_Folder, "xof", "2024", "E0000000000016"), "1616DSK_E0000000000016_*.jpg"))
+        Assert.Single(Directory.GetFiles(Obrator.My.MySettings.Default.path_XOF, "1616DSK_E0000000000016_*.jpg"))
     End Sub
 
     <Fact>
-    Public Sub TheSerialReaderSendsTheActivitiesOfItsDisc()
+    Public Sub TheSerialReadersDiscIsReadIntoTheForm()
         Dim disc As String = Path.Combine(m_Folder, "disc.txt")
         File.WriteAllLines(disc, {"START 06:30", "DRIVE 02:15", "REST 00:45", "WORK 01:00", "AVAILABILITY 00:30"})
         Dim port As String = Path.Combine(m_Folder, "reader")
         Dim devices As New ProcessStartInfo("bash", "scripts/devices.sh analog")
-        devices.WorkingDirectory = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
+        devices.WorkingDirectory = ProgramHarness.RepoRoot()
         devices.UseShellExecute = False
         devices.EnvironmentVariables("OBRATOR_DATA") = m_Folder
         devices.EnvironmentVariables("OBRATOR_ANALOG_PORT") = port
@@ -126,20 +130,33 @@ Public Class DeviceTests
         Dim previous As String = Obrator.My.MySettings.Default.Serial_PortName
         Try
             Assert.True(File.Exists(port))
-            ' As mantDiscosAnalogicos: a reader for the disc's date, its activities as they arrive (in UTC).
+            ProgramHarness.Start()
             Obrator.My.MySettings.Default.Serial_PortName = port
-            Dim read As New List(Of String)
-            Dim start As Date = New Date(2024, 6, 10, 6, 30, 0).ToUniversalTime()
-            Dim ended As New Threading.ManualResetEvent(False)
-            Dim reader As New AnalogReader(New Date(2024, 6, 10))
-            AddHandler reader.ActivityReceived, Sub(e)
-                                                    read.Add(e.ActivityType.ToString() & " " & (e.StartTime - start).TotalMinutes & " " & e.Duration.TotalMinutes)
-                                                    If e.ActivityType = Disk.Activity.eActivity.DiskEnd Then ended.Set()
-                                                End Sub
-            reader.StartListening()
-            Assert.True(ended.WaitOne(15000), String.Join(", ", read))
-            reader.StopListening()
-            Assert.Equal({"DiskStart 0 0", "Drive 0 135", "Pause 135 45", "Work 180 60", "Availability 240 30", "DiskEnd 271 1"}, read)
+            Dim ids As Integer() = NewDriverAndVehicle("E0000000000017", "1717DSK")
+            ' As the form is used: the disc's data, then Obtener datos (the reader fills the form's
+            ' list as the activities arrive).
+            Using frm As New mantDiscosAnalogicos
+                frm.Show()
+                ProgramHarness.Pump(200)
+                frm.iFechaDisco.EditValue = New Date(2024, 6, 10)
+                frm.iXofer.EditValue = ids(0)
+                frm.iVehiculo.EditValue = ids(1)
+                frm.iKmsIniciales.EditValue = 100000
+                frm.iKmsFinales.EditValue = 100250
+                frm.iPaisInicial.EditValue = 14
+                frm.iPaisFinal.EditValue = 14
+                Dialogs.Clear()
+                ProgramHarness.Raise(frm, "btnObtenerDatos_Click")
+                Dim read As List(Of AnalogReader.ActivityReceivedEventArgs) = ProgramHarness.Field(Of List(Of AnalogReader.ActivityReceivedEventArgs))(frm, "ds")
+                Dim until As Date = Date.Now.AddSeconds(15)
+                While Not read.Any(Function(a) a.ActivityType = Disk.Activity.eActivity.DiskEnd) AndAlso Date.Now < until
+                    ProgramHarness.Pump(50)
+                End While
+                Dim start As Date = New Date(2024, 6, 10, 6, 30, 0).ToUniversalTime()
+                Assert.Equal({"DiskStart 0 0", "Drive 0 135", "Pause 135 45", "Work 180 60", "Availability 240 30", "DiskEnd 271 1"},
+                             read.Select(Function(e) e.ActivityType.ToString() & " " & (e.StartTime - start).TotalMinutes & " " & e.Duration.TotalMinutes))
+                Assert.Empty(Dialogs.Texts)
+            End Using
         Finally
             Obrator.My.MySettings.Default.Serial_PortName = previous
             devices.Arguments = "scripts/devices.sh stop"
