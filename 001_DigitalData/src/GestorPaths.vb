@@ -29,7 +29,7 @@ Public Class GestorPaths
 #Region " Public SharedMethods "
 
     Public Shared Function GetDestinationImageDisc(ByVal pathXof As String, ByVal diskDate As Date, ByVal matricula As String, ByVal cardNumber14 As String) As String
-        Return GetDestinationPathXOF(pathXof, diskDate, cardNumber14) & "\" & matricula.Trim.ToUpper & "_" & cardNumber14 & "_" & diskDate.ToString("yyyymmdd") & ".jpg"
+        Return GetDestinationPathXOF(pathXof, diskDate, cardNumber14) & "\" & matricula.Trim.ToUpper & "_" & cardNumber14 & "_" & diskDate.ToString("yyyyMMdd") & ".jpg"
     End Function
 
     Private Shared Function pGetDestinationPath(ByVal path As String, ByVal creationDate As Date, ByVal driverCard As String, ByVal vehicleIdentification As String) As String

@@ -37,6 +37,7 @@ Public Module ProgramHarness
             Call New MySqlScript(cn, schema).Execute()
         End Using
         AddHandler AppDomain.CurrentDomain.ProcessExit, AddressOf DropDatabase
+        AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf DropDatabase
 
         Dim s As Obrator.My.MySettings = Obrator.My.MySettings.Default
         s.DatabaseNameSQL = DbName

@@ -703,10 +703,10 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return If(h < 0, InvalidRowHandle, h)
         End Function
 
-        ''' <summary>Rows shown (group rows and the data rows of expanded groups).</summary>
+        ''' <summary>Rows shown (group rows and the data rows of expanded groups), and the new item row when it shows.</summary>
         Public ReadOnly Property RowCount As Integer
             Get
-                Return _visible.Count
+                Return _visible.Count + If(GridControl IsNot Nothing AndAlso GridControl.MainView Is Me AndAlso GridControl.HasNewItemRow, 1, 0)
             End Get
         End Property
 

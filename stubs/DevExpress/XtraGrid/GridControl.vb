@@ -300,7 +300,7 @@ Namespace DevExpress.XtraGrid
                     Dim focused = v.FocusedRowHandle
                     If _dgv.IsCurrentCellInEditMode Then _dgv.CancelEdit()
                     _dgv.RowCount = 0
-                    If _dgv.Columns.Count > 0 Then _dgv.RowCount = v.RowCount + If(HasNewItemRow, 1, 0)
+                    If _dgv.Columns.Count > 0 Then _dgv.RowCount = v.RowCount
                     Dim gvp = TryCast(v, GridView)
                     Dim preview = gvp IsNot Nothing AndAlso gvp.OptionsView.ShowPreview
                     Dim lineH = _dgv.Font.Height
@@ -441,7 +441,7 @@ Namespace DevExpress.XtraGrid
         End Sub
 
         ''' <summary>An editable view with NewItemRowPosition shows an empty row under the others that adds a row when edited.</summary>
-        Private ReadOnly Property HasNewItemRow As Boolean
+        Friend ReadOnly Property HasNewItemRow As Boolean
             Get
                 Dim gv = GView
                 Return gv IsNot Nothing AndAlso gv.OptionsView.NewItemRowPosition <> NewItemRowPosition.None AndAlso gv.OptionsBehavior.Editable AndAlso _dataSource IsNot Nothing
@@ -449,7 +449,7 @@ Namespace DevExpress.XtraGrid
         End Property
 
         Private Function IsNewItemRow(rowIndex As Integer) As Boolean
-            Return HasNewItemRow AndAlso rowIndex = GView.RowCount
+            Return HasNewItemRow AndAlso rowIndex = GView.RowCount - 1
         End Function
 
         Friend Sub ShowFocusedRow(v As ColumnView)
