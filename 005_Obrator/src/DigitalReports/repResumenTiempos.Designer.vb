@@ -123,22 +123,22 @@ Namespace DigitalReports
             Me.lblCardNumber = Campo("lblCardNumber", 580, 4, 180)
             Me.lblTexto3 = Etiqueta("lblTexto3", resReports.Pais, 770, 4, 50, 18)
             Me.lblCountryXof = Campo("lblCountryXof", 820, 4, 200)
-            Me.lblTexto4 = Titulo("lblTexto4", resReports.Fecha, 0, 34, 110, 30)
-            Me.lblTexto5 = Titulo("lblTexto5", resReports.FechaInicio, 110, 34, 50, 30)
-            Me.lblTexto6 = Titulo("lblTexto6", resReports.FechaFin, 160, 34, 50, 30)
-            Me.lblTexto7 = Titulo("lblTexto7", resReports.PaisIni, 210, 34, 45, 30)
-            Me.lblTexto8 = Titulo("lblTexto8", resReports.PaisFin, 255, 34, 45, 30)
-            Me.lblTexto9 = Titulo("lblTexto9", resReports.Km, 300, 34, 60, 30)
+            Me.lblTexto4 = Titulo("lblTexto4", resReports.Fecha, 0, 40, 110, 30)
+            Me.lblTexto5 = Titulo("lblTexto5", resReports.FechaInicio, 110, 40, 50, 30)
+            Me.lblTexto6 = Titulo("lblTexto6", resReports.FechaFin, 160, 40, 50, 30)
+            Me.lblTexto7 = Titulo("lblTexto7", resReports.PaisIni, 210, 40, 45, 30)
+            Me.lblTexto8 = Titulo("lblTexto8", resReports.PaisFin, 255, 40, 45, 30)
+            Me.lblTexto9 = Titulo("lblTexto9", resReports.Km, 300, 40, 60, 30)
             Me.lblTexto9.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
-            Me.lblTexto10 = Titulo("lblTexto10", resReports.Cond, 360, 34, 65, 30)
+            Me.lblTexto10 = Titulo("lblTexto10", resReports.Cond, 360, 40, 65, 30)
             Me.lblTexto10.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
-            Me.lblTexto11 = Titulo("lblTexto11", resReports.Pausa, 425, 34, 65, 30)
+            Me.lblTexto11 = Titulo("lblTexto11", resReports.Pausa, 425, 40, 65, 30)
             Me.lblTexto11.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
-            Me.lblTexto12 = Titulo("lblTexto12", resReports.Trab, 490, 34, 65, 30)
+            Me.lblTexto12 = Titulo("lblTexto12", resReports.Trab, 490, 40, 65, 30)
             Me.lblTexto12.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
-            Me.lblTexto13 = Titulo("lblTexto13", resReports.Disp, 555, 34, 65, 30)
+            Me.lblTexto13 = Titulo("lblTexto13", resReports.Disp, 555, 40, 65, 30)
             Me.lblTexto13.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
-            Me.lblTexto14 = Titulo("lblTexto14", resReports.CTD, 620, 34, 65, 30)
+            Me.lblTexto14 = Titulo("lblTexto14", resReports.CTD, 620, 40, 65, 30)
             Me.lblTexto14.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
             Me.lblTexto15 = Etiqueta("lblTexto15", resReports.Nocturno, 0, 0, 345, 18, FuenteCabecera)
             Me.lblTexto16 = Titulo("lblTexto16", resReports.Cond, 0, 18, 69, 30)
@@ -151,9 +151,9 @@ Namespace DigitalReports
             Me.lblTexto19.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
             Me.lblTexto20 = Titulo("lblTexto20", resReports.CTD, 276, 18, 69, 30)
             Me.lblTexto20.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
-            Me.PanNightTit = Panel("PanNightTit", 700, 16, 345, 48, Me.lblTexto15, Me.lblTexto16, Me.lblTexto17, Me.lblTexto18, Me.lblTexto19, Me.lblTexto20)
+            Me.PanNightTit = Panel("PanNightTit", 700, 22, 345, 48, Me.lblTexto15, Me.lblTexto16, Me.lblTexto17, Me.lblTexto18, Me.lblTexto19, Me.lblTexto20)
             Me.GroupConductor.Controls.AddRange(New DevExpress.XtraReports.UI.XRControl() {Me.lblTexto1, Me.lblConductor, Me.lblTexto2, Me.lblCardNumber, Me.lblTexto3, Me.lblCountryXof, Me.lblTexto4, Me.lblTexto5, Me.lblTexto6, Me.lblTexto7, Me.lblTexto8, Me.lblTexto9, Me.lblTexto10, Me.lblTexto11, Me.lblTexto12, Me.lblTexto13, Me.lblTexto14, Me.PanNightTit})
-            Me.GroupConductor.Height = 66
+            Me.GroupConductor.Height = 72
             Me.GroupConductor.Level = 1
             Me.GroupConductor.GroupFields.Add(New DevExpress.XtraReports.UI.GroupField("VisualNameXofAndExternalCode", DevExpress.XtraReports.UI.XRColumnSortOrder.Ascending))
             'GroupHeader

@@ -139,28 +139,28 @@ Namespace DigitalReports
             Me.lblCardNumber = Campo("lblCardNumber", 580, 4, 180)
             Me.lblTexto3 = Etiqueta("lblTexto3", resReports.Pais, 770, 4, 50, 18)
             Me.lblCountryXof = Campo("lblCountryXof", 820, 4, 200)
-            Me.lblTexto4 = Titulo("lblTexto4", resReports.Fecha, 0, 34, 100, 30)
-            Me.lblTexto5 = Titulo("lblTexto5", resReports.FechaInicio, 100, 34, 45, 30)
-            Me.lblTexto6 = Titulo("lblTexto6", resReports.FechaFin, 145, 34, 45, 30)
-            Me.lblTexto7 = Titulo("lblTexto7", resReports.PaisIni, 190, 34, 40, 30)
-            Me.lblTexto8 = Titulo("lblTexto8", resReports.PaisFin, 230, 34, 40, 30)
-            Me.lblTexto9 = Titulo("lblTexto9", resReports.Km, 270, 34, 50, 30)
+            Me.lblTexto4 = Titulo("lblTexto4", resReports.Fecha, 0, 40, 100, 30)
+            Me.lblTexto5 = Titulo("lblTexto5", resReports.FechaInicio, 100, 40, 45, 30)
+            Me.lblTexto6 = Titulo("lblTexto6", resReports.FechaFin, 145, 40, 45, 30)
+            Me.lblTexto7 = Titulo("lblTexto7", resReports.PaisIni, 190, 40, 40, 30)
+            Me.lblTexto8 = Titulo("lblTexto8", resReports.PaisFin, 230, 40, 40, 30)
+            Me.lblTexto9 = Titulo("lblTexto9", resReports.Km, 270, 40, 50, 30)
             Me.lblTexto9.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
-            Me.lblTexto10 = Titulo("lblTexto10", resReports.Cond, 320, 34, 55, 30)
+            Me.lblTexto10 = Titulo("lblTexto10", resReports.Cond, 320, 40, 55, 30)
             Me.lblTexto10.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
-            Me.lblTexto11 = Titulo("lblTexto11", resReports.Pausa, 375, 34, 55, 30)
+            Me.lblTexto11 = Titulo("lblTexto11", resReports.Pausa, 375, 40, 55, 30)
             Me.lblTexto11.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
-            Me.lblTexto12 = Titulo("lblTexto12", resReports.Trab, 430, 34, 55, 30)
+            Me.lblTexto12 = Titulo("lblTexto12", resReports.Trab, 430, 40, 55, 30)
             Me.lblTexto12.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
-            Me.lblTexto13 = Titulo("lblTexto13", resReports.Disp, 485, 34, 55, 30)
+            Me.lblTexto13 = Titulo("lblTexto13", resReports.Disp, 485, 40, 55, 30)
             Me.lblTexto13.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
-            Me.lblTexto14 = Titulo("lblTexto14", resReports.CT, 540, 34, 55, 30)
+            Me.lblTexto14 = Titulo("lblTexto14", resReports.CT, 540, 40, 55, 30)
             Me.lblTexto14.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
-            Me.lblTexto15 = Titulo("lblTexto15", resReports.CTPausas, 595, 34, 55, 30)
+            Me.lblTexto15 = Titulo("lblTexto15", resReports.CTPausas, 595, 40, 55, 30)
             Me.lblTexto15.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
-            Me.lblTexto16 = Titulo("lblTexto16", resReports.Dis, 650, 34, 55, 30)
+            Me.lblTexto16 = Titulo("lblTexto16", resReports.Dis, 650, 40, 55, 30)
             Me.lblTexto16.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
-            Me.lblTexto17 = Titulo("lblTexto17", resReports.DisPausas, 705, 34, 55, 30)
+            Me.lblTexto17 = Titulo("lblTexto17", resReports.DisPausas, 705, 40, 55, 30)
             Me.lblTexto17.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
             Me.lblTexto18 = Etiqueta("lblTexto18", resReports.Nocturno, 0, 0, 282, 18, FuenteCabecera)
             Me.lblTexto19 = Titulo("lblTexto19", resReports.Cond, 0, 18, 47, 30)
@@ -175,9 +175,9 @@ Namespace DigitalReports
             Me.lblTexto23.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
             Me.lblTexto24 = Titulo("lblTexto24", resReports.Dis, 235, 18, 47, 30)
             Me.lblTexto24.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
-            Me.PanNightTit = Panel("PanNightTit", 765, 16, 282, 48, Me.lblTexto18, Me.lblTexto19, Me.lblTexto20, Me.lblTexto21, Me.lblTexto22, Me.lblTexto23, Me.lblTexto24)
+            Me.PanNightTit = Panel("PanNightTit", 765, 22, 282, 48, Me.lblTexto18, Me.lblTexto19, Me.lblTexto20, Me.lblTexto21, Me.lblTexto22, Me.lblTexto23, Me.lblTexto24)
             Me.GroupConductor.Controls.AddRange(New DevExpress.XtraReports.UI.XRControl() {Me.lblTexto1, Me.lblConductor, Me.lblTexto2, Me.lblCardNumber, Me.lblTexto3, Me.lblCountryXof, Me.lblTexto4, Me.lblTexto5, Me.lblTexto6, Me.lblTexto7, Me.lblTexto8, Me.lblTexto9, Me.lblTexto10, Me.lblTexto11, Me.lblTexto12, Me.lblTexto13, Me.lblTexto14, Me.lblTexto15, Me.lblTexto16, Me.lblTexto17, Me.PanNightTit})
-            Me.GroupConductor.Height = 66
+            Me.GroupConductor.Height = 72
             Me.GroupConductor.Level = 1
             Me.GroupConductor.GroupFields.Add(New DevExpress.XtraReports.UI.GroupField("VisualNameXofAndExternalCode", DevExpress.XtraReports.UI.XRColumnSortOrder.Ascending))
             'GroupHeader
