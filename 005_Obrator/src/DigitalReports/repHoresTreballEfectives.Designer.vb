@@ -54,6 +54,7 @@ Namespace DigitalReports
             Me.GroupHeader.Level = 1
             Me.GroupHeader.GroupFields.Add(New DevExpress.XtraReports.UI.GroupField("FlotaNom", DevExpress.XtraReports.UI.XRColumnSortOrder.Ascending))
             Me.GroupHeader.GroupFields.Add(New DevExpress.XtraReports.UI.GroupField("Conductor", DevExpress.XtraReports.UI.XRColumnSortOrder.Ascending))
+            Me.GroupHeader.Visible = False
             'GroupConductor
             Me.GroupConductor = New DevExpress.XtraReports.UI.GroupHeaderBand
             Me.GroupConductor.Name = "GroupConductor"
@@ -81,7 +82,7 @@ Namespace DigitalReports
             Me.GroupConductor.Controls.AddRange(New DevExpress.XtraReports.UI.XRControl() {Me.lblTexto1, Me.lblFlota, Me.lblTexto2, Me.lblCIF, Me.lblTexto3, Me.lblWorkplace, Me.lblTexto4, Me.lblCCC, Me.lblTexto5, Me.lblConductor, Me.lblTexto6, Me.lblNIFXof, Me.lblTexto7, Me.lblAfiliacio, Me.lblTexto8, Me.lblAnyMes, Me.lblTexto9, Me.lblTexto10, Me.lblTexto11, Me.lblTexto12})
             Me.GroupConductor.Height = 124
             Me.GroupConductor.Level = 0
-            Me.GroupConductor.GroupFields.Add(New DevExpress.XtraReports.UI.GroupField("FlotaConductorAndAnyMes", DevExpress.XtraReports.UI.XRColumnSortOrder.Ascending))
+            Me.GroupConductor.GroupFields.Add(New DevExpress.XtraReports.UI.GroupField("FlotaConductorAndAnyMes", DevExpress.XtraReports.UI.XRColumnSortOrder.None))
             Me.GroupConductor.PageBreak = DevExpress.XtraReports.UI.PageBreak.BeforeBand
             'Detail
             Me.Detail = New DevExpress.XtraReports.UI.DetailBand
