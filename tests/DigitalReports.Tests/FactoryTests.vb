@@ -155,6 +155,71 @@ Public Class FactoryTests
         End Property
     End Class
 
+    Private Class Aviso
+        Implements AvisosProximasRevisionesDescargas.IAviso, AvisosProximasRevisionesDescargas.ICategoria, AvisosProximasRevisionesDescargas.IConductorVehiculo, AvisosProximasRevisionesDescargas.IFlota, AvisosProximasRevisionesDescargas.IReport
+        Public Texto As String
+        Public Hijos As Aviso() = New Aviso() {}
+        Public ReadOnly Property EstadoAviso As String Implements AvisosProximasRevisionesDescargas.IAviso.EstadoAviso
+            Get
+                Return Texto
+            End Get
+        End Property
+        Public ReadOnly Property FechaEnvio As Date Implements AvisosProximasRevisionesDescargas.IAviso.FechaEnvio
+            Get
+                Return #6/14/2024 9:30:00 AM#
+            End Get
+        End Property
+        Public ReadOnly Property Telefono As String Implements AvisosProximasRevisionesDescargas.IAviso.Telefono
+            Get
+                Return "600111222"
+            End Get
+        End Property
+        Public ReadOnly Property Nombre As String Implements AvisosProximasRevisionesDescargas.ICategoria.NombreCategoria, AvisosProximasRevisionesDescargas.IConductorVehiculo.Descripcion, AvisosProximasRevisionesDescargas.IFlota.Nombre, AvisosProximasRevisionesDescargas.IReport.Title, AvisosProximasRevisionesDescargas.IReport.SubTitle
+            Get
+                Return Texto
+            End Get
+        End Property
+        Public ReadOnly Property Avisos As AvisosProximasRevisionesDescargas.IAviso() Implements AvisosProximasRevisionesDescargas.ICategoria.Avisos
+            Get
+                Return Hijos
+            End Get
+        End Property
+        Public ReadOnly Property Categorias As AvisosProximasRevisionesDescargas.ICategoria() Implements AvisosProximasRevisionesDescargas.IConductorVehiculo.Categorias
+            Get
+                Return Hijos
+            End Get
+        End Property
+        Public ReadOnly Property ConductorVehiculo As AvisosProximasRevisionesDescargas.IConductorVehiculo() Implements AvisosProximasRevisionesDescargas.IFlota.ConductorVehiculo
+            Get
+                Return Hijos
+            End Get
+        End Property
+        Public ReadOnly Property Flotas As AvisosProximasRevisionesDescargas.IFlota() Implements AvisosProximasRevisionesDescargas.IReport.Flotas
+            Get
+                Return Hijos
+            End Get
+        End Property
+        Public ReadOnly Property BreakAfterFleet As Boolean Implements AvisosProximasRevisionesDescargas.IReport.BreakAfterFleet
+            Get
+                Return True
+            End Get
+        End Property
+    End Class
+
+    <Fact>
+    Public Sub NoticesListEachCategorysNoticesUnderItsDriverAndFleet()
+        ' Fleet NORTE, driver GARCIA: a download with one notice sent and a revision with none.
+        Dim descarga As New Aviso With {.Texto = "Descarga", .Hijos = {New Aviso With {.Texto = "Enviado"}}}
+        Dim revision As New Aviso With {.Texto = "Revisión por km"}
+        Dim informe As New Aviso With {.Texto = "Próximas descargas", .Hijos = {New Aviso With {.Texto = "NORTE", .Hijos = {New Aviso With {.Texto = "GARCIA", .Hijos = {descarga, revision}}}}}}
+        Dim lineas As String() = Csv(factoryReport.getReport(CType(informe, AvisosProximasRevisionesDescargas.IReport)))
+        Dim n As Integer = Array.IndexOf(lineas, "NORTE")
+        Assert.True(n >= 0 AndAlso lineas(n + 1) = "GARCIA" AndAlso lineas(n + 2) = "Descarga", String.Join("|", lineas))
+        Assert.Equal("Enviado;14/06/2024 09:30;600111222", lineas(n + 4))
+        Assert.Equal("Revisión por km", lineas(n + 5))
+        Assert.StartsWith("Sin avisos", lineas(n + 7))
+    End Sub
+
     ''' <summary>Two fleets; GARCIA has two infringements (a serious and a minor one), LOPEZ one.</summary>
     Private Shared Function Datos() As Informe
         Dim a As New Infraccion With {.Nombre = "Conducción diaria excesiva", .Conductor = "GARCIA", .Tiempo = "10:30h", .Nivel = 3, .Inicio = #6/10/2024 6:00:00 AM#}
