@@ -78,7 +78,7 @@ Namespace DigitalReports
         ''' A total over its group (or over the whole report): the caller binds the field and sets
         ''' Summary.Func; Sum is the default.
         ''' </summary>
-        Protected Shared Function Total(ByVal name As String, ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal running As SummaryRunning, Optional ByVal font As Font = Nothing) As XRLabel
+        Protected Shared Function Sumario(ByVal name As String, ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal running As SummaryRunning, Optional ByVal font As Font = Nothing) As XRLabel
             Dim lbl As XRLabel = Etiqueta(name, String.Empty, x, y, width, 18, If(font, FuenteCabecera))
             lbl.Summary.Running = running
             lbl.Summary.Func = SummaryFunc.Sum

@@ -98,7 +98,7 @@ Namespace DigitalReports
             Me.GroupFooter = New DevExpress.XtraReports.UI.GroupFooterBand
             Me.GroupFooter.Name = "GroupFooter"
             Me.lblTexto13 = Etiqueta("lblTexto13", resReports.TotalMes, 0, 2, 550, 18, FuenteCabecera)
-            Me.lblTotalMes = Total("lblTotalMes", 550, 2, 157, DevExpress.XtraReports.UI.SummaryRunning.Group)
+            Me.lblTotalMes = Sumario("lblTotalMes", 550, 2, 157, DevExpress.XtraReports.UI.SummaryRunning.Group)
             Me.lblTotalMes.Summary.FormatString = resReports.FormatoMinutos
             Me.GroupFooter.Controls.AddRange(New DevExpress.XtraReports.UI.XRControl() {Me.lblTexto13, Me.lblTotalMes})
             Me.GroupFooter.Height = 24

@@ -118,8 +118,8 @@ Namespace DigitalReports
             Me.GroupFooter = New DevExpress.XtraReports.UI.GroupFooterBand
             Me.GroupFooter.Name = "GroupFooter"
             Me.lblTexto11 = Etiqueta("lblTexto11", resReports.TotalSemana, 0, 2, 480, 18, FuenteCabecera)
-            Me.TotalKms = Total("TotalKms", 480, 2, 110, DevExpress.XtraReports.UI.SummaryRunning.Group)
-            Me.TotalKmsCodriver = Total("TotalKmsCodriver", 590, 2, 117, DevExpress.XtraReports.UI.SummaryRunning.Group)
+            Me.TotalKms = Sumario("TotalKms", 480, 2, 110, DevExpress.XtraReports.UI.SummaryRunning.Group)
+            Me.TotalKmsCodriver = Sumario("TotalKmsCodriver", 590, 2, 117, DevExpress.XtraReports.UI.SummaryRunning.Group)
             Me.GroupFooter.Controls.AddRange(New DevExpress.XtraReports.UI.XRControl() {Me.lblTexto11, Me.TotalKms, Me.TotalKmsCodriver})
             Me.GroupFooter.Height = 22
             Me.GroupFooter.Level = 0
@@ -127,8 +127,8 @@ Namespace DigitalReports
             Me.GroupFooterConductor = New DevExpress.XtraReports.UI.GroupFooterBand
             Me.GroupFooterConductor.Name = "GroupFooterConductor"
             Me.lblTexto12 = Etiqueta("lblTexto12", resReports.TotalConductor, 0, 2, 480, 18, FuenteCabecera)
-            Me.XOFKms = Total("XOFKms", 480, 2, 110, DevExpress.XtraReports.UI.SummaryRunning.Group)
-            Me.XOFKmsCodriver = Total("XOFKmsCodriver", 590, 2, 117, DevExpress.XtraReports.UI.SummaryRunning.Group)
+            Me.XOFKms = Sumario("XOFKms", 480, 2, 110, DevExpress.XtraReports.UI.SummaryRunning.Group)
+            Me.XOFKmsCodriver = Sumario("XOFKmsCodriver", 590, 2, 117, DevExpress.XtraReports.UI.SummaryRunning.Group)
             Me.GroupFooterConductor.Controls.AddRange(New DevExpress.XtraReports.UI.XRControl() {Me.lblTexto12, Me.XOFKms, Me.XOFKmsCodriver})
             Me.GroupFooterConductor.Height = 26
             Me.GroupFooterConductor.Level = 1

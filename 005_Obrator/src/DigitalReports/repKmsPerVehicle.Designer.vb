@@ -117,8 +117,8 @@ Namespace DigitalReports
             Me.GroupFooter = New DevExpress.XtraReports.UI.GroupFooterBand
             Me.GroupFooter.Name = "GroupFooter"
             Me.lblTexto11 = Etiqueta("lblTexto11", resReports.TotalSemana, 0, 2, 510, 18, FuenteCabecera)
-            Me.TotalKms = Total("TotalKms", 510, 2, 100, DevExpress.XtraReports.UI.SummaryRunning.Group)
-            Me.TotalKmsCodriver = Total("TotalKmsCodriver", 610, 2, 97, DevExpress.XtraReports.UI.SummaryRunning.Group)
+            Me.TotalKms = Sumario("TotalKms", 510, 2, 100, DevExpress.XtraReports.UI.SummaryRunning.Group)
+            Me.TotalKmsCodriver = Sumario("TotalKmsCodriver", 610, 2, 97, DevExpress.XtraReports.UI.SummaryRunning.Group)
             Me.GroupFooter.Controls.AddRange(New DevExpress.XtraReports.UI.XRControl() {Me.lblTexto11, Me.TotalKms, Me.TotalKmsCodriver})
             Me.GroupFooter.Height = 22
             Me.GroupFooter.Level = 0
@@ -126,7 +126,7 @@ Namespace DigitalReports
             Me.GroupFooterMatricula = New DevExpress.XtraReports.UI.GroupFooterBand
             Me.GroupFooterMatricula.Name = "GroupFooterMatricula"
             Me.lblTexto12 = Etiqueta("lblTexto12", resReports.TotalVehiculo, 0, 2, 510, 18, FuenteCabecera)
-            Me.VEHKms = Total("VEHKms", 510, 2, 100, DevExpress.XtraReports.UI.SummaryRunning.Group)
+            Me.VEHKms = Sumario("VEHKms", 510, 2, 100, DevExpress.XtraReports.UI.SummaryRunning.Group)
             Me.GroupFooterMatricula.Controls.AddRange(New DevExpress.XtraReports.UI.XRControl() {Me.lblTexto12, Me.VEHKms})
             Me.GroupFooterMatricula.Height = 26
             Me.GroupFooterMatricula.Level = 1

@@ -142,7 +142,7 @@ Namespace DigitalReports
                     footer.Name = "GroupFooter" & n
                     footer.Level = header.Level
                     Dim lbl As XRLabel = Etiqueta("lblTotalGrupo" & n, resReports.Total, 0, 2, 150, 18, FuenteCabecera)
-                    Dim cuenta As XRLabel = Total("lblCuentaGrupo" & n, 150, 2, 80, SummaryRunning.Group)
+                    Dim cuenta As XRLabel = Sumario("lblCuentaGrupo" & n, 150, 2, 80, SummaryRunning.Group)
                     cuenta.Summary.Func = SummaryFunc.Count
                     cuenta.TextAlignment = TextAlignment.MiddleLeft
                     cuenta.DataBindings.Add(New XRBinding("Text", Nothing, "Orden"))
