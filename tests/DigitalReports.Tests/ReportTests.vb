@@ -44,6 +44,8 @@ Public Class ReportTests
         Dim contenido As String() = Csv(conductor.getReportContents())
         Assert.Contains(contenido, Function(l) l.Contains(TachoFiles.Surname) AndAlso l.Contains(TachoFiles.FirstNames))
         Assert.Contains(contenido, Function(l) l.Contains(TachoFiles.CardNumber14))
+        ' The vehicles used, each with its kilometres.
+        Assert.Contains(contenido, Function(l) l.Contains(TachoFiles.Plate) AndAlso l.Contains(TachoFiles.KmStart & "km"))
         Dim pdf As String = Path.Combine(m_Folder, "contenido.pdf")
         conductor.getReportContents().ExportToPdf(pdf)
         Assert.Equal("%PDF", System.Text.Encoding.ASCII.GetString(File.ReadAllBytes(pdf), 0, 4))

@@ -91,13 +91,14 @@ Namespace DigitalReports
         End Function
 
         ''' <summary>
-        ''' The records of a list: an enumerable one, or one that has Count and an Item(index) (the
+        ''' The records of a list: an enumerable one, or one that has Count and a default Item(index) (the
         ''' file's own collections); Nothing for anything else.
         ''' </summary>
         Private Shared Function Elementos(ByVal obj As Object) As IEnumerable
             If obj Is Nothing OrElse TypeOf obj Is String Then Return Nothing
             If TypeOf obj Is IEnumerable Then Return DirectCast(obj, IEnumerable)
-            Dim item As PropertyInfo = obj.GetType.GetProperty("Item", BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase, Nothing, Nothing, New Type() {GetType(Integer)}, Nothing)
+            ' The collection's default property, whatever its name (Item, MyItem...).
+            Dim item As PropertyInfo = obj.GetType.GetDefaultMembers.OfType(Of PropertyInfo).FirstOrDefault(Function(p) p.GetIndexParameters.Length = 1 AndAlso p.GetIndexParameters(0).ParameterType Is GetType(Integer))
             Dim cuenta As Object = Leer(obj, "Count")
             If item Is Nothing OrElse Not TypeOf cuenta Is Integer Then Return Nothing
             Dim lista As New List(Of Object)
