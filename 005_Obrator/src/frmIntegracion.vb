@@ -40,7 +40,7 @@ Public Class frmIntegracion
     End Sub
 
     Private Sub frmIntegracion_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Vehiculo.Cache.Clear()
+        Dominio.Vehiculo.Cache.Clear()
         DigitalData.Reports.Xofer.Cache.Clear()
     End Sub
 
@@ -56,9 +56,9 @@ Public Class frmIntegracion
         Dim pos As New Point
         Try
             ' Estil básic dels formularis
-            FormObsolete(Me, True)
-            Look(mDefaultLookAndFeel)
-            GridObsolete(grdForm, GridView1)
+            Estil.FormObsolete(Me, True)
+            Estil.Look(mDefaultLookAndFeel)
+            Estil.GridObsolete(grdForm, GridView1)
 
             grdForm.UseEmbeddedNavigator = False
             GridView1.OptionsView.ShowGroupPanel = False
@@ -362,7 +362,7 @@ Public Class frmIntegracion
 
 #Region "parametres"
     Private Sub linkParametres_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles linkParametres.MouseClick
-        If IsPasswordParOK() Then
+        If Util.IsPasswordParOK() Then
             With New frmParametrosGenerales
                 .LinkToUbicacioFitxers()
                 .ShowDialog()
@@ -412,7 +412,7 @@ Public Class frmIntegracion
                 ' check shows the message again.
                 While Not Config.CheckAcceleracionMS
                     MsgBox(My.Resources.Mensajes.Aviso_ParametroAcceleracionNoDefinido)
-                    If IsPasswordParOK() Then
+                    If Util.IsPasswordParOK() Then
                         myfrmparameters = New frmParametrosGenerales
                         Using myfrmparameters
                             myfrmparameters.ShowDialog()
@@ -423,7 +423,7 @@ Public Class frmIntegracion
                 _type = Tools.GetEquipmentTypeFromFile(IO.Path.GetFileName(_gridItem.FullName))
                 f = FactoryFileReport.getFileReport(_gridItem.FullName, _type, My.Settings.UnificarDescansos, True, My.Settings.AcceleracionMS)
 
-                f.RunReportAnalysis(My.Settings.BaremoSancionador, My.Settings.Color_Drive, My.Settings.Color_Pause, My.Settings.Color_Work, My.Settings.Color_Available, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue)
+                f.RunReportAnalysis(My.Settings.BaremoSancionador, My.Settings.Color_Drive, My.Settings.Color_Pause, My.Settings.Color_Work, My.Settings.Color_Available, My.Settings.UnificarDescansos, My.Settings.IslaNoSuperior2300M2, My.Settings.OmplirDiesDeDescansManual, DigitalTacho.FileTGD.Country.GetCountry(My.Settings.CountryCodeCompany), Date.MaxValue)
 
                 Exit For
             End If
@@ -456,7 +456,7 @@ Public Class frmIntegracion
 
                 While Not Config.CheckAcceleracionMS
                     MsgBox(My.Resources.Mensajes.Aviso_ParametroAcceleracionNoDefinido)
-                    If IsPasswordParOK() Then
+                    If Util.IsPasswordParOK() Then
                         myfrmparameters = New frmParametrosGenerales
                         Using myfrmparameters
                             myfrmparameters.ShowDialog()
