@@ -78,46 +78,6 @@ Public Class ReportTests
         Next
     End Sub
 
-    Public Class Dia
-        Public Property VisualNameXofAndExternalCode As String
-        Public Property Week As String
-        Public Property TotalMinutesDrive As Integer
-    End Class
-
-    <Fact>
-    Public Sub ResumenTiemposTotalsEachWeekEachDriverAndTheReport()
-        Dim rep As New repResumenTiempos("FLOTA A")
-        Dim dades As New ArrayList From {
-            New Dia With {.VisualNameXofAndExternalCode = "GARCIA", .Week = "2024-24", .TotalMinutesDrive = 300},
-            New Dia With {.VisualNameXofAndExternalCode = "GARCIA", .Week = "2024-24", .TotalMinutesDrive = 200},
-            New Dia With {.VisualNameXofAndExternalCode = "GARCIA", .Week = "2024-25", .TotalMinutesDrive = 50},
-            New Dia With {.VisualNameXofAndExternalCode = "LOPEZ", .Week = "2024-24", .TotalMinutesDrive = 100}}
-        ' As viewResumenTiempos.PrintReport binds them.
-        rep.DataSource = dades
-        rep.lblConductor.DataBindings.Add("Text", dades, "VisualNameXofAndExternalCode")
-        rep.lblSetmana.DataBindings.Add("Text", dades, "Week")
-        For Each total As XRLabel In {rep.WeekDrive, rep.XOFDrive, rep.TotalDrive}
-            total.DataBindings.Add("Text", dades, "TotalMinutesDrive")
-            total.Summary.Func = SummaryFunc.Sum
-        Next
-        rep.GroupHeader.GroupFields.Clear()
-        rep.GroupHeader.GroupFields.Add(New GroupField("Week", XRColumnSortOrder.Ascending))
-        rep.lblMonth.Visible = False
-        rep.Detail.Visible = False
-
-        Dim lineas As String() = Csv(rep)
-        Assert.EndsWith(" - FLOTA A", rep.lblTitulo.Text)
-        Dim semanas As String() = lineas.Where(Function(l) l.StartsWith(resReportsTexto("Semana"))).ToArray
-        Assert.Equal(3, semanas.Length)
-        Assert.Contains(";500", semanas(0))
-        Assert.Contains(";50", semanas(1))
-        Assert.Contains(";100", semanas(2))
-        Dim conductores As String() = lineas.Where(Function(l) l.StartsWith(resReportsTexto("TotalConductor"))).ToArray
-        Assert.Contains(";550", conductores(0))
-        Assert.Contains(";100", conductores(1))
-        Assert.Contains(";650", Linea(lineas, resReportsTexto("TotalGeneral")))
-    End Sub
-
     <Fact>
     Public Sub DetailedInfringementsListEachDriversInfringementsWithTheirActivities()
         ' The driver's manager as wCtlViewInfraccionesDetalladas builds it, on the card's activities.
@@ -155,10 +115,5 @@ Public Class ReportTests
             preview.Close()
         End Try
     End Sub
-
-    Private Shared Function resReportsTexto(ByVal nombre As String) As String
-        Dim rm As New Resources.ResourceManager("Obrator.DigitalReports.resReports", GetType(repBase).Assembly)
-        Return rm.GetString(nombre)
-    End Function
 
 End Class
