@@ -81,4 +81,81 @@ Public Class ProgramReportTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub KilometreReportsPreviewTheIntegratedUses()
+        ' The card's three days in the one vehicle, 300 km each.
+        Dim desde As Date = TachoFiles.Day(0), hasta As Date = TachoFiles.Day(TachoFiles.Days)
+        Dim total As Integer = TachoFiles.Days * TachoFiles.KmDay
+        Dim conductor As String() = Previsualizar(New Obrator.viewKmRecorridos, "btnPrint_Click", "iDataInicial", desde, "iDataFinal", hasta, "grupoTiempos", "Sem")
+        For d As Integer = 0 To TachoFiles.Days - 1
+            Dim km As Integer = TachoFiles.KmStart + d * TachoFiles.KmDay
+            Assert.Contains(conductor, Function(l) l.Contains(";" & TachoFiles.Plate & ";" & km & ";ES;" & (km + TachoFiles.KmDay) & ";ES;" & TachoFiles.KmDay & ";0"))
+        Next
+        Assert.Contains("Total conductor;" & total & ";0", conductor)
+        Dim vehiculo As String() = Previsualizar(New Obrator.viewKmPerVehicle, "btnPrint_Click", "iDataInicial", desde, "iDataFinal", hasta, "grupoTiempos", "Sem")
+        Assert.Contains(vehiculo, Function(l) l.StartsWith("Matrícula;" & TachoFiles.Plate))
+        Assert.Contains("Total vehículo;" & total, vehiculo)
+    End Sub
+
+    <Fact>
+    Public Sub TimeAnalysesPreviewTheIntegratedDays()
+        ' A day of the card: driving 4:00 + 2:45 (405 min).
+        Dim desde As Date = TachoFiles.Day(0), hasta As Date = TachoFiles.Day(TachoFiles.Days)
+        Dim efectivos As String() = Previsualizar(New Obrator.viewResumenTiemposEfectivos, "btnPrint_Click", "iDataInicial", desde, "iDataFinal", hasta, "Agrupar", "Sem")
+        Assert.Contains(efectivos, Function(l) l.StartsWith("Total conductor;" & TachoFiles.Days * TachoFiles.KmDay & ";" & TachoFiles.Days * 405 & ";"))
+        ' Lost time: a line per working day closed by a daily rest, with its driving, and the week.
+        Dim perdidos As String() = Previsualizar(New Obrator.viewTiemposPerdidos, "btnPrint_Click", "iDataInicial", desde, "iDataFinal", hasta)
+        Dim dias As String() = perdidos.Where(Function(l) l.Contains(" 06:00;")).ToArray
+        Assert.NotEmpty(dias)
+        Assert.All(dias, Sub(l) Assert.Equal("405", l.Split(";"c)(3)))
+        Assert.Equal(CStr(dias.Length * 405), perdidos.Single(Function(l) l.StartsWith("Total periodo;")).Split(";"c)(2))
+        ' Working hours: a line per working day and the month's minutes.
+        Dim horas As String() = Previsualizar(New Obrator.viewHorasTrabajo, "btnPrint_Click", "iDataInicial", desde, "iDataFinal", hasta)
+        Assert.Contains(horas, Function(l) l.StartsWith("Conductor;" & TachoFiles.Surname))
+        Dim jornadas As String() = horas.Where(Function(l) l.Contains(";06:00;")).ToArray
+        Assert.NotEmpty(jornadas)
+        Dim minutos As Integer = jornadas.Sum(Function(l) CInt(TimeSpan.Parse(l.Split(";"c)(3)).TotalMinutes))
+        Assert.Contains(horas, Function(l) l.StartsWith("Total del mes;") AndAlso l.Replace(",", "").Replace(".", "").Contains(minutos & " min"))
+    End Sub
+
+    <Fact>
+    Public Sub IncidentsPreviewTheIntegratedFaultsAndEvents()
+        Dim lineas As String() = Previsualizar(New Obrator.viewIncidencies, "btnPrint_Click", "iDataInicial", TachoFiles.Day(0), "iDataFinal", TachoFiles.Day(TachoFiles.Days))
+        Dim vehiculo As Integer = Array.FindIndex(lineas, Function(l) l.StartsWith("Matrícula;" & TachoFiles.Plate))
+        Assert.True(vehiculo >= 0, String.Join("|", lineas))
+        Assert.StartsWith("Conductor;" & TachoFiles.Surname, lineas(vehiculo + 1))
+        ' The card's event and fault and the unit's, each with its times.
+        Assert.Contains(lineas, Function(l) l.Contains(";10:00;10:05;"))
+        Assert.Contains(lineas, Function(l) l.Contains(";11:00;11:30;"))
+        Assert.Equal(4, lineas.Skip(vehiculo + 3).Count(Function(l) l.Contains(":")))
+    End Sub
+
+    ''' <summary>
+    ''' Opens a form of the program, sets its editors ("control" its EditValue, "control.Property"
+    ''' that property), presses its print button and reads the preview that opens back through its
+    ''' CSV export.
+    ''' </summary>
+    Private Function Previsualizar(ByVal frm As Form, ByVal boton As String, ByVal ParamArray valores() As Object) As String()
+        Dialogs.Clear()
+        frm.Show()
+        ProgramHarness.Pump(200)
+        For i As Integer = 0 To valores.Length - 1 Step 2
+            Dim nombre As String() = CStr(valores(i)).Split("."c)
+            CallByName(ProgramHarness.Field(Of Object)(frm, nombre(0)), If(nombre.Length > 1, nombre(1), "EditValue"), CallType.Let, valores(i + 1))
+        Next
+        ProgramHarness.Raise(frm, boton)
+        ProgramHarness.Pump(200)
+        Dim preview As PrintPreviewFormEx = Application.OpenForms.OfType(Of PrintPreviewFormEx).SingleOrDefault
+        Assert.True(preview IsNot Nothing, frm.Name & ": " & String.Join(" | ", Dialogs.Texts))
+        Try
+            Assert.True(preview.PageCount >= 1)
+            Dim csv As String = Path.Combine(m_Folder, frm.Name & ".csv")
+            preview.ExportTo("csv", csv)
+            Return File.ReadAllLines(csv)
+        Finally
+            preview.Close()
+            frm.Close()
+        End Try
+    End Function
+
 End Class
