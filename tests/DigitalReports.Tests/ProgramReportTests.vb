@@ -130,6 +130,59 @@ Public Class ProgramReportTests
         Assert.Equal(4, lineas.Skip(vehiculo + 3).Count(Function(l) l.Contains(":")))
     End Sub
 
+    <Fact>
+    Public Sub InfringementReportsPreviewTheIntegratedDriversInfringements()
+        ' The card leaves two nights without activity: two very serious infringements.
+        Dim conductor As String = TachoFiles.Surname & "," & TachoFiles.FirstNames & " - Tarjeta " & TachoFiles.CardNumber14
+        Dim inf1 As String = "Muy grave;Actividad desconocida;10/06/2024 14:29;11/06/2024 06:00;15:31;"
+        Dim inf2 As String = "Muy grave;Actividad desconocida;11/06/2024 14:29;12/06/2024 06:00;15:31;"
+        ' Detailed: each infringement, its rule's text and its activities; the count is of infringements.
+        Dim detalle As String() = Infracciones(True, True, True)
+        Dim n As Integer = Array.IndexOf(detalle, conductor)
+        Assert.True(n > 0, String.Join("|", detalle))
+        Assert.StartsWith(inf1, detalle(n + 2))
+        Assert.StartsWith(";Actividad desconocida desde el 10/06/2024 14:29", detalle(n + 3))
+        Assert.StartsWith(";   Desconocida;10/06/2024 14:29;11/06/2024 06:00;", detalle(n + 4))
+        Assert.StartsWith(inf2, detalle(n + 5))
+        Assert.Equal("Total;2", detalle(n + 8))
+        ' By driver and by severity, from the adapters.
+        Dim porConductor As String() = Infracciones(False, False, True)
+        n = Array.IndexOf(porConductor, TachoFiles.Surname & "," & TachoFiles.FirstNames & " " & TachoFiles.CardNumber14)
+        Assert.True(n > 0, String.Join("|", porConductor))
+        Assert.StartsWith("Actividad desconocida;10/06/2024 14:29;11/06/2024 06:00;15:31h;", porConductor(n + 2))
+        Assert.StartsWith("Actividad desconocida;11/06/2024 14:29;12/06/2024 06:00;15:31h;", porConductor(n + 3))
+        Assert.Equal("Total;2", porConductor(n + 4))
+        Dim porGravedad As String() = Infracciones(False, False, False)
+        n = Array.IndexOf(porGravedad, "Gravedad: Muy grave")
+        Assert.True(n > 0, String.Join("|", porGravedad))
+        Assert.StartsWith(TachoFiles.Surname & "," & TachoFiles.FirstNames & " " & TachoFiles.CardNumber14 & ";Actividad desconocida;10/06/2024 14:29;", porGravedad(n + 2))
+        Assert.Equal("Total;2", porGravedad(n + 4))
+    End Sub
+
+    ''' <summary>
+    ''' The infringements controller of viewInfraccionesDetalladas over the card's days, for all the
+    ''' drivers: with the detail of activities or rules (the detailed report), or else sorted by driver
+    ''' or not (by severity).
+    ''' </summary>
+    Private Function Infracciones(ByVal actividades As Boolean, ByVal detalle As Boolean, ByVal porConductor As Boolean) As String()
+        Dialogs.Clear()
+        Dim wctl As New Obrator.wCtlViewInfraccionesDetalladas(Obrator.App.GetInstance.User)
+        wctl.DataObject = New Obrator.Filtros.InfraccionesDetalladas With {.IdFlota = Global.DigitalData.Dominio.Flota.TODAS.Id, .FechaInicio = TachoFiles.Day(0), _
+                                                                           .FechaFinal = TachoFiles.Day(TachoFiles.Days), .DetalleActividades = actividades, .DetalleInfracciones = detalle, _
+                                                                           .OrdenadoPorConductor = porConductor}
+        wctl.ValidateAndShow()
+        ProgramHarness.Pump(200)
+        Dim preview As PrintPreviewFormEx = Application.OpenForms.OfType(Of PrintPreviewFormEx).SingleOrDefault
+        Assert.True(preview IsNot Nothing, String.Join(" | ", Dialogs.Texts))
+        Try
+            Dim csv As String = Path.Combine(m_Folder, "infracciones.csv")
+            preview.ExportTo("csv", csv)
+            Return File.ReadAllLines(csv)
+        Finally
+            preview.Close()
+        End Try
+    End Function
+
     ''' <summary>
     ''' Opens a form of the program, sets its editors ("control" its EditValue, "control.Property"
     ''' that property), presses its print button and reads the preview that opens back through its

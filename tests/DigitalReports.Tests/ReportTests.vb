@@ -78,42 +78,4 @@ Public Class ReportTests
         Next
     End Sub
 
-    <Fact>
-    Public Sub DetailedInfringementsListEachDriversInfringementsWithTheirActivities()
-        ' The driver's manager as wCtlViewInfraccionesDetalladas builds it, on the card's activities.
-        Dim card As New DigitalTacho.FileTGD.FileCard(Guardar("C_1234567890123401_E_20240613_0800.TGD", TachoFiles.DriverCard(1)), False)
-        Dim actividades As DigitalTacho.Dictionary.TimeActivityCollection = DigitalTacho.CreateCommon.LoadTimeActivities(card)
-        Dim gestor As New DigitalRules.GestorInfracciones(actividades, DigitalTacho.Dictionary.DiscCollection.GetDiscs(card.GetDiscs), True, False, Nothing, card.SpecificConditionsPeriods, _
-                                                         DigitalTacho.Dictionary.PlaceCollection.GetPlaces(card.GetPlaces), DigitalRules.eBaremoSancionador.DEFAULT_ReglamentoCEE, Date.MaxValue)
-        Dim item As New ItemInfraccionAdapter(1, "NORTE", "GARCIA LOPEZ, JUAN", "E7", TachoFiles.CardNumber14, gestor)
-        Assert.NotEmpty(item.ResumenDeInfracciones)
-
-        Dim manager As New ManagerRepInfracciones(True, False, True, TachoFiles.Day(0), TachoFiles.Day(TachoFiles.Days), New List(Of ItemInfraccionAdapter) From {item}, _
-                                                  Color.Orange, Color.LightGreen, Color.LightBlue, Color.Khaki, True)
-        Dim lineas As String() = Csv(manager.GetReport())
-        Dim conductor As Integer = Array.FindIndex(lineas, Function(l) l.StartsWith("GARCIA LOPEZ, JUAN (E7)") AndAlso l.Contains(TachoFiles.CardNumber14))
-        Assert.True(conductor > 0, String.Join("|", lineas))
-        For Each inf As DigitalRules.Infraccion In item.ResumenDeInfracciones
-            Dim n As Integer = Array.FindIndex(lineas, conductor, Function(l) l.StartsWith(inf.DescripcionNivel & ";" & inf.Nombre & ";" & inf.FechaInicio.ToString("dd/MM/yyyy HH:mm")))
-            Assert.True(n > conductor, inf.Nombre)
-            ' Its activities follow it, when it has any.
-            If inf.ActividadesRelacionadas IsNot Nothing AndAlso inf.ActividadesRelacionadas.Count > 0 Then
-                Assert.StartsWith(";   " & inf.ActividadesRelacionadas(0).ActividadNombreLargo, lineas(n + 1))
-            End If
-        Next
-    End Sub
-
-    <Fact>
-    Public Sub PreviewShowsTheReportsPages()
-        Dim rep As HandlerFicheroConductor = New HandlerFicheroConductor(Guardar("C_1234567890123401_E_20240613_0800.TGD", TachoFiles.DriverCard(1)), True, False)
-        Obrator.DigitalReports.Util.PreviewReport(rep.getReportContents())
-        Dim preview = Application.OpenForms.OfType(Of DevExpress.XtraPrinting.Preview.PrintPreviewFormEx).Single
-        Try
-            Assert.True(preview.Visible)
-            Assert.True(preview.PageCount >= 2)
-        Finally
-            preview.Close()
-        End Try
-    End Sub
-
 End Class

@@ -53,6 +53,7 @@ Namespace DigitalReports
                 If item.ResumenDeInfracciones.Count = 0 Then
                     Dim fila As FilaListado = NuevaFila(rep, nFlota, item.Flota, nConductor, conductor)
                     fila.Valores(String.Empty, resReports.SinInfracciones)
+                    fila.Cuenta = 0
                 End If
                 For Each inf As Infraccion In item.ResumenDeInfracciones
                     Dim fila As FilaListado = NuevaFila(rep, nFlota, item.Flota, nConductor, conductor)
@@ -62,7 +63,9 @@ Namespace DigitalReports
                         If Not String.IsNullOrEmpty(inf.ArticuloInfraccion) Then detalle &= " " & inf.ArticuloInfraccion
                         If Not String.IsNullOrEmpty(inf.NormaSancionadora) Then detalle &= " " & inf.NormaSancionadora
                         If Not String.IsNullOrEmpty(detalle) Then
-                            NuevaFila(rep, nFlota, item.Flota, nConductor, conductor).Valores(String.Empty, detalle.Trim)
+                            Dim filaDetalle As FilaListado = NuevaFila(rep, nFlota, item.Flota, nConductor, conductor)
+                            filaDetalle.Valores(String.Empty, detalle.Trim)
+                            filaDetalle.Cuenta = 0
                         End If
                     End If
                     If m_DetalleActividades AndAlso inf.ActividadesRelacionadas IsNot Nothing Then
@@ -75,6 +78,7 @@ Namespace DigitalReports
                                 filaAct.Valores(String.Empty, "   " & act.ActividadNombreLargo, act.DateStart)
                             End If
                             filaAct.Color = m_Colores.De(act)
+                            filaAct.Cuenta = 0
                         Next
                     End If
                 Next

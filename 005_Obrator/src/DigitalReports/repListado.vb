@@ -68,7 +68,8 @@ Namespace DigitalReports
 
         ''' <summary>
         ''' Adds a group level (the first added is the outermost); rows are grouped on their key
-        ''' of that level and the group's header shows their text of that level.
+        ''' of that level and the group's header shows their text of that level. With contar, a
+        ''' footer totals the group's rows (their Cuenta).
         ''' </summary>
         Friend Sub AgregarGrupo(ByVal saltoDePagina As Boolean, Optional ByVal contar As Boolean = False)
             m_Grupos.Add(New Grupo With {.Salto = saltoDePagina, .Contar = contar})
@@ -143,9 +144,8 @@ Namespace DigitalReports
                     footer.Level = header.Level
                     Dim lbl As XRLabel = Etiqueta("lblTotalGrupo" & n, resReports.Total, 0, 2, 150, 18, FuenteCabecera)
                     Dim cuenta As XRLabel = Sumario("lblCuentaGrupo" & n, 150, 2, 80, SummaryRunning.Group)
-                    cuenta.Summary.Func = SummaryFunc.Count
                     cuenta.TextAlignment = TextAlignment.MiddleLeft
-                    cuenta.DataBindings.Add(New XRBinding("Text", Nothing, "Orden"))
+                    cuenta.DataBindings.Add(New XRBinding("Text", Nothing, "Cuenta"))
                     footer.Controls.AddRange(New XRControl() {lbl, cuenta})
                     footer.Height = 24
                     Me.Bands.Add(footer)
@@ -205,6 +205,8 @@ Namespace DigitalReports
         Public Property H7 As String
         Public Property H8 As String
         Public Property H9 As String
+        ''' <summary>What the row adds to its group's total (1; 0 for a line of detail).</summary>
+        Public Property Cuenta As Integer = 1
         ''' <summary>Background of the row's cells; Empty leaves them clear.</summary>
         Public Property Color As Color = Color.Empty
 
