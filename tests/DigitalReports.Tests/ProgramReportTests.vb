@@ -159,6 +159,20 @@ Public Class ProgramReportTests
         Assert.Equal("Total;2", porGravedad(n + 4))
     End Sub
 
+    <Fact>
+    Public Sub ActivitiesCertificatePreviewsTheChosenDriversPeriod()
+        Dim xofer As Global.DigitalData.Reports.Xofer = CType(Global.DigitalData.Reports.XoferCollection.DoRead(Obrator.App.GetInstance.User, Global.DigitalData.Reports.eActualSituation.All)(0), Global.DigitalData.Reports.Xofer)
+        Dim lineas As String() = Previsualizar(New Obrator.viewActividades, "bAccept_Click", "iConductor", xofer.Id, "checkVacaciones.Checked", True, _
+                                               "iDataDocumento", TachoFiles.Day(4), "iDataInicial", TachoFiles.Day(3), "iDataFinal", TachoFiles.Day(5))
+        Assert.Contains(lineas, Function(l) l.EndsWith(";" & TachoFiles.Surname & "," & TachoFiles.FirstNames))
+        Assert.Contains(lineas, Function(l) l.EndsWith(";20/05/1980"))
+        Assert.Contains(lineas, Function(l) l.EndsWith(";00:00 13/06/2024"))
+        Assert.Contains(lineas, Function(l) l.EndsWith(";00:00 15/06/2024"))
+        ' Only the reason chosen is ticked.
+        Assert.Single(lineas, Function(l) l.StartsWith("☑"))
+        Assert.Contains(lineas, Function(l) l.StartsWith("☑") AndAlso l.Contains("vacaciones"))
+    End Sub
+
     ''' <summary>
     ''' The infringements controller of viewInfraccionesDetalladas over the card's days, for all the
     ''' drivers: with the detail of activities or rules (the detailed report), or else sorted by driver
