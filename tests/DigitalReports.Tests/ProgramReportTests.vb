@@ -173,6 +173,42 @@ Public Class ProgramReportTests
         Assert.Contains(lineas, Function(l) l.StartsWith("☑") AndAlso l.Contains("vacaciones"))
     End Sub
 
+    <Fact>
+    Public Sub RevisionReportsListTheVehiclesRevisions()
+        ' The integrated unit's vehicle, with an ITV every 12 months or 60,000 km, last done on
+        ' 10/01/2024 at 120,000 km; as frmProximasRevisiones and frmHistoricoRevisionesMaster pass
+        ' their lists.
+        Dim vehiculo As Global.DigitalData.Dominio.Vehiculo = Global.DigitalData.Dominio.Vehiculo.Cache.FindByMatricula(TachoFiles.Plate)
+        Dim tipo As New Global.DigitalData.Dominio.TipoRevision(1, "ITV", String.Empty, True, True, 60000, 12, Global.DigitalData.Dominio.TipoRevision.TiempoProximaRevision.Meses, 5000, 30, False)
+        Dim revisiones As New List(Of Global.DigitalData.Dominio.Revision) From {New Global.DigitalData.Dominio.Revision(1, vehiculo, tipo, New Date(2024, 1, 10), 120000, "Frenos")}
+
+        Dim proximas As New Obrator.DigitalReports.repProximasRevisiones
+        proximas.DataSource = revisiones
+        Obrator.DigitalReports.Util.PreviewReport(proximas)
+        Dim lineas As String() = Vista("proximas")
+        Assert.Contains(String.Join(";", TachoFiles.Plate, vehiculo.ModeloVehiculo, "ITV", "10/01/2024", "120000", "10/01/2025", "180000", "11/12/2024", "175000", vehiculo.LastKm), lineas)
+
+        Dim historico As New Obrator.DigitalReports.repHistoricoRevisiones
+        historico.DataSource = New BindingSource With {.DataSource = revisiones}
+        Obrator.DigitalReports.Util.PreviewReport(historico)
+        Assert.Contains(String.Join(";", TachoFiles.Plate, "ITV", "10/01/2024", "120000", "Frenos"), Vista("historico"))
+    End Sub
+
+    ''' <summary>The preview that the last command opened, read back through its CSV export and closed.</summary>
+    Private Function Vista(ByVal nombre As String) As String()
+        ProgramHarness.Pump(200)
+        Dim preview As PrintPreviewFormEx = Application.OpenForms.OfType(Of PrintPreviewFormEx).SingleOrDefault
+        Assert.True(preview IsNot Nothing, nombre & ": " & String.Join(" | ", Dialogs.Texts))
+        Try
+            Assert.True(preview.PageCount >= 1)
+            Dim csv As String = Path.Combine(m_Folder, nombre & ".csv")
+            preview.ExportTo("csv", csv)
+            Return File.ReadAllLines(csv)
+        Finally
+            preview.Close()
+        End Try
+    End Function
+
     ''' <summary>
     ''' The infringements controller of viewInfraccionesDetalladas over the card's days, for all the
     ''' drivers: with the detail of activities or rules (the detailed report), or else sorted by driver
