@@ -508,4 +508,95 @@ Public Class MaintenanceJobsTests
         Throw New InvalidOperationException("No such row")
     End Function
 
+    ''' <summary>Fills a vehicle's detail form and saves it; a bad e-mail is refused first.</summary>
+    Private Shared Function FillVehicle(ByVal plate As String) As Action(Of Form)
+        Return Sub(f)
+                   ProgramHarness.Field(Of TextEdit)(f, "iMatricula").Text = plate
+                   ProgramHarness.Field(Of TextEdit)(f, "iBastidor").Text = "VF1" & plate
+                   ProgramHarness.Field(Of BaseEdit)(f, "iCompanyInDate").EditValue = New Date(2020, 1, 1)
+                   ProgramHarness.Field(Of BaseEdit)(f, "iCompanyOutDate").EditValue = New Date(2030, 12, 31)
+                   ProgramHarness.Field(Of TextEdit)(f, "iEMail").Text = "no-es-correo"
+                   ProgramHarness.Field(Of Button)(f, "btnSave").PerformClick()
+                   Assert.Equal(Obrator.My.Resources.resMantenimientos.CorreoEInvalido, LastMessage())
+                   ProgramHarness.Field(Of TextEdit)(f, "iEMail").Text = "flota@example.com"
+                   ProgramHarness.Field(Of Button)(f, "btnSave").PerformClick()
+                   Assert.Equal(Obrator.My.Resources.resmantVehiculos.InfoSave, LastMessage())
+               End Sub
+    End Function
+
+    <Fact>
+    Public Sub J33_VehiclesAreCreatedEditedGroupedWarnedUnifiedAndPrinted()
+        ProgramHarness.Start()
+        Dialogs.Clear()
+        Dim fleet As Global.DigitalData.Dominio.Flota = NewFleet("Flota V " & Tag)
+        Dim p1 As String = "1" & Tag.ToUpper, p2 As String = "2" & Tag.ToUpper
+        Using frm As New Obrator.mantVehiculosMaster
+            frm.Show()
+            ProgramHarness.Pump()
+            Dim view As GridView = ProgramHarness.Field(Of GridView)(frm, "gridView")
+            Dim marks As Obrator.GridCheckMarksSelection = ProgramHarness.Field(Of Obrator.GridCheckMarksSelection)(frm, "gridCheckMarks")
+            Dim newVehicle As Action = Sub() ProgramHarness.Raise(frm, "btnNuevo_Click")
+            OnModals(newVehicle, FillVehicle(p1))
+            OnModals(newVehicle, FillVehicle(p2))
+            Dim id1 As Integer = CInt(Scalar("SELECT Id FROM DTVEH WHERE Matricula=@p0", p1))
+            Dim id2 As Integer = CInt(Scalar("SELECT Id FROM DTVEH WHERE Matricula=@p0", p2))
+
+            ' Edit the first.
+            FocusRow(view, Function(v As Global.DigitalData.Dominio.Vehiculo) v.Id = id1)
+            OnModals(Sub() ProgramHarness.Raise(frm, "grid_DoubleClick"), _
+                     Sub(f)
+                         ProgramHarness.Field(Of TextEdit)(f, "iExternalCode").Text = "EXT1"
+                         ProgramHarness.Field(Of Button)(f, "btnSave").PerformClick()
+                     End Sub)
+            Assert.Equal("EXT1", CStr(Scalar("SELECT ExternalCode FROM DTVEH WHERE Id=@p0", id1)))
+
+            ' The fleet of the two selected.
+            marks.SelectRow(HandleOf(view, Function(v) CType(v, Global.DigitalData.Dominio.Vehiculo).Id = id1), True)
+            marks.SelectRow(HandleOf(view, Function(v) CType(v, Global.DigitalData.Dominio.Vehiculo).Id = id2), True)
+            OnModals(Sub() ProgramHarness.Raise(frm, "btnEstablecerFlota_Click"), _
+                     Sub(f)
+                         ProgramHarness.Field(Of BaseEdit)(f, "iFlotaConductor").EditValue = fleet.Id
+                         ProgramHarness.Field(Of Button)(f, "btnAceptar").PerformClick()
+                     End Sub)
+            Assert.Equal(2L, CLng(Scalar("SELECT COUNT(*) FROM DTVEH WHERE IdFlota=@p0", fleet.Id)))
+
+            ' The second was last locked by another company: only it is listed with the warning on.
+            Scalar("UPDATE DTVEH SET CompanyNameLastLock='Otra', CompanyNumber14LastLock='E0000000000001', CompanyInTimeLastLock='2024-01-01', CompanyOutTimeLastLock='2025-01-01' WHERE Id=@p0", id2)
+            ProgramHarness.Field(Of CheckEdit)(frm, "chkCompanyLockWarning").Checked = True
+            ProgramHarness.Pump()
+            Dim warned As New List(Of Integer)
+            For h As Integer = 0 To view.RowCount - 1
+                warned.Add(CType(view.GetRow(h), Global.DigitalData.Dominio.Vehiculo).Id)
+            Next
+            Assert.Contains(id2, warned)
+            Assert.DoesNotContain(id1, warned)
+            ProgramHarness.Field(Of CheckEdit)(frm, "chkCompanyLockWarning").Checked = False
+            ProgramHarness.Pump()
+
+            ' Unify: the second's days go to the first and the second is removed (the detail form's
+            ' own Delete is hidden by its designer).
+            Dim day As New Date(2025, 3, 4)
+            Scalar("INSERT INTO DTDSK (Id, IdORG, IdXOF, IdVEH, DateDisk) SELECT COALESCE(MAX(Id),0)+1, 1, 0, @p0, @p1 FROM DTDSK", id2, day)
+            marks.ClearSelection()
+            marks.SelectRow(HandleOf(view, Function(v) CType(v, Global.DigitalData.Dominio.Vehiculo).Id = id1), True)
+            marks.SelectRow(HandleOf(view, Function(v) CType(v, Global.DigitalData.Dominio.Vehiculo).Id = id2), True)
+            Dialogs.Answers.Enqueue(DialogResult.Yes)
+            ProgramHarness.Raise(frm, "btnUnify_Click")
+            Assert.Equal(Obrator.My.Resources.resmantVehiculos.InfoUnify, LastMessage())
+            Assert.Null(Scalar("SELECT Id FROM DTVEH WHERE Id=@p0", id2))
+            Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM DTDSK WHERE IdVEH=@p0 AND DateDisk=@p1", id1, day)))
+
+            ' Print: the preview holds the vehicles' rows.
+            OnModals(Sub() ProgramHarness.Raise(frm, "btnImprimir_Click"), _
+                     Sub(f)
+                         Dim csv As String = IO.Path.GetTempFileName()
+                         ProgramHarness.Field(Of DevExpress.XtraPrinting.PrintingSystem)(frm, "localPrintingSystem").ExportToCsv(csv)
+                         Dim text As String = IO.File.ReadAllText(csv)
+                         IO.File.Delete(csv)
+                         Assert.Contains(p1, text)
+                     End Sub)
+            frm.Close()
+        End Using
+    End Sub
+
 End Class
