@@ -50,12 +50,14 @@ Public Class wCtlRevisiones
         Validate(AddressOf MyBase.ValidateKm, m_ctlKm)
     End Sub
 
+    ''' <summary>
+    ''' A failed check leaves its message beside its editor and saves nothing (frmRevision's OK
+    ''' calls this without a handler, so nothing is thrown for it).
+    ''' </summary>
     Public Sub ValidateAndSave(ByVal selectedItems As ArrayList)
         ValidateFecha()
         ValidateKm()
-        If myErrorProvider.HasErrors Then
-            Throw New ApplicationException(Global.DigitalData.My.Resources.Validation.GenericError)
-        End If
+        If myErrorProvider.HasErrors Then Return
         Save(selectedItems)
     End Sub
 
