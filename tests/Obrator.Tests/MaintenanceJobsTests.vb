@@ -599,4 +599,127 @@ Public Class MaintenanceJobsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A revision type, a vehicle model and an active vehicle of that model under that type, saved
+    ''' through the program's repositories; the vehicle gets its first revision on saving.
+    ''' </summary>
+    Private Shared Function NewRevisedVehicle(ByVal plate As String, ByRef tipo As Global.DigitalData.Dominio.TipoRevision, ByRef modelo As Global.DigitalData.Dominio.ModeloVehiculo) As Global.DigitalData.Dominio.Vehiculo
+        Dim user As Global.DigitalData.UserInfo = Obrator.App.GetInstance.User
+        tipo = New Obrator.wCtlTiposRevision(user).CreateNewDataObject()
+        tipo.Nombre = "Rev " & plate
+        tipo.Descripcion = "Prueba"
+        tipo.Periodo = Global.DigitalData.Dominio.TipoRevision.TiempoProximaRevision.Meses
+        Call New Global.DigitalData.Repository.TipoRevisionRepository(user).Save(tipo)
+        modelo = New Obrator.wCtlModeloVehiculo(user).CreateNewDataObject()
+        modelo.Marca = "Marca" & plate
+        modelo.Modelo = "X"
+        Call New Global.DigitalData.Repository.ModeloVehiculoRepository(user).Save(modelo)
+        Dim v As New Global.DigitalData.Dominio.Vehiculo
+        v.Matricula = plate
+        v.CompanyInDate = New Date(2020, 1, 1)
+        v.CompanyOutDate = New Date(2030, 12, 31)
+        v.LastKm = 1000
+        v.ModeloVehiculo = modelo
+        tipo.IsSelected = True
+        v.TiposRevision = New List(Of Global.DigitalData.Dominio.TipoRevision) From {tipo}
+        Call New Global.DigitalData.Repository.VehiculoRepository(user, False).Save(v)
+        Return v
+    End Function
+
+    ''' <summary>The rows a report's preview (the replacement's, not modal) shows, as CSV; the preview is closed.</summary>
+    Private Shared Function PreviewedRows() As String
+        ProgramHarness.Pump()
+        Dim preview As Form = Application.OpenForms.Cast(Of Form)().Last(Function(f) f.GetType().Name = "PrintPreviewFormEx")
+        Dim csv As String = IO.Path.GetTempFileName()
+        Try
+            ProgramHarness.Field(Of DevExpress.XtraPrinting.PrintingSystem)(preview, "_ps").ExportToCsv(csv)
+            Return IO.File.ReadAllText(csv)
+        Finally
+            IO.File.Delete(csv)
+            preview.Close()
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub J30_PendingRevisionsByTypeAndModelAreRegisteredAndPrinted()
+        ProgramHarness.Start()
+        Dialogs.Clear()
+        Dim tipo As Global.DigitalData.Dominio.TipoRevision = Nothing
+        Dim modelo As Global.DigitalData.Dominio.ModeloVehiculo = Nothing
+        Dim plate As String = "R" & Tag.ToUpper
+        Dim veh As Global.DigitalData.Dominio.Vehiculo = NewRevisedVehicle(plate, tipo, modelo)
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM DTREVISION WHERE IdVehicle=@p0 AND IdRevision=@p1", veh.Id, tipo.Id)))
+        Using frm As New Obrator.frmProximasRevisiones
+            frm.Show()
+            ProgramHarness.Pump()
+            ' By type and model: only this vehicle's revision is listed.
+            ProgramHarness.Field(Of BaseEdit)(frm, "iTipoRevision").EditValue = tipo.Nombre
+            ProgramHarness.Field(Of BaseEdit)(frm, "iModeloVehiculo").EditValue = modelo.ToString
+            ProgramHarness.Pump()
+            Dim rows As List(Of Global.DigitalData.Dominio.Revision) = ProgramHarness.Field(Of BindingSource)(frm, "RevisionBindingSource").DataSource
+            Assert.Equal(1, rows.Count)
+            Assert.Equal(veh.Id, rows(0).Vehiculo.Id)
+            Assert.Equal(tipo.Id, rows(0).TipoRevision.Id)
+
+            ' Register a revision: a date before the last one is refused beside its editor.
+            Dim view As GridView = ProgramHarness.Field(Of GridView)(frm, "gridViewRevisiones")
+            view.FocusedRowHandle = 0
+            OnModals(Sub() ProgramHarness.Raise(frm, "RepositoryItemButtonEdit1_ButtonClick", New DevExpress.XtraEditors.Controls.ButtonPressedEventArgs(Nothing)), _
+                     Sub(f)
+                         Dim iFecha As Control = ProgramHarness.Field(Of Control)(f, "iFecha")
+                         Dim errors As Object = ProgramHarness.Field(Of Object)(ProgramHarness.Field(Of Object)(f, "wctl"), "myErrorProvider")
+                         Put(iFecha, Today.AddYears(-1))
+                         Put(ProgramHarness.Field(Of Control)(f, "iKm"), 5000)
+                         ProgramHarness.Field(Of Button)(f, "btnOk").PerformClick()
+                         Assert.Equal(String.Format(Obrator.My.Resources.resRevisiones.ErrorDate, Today.ToShortDateString), errors.GetError(iFecha))
+                         Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM DTREVISION WHERE IdVehicle=@p0", veh.Id)))
+                         Put(iFecha, Today)
+                         Put(ProgramHarness.Field(Of Control)(f, "iObservaciones"), "Cambio de aceite")
+                         ProgramHarness.Field(Of Button)(f, "btnOk").PerformClick()
+                     End Sub)
+            Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM DTREVISION WHERE IdVehicle=@p0 AND KmRevision=5000 AND Comments='Cambio de aceite'", veh.Id)))
+
+            ' Print.
+            ProgramHarness.Raise(frm, "btnPrint_Click")
+            Assert.Contains(plate, PreviewedRows())
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J31_RevisionHistoryIsSearchedEditedAndPrinted()
+        ProgramHarness.Start()
+        Dialogs.Clear()
+        Dim tipo As Global.DigitalData.Dominio.TipoRevision = Nothing
+        Dim modelo As Global.DigitalData.Dominio.ModeloVehiculo = Nothing
+        Dim plate As String = "H" & Tag.ToUpper
+        Dim veh As Global.DigitalData.Dominio.Vehiculo = NewRevisedVehicle(plate, tipo, modelo)
+        Using frm As New Obrator.frmHistoricoRevisionesMaster
+            frm.Show()
+            ProgramHarness.Pump()
+            ' Search the last three months of this vehicle.
+            ProgramHarness.Field(Of BaseEdit)(frm, "iVehiculo").EditValue = veh.Id
+            ProgramHarness.Raise(frm, "btnAceptar_Click")
+            Dim rows As List(Of Global.DigitalData.Dominio.Revision) = ProgramHarness.Field(Of BindingSource)(frm, "bindingSourceRevisiones").DataSource
+            Assert.Equal(1, rows.Count)
+            Assert.Equal(veh.Id, rows(0).Vehiculo.Id)
+
+            ' Edit it.
+            ProgramHarness.Field(Of GridView)(frm, "gridViewRevisiones").FocusedRowHandle = 0
+            OnModals(Sub() ProgramHarness.Raise(frm, "gridRevisiones_DoubleClick"), _
+                     Sub(f)
+                         Assert.Equal(plate, ProgramHarness.Field(Of Control)(f, "iVehiculo").Text)
+                         ProgramHarness.Field(Of BaseEdit)(f, "iKm").EditValue = 1200
+                         ProgramHarness.Field(Of Control)(f, "iObservaciones").Text = "Revisada"
+                         ProgramHarness.Field(Of Button)(f, "btnOk").PerformClick()
+                     End Sub)
+            Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM DTREVISION WHERE IdVehicle=@p0 AND KmRevision=1200 AND Comments='Revisada'", veh.Id)))
+
+            ' Print.
+            ProgramHarness.Raise(frm, "btnPrint_Click")
+            Assert.Contains(plate, PreviewedRows())
+            frm.Close()
+        End Using
+    End Sub
+
 End Class
