@@ -298,13 +298,31 @@ Namespace DevExpress.Utils
         Public ReadOnly Property Key As Keys
     End Class
 
-    ''' <summary>The image data a form resource holds for an ImageCollection.</summary>
-    <Serializable()>
+    ''' <summary>The image data a form resource holds for an ImageCollection: PNG files in Base64, separated by ';'.</summary>
+    <Serializable(), System.ComponentModel.TypeConverter(GetType(ImageCollectionStreamerConverter))>
     Public Class ImageCollectionStreamer
         Public Sub New(ByVal images As IEnumerable(Of Image))
             Me.Images = New List(Of Image)(images)
         End Sub
         Public ReadOnly Property Images As List(Of Image)
+    End Class
+
+    Public Class ImageCollectionStreamerConverter
+        Inherits System.ComponentModel.TypeConverter
+
+        Public Overrides Function CanConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal sourceType As Type) As Boolean
+            Return sourceType Is GetType(String) OrElse MyBase.CanConvertFrom(context, sourceType)
+        End Function
+
+        Public Overrides Function ConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As Globalization.CultureInfo, ByVal value As Object) As Object
+            Dim text = TryCast(value, String)
+            If text Is Nothing Then Return MyBase.ConvertFrom(context, culture, value)
+            Dim images As New List(Of Image)
+            For Each part In text.Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)
+                images.Add(Image.FromStream(New IO.MemoryStream(Convert.FromBase64String(part.Trim()))))
+            Next
+            Return New ImageCollectionStreamer(images)
+        End Function
     End Class
 
     Public Class ImageCollectionImages
