@@ -524,6 +524,8 @@ Namespace DevExpress.XtraEditors
         End Property
 
         Public Sub SetSelected(ByVal index As Integer, ByVal value As Boolean)
+            ' A bound list fills its items only once it has a binding context (Mono gives none before the form shows).
+            If List.DataSource IsNot Nothing AndAlso List.BindingContext Is Nothing Then List.BindingContext = New BindingContext
             List.SetSelected(index, value)
         End Sub
 
