@@ -126,3 +126,37 @@ Public Class Previews
     End Sub
 
 End Class
+
+''' <summary>
+''' A dialog a handler opens with ShowDialog: read by the test while it shows, then closed.
+''' </summary>
+Public Class Modal
+
+    ''' <summary>Runs the handler; the first dialog of type T it shows is passed to read, then closed.</summary>
+    Public Shared Function Take(Of T As Form)(ByVal open As Action, ByVal read As Action(Of T)) As Boolean
+        Dim seen As Boolean = False
+        Dim failure As Exception = Nothing
+        Using timer As New Timer With {.Interval = 50}
+            AddHandler timer.Tick, Sub()
+                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                           Dim d As T = TryCast(f, T)
+                                           If d Is Nothing OrElse Not d.Visible OrElse seen Then Continue For
+                                           seen = True
+                                           Try
+                                               read(d)
+                                           Catch ex As Exception
+                                               failure = ex
+                                           End Try
+                                           d.Close()
+                                       Next
+                                   End Sub
+            timer.Start()
+            open()
+            ProgramHarness.Pump(100)
+            timer.Stop()
+        End Using
+        If failure IsNot Nothing Then Throw New InvalidOperationException(failure.Message, failure)
+        Return seen
+    End Function
+
+End Class

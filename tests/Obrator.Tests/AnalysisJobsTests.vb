@@ -134,6 +134,217 @@ Public Class AnalysisJobsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub J10_DiarioShowsTheDriversMonthAndMovesBetweenMonths()
+        Using frm As Obrator.frmDiario = Open(New Obrator.frmDiario)
+            SetValue(frm, "cboConductores", IdXof)
+            ' The calendar opens on this month: back to the month of the data.
+            For i As Integer = 1 To (Today.Year - First.Year) * 12 + Today.Month - First.Month
+                F.Raise(frm, "btnPrevius_Click")
+            Next
+            Dim storage As DevExpress.XtraScheduler.SchedulerStorage = F.Field(Of DevExpress.XtraScheduler.SchedulerStorage)(frm, "schedulerStorage")
+            Dim month As List(Of Obrator.frmDiario.CustomAppointment) = storage.Appointments.Cast(Of Obrator.frmDiario.CustomAppointment).ToList()
+            Dim driving As List(Of Obrator.frmDiario.CustomAppointment) = month.Where(Function(a) a.Kind = Obrator.frmDiario.CustomAppointment.Kinds.Driving AndAlso a.Disk.TotalMinutesDrive > 0).ToList()
+            Assert.Equal(Enumerable.Range(0, TachoFiles.Days).Select(Function(d) TachoFiles.Day(d)), driving.Select(Function(a) a.Start.Date).Distinct().OrderBy(Function(d) d))
+            Assert.All(driving, Sub(a) Assert.Contains("6:45", a.Subject))
+            F.Raise(frm, "btnNext_Click")
+            Assert.Empty(storage.Appointments)
+            F.Raise(frm, "btnPrevius_Click")
+            Assert.Equal(month.Count, storage.Appointments.Count)
+            ' No driver chosen and an external code nobody has: the program's message.
+            F.Field(Of DevExpress.XtraEditors.ImageComboBoxEdit)(frm, "cboConductores").SelectedIndex = 0
+            SetValue(frm, "iExternalCodeD", "NADIE-" & Card14)
+            Dialogs.Clear()
+            F.Raise(frm, "iExternalCodeD_LostFocus")
+            Assert.Equal(R.mensajesValidacion.ExternalCodeC_Incorrecte, Dialogs.Texts.Single())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J11_DatosDescargadosChartsTheDownloadsPagesAndPrintsThem()
+        Using frm As Obrator.frmDatosDescargados = Open(New Obrator.frmDatosDescargados)
+            F.Field(Of DevExpress.XtraEditors.RadioGroup)(frm, "iTipo").SelectedIndex = 1
+            SetValue(frm, "iFechaFinal", Last.AddDays(10))
+            Assert.Equal(New Date(First.Year, First.Month, 1).AddMonths(-6), CDate(F.Field(Of DevExpress.XtraEditors.BaseEdit)(frm, "iFechaInicial").EditValue))
+            F.Raise(frm, "btnOk_Click")
+            Dim chart As DevExpress.XtraCharts.ChartControl = F.Field(Of DevExpress.XtraCharts.ChartControl)(frm, "grafico")
+            ' The vehicle unit's days with data, and its download day as a two-day bar.
+            Dim withData As DevExpress.XtraCharts.SeriesPoint = chart.Series(0).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Single(Function(p) CStr(p.Argument) = Plate)
+            Assert.Equal(First, withData.DateTimeValues(0).Date)
+            Dim download As DevExpress.XtraCharts.SeriesPoint = chart.Series(2).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Single(Function(p) CStr(p.Argument) = Plate)
+            Assert.Equal(TachoFiles.Day(TachoFiles.Days - 1), download.DateTimeValues(0))
+            ' One page of vehicles: down and up keep it.
+            F.Raise(frm, "btnDown_Click")
+            F.Raise(frm, "btnUp_Click")
+            Assert.Single(chart.Series(0).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Where(Function(p) CStr(p.Argument) = Plate))
+            Dim shown As List(Of Previews.Page) = Previews.Take(Sub() F.Raise(frm, "btnPrint_Click"))
+            Assert.Contains(Plate, shown.Single().Rows)
+            ' A period before any download: the vehicle's row has no days with data.
+            SetValue(frm, "iFechaFinal", First.AddMonths(-2))
+            F.Raise(frm, "btnOk_Click")
+            Assert.DoesNotContain(chart.Series(0).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint), Function(p) CStr(p.Argument) = Plate)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J12_ActivitatsMensualsChartsTheDriversActivitiesAndPrintsThem()
+        Using frm As Obrator.frmActivitatsMensuals = Open(New Obrator.frmActivitatsMensuals)
+            ' No driver chosen: the program's message.
+            F.Raise(frm, "btnAnalize_Click")
+            Assert.Equal(R.infraccionesDetalladas.SinConductorSeleccionado, Dialogs.Texts.Single())
+            SetValue(frm, "iConductor", IdXof)
+            SetValue(frm, "iDesde", First)
+            SetValue(frm, "iHasta", Last)
+            F.Raise(frm, "btnAnalize_Click")
+            Dim chart As DevExpress.XtraCharts.ChartControl = F.Field(Of DevExpress.XtraCharts.ChartControl)(frm, "grafico")
+            ' Driving bars: 06:30-10:30 and 11:15-14:00 on each day.
+            Dim drive As Double = chart.Series(3).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Sum(Function(p) p.Values(1) - p.Values(0))
+            Assert.Equal(TachoFiles.Days * 6.75, drive, 2)
+            Assert.True(F.Field(Of Control)(frm, "btnImprimir").Enabled)
+            Dim shown As List(Of Previews.Page) = Previews.Take(Sub() F.Raise(frm, "btnPrint_Click"))
+            Assert.Equal(1, shown.Single().Pages)
+            Assert.Single(Dialogs.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J13_InfraccionesAnalysesTheDriversDaysShowsTheDetailAndPrints()
+        Using frm As Obrator.frmInfracciones = Open(New Obrator.frmInfracciones)
+            ' No driver chosen: the program's message.
+            F.Raise(frm, "btnAnalize_Click")
+            Assert.Equal(R.infraccionesDetalladas.SinConductorSeleccionado, Dialogs.Texts.Single())
+            SetValue(frm, "iConductor", IdXof)
+            SetValue(frm, "iDataInicial", First)
+            SetValue(frm, "iTrackBar", TachoFiles.Days)
+            F.Raise(frm, "btnAnalize_Click")
+            ' The slider gives the number of days from the start.
+            Assert.Equal(TachoFiles.Days & R.frmInfraccionesLocal.MesDies, F.Field(Of DevExpress.XtraLayout.LayoutControlItem)(frm, "iDiasSeleccion").Text)
+            Dim found As List(Of DigitalRules.Infraccion) = Rows(frm, "gridInfracciones").Cast(Of DigitalRules.Infraccion).ToList()
+            ' The card's unknown periods (no card from 14:30 to 06:00), each one drawn on the chart at its level.
+            Assert.Equal({TachoFiles.Day(1).AddHours(6), TachoFiles.Day(2).AddHours(6)}, found.Select(Function(i) i.FechaFin))
+            Dim chart As DevExpress.XtraCharts.ChartControl = F.Field(Of DevExpress.XtraCharts.ChartControl)(frm, "GraficHores")
+            Assert.Equal(found.Count, chart.Series(CInt(found(0).Nivel) + 3).Points.Count)
+            ' The detail of the focused one.
+            Dim view As DevExpress.XtraGrid.Views.Grid.GridView = F.Field(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "gvInfracciones")
+            view.FocusedRowHandle = 1
+            Dim name As String = Nothing
+            Assert.True(Modal.Take(Of Obrator.frmInfraccionesDetail)(Sub() F.Raise(frm, "gvInfracciones_DoubleClick"),
+                                                                     Sub(d) name = F.Field(Of Control)(d, "xFechaFin").Text))
+            Assert.Equal(found(1).FechaFin.ToString("d"), name)
+            Dim shown As List(Of Previews.Page) = Previews.Take(Sub() F.Raise(frm, "btnPrint_Click"))
+            Assert.Contains(Surname, shown.Single().Rows)
+            Assert.Single(Dialogs.Texts)
+        End Using
+    End Sub
+
+    ''' <summary>Calls a handler with the given control as its sender (grid views hand themselves).</summary>
+    Private Shared Sub RaiseFrom(ByVal frm As Form, ByVal handler As String, ByVal sender As Object)
+        Dim m As Reflection.MethodInfo = frm.GetType().GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Try
+            m.Invoke(frm, New Object() {sender, EventArgs.Empty})
+        Catch ex As Reflection.TargetInvocationException
+            Throw New InvalidOperationException(ex.InnerException.Message, ex.InnerException)
+        End Try
+    End Sub
+
+    ''' <summary>Focuses the row of a disc list whose disc matches, and clicks it.</summary>
+    Private Shared Function Pick(ByVal frm As Form, ByVal match As Func(Of DigitalData.Reports.Disk, Boolean)) As DigitalData.Reports.Disk
+        Dim view As DevExpress.XtraGrid.Views.Grid.GridView = F.Field(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "GridViewDies")
+        For h As Integer = 0 To view.RowCount - 1
+            Dim d As DigitalData.Reports.Disk = TryCast(view.GetRow(h), DigitalData.Reports.Disk)
+            If d Is Nothing OrElse Not match(d) Then Continue For
+            view.FocusedRowHandle = h
+            RaiseFrom(frm, "GridView1_Click", view)
+            Return d
+        Next
+        Throw New InvalidOperationException("No such disc in the list")
+    End Function
+
+    ''' <summary>An analogue disc of this module's driver and vehicle, saved as the program's disc import does.</summary>
+    Private Shared Function AnalogDisc(ByVal day As Date) As Integer
+        Dim acts As New DigitalTacho.FileTGD.Dictionary.Analize_ActivityRecordCollection
+        acts.Add(New DigitalTacho.FileTGD.Dictionary.Analize_ActivityRecord(day.AddHours(6), DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Trabajo, DigitalTacho.FileTGD.Dictionary.eDrivingMode.Solitario, DigitalTacho.FileTGD.Dictionary.eCardState.Insertada, DigitalTacho.FileTGD.Dictionary.eCardSlotNumber.Driver, False))
+        acts.Add(New DigitalTacho.FileTGD.Dictionary.Analize_ActivityRecord(day.AddHours(7), DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Conduccion, DigitalTacho.FileTGD.Dictionary.eDrivingMode.Solitario, DigitalTacho.FileTGD.Dictionary.eCardState.Insertada, DigitalTacho.FileTGD.Dictionary.eCardSlotNumber.Driver, False))
+        Dim user As DigitalData.UserInfo = Obrator.App.GetInstance.User
+        DigitalData.ImportFileTGD.ImportAnalogDisc(user, user.IdOrg, day, IdVeh, IdXof, DigitalTacho.FileTGD.Dictionary.eCardSlotNumber.Driver,
+                                                   6 * 3600, 11 * 3600, 200000, 200300, 14, 0, 14, 0, 0, 60, 0, 240, acts)
+        Return CInt(Scalar("SELECT MAX(Id) FROM DTDSK WHERE IdFileC=-1 AND IdXOF=@p", IdXof))
+    End Function
+
+    <Fact>
+    Public Sub J6_MantDiscosDrawsTheDriversDaySumsItPrintsItAndEditsAndDeletesAnAnalogueDisc()
+        Dim analogDay As New Date(2024, 3, 4)
+        Dim analog As Integer = AnalogDisc(analogDay)
+        Using frm As Obrator.mantDiscos = Open(New Obrator.mantDiscos)
+            ' Nothing searched yet: printing the day asks for a day with data.
+            F.Raise(frm, "SimpleButton1_Click")
+            Assert.Equal(R.Mensajes.SeleccionarDiasConDatosPanelIzquierda, Dialogs.Texts.Single())
+            SetValue(frm, "iConductor", IdXof)
+            SetValue(frm, "iDataInicial", First)
+            SetValue(frm, "iDataFinal", Last)
+            F.Raise(frm, "btnOk_Click")
+            Dim days As List(Of DigitalData.Reports.Disk) = Rows(frm, "gridDies").Cast(Of DigitalData.Reports.Disk).ToList()
+            Assert.Equal(TachoFiles.Days, days.Where(Function(d) d.TotalMinutesDrive = 405).Count)
+            Pick(frm, Function(d) d.DateDisk = TachoFiles.Day(1) AndAlso d.TotalMinutesDrive > 0)
+            Assert.NotNull(F.Field(Of PictureBox)(frm, "imgDisc").Image)
+            Assert.False(F.Field(Of Control)(frm, "btnEditDisk").Visible)
+            ' The day report: the disc, its activities and the day's sums.
+            Dim shown As List(Of Previews.Page) = Previews.Take(Sub() F.Raise(frm, "SimpleButton1_Click"))
+            Assert.Contains("06:45", shown.Single().Rows)
+            Dim acts As List(Of Obrator.Activitat) = Rows(frm, "gridActividades").Cast(Of Obrator.Activitat).ToList()
+            Assert.Equal({"04:00", "02:45"}, acts.Where(Function(a) a.IdActivitat = DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Conduccion).Select(Function(a) a.Temps))
+            Dim pie As DevExpress.XtraCharts.Series = F.Field(Of DevExpress.XtraCharts.ChartControl)(frm, "mChartControl").Series(0)
+            Assert.Equal(405.0, pie.Points(0).Values(0))
+            Assert.Equal(1440.0, pie.Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Sum(Function(p) p.Values(0)))
+            Assert.Contains(Plate, Previews.Take(Sub() F.Raise(frm, "btnPrint_Click")).Single().Rows)
+
+            ' The analogue disc: edited (its final km) and then deleted.
+            SetValue(frm, "iDataInicial", analogDay)
+            SetValue(frm, "iDataFinal", analogDay)
+            F.Raise(frm, "btnOk_Click")
+            Pick(frm, Function(d) d.Id = analog)
+            Assert.True(F.Field(Of Control)(frm, "btnEditDisk").Visible)
+            Dialogs.Clear()
+            Assert.True(Modal.Take(Of Obrator.mantDiscosAnalogicos)(Sub() F.Raise(frm, "btnEditDisk_Click"),
+                Sub(d)
+                    Assert.Equal(200300, CInt(F.Field(Of DevExpress.XtraEditors.BaseEdit)(d, "iKmsFinales").EditValue))
+                    F.Field(Of DevExpress.XtraEditors.BaseEdit)(d, "iKmsFinales").EditValue = 200350
+                    F.Raise(d, "btnGrabarClick")
+                End Sub))
+            Dim edited As DigitalData.Reports.Disk = Pick(frm, Function(d) d.DateDisk = analogDay)
+            Assert.Equal(350, edited.EndKms - edited.BeginKms)
+            Dialogs.Clear()
+            F.Raise(frm, "btnDeleteDisk_Click")
+            Assert.Equal({R.resDiscosAnalogicos.Question_EliminarDisco, R.resDiscosAnalogicos.Message_DiscoEliminado}, Dialogs.Texts.Skip(Dialogs.Texts.Count - 2))
+            Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM DTDSK WHERE IdXOF=@p AND DateDisk < '2024-06-01'", IdXof)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J7_MantDiscosVehDrawsTheVehiclesDaySumsAndPrintsIt()
+        Using frm As Obrator.mantDiscosVeh = Open(New Obrator.mantDiscosVeh)
+            ' A vehicle's external code that matches nobody: the program's message.
+            SetValue(frm, "iExternalCodeV", "NADIE-" & Plate)
+            F.Raise(frm, "btnOk_Click")
+            Assert.Equal(R.mensajesValidacion.ExternalCodeC_Incorrecte, Dialogs.Texts.Single())
+            SetValue(frm, "iExternalCodeV", "")
+            SetValue(frm, "iVehiculo", IdVeh)
+            SetValue(frm, "iDataInicial", First)
+            SetValue(frm, "iDataFinal", Last)
+            F.Raise(frm, "btnOk_Click")
+            Dim days As List(Of DigitalData.Reports.Disk) = Rows(frm, "gridDies").Cast(Of DigitalData.Reports.Disk).ToList()
+            Assert.Equal(TachoFiles.Days, days.Where(Function(d) d.IdVEH = IdVeh AndAlso d.TotalMinutesDrive = 405).Count)
+            Pick(frm, Function(d) d.DateDisk = TachoFiles.Day(1) AndAlso d.TotalMinutesDrive > 0)
+            Assert.NotNull(F.Field(Of PictureBox)(frm, "imgDisc").Image)
+            Dim shown As List(Of Previews.Page) = Previews.Take(Sub() F.Raise(frm, "SimpleButton1_Click"))
+            Assert.Contains("06:45", shown.Single().Rows)
+            Dim pie As DevExpress.XtraCharts.Series = F.Field(Of DevExpress.XtraCharts.ChartControl)(frm, "mChartControl").Series(0)
+            Assert.Equal(405.0, pie.Points(0).Values(0))
+            shown = Previews.Take(Sub() F.Raise(frm, "btnPrint_Click"))
+            Assert.Contains(Plate, shown.Single().Rows)
+        End Using
+    End Sub
+
     Private Shared Function CellColour(ByVal frm As Form, ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal handle As Integer) As Color
         Dim column As DevExpress.XtraGrid.Columns.GridColumn = F.Field(Of DevExpress.XtraGrid.Columns.GridColumn)(frm, "colDataProximaDescarga")
         Dim e As New DevExpress.XtraGrid.Views.Grid.RowCellStyleEventArgs(handle, column, DevExpress.XtraGrid.Views.Base.GridRowCellState.Dirty, New DevExpress.Utils.AppearanceObject)
