@@ -69,7 +69,9 @@ Public Class AnalysisJobsTests
             SetValue(frm, "iDataFinal", Last)
             F.Raise(frm, "btnOk_Click")
             Dim unknown As List(Of Obrator.ActividadConDisco) = Rows(frm, "GridActividadesDesconocidas").Cast(Of Obrator.ActividadConDisco).ToList()
-            Assert.NotEmpty(unknown)
+            ' No card from 14:30 to 06:00 of the next day, joined across midnight: 15 h 30 min each night.
+            Assert.Equal({TachoFiles.Day(0), TachoFiles.Day(1)}, unknown.Select(Function(u) u.ActividadDesconocida.DateDisk))
+            Assert.All(unknown, Sub(u) Assert.Equal("15:30", u.DuracionActividadDesconocida))
             Assert.All(unknown, Sub(u) Assert.Equal(IdXof, u.DiscoDesconocido.IdXof))
             Dim shown As List(Of Previews.Page) = Previews.Take(Sub() F.Raise(frm, "btnPrint_Click"))
             Assert.Contains(Surname, shown.Single().Rows)
