@@ -107,34 +107,44 @@ Public Class AnalysisJobsTests
     End Sub
 
     <Fact>
-    Public Sub J29_ProximasDescargasColoursTheDueDownloadsByTheSettingsAndPrintsThem()
+    Public Sub J29_ProximasDescargasColoursTheDueDownloadsByTheSettingsFiltersAndPrintsThem()
         Dim s As Obrator.My.MySettings = Obrator.My.MySettings.Default
-        Dim keep As Integer = s.Option_ShowInfoVEH
-        ' The vehicle unit was downloaded on the 13th: its next download falls due "middle" days from today.
-        s.Option_ShowInfoVEH = CInt(DateDiff(DateInterval.Day, TachoFiles.Day(TachoFiles.Days), Today)) + s.Option_ShowInfoMiddle
+        Dim keepVeh As Integer = s.Option_ShowInfoVEH, keepXof As Integer = s.Option_ShowInfoXOF
+        ' Both were downloaded on the 13th: the vehicle falls due "middle" days from today, the card a day past "low".
+        Dim since As Integer = CInt(DateDiff(DateInterval.Day, TachoFiles.Day(TachoFiles.Days), Today))
+        s.Option_ShowInfoVEH = since + s.Option_ShowInfoMiddle
+        s.Option_ShowInfoXOF = since + s.Option_ShowInfoLow + 1
         Try
             Using frm As Obrator.frmProximasDescargas = Open(New Obrator.frmProximasDescargas)
                 Dim view As DevExpress.XtraGrid.Views.Grid.GridView = F.Field(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "GridViewDescargas")
-                Dim handle As Integer = -1, driver As Integer = -1
-                For h As Integer = 0 To view.RowCount - 1
-                    Dim d As String = CStr(CallByName(view.GetRow(h), "Description", CallType.Get))
-                    If d = Plate Then handle = h
-                    If d.Contains(Surname) Then driver = h
-                Next
-                Assert.True(handle >= 0 AndAlso driver >= 0)
-                Assert.Equal(s.Option_ShowInfoMiddle, CInt(CallByName(view.GetRow(handle), "Days", CallType.Get)))
+                Dim vehicle As Integer = FindRow(view, Function(d) d = Plate)
+                Dim driver As Integer = FindRow(view, Function(d) d.Contains(Surname))
+                Assert.Equal(s.Option_ShowInfoMiddle, CInt(CallByName(view.GetRow(vehicle), "Days", CallType.Get)))
                 view.FocusedRowHandle = driver
-                Assert.Equal(Obrator.Common.ColorMedium, CellColour(frm, view, handle))
-                ' The driver card, overdue for years: the highest colour.
-                view.FocusedRowHandle = handle
-                Assert.Equal(Obrator.Common.ColorHigh, CellColour(frm, view, driver))
+                Assert.Equal(Obrator.Common.ColorMedium, CellColour(frm, view, vehicle))
+                view.FocusedRowHandle = vehicle
+                Assert.Equal(Obrator.Common.ColorLow, CellColour(frm, view, driver))
                 Dim shown As List(Of Previews.Page) = Previews.Take(Sub() F.Raise(frm, "btnImprimir_Click"))
                 Assert.Contains(Plate, shown.Single().Rows)
+                Assert.Contains(Surname, shown.Single().Rows)
+                ' Only those due within "low" days: the vehicle stays, the card goes.
+                F.Field(Of DevExpress.XtraEditors.CheckEdit)(frm, "CheckFilter").Checked = True
+                Assert.True(FindRow(view, Function(d) d = Plate) >= 0)
+                Assert.Equal(-1, FindRow(view, Function(d) d.Contains(Surname)))
             End Using
         Finally
-            s.Option_ShowInfoVEH = keep
+            s.Option_ShowInfoVEH = keepVeh
+            s.Option_ShowInfoXOF = keepXof
         End Try
     End Sub
+
+    Private Shared Function FindRow(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal match As Func(Of String, Boolean)) As Integer
+        For h As Integer = 0 To view.RowCount - 1
+            Dim row As Object = view.GetRow(h)
+            If row IsNot Nothing AndAlso match(CStr(CallByName(row, "Description", CallType.Get))) Then Return h
+        Next
+        Return -1
+    End Function
 
     <Fact>
     Public Sub J10_DiarioShowsTheDriversMonthAndMovesBetweenMonths()
@@ -236,6 +246,11 @@ Public Class AnalysisJobsTests
             Dim shown As List(Of Previews.Page) = Previews.Take(Sub() F.Raise(frm, "btnPrint_Click"))
             Assert.Contains(Surname, shown.Single().Rows)
             Assert.Single(Dialogs.Texts)
+            ' One day on the slider: only the night after the first day.
+            SetValue(frm, "iTrackBar", 1)
+            Assert.Equal(R.frmInfraccionesLocal.UnDia, F.Field(Of DevExpress.XtraLayout.LayoutControlItem)(frm, "iDiasSeleccion").Text)
+            F.Raise(frm, "btnAnalize_Click")
+            Assert.Equal(TachoFiles.Day(1).AddHours(6), Rows(frm, "gridInfracciones").Cast(Of DigitalRules.Infraccion).Single().FechaFin)
         End Using
     End Sub
 
