@@ -1,6 +1,4 @@
-Imports System.Reflection
 Imports MySql.Data.MySqlClient
-Imports DigitalData
 
 ''' <summary>
 ''' The data the analysis jobs read: a driver card and a vehicle unit composed by TachoFiles, with a
