@@ -345,18 +345,20 @@ Public Class MaintenanceJobsTests
     End Sub
 
     ''' <summary>
-    ''' Runs a step that opens modal forms one after another (message boxes aside), handing each to
-    ''' the next action in turn; a form the action leaves open is closed, as Cancel would.
+    ''' Runs a step that opens modal forms one after another (message boxes and forms already open
+    ''' aside), handing each to the next action in turn; a form the action leaves open is closed, as
+    ''' Cancel would. Steps may nest.
     ''' </summary>
     Friend Shared Sub OnModals(ByVal opens As Action, ParamArray steps() As Action(Of Form))
         Dim seen As New List(Of Form)
+        Dim already As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
         Dim failure As Exception = Nothing
         Dim busy As Boolean = False
         Dim tm As New Timer With {.Interval = 100}
         AddHandler tm.Tick, Sub()
                                 If busy OrElse seen.Count >= steps.Length Then Return
                                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                    If f.Modal AndAlso f.Visible AndAlso f.GetType().Name <> "MessageBoxForm" AndAlso Not seen.Contains(f) Then
+                                    If f.Modal AndAlso f.Visible AndAlso f.GetType().Name <> "MessageBoxForm" AndAlso Not seen.Contains(f) AndAlso Not already.Contains(f) Then
                                         seen.Add(f)
                                         busy = True
                                         Try
@@ -461,6 +463,12 @@ Public Class MaintenanceJobsTests
                          ProgramHarness.Field(Of Button)(f, "btnAceptar").PerformClick()
                      End Sub)
             Assert.Equal(2L, CLng(Scalar("SELECT COUNT(*) FROM DTXOF WHERE IdFlota=@p0", fleet.Id)))
+            ' The driver's detail opens its fleet's maintenance on that fleet.
+            marks.ClearSelection()
+            FocusRow(view, Function(x As Object) CInt(Cell(x, "Id")) = id1)
+            OnModals(Sub() ProgramHarness.Raise(frm, "gridView_DoubleClick"), _
+                     Sub(f) OnModals(Sub() ProgramHarness.Field(Of Button)(f, "btnEditarFlota").PerformClick(), _
+                                     Sub(fl) Assert.Equal(fleet.Name, ProgramHarness.Field(Of TextEdit)(fl, "iName").Text)))
 
             ' Unify: the second's days and files go to the first.
             Dim day As New Date(2025, 3, 4)
@@ -468,6 +476,9 @@ Public Class MaintenanceJobsTests
             Dim dir2 As String = Global.DigitalData.GestorPaths.GetDestinationPathXOF(Obrator.My.Settings.path_XOF, day, card2)
             IO.Directory.CreateDirectory(dir2)
             IO.File.WriteAllText(IO.Path.Combine(dir2, "C_" & Tag & ".DDD"), "x")
+            marks.ClearSelection()
+            marks.SelectRow(HandleOf(view, Function(x As Object) CInt(Cell(x, "Id")) = id1), True)
+            marks.SelectRow(HandleOf(view, Function(x As Object) CInt(Cell(x, "Id")) = id2), True)
             Dialogs.Answers.Enqueue(DialogResult.Yes)
             Dialogs.Answers.Enqueue(DialogResult.Yes)
             ProgramHarness.Raise(frm, "btnUnify_Click")
@@ -491,9 +502,18 @@ Public Class MaintenanceJobsTests
         End Using
     End Sub
 
-    ''' <summary>A fleet without contact (kept out of the test's body: Mono runs the type's initializer, which needs the engine, when it compiles the method).</summary>
+    ''' <summary>A fleet without contact, added through the fleets' maintenance (whose closing drops the fleets' cache).</summary>
     Private Shared Function NewFleet(ByVal name As String) As Global.DigitalData.Dominio.Flota
-        Return Global.DigitalData.Dominio.Flota.CreateNew(name, True, Global.DigitalData.Dominio.Contacto.NINGUNO)
+        Using frm As New Obrator.mantFlotas
+            frm.Show()
+            ProgramHarness.Pump()
+            ProgramHarness.Raise(frm, "btnFlotaNuevo_Click")
+            ProgramHarness.Field(Of TextEdit)(frm, "iName").Text = name
+            ProgramHarness.Field(Of ImageComboBoxEdit)(frm, "cbContacts").SelectedIndex = 1
+            ProgramHarness.Raise(frm, "btnSave_Click")
+            frm.Close()
+        End Using
+        Return Global.DigitalData.Dominio.Flota.Cache.All.Items.Single(Function(f) f.Name = name)
     End Function
 
     ''' <summary>A property of a row whose class the form keeps private.</summary>
@@ -682,6 +702,14 @@ Public Class MaintenanceJobsTests
             ' Print.
             ProgramHarness.Raise(frm, "btnPrint_Click")
             Assert.Contains(plate, PreviewedRows())
+            frm.Close()
+        End Using
+        ' Opened from the upcoming-revisions link, every type and model is chosen.
+        Using frm As New Obrator.frmProximasRevisiones(True)
+            frm.Show()
+            ProgramHarness.Pump()
+            Dim rows As List(Of Global.DigitalData.Dominio.Revision) = ProgramHarness.Field(Of BindingSource)(frm, "RevisionBindingSource").DataSource
+            Assert.Contains(rows, Function(r) r.Vehiculo.Id = veh.Id AndAlso r.TipoRevision.Id = tipo.Id)
             frm.Close()
         End Using
     End Sub
