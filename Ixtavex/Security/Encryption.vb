@@ -1,15 +1,14 @@
 Namespace Ixtavex.Security
 
     ''' <summary>
-    ''' Stored passwords: AES-256 (CBC, random IV) with an HMAC-SHA256 seal, both keys derived from the
-    ''' caller's key string, written as Base64. A value only decrypts with the key it was encrypted
-    ''' with.
+    ''' Stored passwords: AES-256 (CBC), key and IV derived from the caller's key string, written as
+    ''' Base64; with another key the padding check fails and the value reads empty. It stays short (24
+    ''' characters up to 15 bytes of text) because callers store it in short fields: a fleet's
+    ''' PasswordFTP is checked against 30 characters (DigitalData Flota.MaxLen) once encrypted.
     ''' </summary>
     Public Class Encryption
 
         Private Shared ReadOnly m_Salt As Byte() = System.Text.Encoding.ASCII.GetBytes("Ixtavex.Security.Encryption")
-        Private Const IV_SIZE As Integer = 16
-        Private Const MAC_SIZE As Integer = 32
 
         ''' <summary>
         ''' Encrypts the text; an empty text stays empty (the callers read an empty setting as "no
@@ -17,28 +16,11 @@ Namespace Ixtavex.Security
         ''' </summary>
         Public Shared Function Base64_Encrypt(ByVal _Key As String, ByVal _Text As String) As String
             If String.IsNullOrEmpty(_Text) Then Return String.Empty
-            Dim aCipherKey As Byte() = Nothing
-            Dim aMacKey As Byte() = Nothing
-            DeriveKeys(_Key, aCipherKey, aMacKey)
-
-            Using oAes As System.Security.Cryptography.Aes = System.Security.Cryptography.Aes.Create()
-                oAes.Key = aCipherKey
-                oAes.GenerateIV()
+            Using oAes As System.Security.Cryptography.Aes = pAes(_Key)
                 Dim aPlain As Byte() = System.Text.Encoding.UTF8.GetBytes(_Text)
-                Dim aCipher As Byte()
                 Using oEncryptor As System.Security.Cryptography.ICryptoTransform = oAes.CreateEncryptor()
-                    aCipher = oEncryptor.TransformFinalBlock(aPlain, 0, aPlain.Length)
+                    Return Convert.ToBase64String(oEncryptor.TransformFinalBlock(aPlain, 0, aPlain.Length))
                 End Using
-
-                Dim aData(IV_SIZE + aCipher.Length - 1) As Byte
-                Buffer.BlockCopy(oAes.IV, 0, aData, 0, IV_SIZE)
-                Buffer.BlockCopy(aCipher, 0, aData, IV_SIZE, aCipher.Length)
-                Dim aMac As Byte() = ComputeMac(aMacKey, aData, aData.Length)
-
-                Dim aResult(aData.Length + MAC_SIZE - 1) As Byte
-                Buffer.BlockCopy(aData, 0, aResult, 0, aData.Length)
-                Buffer.BlockCopy(aMac, 0, aResult, aData.Length, MAC_SIZE)
-                Return Convert.ToBase64String(aResult)
             End Using
         End Function
 
@@ -49,34 +31,17 @@ Namespace Ixtavex.Security
         Public Shared Function Base64_Decrypt(ByVal _Key As String, ByVal _Text As String) As String
             If String.IsNullOrEmpty(_Text) Then Return String.Empty
             Try
-                Dim aResult As Byte() = Convert.FromBase64String(_Text.Trim())
-                If aResult.Length < IV_SIZE + 16 + MAC_SIZE Then Return String.Empty
-
-                Dim aCipherKey As Byte() = Nothing
-                Dim aMacKey As Byte() = Nothing
-                DeriveKeys(_Key, aCipherKey, aMacKey)
-
-                Dim nData As Integer = aResult.Length - MAC_SIZE
-                Dim aMac As Byte() = ComputeMac(aMacKey, aResult, nData)
-                Dim nDiff As Integer = 0
-                For i As Integer = 0 To MAC_SIZE - 1
-                    nDiff = nDiff Or (aMac(i) Xor aResult(nData + i))
-                Next
-                If nDiff <> 0 Then Return String.Empty
-
-                Using oAes As System.Security.Cryptography.Aes = System.Security.Cryptography.Aes.Create()
-                    oAes.Key = aCipherKey
-                    Dim aIV(IV_SIZE - 1) As Byte
-                    Buffer.BlockCopy(aResult, 0, aIV, 0, IV_SIZE)
-                    oAes.IV = aIV
+                Dim aCipher As Byte() = Convert.FromBase64String(_Text.Trim())
+                Using oAes As System.Security.Cryptography.Aes = pAes(_Key)
                     Using oDecryptor As System.Security.Cryptography.ICryptoTransform = oAes.CreateDecryptor()
-                        Dim aPlain As Byte() = oDecryptor.TransformFinalBlock(aResult, IV_SIZE, nData - IV_SIZE)
-                        Return System.Text.Encoding.UTF8.GetString(aPlain)
+                        Return System.Text.Encoding.UTF8.GetString(oDecryptor.TransformFinalBlock(aCipher, 0, aCipher.Length))
                     End Using
                 End Using
             Catch ex As FormatException
                 Return String.Empty
             Catch ex As System.Security.Cryptography.CryptographicException
+                Return String.Empty
+            Catch ex As ArgumentException
                 Return String.Empty
             End Try
         End Function
@@ -90,17 +55,13 @@ Namespace Ixtavex.Security
             Return Ixtavex.Encrypt.SHA1.GetEncriptedValue("DTService" & DateTime.UtcNow.ToString("yyyyMMddHHmm", System.Globalization.CultureInfo.InvariantCulture))
         End Function
 
-        Private Shared Sub DeriveKeys(ByVal _Key As String, ByRef _CipherKey As Byte(), ByRef _MacKey As Byte())
+        Private Shared Function pAes(ByVal _Key As String) As System.Security.Cryptography.Aes
+            Dim oAes As System.Security.Cryptography.Aes = System.Security.Cryptography.Aes.Create()
             Using oDerive As New System.Security.Cryptography.Rfc2898DeriveBytes(If(_Key, String.Empty), m_Salt, 1000)
-                _CipherKey = oDerive.GetBytes(32)
-                _MacKey = oDerive.GetBytes(32)
+                oAes.Key = oDerive.GetBytes(32)
+                oAes.IV = oDerive.GetBytes(16)
             End Using
-        End Sub
-
-        Private Shared Function ComputeMac(ByVal _MacKey As Byte(), ByVal _Data As Byte(), ByVal _Count As Integer) As Byte()
-            Using oHmac As New System.Security.Cryptography.HMACSHA256(_MacKey)
-                Return oHmac.ComputeHash(_Data, 0, _Count)
-            End Using
+            Return oAes
         End Function
 
     End Class
