@@ -569,8 +569,9 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return GetValueCore(_rows(rowHandle), column, rowHandle)
         End Function
 
+        ''' <summary>The value of the row's field: through the column bound to it, else from the row itself.</summary>
         Public Function GetRowCellValue(rowHandle As Integer, fieldName As String) As Object
-            Dim c = _columns(fieldName)
+            Dim c = _columns.ColumnByFieldName(fieldName)
             If c IsNot Nothing Then Return GetRowCellValue(rowHandle, c)
             If rowHandle < 0 OrElse rowHandle >= _rows.Count Then Return Nothing
             Return GetFieldValue(_list(_rows(rowHandle)), fieldName)

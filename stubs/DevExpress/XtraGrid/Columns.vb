@@ -328,7 +328,7 @@ Namespace DevExpress.XtraGrid.Columns
         End Function
 
         Public Function ColumnByFieldName(fieldName As String) As GridColumn
-            Return Item(fieldName)
+            Return Me.FirstOrDefault(Function(c) String.Equals(c.FieldName, fieldName, StringComparison.OrdinalIgnoreCase))
         End Function
 
         Protected Overrides Sub InsertItem(index As Integer, item As GridColumn)
