@@ -16,8 +16,28 @@ Public Class FilesJobsTests
     Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "obrator_t_files_" & Guid.NewGuid.ToString("N"))
     Private Shared ReadOnly m_Random As New Random()
 
+    ''' <summary>The reports of the program's error dialog (an unhandled exception): closed unsent and kept to fail the test.</summary>
+    Private Shared ReadOnly m_Errors As New List(Of String)
+    Private Shared m_ErrorWatch As Timer
+
+    Private Shared Sub WatchProgramErrors()
+        If m_ErrorWatch IsNot Nothing Then Return
+        m_ErrorWatch = New Timer With {.Interval = 50}
+        AddHandler m_ErrorWatch.Tick, Sub()
+                                          For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                              If TypeOf f Is frmMailErrorAplicacion AndAlso f.Visible Then
+                                                  m_Errors.Add(ProgramHarness.Field(Of Control)(f, "iReport").Text)
+                                                  f.DialogResult = DialogResult.Cancel
+                                              End If
+                                          Next
+                                      End Sub
+        m_ErrorWatch.Start()
+    End Sub
+
     Public Sub New()
         ProgramHarness.Start()
+        WatchProgramErrors()
+        m_Errors.Clear()
         Directory.CreateDirectory(m_Folder)
         Dialogs.Clear()
         With Cfg
@@ -31,6 +51,7 @@ Public Class FilesJobsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Assert.Empty(m_Errors)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().Name = "PrintPreviewFormEx" Then f.Close()
         Next
@@ -172,6 +193,78 @@ Public Class FilesJobsTests
         ProgramHarness.Field(Of GridCheckMarksSelection)(frm, "selection").SelectRow(i, True)
     End Sub
 
+    Private Shared ReadOnly FtpRoot As String = Path.Combine(If(Environment.GetEnvironmentVariable("OBRATOR_DATA"), Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), ".obrator")), "ftp", "obrator")
+
+    ''' <summary>A folder of its own on the FTP server (user obrator), made on the server's disk.</summary>
+    Private Shared Function FtpFolder() As String
+        Dim name As String = "t_files_" & Guid.NewGuid.ToString("N").Substring(0, 10)
+        Directory.CreateDirectory(Path.Combine(FtpRoot, name))
+        Return name
+    End Function
+
+    Private Shared Function Encrypted(ByVal password As String) As String
+        Return Ixtavex.Security.Encryption.Base64_Encrypt("ENCRYPTION_KEY_PLACEHOLDER", password)
+    End Function
+
+    ''' <summary>Waits while the program sends its FTP queues in the background.</summary>
+    Private Shared Sub WaitForFtp()
+        Dim until As Date = Date.Now.AddSeconds(30)
+        Do
+            ProgramHarness.Pump(100)
+        Loop While FTPServer.ExecutingEnviantFTPProfessionalToServerRemotas() AndAlso Date.Now < until
+    End Sub
+
+    ''' <summary>The remote-download server of the settings: the local FTP server, in a folder of its own.</summary>
+    Private Shared Function RemoteServer(ByVal password As String) As String
+        Dim ftpDir As String = FtpFolder()
+        With Cfg
+            .ActiveProfessionalToDescarregaRemota = True
+            .ServerFTPIPEnviamentDescRemota = "127.0.0.1"
+            .ServerFTPPortEnviamentDescRemota = 2121
+            .ServerFTPUsuariEnviamentDescRemota = "obrator"
+            .ServerFTPContrasenyaEnviamentDescRemota = Encrypted(password)
+            .ServerFTPCarpetaEnviamentDescRemota = ftpDir
+            .ActiveServerFTPSSLEnviamentDescRemota = False
+            .ActiveServerFTPPassiveEnviamentDescRemota = True
+            .ActiveServerFTPBinaryEnviamentDescRemota = True
+        End With
+        Return Path.Combine(FtpRoot, ftpDir)
+    End Function
+
+    ''' <summary>An FTP user of its own (its folder is ftp/user): the server reads its users at each login.</summary>
+    Private Shared Function FtpUser(ByVal password As String) As String
+        Dim name As String = "t_files_" & Guid.NewGuid.ToString("N").Substring(0, 10)
+        File.AppendAllText(Path.Combine(Path.GetDirectoryName(FtpRoot), "users.txt"), name & ":" & password & vbLf)
+        Directory.CreateDirectory(Path.Combine(Path.GetDirectoryName(FtpRoot), name))
+        Return name
+    End Function
+
+    ''' <summary>
+    ''' A fleet's FTP server is an IP address alone (Flota.CheckServerFTP), so it is reached on the
+    ''' standard port: the test starts the same FTP server there when nothing answers on it.
+    ''' </summary>
+    Private Shared Function FtpOnPort21() As Process
+        If Answers(21) Then Return Nothing
+        Dim info As New ProcessStartInfo("/bin/sh", "-c 'exec /usr/bin/python3 """ & Path.Combine(ProgramHarness.RepoRoot(), "scripts", "ftp-server.py") & """ 21 >/dev/null 2>&1'") With {.UseShellExecute = False}
+        info.EnvironmentVariables("OBRATOR_DATA") = Path.GetDirectoryName(Path.GetDirectoryName(FtpRoot))
+        Dim server As Process = Process.Start(info)
+        For i As Integer = 1 To 50
+            If Answers(21) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Return server
+    End Function
+
+    Private Shared Function Answers(ByVal port As Integer) As Boolean
+        Try
+            Using c As New System.Net.Sockets.TcpClient("127.0.0.1", port)
+            End Using
+            Return True
+        Catch
+            Return False
+        End Try
+    End Function
+
 #End Region
 
     ''' <summary>J1: the configured folder's files are listed, the selected ones integrated and stored, shown and printed.</summary>
@@ -254,8 +347,7 @@ Public Class FilesJobsTests
         Assert.Equal(ProcessResult.Integrated, Integrate(Path.Combine(inbox, card)))
         Assert.NotEqual(ProcessResult.Failed, Integrate(Path.Combine(inbox, vu)))
         Cfg.option_ReIntegrar = 2
-        Cfg.ActiveProfessionalToDescarregaRemota = True
-        Cfg.ServerFTPIPEnviamentDescRemota = "127.0.0.1"
+        Dim served As String = RemoteServer("obrator")
 
         Using frm As New frmGestionFicheros
             frm.Show()
@@ -293,6 +385,8 @@ Public Class FilesJobsTests
             Dialogs.Clear()
             ProgramHarness.Raise(frm, "btnEnvioDescRemota_Click")
             Assert.Equal(String.Format(Obrator.My.Resources.MasterFitxerLocal.msgEnvioServidorRemotOK, 1), Dialogs.Texts.Single)
+            WaitForFtp()
+            Assert.True(File.Exists(Path.Combine(served, card)))
 
             ' Reintegrated: the file stays once in the database; disintegrated: gone, kept on disk.
             SelectRow(frm, card)
@@ -313,6 +407,138 @@ Public Class FilesJobsTests
             SelectRow(frm, vu)
             ProgramHarness.Raise(frm, "btnSpeed_Click")
             Assert.Contains("50;60;55", PreviewText())
+        End Using
+    End Sub
+
+    ''' <summary>J5: the files queued for the remote-download server are sent to it; a wrong password leaves them in error.</summary>
+    <Fact>
+    Public Sub J5_SendPendingFilesToTheRemoteServer()
+        Dim d As New Driver
+        Dim inbox As String = Folder("inbox5")
+        Dim served As String = RemoteServer("obrator")
+        Cfg.Path_LogFTP = Folder("log5")
+        ' Integrated with sending on: queued for the remote server.
+        Dim card As String = Path.GetFileName(d.CardFile(IFileInfo.eFormats.France, inbox))
+        Assert.Equal(ProcessResult.Integrated, Integrate(Path.Combine(inbox, card)))
+        Assert.Equal(CInt(eStatusFTPProfessionalToServerRemotas.CuaEnviament), CInt(Scalar("SELECT StatusFTPRemote FROM DTFILE WHERE FileName=@p0", card)))
+
+        Using frm As New frmRemotaEnviament
+            frm.Show()
+            ProgramHarness.Pump(100)
+            Dim view As DevExpress.XtraGrid.Views.Grid.GridView = ProgramHarness.Field(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "GridView1")
+            Assert.Contains(card, Rows(view).Select(Function(r) CStr(Prop(r, "FileName"))))
+            ProgramHarness.Raise(frm, "btnEnviar_Click")
+            Assert.Equal(Obrator.My.Resources.resRemotas.EnvioFicherosServidorRemotoFTPEnProceso, Dialogs.Texts.Last)
+            WaitForFtp()
+            Assert.True(File.Exists(Path.Combine(served, card)))
+            Assert.Equal(CInt(eStatusFTPProfessionalToServerRemotas.Enviat), CInt(Scalar("SELECT StatusFTPRemote FROM DTFILE WHERE FileName=@p0", card)))
+
+            ' Nothing left to send.
+            ProgramHarness.Raise(frm, "btnEnviar_Click")
+            Assert.Equal(Obrator.My.Resources.resRemotas.SinFicherosPendientesEnvioFTPRemoto, Dialogs.Texts.Last)
+
+            ' A wrong password: the file is marked in error, and the log tells why.
+            RemoteServer("wrong")
+            Dim other As String = Path.GetFileName(New Driver().CardFile(IFileInfo.eFormats.RestOfEurope, inbox))
+            Assert.Equal(ProcessResult.Integrated, Integrate(Path.Combine(inbox, other)))
+            ProgramHarness.Raise(frm, "btnEnviar_Click")
+            WaitForFtp()
+            Assert.Equal(CInt(eStatusFTPProfessionalToServerRemotas.ErrorEnviament), CInt(Scalar("SELECT StatusFTPRemote FROM DTFILE WHERE FileName=@p0", other)))
+            Assert.Contains(other, File.ReadAllText(Directory.GetFiles(Cfg.Path_LogFTP).Single()))
+        End Using
+    End Sub
+
+    ''' <summary>S8 (and J2's queue for the fleet's FTP): a file of a fleet with FTP active is uploaded to the fleet's server.</summary>
+    <Fact>
+    Public Sub S8_PendingFilesGoToTheFleetsFtp()
+        Dim d As New Driver
+        Dim inbox As String = Folder("inbox8")
+        Dim card As String = Path.GetFileName(d.CardFile(IFileInfo.eFormats.Spain, inbox))
+        Assert.Equal(ProcessResult.Integrated, Integrate(Path.Combine(inbox, card)))
+        Cfg.PermitirEnvioObratorWeb = True
+        Cfg.Path_LogFTP = Folder("log8")
+        Dim user As String = FtpUser("clave")
+        ' The fleet, as its maintenance form creates it, and the driver in it.
+        Dim fleet As DigitalData.Dominio.Flota = DigitalData.Dominio.Flota.CreateNew("Flota " & d.Plate, True, DigitalData.Dominio.Contacto.NINGUNO, "127.0.0.1", user, Encrypted("clave"), True, _
+            String.Empty, String.Empty, String.Empty, 0, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty)
+        Assert.NotNull(fleet)
+        Scalar("UPDATE DTXOF SET IdFlota=@p0 WHERE Id=@p1", fleet.Id, IdXof(d))
+        DigitalData.Dominio.Flota.Cache.Clear()
+        DigitalData.Reports.Xofer.Cache.Clear()
+
+        Dim server As Process = FtpOnPort21()
+        Try
+            Using frm As New frmGestionFicheros
+                frm.Show()
+                ProgramHarness.Pump(200)
+                ProgramHarness.Field(Of DevExpress.XtraEditors.RadioGroup)(frm, "RadTipusData").SelectedIndex = 1
+                ProgramHarness.Field(Of DevExpress.XtraEditors.RadioGroup)(frm, "radTipusFitxer").SelectedIndex = 0
+                ProgramHarness.Field(Of DevExpress.XtraEditors.DateEdit)(frm, "iDataInicial").EditValue = TachoFiles.Day(0)
+                ProgramHarness.Field(Of DevExpress.XtraEditors.DateEdit)(frm, "iDataFinal").EditValue = TachoFiles.Day(TachoFiles.Days)
+                ProgramHarness.Field(Of DevExpress.XtraEditors.ImageComboBoxEdit)(frm, "iXOFVEH").EditValue = IdXof(d)
+                ProgramHarness.Raise(frm, "btnOk_Click")
+                SelectRow(frm, card)
+                Assert.True(ProgramHarness.Field(Of DevExpress.XtraEditors.SimpleButton)(frm, "btnEnvioObratorWeb").Enabled, "web button")
+                Dialogs.Clear()
+                ProgramHarness.Raise(frm, "btnEnvioObratorWeb_Click")
+                Assert.Equal(String.Format(Obrator.My.Resources.MasterFitxerLocal.msgEnvioObratorWebOK, 1), Dialogs.Texts.Single)
+                WaitForFtp()
+            End Using
+        Finally
+            If server IsNot Nothing Then server.Kill()
+        End Try
+        Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(FtpRoot), user, card)), "uploaded")
+        Assert.Equal(CInt(eStatusFTP.Enviat), CInt(Scalar("SELECT StatusFTP FROM DTFILE WHERE FileName=@p0", card)))
+    End Sub
+
+    ''' <summary>J4: the remote-download server's files are listed, downloaded to the destination folder, deleted there and integrated.</summary>
+    <Fact>
+    Public Sub J4_ReceiveRemoteDownloadsAndIntegrate()
+        Dim ftpDir As String = FtpFolder()
+        Dim served As String = Path.Combine(FtpRoot, ftpDir)
+        Dim spain As String = Path.GetFileName(New Driver().CardFile(IFileInfo.eFormats.Spain, served))
+        Dim europe As String = Path.GetFileName(New Driver().CardFile(IFileInfo.eFormats.RestOfEurope, served))
+        File.WriteAllText(Path.Combine(served, "leeme.txt"), "no es un fichero de tacógrafo")
+        Dim destination As String = Folder("received")
+        With Cfg
+            .ActiveDescarregaRemotaToProfessional = True
+            .ServerFTPIPRecepcioDescRemota = "127.0.0.1"
+            .ServerFTPPortRecepcioDescRemota = 2121
+            .ServerFTPUsuariRecepcioDescRemota = "obrator"
+            .ServerFTPContrasenyaRecepcioDescRemota = Encrypted("obrator")
+            .ServerFTPCarpetesRecepcioDescRemota = ftpDir
+            .ServerFTPPathDestiRecepcioDescRemota = destination
+            .ActiveServerFTPSSLRecepcioDescRemota = False
+            .ActiveServerFTPPassiveRecepcioDescRemota = True
+            .ActiveServerFTPBinaryRecepcioDescRemota = True
+        End With
+
+        Using frm As New frmRecepcion
+            frm.Show()
+            ProgramHarness.Pump(200)
+            Dim view As DevExpress.XtraGrid.Views.Grid.GridView = ProgramHarness.Field(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "GridView2")
+            ' The tachograph files only, on the server.
+            Assert.Equal({europe, spain}, Rows(view).Select(Function(r) CStr(Prop(r, "FileName"))).OrderBy(Function(x) x))
+            Assert.All(Rows(view), Sub(r) Assert.Equal(frmRecepcion.FileRecepcio.eUbicacio.FTP, CType(Prop(r, "Ubicacio"), frmRecepcion.FileRecepcio.eUbicacio)))
+
+            ' Download and integrate both.
+            ProgramHarness.Field(Of DevExpress.XtraEditors.RadioGroup)(frm, "iOpcioAccio").SelectedIndex = 2
+            ProgramHarness.Field(Of GridCheckMarksSelection)(frm, "m_selection").SelectAll()
+            Dialogs.Clear()
+            ProgramHarness.Raise(frm, "btnDescarregar_Click")
+            Assert.Equal(String.Format(Obrator.My.Resources.Mensajes.ImportacionCompleta, 2), Dialogs.Texts.Single)
+            Assert.Equal({"leeme.txt"}, Directory.GetFiles(served).Select(Function(f) Path.GetFileName(f)))
+            Assert.Equal(1, Stored(spain))
+            Assert.Equal(1, Stored(europe))
+            ' Kept among the stored files, marked as come from a remote download.
+            Assert.Empty(Directory.GetFiles(destination))
+            Assert.Equal(CInt(eStatusFTPProfessionalToServerRemotas.OrigenDescarregaRemota), CInt(Scalar("SELECT StatusFTPRemote FROM DTFILE WHERE FileName=@p0", spain)))
+
+            ' A wrong password: the refresh tells the server's answer.
+            Cfg.ServerFTPContrasenyaRecepcioDescRemota = Encrypted("equivocada")
+            Dialogs.Clear()
+            ProgramHarness.Raise(frm, "btnActualitzar_Click")
+            Assert.Contains("530", Dialogs.Texts.Single)
         End Using
     End Sub
 
