@@ -279,7 +279,7 @@ Namespace DevExpress.XtraGrid
             _syncing = True
             Try
                 Dim cols = v.VisibleColumns
-                Dim same = cols.Count = _gridColumns.Count
+                Dim same = cols.Count = _gridColumns.Count AndAlso cols.Count = _dgv.Columns.Count
                 If same Then
                     For i = 0 To cols.Count - 1
                         If cols(i) IsNot _gridColumns(i) OrElse Not SameKind(cols(i), _dgv.Columns(i)) Then same = False : Exit For
