@@ -542,4 +542,120 @@ Public Class FilesJobsTests
         End Using
     End Sub
 
+    ''' <summary>J3: a driver's files for the administration (his card and the unit of the vehicle he drove) selected by period and exported.</summary>
+    <Fact>
+    Public Sub J3_ExportTheFilesForTheAdministration()
+        Dim d As New Driver
+        Dim inbox As String = Folder("inbox3")
+        Dim card As String = Path.GetFileName(d.CardFile(IFileInfo.eFormats.RestOfEurope, inbox))
+        Dim vu As String = Path.GetFileName(d.VuFile(IFileInfo.eFormats.RestOfEurope, inbox))
+        Assert.Equal(ProcessResult.Integrated, Integrate(Path.Combine(inbox, card)))
+        Assert.NotEqual(ProcessResult.Failed, Integrate(Path.Combine(inbox, vu)))
+        Cfg.Option_ComprimirAlExportar = False
+
+        Using frm As New frmFicherosAdministracion
+            frm.Show()
+            ProgramHarness.Pump(200)
+            ProgramHarness.Field(Of DevExpress.XtraEditors.ImageComboBoxEdit)(frm, "iConductor").EditValue = IdXof(d)
+            ProgramHarness.Field(Of DevExpress.XtraEditors.ImageComboBoxEdit)(frm, "iVehiculo").EditValue = -1
+            ProgramHarness.Field(Of DevExpress.XtraEditors.DateEdit)(frm, "iDataDesde").EditValue = TachoFiles.Day(0)
+            ProgramHarness.Field(Of DevExpress.XtraEditors.DateEdit)(frm, "iDataHasta").EditValue = TachoFiles.Day(TachoFiles.Days - 1)
+            ProgramHarness.Raise(frm, "btnOK_Click")
+            Dim view As DevExpress.XtraGrid.Views.Grid.GridView = ProgramHarness.Field(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "GridView1")
+            Assert.Equal({card, vu}.OrderBy(Function(x) x), Rows(view).Select(Function(r) CStr(Prop(r, "FileName"))).OrderBy(Function(x) x))
+
+            ' The drivers' files to one folder, the vehicles' to another.
+            Dim drivers As String = Folder("drivers"), vehicles As String = Folder("vehicles")
+            Answer(Of frmEscollirPathExportacio)(Sub(f) ProgramHarness.Field(Of DevExpress.XtraEditors.ButtonEdit)(f, "iPath").Text = drivers)
+            Dialogs.Clear()
+            ProgramHarness.Raise(frm, "btnExportXofers_Click")
+            Assert.Equal(Obrator.My.Resources.MasterFitxerLocal.msgExportOK, Dialogs.Texts.Single)
+            Assert.Equal({card}, Directory.GetFiles(drivers).Select(Function(f) Path.GetFileName(f)))
+            Answer(Of frmEscollirPathExportacio)(Sub(f) ProgramHarness.Field(Of DevExpress.XtraEditors.ButtonEdit)(f, "iPath").Text = vehicles)
+            ProgramHarness.Raise(frm, "btnExportVehiculos_Click")
+            Assert.Equal({vu}, Directory.GetFiles(vehicles).Select(Function(f) Path.GetFileName(f)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' S5: the automatic integration, as the start (Option_AutoIntegracio) and the timer open it:
+    ''' the driver and vehicle folders integrated, each file in the daily log and in the log mail.
+    ''' </summary>
+    <Fact>
+    Public Sub S5_AutomaticIntegrationWithItsLog()
+        Dim cards As String = Folder("auto_xof"), units As String = Folder("auto_veh"), log As String = Folder("auto_log")
+        Dim d As New Driver, v As New Driver
+        Dim card As String = Path.GetFileName(d.CardFile(IFileInfo.eFormats.France, cards))
+        Dim vu As String = Path.GetFileName(v.VuFile(IFileInfo.eFormats.Spain, units))
+        Dim boss As String = "jefe." & d.Card & "@example.com"
+        With Cfg
+            .Path_BuscarArXOF = cards
+            .Path_BuscarArVEH = units
+            .ActiveDescarregaRemotaToProfessional = False
+            .Option_LogIntegrateAuto = True
+            .path_LogIntegrateAuto = log
+            .EmailLogIntegracioAutomatica = boss
+        End With
+        Dim mails As String = Path.Combine(Path.GetDirectoryName(Path.GetDirectoryName(FtpRoot)), "mail")
+
+        Using frm As New frmIntegracionAutomatica
+            frm.Show()
+            ProgramHarness.Pump(200)
+            Assert.True(ProgramHarness.Field(Of DevExpress.XtraEditors.SimpleButton)(frm, "btnClose").Enabled)
+        End Using
+        Assert.Equal(1, Stored(card))
+        Assert.Equal(1, Stored(vu))
+        Assert.Empty(Directory.GetFiles(cards))
+        Dim logText As String = File.ReadAllText(Directory.GetFiles(log, "*.log").Single())
+        Assert.Contains("(" & card & ")", logText)
+        Assert.Contains("(" & vu & ")", logText)
+        Dim sent As String = Directory.GetFiles(mails).Select(Function(f) File.ReadAllText(f)).Single(Function(m) m.Contains("To: " & boss))
+        Dim body As String = Text.Encoding.UTF8.GetString(Convert.FromBase64String(sent.Substring(sent.IndexOf(vbCrLf & vbCrLf)).Trim()))
+        Assert.Contains("Integrando " & card, body)
+        Assert.Contains("(" & vu & ")", body)
+
+        ' Nothing left to integrate: the form closes by itself.
+        Using frm As New frmIntegracionAutomatica
+            frm.Show()
+            ProgramHarness.Pump(100)
+            Assert.False(frm.Visible)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' S9: the command line "exportreport {content|analysis}{driver|vehicle}file format stored-file out-file",
+    ''' read by the main form's start as its Load reads it, writes each format; a name not stored writes nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub S9_CommandLineExportReport()
+        Dim d As New Driver, v As New Driver
+        Dim inbox As String = Folder("inbox9"), out As String = Folder("out9")
+        Dim card As String = Path.GetFileName(d.CardFile(IFileInfo.eFormats.Spain, inbox))
+        Dim vu As String = Path.GetFileName(v.VuFile(IFileInfo.eFormats.France, inbox))
+        Assert.Equal(ProcessResult.Integrated, Integrate(Path.Combine(inbox, card)))
+        Assert.NotEqual(ProcessResult.Failed, Integrate(Path.Combine(inbox, vu)))
+
+        Using frm As New frmMenuPrincipal
+            Dim run As Func(Of String(), String) = Function(args)
+                                                       Dim line As String() = {"Obrator.exe", "exportreport"}.Concat(args).ToArray()
+                                                       For Each step1 As String In {"pChargeParametresLiniaComandes", "pProcessParametresLiniaComandes"}
+                                                           frm.GetType().GetMethod(step1, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, New Object() {line})
+                                                       Next
+                                                       Return args.Last()
+                                                   End Function
+            Dim csv As String = run({"contentdriverfile", "csv", card, Path.Combine(out, "content.csv")})
+            Assert.False(ProgramHarness.Field(Of Boolean)(frm, "m_OpenDefault"))
+            Assert.Contains(d.Card, File.ReadAllText(csv))
+            Assert.Contains(d.Card, File.ReadAllText(run({"contentdriverfile", "html", card, Path.Combine(out, "content.html")})))
+            Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(File.ReadAllBytes(run({"analysisdriverfile", "pdf", card, Path.Combine(out, "analysis.pdf")})), 0, 4))
+            Assert.Contains(TachoFiles.Day(0).ToString("dd/MM/yyyy"), File.ReadAllText(run({"analysisvehiclefile", "CSV", vu, Path.Combine(out, "vu.csv")})))
+            Assert.True(New FileInfo(run({"contentvehiclefile", "xls", vu, Path.Combine(out, "vu.xls")})).Length > 0)
+            Assert.Equal("PK", Text.Encoding.ASCII.GetString(File.ReadAllBytes(run({"contentvehiclefile", "xlsx", vu, Path.Combine(out, "vu.xlsx")})), 0, 2))
+            ' A file that is not stored, and a format it does not know: nothing is written.
+            run({"contentdriverfile", "csv", "C_NO_ESTA.TGD", Path.Combine(out, "none.csv")})
+            run({"contentdriverfile", "doc", card, Path.Combine(out, "content.doc")})
+            Assert.Equal(6, Directory.GetFiles(out).Length)
+        End Using
+    End Sub
+
 End Class
