@@ -54,6 +54,7 @@ Namespace DigitalReports
             Me.GroupHeader.Level = 1
             Me.GroupHeader.GroupFields.Add(New DevExpress.XtraReports.UI.GroupField("FlotaNom", DevExpress.XtraReports.UI.XRColumnSortOrder.Ascending))
             Me.GroupHeader.GroupFields.Add(New DevExpress.XtraReports.UI.GroupField("Conductor", DevExpress.XtraReports.UI.XRColumnSortOrder.Ascending))
+            Me.GroupHeader.Visible = False
             'GroupConductor
             Me.GroupConductor = New DevExpress.XtraReports.UI.GroupHeaderBand
             Me.GroupConductor.Name = "GroupConductor"
@@ -81,7 +82,7 @@ Namespace DigitalReports
             Me.GroupConductor.Controls.AddRange(New DevExpress.XtraReports.UI.XRControl() {Me.lblTexto1, Me.lblFlota, Me.lblTexto2, Me.lblCIF, Me.lblTexto3, Me.lblWorkplace, Me.lblTexto4, Me.lblCCC, Me.lblTexto5, Me.lblConductor, Me.lblTexto6, Me.lblNIFXof, Me.lblTexto7, Me.lblAfiliacio, Me.lblTexto8, Me.lblAnyMes, Me.lblTexto9, Me.lblTexto10, Me.lblTexto11, Me.lblTexto12})
             Me.GroupConductor.Height = 124
             Me.GroupConductor.Level = 0
-            Me.GroupConductor.GroupFields.Add(New DevExpress.XtraReports.UI.GroupField("FlotaConductorAndAnyMes", DevExpress.XtraReports.UI.XRColumnSortOrder.Ascending))
+            Me.GroupConductor.GroupFields.Add(New DevExpress.XtraReports.UI.GroupField("FlotaConductorAndAnyMes", DevExpress.XtraReports.UI.XRColumnSortOrder.None))
             Me.GroupConductor.PageBreak = DevExpress.XtraReports.UI.PageBreak.BeforeBand
             'Detail
             Me.Detail = New DevExpress.XtraReports.UI.DetailBand
@@ -97,7 +98,7 @@ Namespace DigitalReports
             Me.GroupFooter = New DevExpress.XtraReports.UI.GroupFooterBand
             Me.GroupFooter.Name = "GroupFooter"
             Me.lblTexto13 = Etiqueta("lblTexto13", resReports.TotalMes, 0, 2, 550, 18, FuenteCabecera)
-            Me.lblTotalMes = Total("lblTotalMes", 550, 2, 157, DevExpress.XtraReports.UI.SummaryRunning.Group)
+            Me.lblTotalMes = Sumario("lblTotalMes", 550, 2, 157, DevExpress.XtraReports.UI.SummaryRunning.Group)
             Me.lblTotalMes.Summary.FormatString = resReports.FormatoMinutos
             Me.GroupFooter.Controls.AddRange(New DevExpress.XtraReports.UI.XRControl() {Me.lblTexto13, Me.lblTotalMes})
             Me.GroupFooter.Height = 24
