@@ -326,6 +326,12 @@ Public Class FilesJobsTests
             Assert.Equal(ProcessResult.Warning, CType(Prop(again, "StatusEnd"), ProcessResult))
             Assert.Equal(DigitalData.Engine.Current.MsgFicheroYaIntegrado, CStr(Prop(again, "StatusName")))
             Assert.Equal(1, Stored(Path.GetFileName(spain)))
+
+            ' The list printed, with each file's result.
+            ProgramHarness.Raise(frm, "btnPrint_Click")
+            Dim printed As String = PreviewText()
+            Assert.Contains(bad, printed)
+            Assert.Contains(DigitalData.Engine.Current.MsgFicheroYaIntegrado, printed)
         End Using
 
         ' An empty folder lists nothing.
