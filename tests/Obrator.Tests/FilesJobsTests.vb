@@ -290,6 +290,12 @@ Public Class FilesJobsTests
             ProgramHarness.Raise(frm, "btnContenido_Click")
             Assert.Equal(Obrator.My.Resources.Mensajes.SeleccionarFichero, Dialogs.Texts.Last)
 
+            ' A file with a bad name can't be analysed.
+            selection.SelectRow(Rows(view).FindIndex(Function(r) CStr(Prop(r, "FullName")) = bad), True)
+            ProgramHarness.Raise(frm, "btnAnalize_Click")
+            Assert.Equal(Obrator.My.Resources.resIntegracion.NombreFicheroInvalido, Dialogs.Texts.Last)
+            selection.ClearSelection()
+
             ' Content and analysis of the Spanish card, before integrating it.
             selection.SelectRow(Rows(view).FindIndex(Function(r) CStr(Prop(r, "FullName")) = spain), True)
             ProgramHarness.Raise(frm, "btnContenido_Click")
@@ -626,6 +632,22 @@ Public Class FilesJobsTests
             ProgramHarness.Pump(100)
             Assert.False(frm.Visible)
         End Using
+
+        ' On the main form's timer: the tick opens it again over what arrived since.
+        Dim later As String = Path.GetFileName(New Driver().CardFile(IFileInfo.eFormats.Spain, cards))
+        Cfg.Option_AutoIntegracioTimer = True
+        Dim closer As New Timer With {.Interval = 50}
+        AddHandler closer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                        If TypeOf f Is frmIntegracionAutomatica AndAlso ProgramHarness.Field(Of Control)(f, "btnClose").Enabled Then f.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        Using menu As New frmMenuPrincipal
+            ProgramHarness.Raise(menu, "autoIntegra_Tick")
+        End Using
+        closer.Dispose()
+        Assert.Equal(1, Stored(later))
     End Sub
 
     ''' <summary>
