@@ -349,6 +349,30 @@ Public Class FilesJobsTests
         End Using
     End Sub
 
+    ''' <summary>J1 with several FTP clients: the configured folder's subfolders are listed, and a file under ftpexplotacion\FLEET puts its driver in that fleet.</summary>
+    <Fact>
+    Public Sub J1_MultipleFtpSubfoldersAssignTheFleet()
+        Dim d As New Driver
+        Dim inbox As String = Folder("inbox1b")
+        Dim fleetName As String = "FLOTA" & d.Plate
+        Dim sub1 As String = Path.Combine(inbox, "ftpexplotacion", fleetName)
+        Directory.CreateDirectory(sub1)
+        Dim card As String = d.CardFile(IFileInfo.eFormats.RestOfEurope, sub1)
+        Cfg.Path_BuscarArXOF = inbox
+        Cfg.ActiveMultiplesFTP = True
+
+        Using frm As New frmIntegracion
+            frm.Show()
+            ProgramHarness.Pump(100)
+            Dim view As DevExpress.XtraGrid.Views.Grid.GridView = ProgramHarness.Field(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "GridView1")
+            Assert.Equal({card}, Rows(view).Select(Function(r) CStr(Prop(r, "FullName"))))
+            ProgramHarness.Field(Of GridCheckMarksSelection)(frm, "m_selection").SelectAll()
+            ProgramHarness.Raise(frm, "bOk_Click")
+        End Using
+        Assert.Equal(1, Stored(Path.GetFileName(card)))
+        Assert.Equal(fleetName, CStr(Scalar("SELECT f.Name FROM DTXOF x JOIN DTFLOTA f ON f.Id=x.IdFlota WHERE x.CardNumber14=@p0", d.Card)))
+    End Sub
+
     ''' <summary>J2: stored files searched, shown, exported (plain and zipped), reintegrated, disintegrated and queued.</summary>
     <Fact>
     Public Sub J2_ManageTheStoredFiles()
@@ -530,7 +554,7 @@ Public Class FilesJobsTests
             ProgramHarness.Pump(200)
             Dim view As DevExpress.XtraGrid.Views.Grid.GridView = ProgramHarness.Field(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "GridView2")
             ' The tachograph files only, on the server.
-            Assert.Equal({europe, spain}, Rows(view).Select(Function(r) CStr(Prop(r, "FileName"))).OrderBy(Function(x) x))
+            Assert.Equal({europe, spain}.OrderBy(Function(x) x), Rows(view).Select(Function(r) CStr(Prop(r, "FileName"))).OrderBy(Function(x) x))
             Assert.All(Rows(view), Sub(r) Assert.Equal(frmRecepcion.FileRecepcio.eUbicacio.FTP, CType(Prop(r, "Ubicacio"), frmRecepcion.FileRecepcio.eUbicacio)))
 
             ' Download and integrate both.
