@@ -316,6 +316,28 @@ Namespace DevExpress.XtraReports.UI
         Public Property Summary As New XRSummary
         Public Property Multiline As Boolean
         Public Property Angle As Single
+
+        ''' <summary>Raised with a summary's value and formatted text before it prints; a handler may give another text.</summary>
+        Public Event SummaryCalculated As TextFormatEventHandler
+
+        Friend Function OnSummaryCalculated(value As Object, format As String, text As String) As String
+            Dim e As New TextFormatEventArgs(format, value) With {.Text = text}
+            RaiseEvent SummaryCalculated(Me, e)
+            Return e.Text
+        End Function
+    End Class
+
+    Public Delegate Sub TextFormatEventHandler(sender As Object, e As TextFormatEventArgs)
+
+    Public Class TextFormatEventArgs
+        Inherits EventArgs
+        Public Sub New(format As String, value As Object)
+            Me.Format = format
+            Me.Value = value
+        End Sub
+        Public ReadOnly Property Format As String
+        Public ReadOnly Property Value As Object
+        Public Property Text As String
     End Class
 
     Public Class XRTableCell

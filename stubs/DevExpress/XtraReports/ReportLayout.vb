@@ -361,7 +361,8 @@ Namespace DevExpress.XtraReports.UI
             If binding IsNot Nothing AndAlso l.Summary.Running <> SummaryRunning.None Then
                 Dim rows = If(l.Summary.Running = SummaryRunning.Report AndAlso _baseRows.ContainsKey(owner), _baseRows(owner), If(l.Summary.Running = SummaryRunning.Page, _pageRows(_doc.Pages.Count - 1), _groupRows))
                 Dim value = Summarize(l.Summary, rows.Select(Function(row) Resolve(owner, row, binding.DataMember)).ToList(), owner)
-                text = FormatValue(value, If(l.Summary.FormatString <> "", l.Summary.FormatString, binding.FormatString))
+                Dim fmt = If(l.Summary.FormatString <> "", l.Summary.FormatString, binding.FormatString)
+                text = l.OnSummaryCalculated(value, fmt, FormatValue(value, fmt))
             ElseIf binding IsNot Nothing Then
                 text = FormatValue(Resolve(owner, owner.CurrentRow, binding.DataMember), binding.FormatString)
             Else
