@@ -73,8 +73,8 @@ Public Class ProgramReportTests
             Dim lineas As String() = File.ReadAllLines(csv)
             Assert.Contains(lineas, Function(l) l.StartsWith("Conductor;" & TachoFiles.Surname) AndAlso l.Contains(TachoFiles.CardNumber14))
             ' The card's three days: their kilometres and driving minutes (4:00 + 2:45 a day) for the
-            ' week, the driver and the report.
-            Dim totales As String = TachoFiles.Days * TachoFiles.KmDay & ";" & TachoFiles.Days * 405 & ";"
+            ' week, the driver and the report, in h:mm as the days.
+            Dim totales As String = TachoFiles.Days * TachoFiles.KmDay & ";" & New TimeSpan(0, TachoFiles.Days * 405, 0).ToString("hh\:mm") & ";"
             Assert.Contains(lineas, Function(l) l.StartsWith("Semana;2024-24;") AndAlso l.Contains(totales))
             Assert.Contains(lineas, Function(l) l.StartsWith("Total conductor;" & totales))
             Assert.Contains(lineas, Function(l) l.StartsWith("Total general;" & totales))
@@ -102,7 +102,7 @@ Public Class ProgramReportTests
         ' A day of the card: driving 4:00 + 2:45 (405 min).
         Dim desde As Date = TachoFiles.Day(0), hasta As Date = TachoFiles.Day(TachoFiles.Days)
         Dim efectivos As String() = Previsualizar(New Obrator.viewResumenTiemposEfectivos, "btnPrint_Click", "iDataInicial", desde, "iDataFinal", hasta, "Agrupar", "Sem")
-        Assert.Contains(efectivos, Function(l) l.StartsWith("Total conductor;" & TachoFiles.Days * TachoFiles.KmDay & ";" & TachoFiles.Days * 405 & ";"))
+        Assert.Contains(efectivos, Function(l) l.StartsWith("Total conductor;" & TachoFiles.Days * TachoFiles.KmDay & ";" & New TimeSpan(0, TachoFiles.Days * 405, 0).ToString("hh\:mm") & ";"))
         ' Lost time: a line per working day closed by a daily rest, with its driving, and the week.
         Dim perdidos As String() = Previsualizar(New Obrator.viewTiemposPerdidos, "btnPrint_Click", "iDataInicial", desde, "iDataFinal", hasta)
         Dim dias As String() = perdidos.Where(Function(l) l.Contains(" 06:00;")).ToArray

@@ -86,6 +86,13 @@ Namespace DigitalReports
             Return lbl
         End Function
 
+        ''' <summary>Totals of minutes that show as h:mm, as the lines' times beside them.</summary>
+        Protected Shared Sub EnHorasMinutos(ByVal ParamArray labels() As XRLabel)
+            For Each lbl As XRLabel In labels
+                AddHandler lbl.SummaryCalculated, Sub(sender As Object, e As TextFormatEventArgs) If e.Value IsNot Nothing Then e.Text = Common.Format_hhmm(CDbl(e.Value))
+            Next
+        End Sub
+
         ''' <summary>A box holding other controls, so that the caller can hide them together.</summary>
         Protected Shared Function Panel(ByVal name As String, ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer, ByVal ParamArray controls() As XRControl) As XRPanel
             Dim pan As New XRPanel

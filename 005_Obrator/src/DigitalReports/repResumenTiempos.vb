@@ -9,6 +9,9 @@ Namespace DigitalReports
         Public Sub New()
             MyBase.New()
             InitializeComponent()
+            EnHorasMinutos(WeekDrive, WeekPause, WeekWork, WeekAvailable, WeekCTD, WeekDriveNight, WeekPauseNight, WeekWorkNight, WeekAvailableNight, WeekCTDNight, _
+                           XOFDrive, XOFPause, XOFWork, XOFAvailable, XOFCTD, XOFDriveNight, XOFPauseNight, XOFWorkNight, XOFAvailableNight, XOFCTDNight, _
+                           TotalDrive, TotalPause, TotalWork, TotalAvailable, TotalCTD, TotalDriveNight, TotalPauseNight, TotalWorkNight, TotalAvailableNight, TotalCTDNight)
         End Sub
 
         ''' <summary>The report of one fleet: its name follows the title.</summary>

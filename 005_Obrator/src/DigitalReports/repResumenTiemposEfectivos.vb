@@ -9,6 +9,9 @@ Namespace DigitalReports
         Public Sub New()
             MyBase.New()
             InitializeComponent()
+            EnHorasMinutos(WeekDrive, WeekPause, WeekWork, WeekAvailable, WeekCT, WeekCTSum, WeekDis, WeekDisSum, WeekDriveNight, WeekPauseNight, WeekWorkNight, WeekAvailableNight, WeekCTNight, WeekDisNight, _
+                           XOFDrive, XOFPause, XOFWork, XOFAvailable, XOFCT, XOFCTSum, XOFDis, XOFDisSum, XOFDriveNight, XOFPauseNight, XOFWorkNight, XOFAvailableNight, XOFCTNight, XOFDisNight, _
+                           TotalDrive, TotalPause, TotalWork, TotalAvailable, TotalCT, TotalCTSum, TotalDis, TotalDSum, TotalDriveNight, TotalPauseNight, TotalWorkNight, TotalAvailableNight, TotalCTNight, TotalDNight)
         End Sub
 
         ''' <summary>The report of one fleet: its name follows the title.</summary>
