@@ -431,7 +431,7 @@ Namespace DevExpress.XtraGrid
                 End If
                 If c.OptionsColumn.FixedWidth OrElse Not c.OptionsColumn.AllowSize Then
                     dc.Resizable = DataGridViewTriState.False
-                    If gv.OptionsView.ColumnAutoWidth Then dc.AutoSizeMode = DataGridViewAutoSizeColumnMode.None : dc.Width = Math.Max(c.Width, 5)
+                    If gv.OptionsView.ColumnAutoWidth Then dc.AutoSizeMode = DataGridViewAutoSizeColumnMode.None : dc.Width = Math.Max(c.Width, dc.MinimumWidth)
                 End If
                 dc.ReadOnly = c.OptionsColumn.ReadOnly OrElse Not c.OptionsColumn.AllowEdit
                 Dim al = c.AppearanceCell.TextOptions.HAlignment
