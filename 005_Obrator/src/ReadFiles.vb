@@ -88,11 +88,12 @@ Public Class ReadFiles
         Dim dirInfo As New System.IO.DirectoryInfo(_Path)
 
         If fileArray Is Nothing Then
-            fileArray = dirInfo.GetFiles(Extensio, System.IO.SearchOption.AllDirectories)
+            ' Matched with Like (Option Compare Text): the extension's case does not matter, as on Windows.
+            fileArray = Array.FindAll(dirInfo.GetFiles("*", System.IO.SearchOption.AllDirectories), Function(f) f.Name Like Extensio)
             EliminarArxiusS(fileArray)
         Else
             Dim fileArrayTmp() As System.IO.FileInfo
-            fileArrayTmp = dirInfo.GetFiles(Extensio, System.IO.SearchOption.AllDirectories)
+            fileArrayTmp = Array.FindAll(dirInfo.GetFiles("*", System.IO.SearchOption.AllDirectories), Function(f) f.Name Like Extensio)
             Dim len As Integer
             EliminarArxiusS(fileArrayTmp)
             len = fileArray.Length
