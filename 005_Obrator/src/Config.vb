@@ -521,7 +521,9 @@ Public Class Config
         For Each _prop As System.Configuration.SettingsProperty In My.Settings.Properties
             ' Uses the serialized form, so values of any type are exported as text. This is why
             ' ConnectionType is read back by enum name.
-            _result.Add(_prop.Name, My.Settings.PropertyValues(_prop.Name).SerializedValue.ToString)
+            ' Mono leaves SerializedValue empty (Nothing) for an application-scoped value read from its
+            ' default (the web service address), which goes as empty text.
+            _result.Add(_prop.Name, Convert.ToString(My.Settings.PropertyValues(_prop.Name).SerializedValue))
 
         Next
 
