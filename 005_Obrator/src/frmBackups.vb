@@ -236,6 +236,9 @@ Public Class frmBackups
             sFileOrign = Application.LocalUserAppDataPath & sPathDefault
             If Not Ixtavex.Common.IO.File.Exists(sFileOrign) Then
                 sFileOrign = Application.StartupPath & sPathDefault
+                ' Mono keeps user.config under folders of its own naming in the local application
+                ' data: there the newest file holding the program's settings is the one in use.
+                If Not Ixtavex.Common.IO.File.Exists(sFileOrign) Then sFileOrign = (From f In System.IO.Directory.GetFiles(System.Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData), "user.config", System.IO.SearchOption.AllDirectories) Where System.IO.File.ReadAllText(f).Contains("<Obrator.My.MySettings>") Order By System.IO.File.GetLastWriteTime(f) Descending).DefaultIfEmpty(sFileOrign).First()
                 If Not Ixtavex.Common.IO.File.Exists(sFileOrign) Then
                     Me.m_error = My.Resources.frmBackupsLocal.msgSeetingsNotFound
                     Return False
