@@ -38,6 +38,23 @@ Friend Module AdminHarness
         Next
     End Sub
 
+    ''' <summary>Drops the answers queued for forms that did not show.</summary>
+    Public Sub ForgetPending()
+        m_Pending.Clear()
+    End Sub
+
+    ''' <summary>Gives an SMS customer credit through the SMS gateway stand-in's own SetCredit (a test's call).</summary>
+    Public Sub SetSmsCredit(ByVal user As String, ByVal credit As Integer)
+        Dim body As String = "<?xml version=""1.0"" encoding=""utf-8""?><soap:Envelope xmlns:soap=""http://schemas.xmlsoap.org/soap/envelope/""><soap:Body>" &
+            "<SetCredit xmlns=""http://tempuri.org/""><user>" & System.Security.SecurityElement.Escape(user) & "</user><credit>" & credit & "</credit></SetCredit></soap:Body></soap:Envelope>"
+        Using wc As New System.Net.WebClient
+            wc.Headers.Add("Content-Type", "text/xml; charset=utf-8")
+            wc.Headers.Add("SOAPAction", """http://tempuri.org/SetCredit""")
+            Dim answer As String = wc.UploadString("http://localhost:49840/kProxy.asmx", body)
+            If Not answer.Contains(">ok<") Then Throw New InvalidOperationException(answer)
+        End Using
+    End Sub
+
     ''' <summary>Closes a modal form as its Cancel would.</summary>
     Public Sub CloseForm(ByVal f As Form)
         f.DialogResult = DialogResult.Cancel

@@ -462,4 +462,127 @@ Public Class AdminJobsTests
         If before Is Nothing Then IO.File.Delete(stored) Else IO.File.WriteAllBytes(stored, before)
     End Sub
 
+    ' S6/J39: the day's notices are created, listed in the manager, sent now by SMS and e-mail once the
+    ' test has given credit (without it the program says so) and scheduled for a later day.
+    <Fact>
+    Public Sub DailyNoticesAreListedSentAndScheduled()
+        ProgramHarness.Start()
+        AdminHarness.MenuScreen()
+        Dim stored As String = DtServiceSettingsFile()
+        Dim before As Byte() = If(IO.File.Exists(stored), IO.File.ReadAllBytes(stored), Nothing)
+        Using New SettingsGuard
+            NoticesJob()
+        End Using
+        If before Is Nothing Then IO.File.Delete(stored) Else IO.File.WriteAllBytes(stored, before)
+    End Sub
+
+    ' Apart from the test method: DigitalData's dictionaries can only be built once the engine runs.
+    Private Shared Sub NoticesJob()
+        Dim user As String = NewSmsCustomer("clave123")
+        Dim marker As String = AdminHarness.Unique("aviso")
+        S.AvisoSMSActivo = True
+        S.AvisoSMSUsuario = user
+        S.AvisoSMSContrasena = Ixtavex.Security.Encryption.Base64_Encrypt("ENCRYPTION_KEY_PLACEHOLDER", "clave123")
+        S.AvisoEMailActivo = True
+        S.AvisoEnviarCopiaCorreoE = False
+        S.AvisoEMailHostName = "localhost"
+        S.AvisoEMailPortNumber = 2525
+        S.AvisoEMailEnableSSL = False
+        S.AvisoEMailUserName = String.Empty
+        S.AvisoEMailPassword = String.Empty
+        S.AvisoEMailFromAddress = "avisos@obrator.localhost"
+        S.AvisoEMailNombreRemitente = "Obrator"
+        S.AvisoEMailSubject = marker
+        S.AvisoDescargaTarjeta = True
+        S.AvisoDescargaTacografo = False
+        S.AvisoDiasParaFusionarActivo = False
+        S.AutomaticNotifyModeCode = Global.DigitalData.Dictionary.NotifyMode.NoSend.Code
+        S.Option_ShowInfoXOF = 28
+        S.AvisoDescargaConductorDiasPrevios = 7
+        Dim phoneA As String = "6" & New Random().Next(10000000, 99999999).ToString()
+        Dim phoneB As String = "7" & New Random().Next(10000000, 99999999).ToString()
+        InsertDriver(phoneA, marker & "a@obrator.localhost")
+        Dim since As Date = Date.Now
+
+        ' S6: the notices of the day.
+        AdminHarness.WhenShown(Of FrmHtmlViewer)(AddressOf AdminHarness.CloseForm)
+        mUtils.createAvisos()
+        AdminHarness.ForgetPending()
+        Dim mine As Global.DigitalData.Dominio.Aviso = Global.DigitalData.Dominio.Aviso.LoadAll().Items.Single(Function(a) a.SmsPhoneNumber = phoneA)
+        Assert.True(mine.IsPendingToSend)
+
+        ' J39: listed in the notices manager, opened as its menu item opens it.
+        Dim listed As Boolean = False
+        AdminHarness.WhenShown(Of frmGestorEnvios)(
+            Sub(f)
+                listed = ProgramHarness.Field(Of Global.DigitalData.Dominio.Aviso.Collection)(f, "m_avisos").Items.Any(Function(a) a.SmsPhoneNumber = phoneA)
+                AdminHarness.CloseForm(f)
+            End Sub)
+        Dialogs.Clear()
+        Run(Obrator.My.MyProject.Forms.frmMenuPrincipal, "pGestionEnvios")
+        Assert.True(listed)
+        Assert.Empty(Dialogs.Texts)
+
+        ' Sent now: without credit the program says so; with it, SMS and e-mail go.
+        Using frm As New frmEnviosPendientes(False)
+            frm.Show()
+            ProgramHarness.Pump(200)
+            Dim pending As Global.DigitalData.Dominio.Aviso.Collection = ProgramHarness.Field(Of Global.DigitalData.Dominio.Aviso.Collection)(frm, "m_avisosCollection")
+            For Each a As Global.DigitalData.Dominio.Aviso In pending.Items
+                a.IsSelected = (a.SmsPhoneNumber = phoneA)
+            Next
+            ProgramHarness.Raise(frm, "btnSend_Click")
+            Assert.Equal(String.Format(Res.resEnviosPendientes.SaldoInsuficienteEnvioSMSFormat, 0, pending.CountSmsToSend), Dialogs.Texts.Last)
+            AdminHarness.SetSmsCredit(user, 1000)
+            ProgramHarness.Raise(frm, "btnSend_Click")
+            Assert.Equal(Res.resEnviosPendientes.MensajeEnviadoOK, pending.Items.Single(Function(a) a.SmsPhoneNumber = phoneA).Result)
+        End Using
+        Assert.Contains("X-Envelope-To: " & marker & "a@obrator.localhost", AdminHarness.MailsSince(since).Single(Function(m) m.Contains(marker & "a@")))
+        Assert.True(Global.DigitalData.Dominio.SMS.GetCredit(user, "clave123") < 1000)
+        Assert.False(Global.DigitalData.Dominio.Aviso.LoadAll().Items.Single(Function(a) a.SmsPhoneNumber = phoneA).IsPendingToSend)
+
+        ' Scheduled: a day already gone is refused; two days on, the notice is queued for that day.
+        InsertDriver(phoneB, marker & "b@obrator.localhost")
+        Using frm As New frmProgramacionEnvios
+            frm.Show()
+            ProgramHarness.Pump(200)
+            ProgramHarness.Field(Of DateEdit)(frm, "iFechaEnvio").DateTime = Date.Today.AddDays(-1)
+            ProgramHarness.Raise(frm, "btnActualizar_Click")
+            Assert.Equal(Res.resProgramacionEnvios.FechaEnvioIncorrecta, Dialogs.Texts.Last)
+            ProgramHarness.Field(Of DateEdit)(frm, "iFechaEnvio").DateTime = Date.Today.AddDays(2)
+            AdminHarness.WhenShown(Of FrmHtmlViewer)(AddressOf AdminHarness.CloseForm)
+            ProgramHarness.Raise(frm, "btnActualizar_Click")
+            AdminHarness.ForgetPending()
+            Dim created As Global.DigitalData.Dominio.Aviso.NoSavedCollection = ProgramHarness.Field(Of Global.DigitalData.Dominio.Aviso.NoSavedCollection)(frm, "m_avisos")
+            For Each a As Global.DigitalData.Dominio.Aviso In created.Items
+                a.IsSelected = (a.SmsPhoneNumber = phoneB)
+            Next
+            ProgramHarness.Raise(frm, "btnSend_Click")
+            Assert.Equal(Res.resProgramacionEnvios.MensajeEnvioTodosOK, Dialogs.Texts.Last)
+            Assert.Equal(Res.resProgramacionEnvios.MensajeEnvioOK, created.Items.Single(Function(a) a.SmsPhoneNumber = phoneB).Result)
+        End Using
+        Assert.Equal(Date.Today.AddDays(2), Global.DigitalData.Dominio.Aviso.LoadAll().Items.Single(Function(a) a.SmsPhoneNumber = phoneB).DateSmsSendProgramed.Date)
+    End Sub
+
+    ' A driver whose card was last downloaded 60 days ago, reachable by phone and e-mail.
+    Private Shared Sub InsertDriver(ByVal phone As String, ByVal mail As String)
+        Using cn As New MySql.Data.MySqlClient.MySqlConnection("Server=127.0.0.1;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None;Database=" & ProgramHarness.DbName)
+            cn.Open()
+            Dim sql As String = "INSERT INTO DTXOF (Id, IdORG, IdFlota, CountryCode, EquipmentType, CardNumber14, Surname, FirstNames, BirthDate, ExpireDate, " &
+                "CompanyInDate, CompanyOutDate, CreateByCompanyYN, CreateDate, CreateIdUSU, LastTransferDate, EnvioAvisosYN, UseFlotaContactYN, CountryPhoneId, PhoneNumber, EMail) " &
+                "VALUES (@id, @org, 0, 14, 1, @card, @surname, 'Ana', '1980-01-01', '2099-12-31', '2000-01-01', '2099-12-31', 1, @now, 0, @last, 1, 0, 116, @phone, @mail)"
+            Using cmd As New MySql.Data.MySqlClient.MySqlCommand(sql, cn)
+                cmd.Parameters.AddWithValue("@id", 800000000 + New Random().Next(0, 99999999))
+                cmd.Parameters.AddWithValue("@org", Obrator.App.GetInstance.User.IdOrg)
+                cmd.Parameters.AddWithValue("@card", "E" & phone & "0000")
+                cmd.Parameters.AddWithValue("@surname", "Aviso " & phone)
+                cmd.Parameters.AddWithValue("@now", Date.Now)
+                cmd.Parameters.AddWithValue("@last", Date.Now.AddDays(-60))
+                cmd.Parameters.AddWithValue("@phone", phone)
+                cmd.Parameters.AddWithValue("@mail", mail)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
 End Class
