@@ -141,6 +141,14 @@ Public Class AdminJobsTests
             Run(GetType(frmMenuPrincipal), "UpdateProgram_Manual")
             Assert.Equal(Res.ObratorLocal.NoUpdateAvailable, Dialogs.Texts.Single)
             Assert.False(Invoke(Of Boolean)(GetType(frmMenuPrincipal), "UpdateProgram_Automatic"))
+            ' The update form itself finds nothing to install and leaves its buttons as they were.
+            Using frm As New frmVersionUpdate
+                frm.Show()
+                ProgramHarness.Pump(100)
+                Assert.False(frm.existenActualizaciones())
+                ProgramHarness.Raise(frm, "btnOk_Click")
+                Assert.True(ProgramHarness.Field(Of SimpleButton)(frm, "btnOk").Enabled)
+            End Using
             ' With the support licence expired no check is made and nothing is said.
             app.IsLicenceExpired = True
             Run(GetType(frmMenuPrincipal), "UpdateProgram_Manual")
@@ -253,6 +261,7 @@ Public Class AdminJobsTests
         Dim before As Byte() = If(IO.File.Exists(stored), IO.File.ReadAllBytes(stored), Nothing)
         Using New SettingsGuard
             S.Serial_PortName = "COM3"
+            Dim baremo As Integer
             Dialogs.Clear()
             Using frm As New frmParametrosGenerales
                 frm.Show()
@@ -303,9 +312,15 @@ Public Class AdminJobsTests
                 ProgramHarness.Field(Of CheckEdit)(frm, "iCheckPasswordPar").Checked = True
                 Ed(frm, "iPasswordPar1").Text = "Par9"
                 Ed(frm, "iPasswordPar2").Text = "Par9"
+                baremo = If(CInt(S.BaremoSancionador) = 0, 1, 0)
+                ProgramHarness.Field(Of ImageComboBoxEdit)(frm, "cboBaremoSancionador").SelectedIndex = baremo
+                Dim idiomas As ComboBoxEdit = ProgramHarness.Field(Of ComboBoxEdit)(frm, "cbIdiomes")
+                idiomas.SelectedIndex = 3
+                idiomas.SelectAll()
                 Dim count As Integer = Dialogs.Texts.Count
                 ProgramHarness.Raise(frm, "btnAcceptar_Click")
-                Assert.Equal(count, Dialogs.Texts.Count)
+                Assert.Equal(Res.resParametrosGenerales.msgLanguageChanged, Dialogs.Texts.Last)
+                Assert.Equal(count + 1, Dialogs.Texts.Count)
             End Using
             Assert.Equal("trafico@obrator.localhost", S.EmailLogIntegracioAutomatica)
             Assert.Equal(IO.Path.Combine(work, "iPath_XOF"), S.path_XOF)
@@ -313,6 +328,8 @@ Public Class AdminJobsTests
             Assert.Equal("COM7", S.Serial_PortName)
             Assert.True(S.Option_PasswordPar)
             Assert.Equal("Par9", S.PasswordPar)
+            Assert.Equal("en-GB", S.Language)
+            Assert.Equal(baremo, CInt(S.BaremoSancionador))
             Dim sent As String = IO.File.ReadAllText(stored)
             Assert.Contains("Serial_PortName=" & ConvHex.Manager.ConvertirTextHexadecimal("COM7") & ";", sent)
         End Using
