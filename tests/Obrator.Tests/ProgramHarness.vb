@@ -22,10 +22,17 @@ Public Module ProgramHarness
     End Function
 
     Public Sub Start()
-        If m_Started Then Return
-        m_Started = True
+        ' The program's culture on every test's thread (xunit may run test classes on other threads).
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
         Threading.Thread.CurrentThread.CurrentUICulture = Threading.Thread.CurrentThread.CurrentCulture
+        ' The settings point at the run's database on every test (a test may have reloaded them from the file).
+        Dim s As Obrator.My.MySettings = Obrator.My.MySettings.Default
+        s.DatabaseNameSQL = DbName
+        Dim work As String = IO.Path.Combine(IO.Path.GetTempPath(), DbName)
+        s.path_XOF = IO.Path.Combine(work, "xof")
+        s.path_VEH = IO.Path.Combine(work, "veh")
+        If m_Started Then Return
+        m_Started = True
 
         Using cn As New MySqlConnection("Server=127.0.0.1;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None")
             cn.Open()
@@ -38,12 +45,6 @@ Public Module ProgramHarness
         End Using
         AddHandler AppDomain.CurrentDomain.ProcessExit, AddressOf DropDatabase
         AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf DropDatabase
-
-        Dim s As Obrator.My.MySettings = Obrator.My.MySettings.Default
-        s.DatabaseNameSQL = DbName
-        Dim work As String = IO.Path.Combine(IO.Path.GetTempPath(), DbName)
-        s.path_XOF = IO.Path.Combine(work, "xof")
-        s.path_VEH = IO.Path.Combine(work, "veh")
 
         Dim app As Obrator.App = Obrator.App.GetInstance()
         If Not app.IsDBConnected Then Throw New InvalidOperationException("The program did not connect to " & DbName)
