@@ -302,6 +302,12 @@ Public Class AdminJobsTests
                 ProgramHarness.Raise(frm, "iBtnVerificarFTPRecepcioAnalyze_Click")
                 Assert.Equal(Res.resParametrosGenerales.VerificacionOk, Dialogs.Texts.Last)
                 ProgramHarness.Field(Of CheckEdit)(frm, "iCheckDescarregaRemotaToProfessional").Checked = False
+                Ed(frm, "iServerFTPIPEnviamentDescRemota").Text = "127.0.0.1"
+                Ed(frm, "iServerFTPPortEnviamentDescRemota").EditValue = 2121
+                Ed(frm, "iServerFTPUsuariEnviamentDescRemota").Text = "obrator"
+                Ed(frm, "iServerFTPContrasenyaEnviamentDescRemota").Text = "obrator"
+                ProgramHarness.Raise(frm, "iBtnVerificarFTPEnviamentAnalyze_Click")
+                Assert.Equal(Res.resParametrosGenerales.VerificacionOk, Dialogs.Texts.Last)
 
                 ' Each tab's values are saved and sent.
                 Ed(frm, "iEmailNotificacioLogIntegracioAuto").Text = "trafico@obrator.localhost"
