@@ -328,6 +328,8 @@ Public Class AdminJobsTests
                 Assert.Equal(Res.resParametrosGenerales.msgLanguageChanged, Dialogs.Texts.Last)
                 Assert.Equal(count + 1, Dialogs.Texts.Count)
             End Using
+            Assert.True(S.Option_CustodiaFitxers)
+            Assert.True(S.Option_LogIntegrateAuto)
             Assert.Equal("trafico@obrator.localhost", S.EmailLogIntegracioAutomatica)
             Assert.Equal(IO.Path.Combine(work, "iPath_XOF"), S.path_XOF)
             Assert.Equal(System.Drawing.Color.Navy.ToArgb(), S.Color_Drive.ToArgb())
