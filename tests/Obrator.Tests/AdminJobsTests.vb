@@ -54,6 +54,7 @@ Public Class AdminJobsTests
             ' The start: RestoreConfig only runs while no licence text is stored.
             S.FileLicense = "PENDIENTE"
             S.CallUpgrade = False
+            S.Language = "es-ES"
             S.Option_PasswordIni = True
             S.PasswordIni = "Inicio9"
             Dim app As New Obrator.My.MyApplication
