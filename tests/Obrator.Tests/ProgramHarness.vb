@@ -22,7 +22,7 @@ Public Module ProgramHarness
     End Function
 
     Public Sub Start()
-        ' The program's culture on every test's thread (xunit may run test classes on other threads).
+        ' The program's culture for every test (a test may have left another: the program's start sets it from the settings' language).
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
         Threading.Thread.CurrentThread.CurrentUICulture = Threading.Thread.CurrentThread.CurrentCulture
         ' The settings point at the run's database on every test (a test may have reloaded them from the file).
