@@ -279,7 +279,7 @@ Namespace DevExpress.XtraGrid
             _syncing = True
             Try
                 Dim cols = v.VisibleColumns
-                Dim same = cols.Count = _gridColumns.Count
+                Dim same = cols.Count = _gridColumns.Count AndAlso cols.Count = _dgv.Columns.Count
                 If same Then
                     For i = 0 To cols.Count - 1
                         If cols(i) IsNot _gridColumns(i) OrElse Not SameKind(cols(i), _dgv.Columns(i)) Then same = False : Exit For
@@ -431,7 +431,7 @@ Namespace DevExpress.XtraGrid
                 End If
                 If c.OptionsColumn.FixedWidth OrElse Not c.OptionsColumn.AllowSize Then
                     dc.Resizable = DataGridViewTriState.False
-                    If gv.OptionsView.ColumnAutoWidth Then dc.AutoSizeMode = DataGridViewAutoSizeColumnMode.None : dc.Width = Math.Max(c.Width, 5)
+                    If gv.OptionsView.ColumnAutoWidth Then dc.AutoSizeMode = DataGridViewAutoSizeColumnMode.None : dc.Width = Math.Max(c.Width, dc.MinimumWidth)
                 End If
                 dc.ReadOnly = c.OptionsColumn.ReadOnly OrElse Not c.OptionsColumn.AllowEdit
                 Dim al = c.AppearanceCell.TextOptions.HAlignment
