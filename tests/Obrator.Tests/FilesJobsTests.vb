@@ -51,6 +51,13 @@ Public Class FilesJobsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' The sending options go back off, as other tests of the run expect them.
+        With Cfg
+            .ActiveMultiplesFTP = False
+            .PermitirEnvioObratorWeb = False
+            .EnvioAutomaticoObratorWeb = False
+            .ActiveProfessionalToDescarregaRemota = False
+        End With
         Assert.Empty(m_Errors)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().Name = "PrintPreviewFormEx" Then f.Close()
