@@ -2,6 +2,9 @@
 # Builds everything and runs every test under Mono. Last line: "N passed, N failed".
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
+# The user settings of this run (user.config) live in a folder of its own, so runs side by side don't share them.
+export XDG_DATA_HOME="$(mktemp -d /tmp/obrator-test-settings.XXXXXX)"
+trap 'rm -rf "$XDG_DATA_HOME"' EXIT
 ./scripts/db.sh || { echo "0 passed, 1 failed"; exit 1; }
 if [ -z "$DISPLAY" ]; then
   export DISPLAY=:99
