@@ -197,6 +197,10 @@ Namespace FileTGD.VU
             _text &= m_SerialPort.StopBits.ToString
             _text &= " [BufferRead-Size:" & m_SerialPort.ReadBufferSize.ToString & "]"
             _text &= " [BufferWrite-Size:" & m_SerialPort.WriteBufferSize.ToString & "]"
+            Try ' Mono's SerialPort has no ReceivedBytesThreshold (it throws NotImplementedException): left out there.
+                _text &= " [ReceivedBytesThreshold: " & m_SerialPort.ReceivedBytesThreshold.ToString & "]"
+            Catch ex As NotImplementedException
+            End Try
             Return _text
         End Function
         Public Sub ClearBuffer()
