@@ -36,7 +36,7 @@ Public Class AnalogDiscTests
 
         Dim id As Integer = SaveDisc(v.Id, x.Id)
         Assert.True(ImportFileTGD.IsDiskAnalogic(db.User, id))
-        Assert.Equal(4, db.Count("DTACT", "IdDSK=" & id))
+        Assert.Equal(4, db.Count("DTACT", "IdDSK=@p", id))
 
         ' DiskCollection and ActivitatCollection
         Dim discs As DiskCollection = DiskCollection.DoRead(db.User, False, Day, Day, Dominio.Flota.TODAS, x.Id, Dominio.Flota.TODAS, -1)

@@ -151,8 +151,8 @@ Public Class MaintenanceTests
         f.Save()
         c.PhoneNumber = "698765432"
         c.Save()
-        Assert.Equal("Norte y Centro", CStr(db.Scalar("SELECT Name FROM DTFLOTA WHERE Id=" & f.Id)))
-        Assert.Equal("698765432", CStr(db.Scalar("SELECT PhoneNumber FROM DTCONTACT WHERE Id=" & c.Id)))
+        Assert.Equal("Norte y Centro", CStr(db.Scalar("SELECT Name FROM DTFLOTA WHERE Id=@p", f.Id)))
+        Assert.Equal("698765432", CStr(db.Scalar("SELECT PhoneNumber FROM DTCONTACT WHERE Id=@p", c.Id)))
 
         ' A contact in use by a fleet, and a fleet in use by a driver, stay.
         Assert.False(c.CanDelete())
@@ -189,7 +189,7 @@ Public Class MaintenanceTests
         Assert.Throws(Of ArgumentException)(Function() ModeloRefrijeracion.CreateNew("Thermo King", 10, True))
         r.WorkHours = 2000
         r.Save()
-        Assert.Equal(2000, CInt(db.Scalar("SELECT WorkHours FROM DTMODELR WHERE Id=" & r.Id)))
+        Assert.Equal(2000, CInt(db.Scalar("SELECT WorkHours FROM DTMODELR WHERE Id=@p", r.Id)))
 
         ' Revision type, checked by its validator
         Dim types As New TipoRevisionRepository(db.User)

@@ -60,17 +60,18 @@ Public Class TestDb
     End Function
 
     ''' <summary>Runs SQL on the test's database directly (to look at what the code wrote).</summary>
-    Public Function Scalar(sql As String) As Object
+    Public Function Scalar(sql As String, Optional p As Object = Nothing) As Object
         Using cn As New MySqlConnection(Admin & ";Database=" & Name)
             cn.Open()
             Using cmd As New MySqlCommand(sql, cn)
+                If p IsNot Nothing Then cmd.Parameters.AddWithValue("@p", p)
                 Return cmd.ExecuteScalar()
             End Using
         End Using
     End Function
 
-    Public Function Count(table As String, Optional where As String = "1=1") As Integer
-        Return CInt(Scalar("SELECT COUNT(*) FROM " & table & " WHERE " & where))
+    Public Function Count(table As String, Optional where As String = "1=1", Optional p As Object = Nothing) As Integer
+        Return CInt(Scalar("SELECT COUNT(*) FROM " & table & " WHERE " & where, p))
     End Function
 
     Private Shared Sub Exec(sql As String)
