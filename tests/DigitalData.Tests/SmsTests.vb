@@ -27,7 +27,7 @@ Public Class SmsTests
         settings("DigitalData_wsSMS_kProxy") = Url
         For i As Integer = 1 To 120
             Try
-                Using c As New Sockets.TcpClient("127.0.0.1", 49851)
+                Using c As New Sockets.TcpClient("localhost", 49851)
                 End Using
                 Exit For
             Catch ex As Sockets.SocketException

@@ -1,7 +1,7 @@
 Imports MySql.Data.MySqlClient
 
 ''' <summary>
-''' A database of its own on the shared MariaDB (127.0.0.1:3306, obrator/obrator): created empty,
+''' A database of its own on the shared MariaDB (localhost:3306, obrator/obrator): created empty,
 ''' loaded with the base schema (version 1), opened as the program opens it (DoStartDB and
 ''' UserInfo.DoRead as 'obrator'), and, unless asked not to, upgraded by Migration to version 23.
 ''' Engine is initialised with a TestConfig whose file folders are a fresh temporary folder.
@@ -11,7 +11,7 @@ Public Class TestDb
     Implements IDisposable
 
     Public Const LastVersion As Integer = 23
-    Private Const Admin As String = "Server=127.0.0.1;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None"
+    Private Const Admin As String = "Server=localhost;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None"
 
     Public ReadOnly Name As String
     Public ReadOnly Folder As String
@@ -44,7 +44,7 @@ Public Class TestDb
         Dim c As New Ixtavex.DB.Connection
         c.NameId = "C1"
         c.ConnectionType = Ixtavex.DB.eConnectionType.MySQL50
-        c.ServerName = "127.0.0.1"
+        c.ServerName = "localhost"
         c.Port = 3306
         c.UserId = "obrator"
         c.UserPassword = "obrator"

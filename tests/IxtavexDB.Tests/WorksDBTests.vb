@@ -6,7 +6,7 @@ Public Class WorksDBTests
     Implements IDisposable
 
     Private ReadOnly DbName As String = "obrator_t_ixtavexdb_" & Guid.NewGuid.ToString("N").Substring(0, 8)
-    Private ReadOnly Admin As String = "Server=127.0.0.1;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None"
+    Private ReadOnly Admin As String = "Server=localhost;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None"
     Private ReadOnly Wk As WorksDB
 
     Public Sub New()
@@ -15,7 +15,7 @@ Public Class WorksDBTests
         Dim c As New Connection
         c.NameId = "C1"
         c.ConnectionType = eConnectionType.MySQL50
-        c.ServerName = "127.0.0.1"
+        c.ServerName = "localhost"
         c.Port = 3306
         c.UserId = "obrator"
         c.UserPassword = "obrator"

@@ -64,7 +64,7 @@ Public Module AnalysisData
     End Function
 
     Public Function Scalar(ByVal sql As String, Optional ByVal p As Object = Nothing) As Object
-        Using cn As New MySqlConnection("Server=127.0.0.1;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None;Database=" & ProgramHarness.DbName)
+        Using cn As New MySqlConnection("Server=localhost;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None;Database=" & ProgramHarness.DbName)
             cn.Open()
             Using cmd As New MySqlCommand(sql, cn)
                 If p IsNot Nothing Then cmd.Parameters.AddWithValue("@p", p)

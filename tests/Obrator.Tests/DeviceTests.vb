@@ -67,7 +67,7 @@ Public Class DeviceTests
 
     ''' <summary>The program's database, read directly (to look at what the program wrote).</summary>
     Private Shared Function Scalar(ByVal _Sql As String, Optional ByVal _P As Object = Nothing) As Object
-        Using cn As New MySql.Data.MySqlClient.MySqlConnection("Server=127.0.0.1;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None;Database=" & ProgramHarness.DbName)
+        Using cn As New MySql.Data.MySqlClient.MySqlConnection("Server=localhost;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None;Database=" & ProgramHarness.DbName)
             cn.Open()
             Using cmd As New MySql.Data.MySqlClient.MySqlCommand(_Sql, cn)
                 If _P IsNot Nothing Then cmd.Parameters.AddWithValue("@p", _P)

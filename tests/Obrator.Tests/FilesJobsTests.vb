@@ -115,7 +115,7 @@ Public Class FilesJobsTests
     End Function
 
     Private Shared Function Scalar(ByVal sql As String, ParamArray values As Object()) As Object
-        Using cn As New MySql.Data.MySqlClient.MySqlConnection("Server=127.0.0.1;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None;Database=" & ProgramHarness.DbName)
+        Using cn As New MySql.Data.MySqlClient.MySqlConnection("Server=localhost;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None;Database=" & ProgramHarness.DbName)
             cn.Open()
             Using cmd As New MySql.Data.MySqlClient.MySqlCommand(sql, cn)
                 For i As Integer = 0 To values.Length - 1
@@ -219,7 +219,7 @@ Public Class FilesJobsTests
         Dim ftpDir As String = FtpFolder()
         With Cfg
             .ActiveProfessionalToDescarregaRemota = True
-            .ServerFTPIPEnviamentDescRemota = "127.0.0.1"
+            .ServerFTPIPEnviamentDescRemota = "localhost"
             .ServerFTPPortEnviamentDescRemota = 2121
             .ServerFTPUsuariEnviamentDescRemota = "obrator"
             .ServerFTPContrasenyaEnviamentDescRemota = Encrypted(password)
@@ -257,7 +257,7 @@ Public Class FilesJobsTests
 
     Private Shared Function Answers(ByVal port As Integer) As Boolean
         Try
-            Using c As New System.Net.Sockets.TcpClient("127.0.0.1", port)
+            Using c As New System.Net.Sockets.TcpClient("localhost", port)
             End Using
             Return True
         Catch
@@ -495,7 +495,7 @@ Public Class FilesJobsTests
         Cfg.Path_LogFTP = Folder("log8")
         Dim user As String = FtpUser("clave")
         ' The fleet, as its maintenance form creates it, and the driver in it.
-        Dim fleet As DigitalData.Dominio.Flota = DigitalData.Dominio.Flota.CreateNew("Flota " & d.Plate, True, DigitalData.Dominio.Contacto.NINGUNO, "127.0.0.1", user, Encrypted("clave"), True, _
+        Dim fleet As DigitalData.Dominio.Flota = DigitalData.Dominio.Flota.CreateNew("Flota " & d.Plate, True, DigitalData.Dominio.Contacto.NINGUNO, "localhost", user, Encrypted("clave"), True, _
             String.Empty, String.Empty, String.Empty, 0, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty)
         Assert.NotNull(fleet)
         Scalar("UPDATE DTXOF SET IdFlota=@p0 WHERE Id=@p1", fleet.Id, IdXof(d))
@@ -538,7 +538,7 @@ Public Class FilesJobsTests
         Dim destination As String = Folder("received")
         With Cfg
             .ActiveDescarregaRemotaToProfessional = True
-            .ServerFTPIPRecepcioDescRemota = "127.0.0.1"
+            .ServerFTPIPRecepcioDescRemota = "localhost"
             .ServerFTPPortRecepcioDescRemota = 2121
             .ServerFTPUsuariRecepcioDescRemota = "obrator"
             .ServerFTPContrasenyaRecepcioDescRemota = Encrypted("obrator")

@@ -3,7 +3,7 @@ Imports MySql.Data.MySqlClient
 
 ''' <summary>
 ''' Brings the program up as its start does, from behind the licence check: a database of its own
-''' on the shared MariaDB (127.0.0.1:3306), loaded with the base schema and upgraded by the
+''' on the shared MariaDB (localhost:3306), loaded with the base schema and upgraded by the
 ''' program's Migration to the version it requires; the settings point at it; App connects and
 ''' DigitalData.Engine runs on the program's own Config. One database serves the whole test run.
 ''' </summary>
@@ -27,7 +27,7 @@ Public Module ProgramHarness
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
         Threading.Thread.CurrentThread.CurrentUICulture = Threading.Thread.CurrentThread.CurrentCulture
 
-        Using cn As New MySqlConnection("Server=127.0.0.1;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None")
+        Using cn As New MySqlConnection("Server=localhost;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None")
             cn.Open()
             Using cmd As New MySqlCommand("DROP DATABASE IF EXISTS " & DbName & "; CREATE DATABASE " & DbName, cn)
                 cmd.ExecuteNonQuery()
@@ -59,7 +59,7 @@ Public Module ProgramHarness
 
     Private Sub DropDatabase(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            Using cn As New MySqlConnection("Server=127.0.0.1;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None")
+            Using cn As New MySqlConnection("Server=localhost;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None")
                 cn.Open()
                 Using cmd As New MySqlCommand("DROP DATABASE IF EXISTS " & DbName, cn)
                     cmd.ExecuteNonQuery()

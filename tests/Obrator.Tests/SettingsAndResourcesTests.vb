@@ -38,7 +38,7 @@ Public Class SettingsAndResourcesTests
     Public Sub DefaultsPointAtThisMachine()
         Dim settings As MySettings = MySettings.Default
         Assert.Equal("MySQL50", CStr(settings.Properties("ConnectionType").DefaultValue))
-        Assert.Equal("127.0.0.1", CStr(settings.Properties("ServerName").DefaultValue))
+        Assert.Equal("localhost", CStr(settings.Properties("ServerName").DefaultValue))
         Assert.True(CBool(settings.Properties("CallUpgrade").DefaultValue))
         Assert.Equal("", CStr(settings.Properties("FileLicense").DefaultValue))
         Assert.Equal("es-ES", CStr(settings.Properties("Language").DefaultValue))
