@@ -1,3 +1,4 @@
+' Replaces the maker's library Ixtavex (Ixtavex.Common.IO) for this program, written from its callers.
 Namespace Ixtavex.Common.IO
 
     ''' <summary>

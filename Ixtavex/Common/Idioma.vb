@@ -1,3 +1,4 @@
+' Replaces the maker's library Ixtavex (Ixtavex.Common.Idioma) for this program, written from its callers.
 Namespace Ixtavex.Common.Idioma
 
     ''' <summary>

@@ -1,3 +1,4 @@
+' Replaces the maker's library Ixtavex (Ixtavex.Common.Mail) for this program, written from its callers: SMTP through System.Net.Mail.
 Namespace Ixtavex.Common.Mail
 
     ''' <summary>

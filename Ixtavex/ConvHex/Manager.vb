@@ -1,3 +1,4 @@
+' Replaces the maker's library Ixtavex (ConvHex) for this program, written from its callers.
 Namespace ConvHex
 
     ''' <summary>

@@ -1,3 +1,4 @@
+' Replaces the maker's library Ixtavex (Ixtavex.Encrypt) for this program, written from its callers.
 Namespace Ixtavex.Encrypt
 
     Public Class SHA1

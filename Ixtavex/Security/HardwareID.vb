@@ -1,3 +1,4 @@
+' Replaces the maker's library Ixtavex (Ixtavex.Security.HardwareID) for this program, written from its callers.
 Namespace Ixtavex.Security
 
     ''' <summary>
