@@ -495,7 +495,7 @@ Public Class FilesJobsTests
         Cfg.Path_LogFTP = Folder("log8")
         Dim user As String = FtpUser("clave")
         ' The fleet, as its maintenance form creates it, and the driver in it.
-        Dim fleet As DigitalData.Dominio.Flota = DigitalData.Dominio.Flota.CreateNew("Flota " & d.Plate, True, DigitalData.Dominio.Contacto.NINGUNO, "localhost", user, Encrypted("clave"), True, _
+        Dim fleet As DigitalData.Dominio.Flota = DigitalData.Dominio.Flota.CreateNew("Flota " & d.Plate, True, DigitalData.Dominio.Contacto.NINGUNO, "127.0.0.1", user, Encrypted("clave"), True, _
             String.Empty, String.Empty, String.Empty, 0, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty)
         Assert.NotNull(fleet)
         Scalar("UPDATE DTXOF SET IdFlota=@p0 WHERE Id=@p1", fleet.Id, IdXof(d))
