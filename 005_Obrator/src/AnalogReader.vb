@@ -41,7 +41,7 @@ Public Class AnalogReader
 #Region "Variables de instancia"
 
     ''' <summary>
-    ''' The port is read on a thread of its own (OpenChannel), so ActivityReceived handlers and the
+    ''' SerialPort raises DataReceived on a secondary thread, so ActivityReceived handlers and the
     ''' m_initialized update also run off the UI thread.
     ''' </summary>
     Private WithEvents sp As SerialPort
@@ -143,7 +143,7 @@ Public Class AnalogReader
         ' leer de nuevo el disco analogico
         Dim idConfig As Integer = 0
         ' The bound is 2*5*2*4*64 = 5120 port settings, one per stop bits, parity, data bits, baud
-        ' rate and port. The loop ends early only when a reply on the reading thread sets
+        ' rate and port. The loop ends early only when a reply on the DataReceived thread sets
         ' m_initialized, so a reader that never answers costs a full scan.
         While idConfig < (2 * 5 * 2 * 4 * 64) AndAlso Not Initialized
             setNewPortConfiguration(idConfig)
@@ -167,7 +167,7 @@ Public Class AnalogReader
             ' moves on to the next setting.
             sp.Open()
             sp.DtrEnable = True
-            ' Mono's SerialPort raises no DataReceived: this thread reads the data until the port closes.
+            ' Mono's SerialPort raises no DataReceived: there this thread reads the data until the port closes.
             Dim reading As New Threading.Thread(Sub()
                                                     Try
                                                         While sp.IsOpen
@@ -178,7 +178,7 @@ Public Class AnalogReader
                                                     End Try
                                                 End Sub)
             reading.IsBackground = True
-            reading.Start()
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then reading.Start()
             ' This wait gives the reader time to answer before AutoConfigure checks Initialized
             ' again.
             Threading.Thread.Sleep(100)
@@ -249,7 +249,7 @@ Public Class AnalogReader
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub _port_DataReceived(ByVal sender As Object, ByVal e As SerialDataReceivedEventArgs)
+    Private Sub _port_DataReceived(ByVal sender As Object, ByVal e As SerialDataReceivedEventArgs) Handles sp.DataReceived
         ReadData()
     End Sub
 
@@ -377,7 +377,7 @@ Public Class AnalogReader
     Private Sub ReadData()
         If sp.BytesToRead > 0 Then
             Try
-                ' Each pass of the reading thread reads at most one CR-terminated line, and a line that
+                ' Each DataReceived event reads at most one CR-terminated line, and a line that
                 ' takes longer than ReadTimeout to arrive is dropped.
                 Me.ProcessMessage(sp.ReadLine())
             Catch ex As System.Reflection.TargetInvocationException
