@@ -2580,7 +2580,7 @@ Public Class AnalizeFileDC
     End Sub
 
     ''' <summary>
-    ''' Faults and events are both added with the Fault category.
+    ''' Faults are added with the Fault category and events with the Event category.
     ''' </summary>
     Private Shared Function wf_Faults(oFileDC As FileCard, ByRef oRet As AnalizeFileDC) As Boolean
         Dim oFaultEvent As Dictionary.EventFaultRecord
