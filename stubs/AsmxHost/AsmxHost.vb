@@ -42,7 +42,6 @@ Public Class AsmxHost
     Public Sub Listen(ByVal _port As Integer)
         Dim listener As New HttpListener()
         listener.Prefixes.Add(String.Format("http://localhost:{0}/", _port))
-        listener.Prefixes.Add(String.Format("http://127.0.0.1:{0}/", _port))
         listener.Start()
         AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() listener.Close()
         Dim loopThread As New Threading.Thread(
