@@ -293,7 +293,7 @@ Public Class AdminJobsTests
 
                 ' The remote FTP server answers with the right user and refuses a wrong password.
                 ProgramHarness.Field(Of CheckEdit)(frm, "iCheckDescarregaRemotaToProfessional").Checked = True
-                Ed(frm, "iServerFTPIPRecepcioDescRemota").Text = "127.0.0.1"
+                Ed(frm, "iServerFTPIPRecepcioDescRemota").Text = "localhost"
                 Ed(frm, "iServerFTPPortRecepcioDescRemota").EditValue = 2121
                 Ed(frm, "iServerFTPUsuariRecepcioDescRemota").Text = "obrator"
                 Ed(frm, "iServerFTPContrasenyaRecepcioDescRemota").Text = "mala"
@@ -303,7 +303,7 @@ Public Class AdminJobsTests
                 ProgramHarness.Raise(frm, "iBtnVerificarFTPRecepcioAnalyze_Click")
                 Assert.Equal(Res.resParametrosGenerales.VerificacionOk, Dialogs.Texts.Last)
                 ProgramHarness.Field(Of CheckEdit)(frm, "iCheckDescarregaRemotaToProfessional").Checked = False
-                Ed(frm, "iServerFTPIPEnviamentDescRemota").Text = "127.0.0.1"
+                Ed(frm, "iServerFTPIPEnviamentDescRemota").Text = "localhost"
                 Ed(frm, "iServerFTPPortEnviamentDescRemota").EditValue = 2121
                 Ed(frm, "iServerFTPUsuariEnviamentDescRemota").Text = "obrator"
                 Ed(frm, "iServerFTPContrasenyaEnviamentDescRemota").Text = "obrator"
@@ -592,7 +592,7 @@ Public Class AdminJobsTests
 
     ' A driver whose card was last downloaded 60 days ago, reachable by phone and e-mail.
     Private Shared Sub InsertDriver(ByVal phone As String, ByVal mail As String)
-        Using cn As New MySql.Data.MySqlClient.MySqlConnection("Server=127.0.0.1;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None;Database=" & ProgramHarness.DbName)
+        Using cn As New MySql.Data.MySqlClient.MySqlConnection("Server=localhost;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None;Database=" & ProgramHarness.DbName)
             cn.Open()
             Dim sql As String = "INSERT INTO DTXOF (Id, IdORG, IdFlota, CountryCode, EquipmentType, CardNumber14, Surname, FirstNames, BirthDate, ExpireDate, " &
                 "CompanyInDate, CompanyOutDate, CreateByCompanyYN, CreateDate, CreateIdUSU, LastTransferDate, EnvioAvisosYN, UseFlotaContactYN, CountryPhoneId, PhoneNumber, EMail) " &
