@@ -1,5 +1,4 @@
 Imports System.Security.Cryptography
-Imports Mono.Security.Cryptography
 Imports System.Security
 
 Namespace FileTGD
@@ -56,7 +55,6 @@ Namespace FileTGD
 			Dim nHash As Integer
 			Dim MHash As Byte()
 			Dim rsaKey As RSAParameters
-			Dim rsaDES As RSAManaged
 			Dim vDescifrado As Byte()
 			Dim vCompare As Byte()
 
@@ -82,13 +80,10 @@ Namespace FileTGD
 			rsaKey.Exponent = m_CertPK.Exponent
 			rsaKey.Modulus = m_CertPK.Modulus
 
-			rsaDES = New RSAManaged()
-			rsaDES.ImportParameters(rsaKey)
-
 			' The public-key operation on the signature recovers the signed block, and the SHA-1
 			' digest sits in its last nHash bytes. Example: for a 128-byte block those are bytes
 			' 108 to 127.
-			vDescifrado = rsaDES.EncryptValue(vFirma)
+			vDescifrado = wf_PublicOperation(rsaKey, vFirma)
 
 			' A block no longer than the hash has nothing in front of the digest, so it is
 			' rejected.
@@ -148,7 +143,6 @@ Namespace FileTGD
 
 			Dim nHashCalc As Byte()
 			Dim rsaKey As RSAParameters
-			Dim rsaDES As RSAManaged
 			Dim sha1 As System.Security.Cryptography.SHA1CryptoServiceProvider
 
 			Dim newPK As CertificationPK
@@ -171,16 +165,14 @@ Namespace FileTGD
 			End If
 
 			' Obtener RSA manager con la clave asociada
-			rsaDES = New RSAManaged()
 			rsaKey = New RSAParameters
 			rsaKey.Exponent = OriginalCertificationPK.Exponent
 			rsaKey.Modulus = OriginalCertificationPK.Modulus
-			rsaDES.ImportParameters(rsaKey)
 
 			' Obtener el hash descifrado de la firma
 			ReDim vDescifrado(127)
 
-			vDescifrado = rsaDES.EncryptValue(vFirma)
+			vDescifrado = wf_PublicOperation(rsaKey, vFirma)
 
 			' Primer byte 6A
 			' 106 siguientes bytes son datos
@@ -223,6 +215,29 @@ Namespace FileTGD
 			' Resultado
 			wf_GetCertificationPK = newPK
 
+		End Function
+
+		''' <summary>
+		''' Raw RSA public operation, value ^ exponent mod modulus, all big-endian, the result padded
+		''' to the modulus length. A zero modulus (no key) recovers nothing: all zero bytes.
+		''' </summary>
+		Private Shared Function wf_PublicOperation(ByVal _Key As RSAParameters, ByVal _Value As Byte()) As Byte()
+			Dim nModulus As System.Numerics.BigInteger = wf_ToBigInteger(_Key.Modulus)
+			Dim vResult(_Key.Modulus.Length - 1) As Byte
+			If nModulus.IsZero Then Return vResult
+			Dim vBytes As Byte() = System.Numerics.BigInteger.ModPow(wf_ToBigInteger(_Value), wf_ToBigInteger(_Key.Exponent), nModulus).ToByteArray()
+			' ToByteArray is little-endian and may carry a trailing sign byte.
+			For i As Integer = 0 To Math.Min(vBytes.Length, vResult.Length) - 1
+				vResult(vResult.Length - 1 - i) = vBytes(i)
+			Next
+			Return vResult
+		End Function
+		Private Shared Function wf_ToBigInteger(ByVal _BigEndian As Byte()) As System.Numerics.BigInteger
+			Dim vLittle(_BigEndian.Length) As Byte
+			For i As Integer = 0 To _BigEndian.Length - 1
+				vLittle(i) = _BigEndian(_BigEndian.Length - 1 - i)
+			Next
+			Return New System.Numerics.BigInteger(vLittle)
 		End Function
 
 		''' <summary>
