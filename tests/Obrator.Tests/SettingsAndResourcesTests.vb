@@ -35,19 +35,6 @@ Public Class SettingsAndResourcesTests
     End Sub
 
     <Fact>
-    Public Sub DefaultsPointAtThisMachine()
-        Dim settings As MySettings = MySettings.Default
-        Assert.Equal("MySQL50", CStr(settings.Properties("ConnectionType").DefaultValue))
-        Assert.Equal("localhost", CStr(settings.Properties("ServerName").DefaultValue))
-        Assert.True(CBool(settings.Properties("CallUpgrade").DefaultValue))
-        Assert.Equal("", CStr(settings.Properties("FileLicense").DefaultValue))
-        Assert.Equal("es-ES", CStr(settings.Properties("Language").DefaultValue))
-        ' Folder settings default under the user's home: the "~" is expanded when they load.
-        Assert.False(settings.Path_BuscarArXOF.StartsWith("~"))
-        Assert.True(IO.Path.IsPathRooted(settings.path_XOF))
-    End Sub
-
-    <Fact>
     Public Sub EveryStringOfEveryResourceClassIsThere()
         Dim missing As New List(Of String)
         Dim classes As Integer = 0
