@@ -75,6 +75,22 @@ Public Class DeviceTests
         End Using
     End Function
 
+    ''' <summary>
+    ''' The driver's one disc of the day, read back as the program reads discs: its vehicle, kms, minutes
+    ''' (driving, work, pause, availability) and its activities with their start.
+    ''' </summary>
+    Private Shared Function SavedDisc(ByVal _IdXof As Integer, ByVal _Day As Date) As String()
+        Dim user As Global.DigitalData.UserInfo = App.GetInstance().User
+        Dim all As Global.DigitalData.Dominio.Flota = Global.DigitalData.Dominio.Flota.TODAS
+        Dim d As Global.DigitalData.Reports.Disk = Global.DigitalData.Reports.DiskCollection.DoRead(user, False, _Day, _Day, all, _IdXof, all, -1).Cast(Of Global.DigitalData.Reports.Disk).Single()
+        Dim found As New List(Of String) From {"vehicle " & d.IdVEH, "kms " & d.BeginKms & "-" & d.EndKms,
+            "minutes " & d.TotalMinutesDrive & " " & d.TotalMinutesWork & " " & d.TotalMinutesPause & " " & d.TotalMinutesAvailable}
+        For Each a As Global.DigitalData.Reports.Activitat In Global.DigitalData.Reports.ActivitatCollection.DoRead(user, d.Id)
+            found.Add(CInt(a.IdActivitat) & " " & a.HoraInici.ToString("HH:mm"))
+        Next
+        Return found.ToArray()
+    End Function
+
     <Fact>
     Public Sub AScannedPageIsReadIntoTheActivitiesOfItsDiscAndSaved()
         ProgramHarness.Start()
@@ -156,6 +172,15 @@ Public Class DeviceTests
                 Assert.Equal({"DiskStart 0 0", "Drive 0 135", "Pause 135 45", "Work 180 60", "Availability 240 30", "DiskEnd 271 1"},
                              read.Select(Function(e) e.ActivityType.ToString() & " " & (e.StartTime - start).TotalMinutes & " " & e.Duration.TotalMinutes))
                 Assert.Empty(Dialogs.Texts)
+                ' Grabar, as the form is used: asked, saved, told.
+                ProgramHarness.Raise(frm, "btnGrabarClick")
+                Assert.Equal({Obrator.My.Resources.resDiscosAnalogicos.Question_GrabarDisco, Obrator.My.Resources.resDiscosAnalogicos.Message_DiscoGrabado}, Dialogs.Texts)
+                ' The availability runs to the disc's end, a minute after it (the reader adds that minute).
+                Dim act As Func(Of Global.DigitalTacho.FileTGD.Dictionary.eActivitatInfo, String, String) = Function(k, t) CInt(k) & " " & t
+                Assert.Equal({"vehicle " & ids(1), "kms 100000-100250", "minutes 135 60 45 31",
+                              act(Global.DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Conduccion, "06:30"), act(Global.DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Pausa, "08:45"),
+                              act(Global.DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Trabajo, "09:30"), act(Global.DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Disponible, "10:30")},
+                             SavedDisc(ids(0), New Date(2024, 6, 10)))
             End Using
         Finally
             Obrator.My.MySettings.Default.Serial_PortName = previous
