@@ -196,7 +196,45 @@ Public Class AnalysisJobsTests
             F.Raise(frm, "btnOk_Click")
             Assert.DoesNotContain(chart.Series(0).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint), Function(p) CStr(p.Argument) = Plate)
         End Using
+
+        ' A fleet of its own with 27 vehicles and no downloads: pages of 25 rows, by plate.
+        Dim plates As String() = NewFleetOfVehicles("J11 FLOTA PAGINAS", "ZZ11P", 27)
+        Using frm As Obrator.frmDatosDescargados = Open(New Obrator.frmDatosDescargados)
+            F.Field(Of DevExpress.XtraEditors.RadioGroup)(frm, "iTipo").SelectedIndex = 1
+            SetValue(frm, "iFlota", CInt(AnalysisData.Scalar("SELECT Id FROM DTFLOTA WHERE Name=@p", "J11 FLOTA PAGINAS")))
+            SetValue(frm, "iFechaFinal", Last.AddDays(10))
+            Dim chart As DevExpress.XtraCharts.ChartControl = F.Field(Of DevExpress.XtraCharts.ChartControl)(frm, "grafico")
+            Dim shownRows As Func(Of String()) = Function() chart.Series(1).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Select(Function(p) CStr(p.Argument)).ToArray()
+            F.Raise(frm, "btnOk_Click")
+            Assert.Equal(plates.Take(25), shownRows())
+            F.Raise(frm, "btnDown_Click")
+            Assert.Equal(plates.Skip(25), shownRows())
+            F.Raise(frm, "btnDown_Click")
+            Assert.Equal(plates.Skip(25), shownRows())
+            F.Raise(frm, "btnUp_Click")
+            Assert.Equal(plates.Take(25), shownRows())
+            Assert.Empty(chart.Series(0).Points)
+        End Using
     End Sub
+
+    ''' <summary>A new fleet (as mantFlotas creates one) and its digital vehicles (as mantVehiculos saves them); their plates in order.</summary>
+    Private Shared Function NewFleetOfVehicles(ByVal name As String, ByVal prefix As String, ByVal count As Integer) As String()
+        Dim fleet As DigitalData.Dominio.Flota = DigitalData.Dominio.Flota.CreateNew(name, True, DigitalData.Dominio.Contacto.NINGUNO)
+        DigitalData.Dominio.Flota.Cache.Refresh()
+        Dim plates As New List(Of String)
+        For i As Integer = 1 To count
+            Dim vehicle As New DigitalData.Dominio.Vehiculo
+            vehicle.Matricula = prefix & i.ToString("00")
+            vehicle.CountryCode = 14
+            vehicle.IsDigital = True
+            vehicle.Flota = fleet
+            vehicle.CompanyInDate = New Date(2020, 1, 1)
+            vehicle.CompanyOutDate = New Date(2099, 12, 31)
+            Call New DigitalData.Repository.VehiculoRepository(Obrator.App.GetInstance.User).Save(vehicle)
+            plates.Add(vehicle.Matricula)
+        Next
+        Return plates.ToArray()
+    End Function
 
     <Fact>
     Public Sub J12_ActivitatsMensualsChartsTheDriversActivitiesAndPrintsThem()
