@@ -37,7 +37,7 @@ Public Module AnalysisData
         Global.DigitalData.Engine.ClearCache()
     End Sub
 
-    Private Sub Integrate(ByVal name As String, ByVal content As Byte())
+    Friend Sub Integrate(ByVal name As String, ByVal content As Byte())
         Dim msg As String = Nothing
         Dim result As Global.DigitalData.Dictionary.ProcessResult
         Global.DigitalData.Dominio.File.Integrate(TachoFiles.Save(name, content), False, Obrator.My.Settings.PermetIntegracioWithoutInfo, msg, result)
@@ -51,8 +51,11 @@ Public Module AnalysisData
         Return Replace(bytes, TachoFiles.Plate, Plate)
     End Function
 
-    Private Function Replace(ByVal bytes As Byte(), ByVal what As String, ByVal [with] As String) As Byte()
-        Dim a As Byte() = Text.Encoding.ASCII.GetBytes(what), b As Byte() = Text.Encoding.ASCII.GetBytes([with])
+    Friend Function Replace(ByVal bytes As Byte(), ByVal what As String, ByVal [with] As String) As Byte()
+        Return Replace(bytes, Text.Encoding.ASCII.GetBytes(what), Text.Encoding.ASCII.GetBytes([with]))
+    End Function
+
+    Friend Function Replace(ByVal bytes As Byte(), ByVal a As Byte(), ByVal b As Byte()) As Byte()
         For i As Integer = 0 To bytes.Length - a.Length
             Dim k As Integer = 0
             While k < a.Length AndAlso bytes(i + k) = a(k)

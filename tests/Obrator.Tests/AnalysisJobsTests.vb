@@ -397,8 +397,42 @@ Public Class AnalysisJobsTests
             Assert.Equal(405.0, pie.Points(0).Values(0))
             shown = Previews.Take(Sub() F.Raise(frm, "btnPrint_Click"))
             Assert.Contains(Plate, shown.Single().Rows)
+
+            ' A vehicle whose first day has no end on the driver's card: that day's end is
+            ' simulated, and its preview line lists the driver's incidents of the day.
+            Dim other As Integer = IncidentCard()
+            SetValue(frm, "iVehiculo", other)
+            F.Raise(frm, "btnOk_Click")
+            Dim view As DevExpress.XtraGrid.Views.Grid.GridView = F.Field(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "GridViewDies")
+            Dim lines As New List(Of String)
+            For h As Integer = 0 To view.RowCount - 1
+                Dim d As DigitalData.Reports.Disk = TryCast(view.GetRow(h), DigitalData.Reports.Disk)
+                If d Is Nothing Then Continue For
+                Dim e As New DevExpress.XtraGrid.Views.Grid.CalcPreviewTextEventArgs(h, d, "")
+                frm.GetType().GetMethod("GridView1_CalcPreviewText", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm, New Object() {view, e})
+                lines.Add(d.DateDisk.ToString("dd") & If(d.IsSimulateEndDate, " simulated ", " ") & e.PreviewText)
+            Next
+            ' The card's event of the first day (5: card inserted while driving, 10:00-10:05).
+            Dim insertedWhileDriving As String = DigitalData.Reports.Incidencia.GetTextosIncidencia()(5)
+            Assert.Equal({"10 simulated " & insertedWhileDriving & "(10:00-10:05)" & vbCrLf, "11 ", "12 "}, lines)
         End Using
     End Sub
+
+    ''' <summary>
+    ''' A driver card of another driver and vehicle whose first vehicle record has no end (nor an end
+    ''' place), integrated as the program integrates a download; the vehicle's id.
+    ''' </summary>
+    Private Shared Function IncidentCard() As Integer
+        Dim bytes As Byte() = TachoFiles.DriverCard(1)
+        bytes = AnalysisData.Replace(bytes, TachoFiles.CardNumber14, "55500044455566")
+        bytes = AnalysisData.Replace(bytes, TachoFiles.Surname, "RUIZ SANCHEZ")
+        bytes = AnalysisData.Replace(bytes, TachoFiles.Plate, "5555JSM")
+        Dim begin As Date = TachoFiles.Day(0).AddMinutes(TachoFiles.BeginMinute), [end] As Date = TachoFiles.Day(0).AddMinutes(TachoFiles.EndMinute)
+        bytes = AnalysisData.Replace(bytes, New TachoFiles.Writer().Time(begin).Time([end]).ToArray(), New TachoFiles.Writer().Time(begin).Zero(4).ToArray())
+        bytes = AnalysisData.Replace(bytes, New TachoFiles.Writer().Time([end]).U8(1).U8(TachoFiles.Spain).ToArray(), New TachoFiles.Writer().Time([end]).U8(0).U8(TachoFiles.Spain).ToArray())
+        AnalysisData.Integrate("C_5550004445556601_E_20240613_0800.TGD", bytes)
+        Return CInt(Scalar("SELECT Id FROM DTVEH WHERE Matricula=@p", "5555JSM"))
+    End Function
 
     Private Shared Function CellColour(ByVal frm As Form, ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal handle As Integer) As Color
         Dim column As DevExpress.XtraGrid.Columns.GridColumn = F.Field(Of DevExpress.XtraGrid.Columns.GridColumn)(frm, "colDataProximaDescarga")
