@@ -21,6 +21,7 @@ Public Class SmsTests
         Dim psi As New ProcessStartInfo("mono", """" & IO.Path.Combine(dir, "bin", "AsmxHost.exe") & """ 49851 """ & dir & """")
         psi.UseShellExecute = False
         psi.EnvironmentVariables("OBRATOR_DATA") = db.Folder
+        db.Config.SmsLogin = "cliente" & Guid.NewGuid.ToString("N").Substring(0, 8)
         server = Process.Start(psi)
         ' The part's setting, as a config file would give it (Mono reads no library config here).
         Dim settings As System.Configuration.ApplicationSettingsBase = CType(Type.GetType("DigitalData.My.MySettings, DigitalData").GetProperty("Default").GetValue(Nothing), System.Configuration.ApplicationSettingsBase)
