@@ -196,7 +196,45 @@ Public Class AnalysisJobsTests
             F.Raise(frm, "btnOk_Click")
             Assert.DoesNotContain(chart.Series(0).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint), Function(p) CStr(p.Argument) = Plate)
         End Using
+
+        ' A fleet of its own with 27 vehicles and no downloads: pages of 25 rows, by plate.
+        Dim plates As String() = NewFleetOfVehicles("J11 FLOTA PAGINAS", "ZZ11P", 27)
+        Using frm As Obrator.frmDatosDescargados = Open(New Obrator.frmDatosDescargados)
+            F.Field(Of DevExpress.XtraEditors.RadioGroup)(frm, "iTipo").SelectedIndex = 1
+            SetValue(frm, "iFlota", CInt(AnalysisData.Scalar("SELECT Id FROM DTFLOTA WHERE Name=@p", "J11 FLOTA PAGINAS")))
+            SetValue(frm, "iFechaFinal", Last.AddDays(10))
+            Dim chart As DevExpress.XtraCharts.ChartControl = F.Field(Of DevExpress.XtraCharts.ChartControl)(frm, "grafico")
+            Dim shownRows As Func(Of String()) = Function() chart.Series(1).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Select(Function(p) CStr(p.Argument)).ToArray()
+            F.Raise(frm, "btnOk_Click")
+            Assert.Equal(plates.Take(25), shownRows())
+            F.Raise(frm, "btnDown_Click")
+            Assert.Equal(plates.Skip(25), shownRows())
+            F.Raise(frm, "btnDown_Click")
+            Assert.Equal(plates.Skip(25), shownRows())
+            F.Raise(frm, "btnUp_Click")
+            Assert.Equal(plates.Take(25), shownRows())
+            Assert.Empty(chart.Series(0).Points)
+        End Using
     End Sub
+
+    ''' <summary>A new fleet (as mantFlotas creates one) and its digital vehicles (as mantVehiculos saves them); their plates in order.</summary>
+    Private Shared Function NewFleetOfVehicles(ByVal name As String, ByVal prefix As String, ByVal count As Integer) As String()
+        Dim fleet As DigitalData.Dominio.Flota = DigitalData.Dominio.Flota.CreateNew(name, True, DigitalData.Dominio.Contacto.NINGUNO)
+        DigitalData.Dominio.Flota.Cache.Refresh()
+        Dim plates As New List(Of String)
+        For i As Integer = 1 To count
+            Dim vehicle As New DigitalData.Dominio.Vehiculo
+            vehicle.Matricula = prefix & i.ToString("00")
+            vehicle.CountryCode = 14
+            vehicle.IsDigital = True
+            vehicle.Flota = fleet
+            vehicle.CompanyInDate = New Date(2020, 1, 1)
+            vehicle.CompanyOutDate = New Date(2099, 12, 31)
+            Call New DigitalData.Repository.VehiculoRepository(Obrator.App.GetInstance.User).Save(vehicle)
+            plates.Add(vehicle.Matricula)
+        Next
+        Return plates.ToArray()
+    End Function
 
     <Fact>
     Public Sub J12_ActivitatsMensualsChartsTheDriversActivitiesAndPrintsThem()
@@ -359,8 +397,42 @@ Public Class AnalysisJobsTests
             Assert.Equal(405.0, pie.Points(0).Values(0))
             shown = Previews.Take(Sub() F.Raise(frm, "btnPrint_Click"))
             Assert.Contains(Plate, shown.Single().Rows)
+
+            ' A vehicle whose first day has no end on the driver's card: that day's end is
+            ' simulated, and its preview line lists the driver's incidents of the day.
+            Dim other As Integer = IncidentCard()
+            SetValue(frm, "iVehiculo", other)
+            F.Raise(frm, "btnOk_Click")
+            Dim view As DevExpress.XtraGrid.Views.Grid.GridView = F.Field(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "GridViewDies")
+            Dim lines As New List(Of String)
+            For h As Integer = 0 To view.RowCount - 1
+                Dim d As DigitalData.Reports.Disk = TryCast(view.GetRow(h), DigitalData.Reports.Disk)
+                If d Is Nothing Then Continue For
+                Dim e As New DevExpress.XtraGrid.Views.Grid.CalcPreviewTextEventArgs(h, d, "")
+                frm.GetType().GetMethod("GridView1_CalcPreviewText", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm, New Object() {view, e})
+                lines.Add(d.DateDisk.ToString("dd") & If(d.IsSimulateEndDate, " simulated ", " ") & e.PreviewText)
+            Next
+            ' The card's event of the first day (5: card inserted while driving, 10:00-10:05).
+            Dim insertedWhileDriving As String = DigitalData.Reports.Incidencia.GetTextosIncidencia()(5)
+            Assert.Equal({"10 simulated " & insertedWhileDriving & "(10:00-10:05)" & vbCrLf, "11 ", "12 "}, lines)
         End Using
     End Sub
+
+    ''' <summary>
+    ''' A driver card of another driver and vehicle whose first vehicle record has no end (nor an end
+    ''' place), integrated as the program integrates a download; the vehicle's id.
+    ''' </summary>
+    Private Shared Function IncidentCard() As Integer
+        Dim bytes As Byte() = TachoFiles.DriverCard(1)
+        bytes = AnalysisData.Replace(bytes, TachoFiles.CardNumber14, "55500044455566")
+        bytes = AnalysisData.Replace(bytes, TachoFiles.Surname, "RUIZ SANCHEZ")
+        bytes = AnalysisData.Replace(bytes, TachoFiles.Plate, "5555JSM")
+        Dim begin As Date = TachoFiles.Day(0).AddMinutes(TachoFiles.BeginMinute), [end] As Date = TachoFiles.Day(0).AddMinutes(TachoFiles.EndMinute)
+        bytes = AnalysisData.Replace(bytes, New TachoFiles.Writer().Time(begin).Time([end]).ToArray(), New TachoFiles.Writer().Time(begin).Zero(4).ToArray())
+        bytes = AnalysisData.Replace(bytes, New TachoFiles.Writer().Time([end]).U8(1).U8(TachoFiles.Spain).ToArray(), New TachoFiles.Writer().Time([end]).U8(0).U8(TachoFiles.Spain).ToArray())
+        AnalysisData.Integrate("C_5550004445556601_E_20240613_0800.TGD", bytes)
+        Return CInt(Scalar("SELECT Id FROM DTVEH WHERE Matricula=@p", "5555JSM"))
+    End Function
 
     Private Shared Function CellColour(ByVal frm As Form, ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal handle As Integer) As Color
         Dim column As DevExpress.XtraGrid.Columns.GridColumn = F.Field(Of DevExpress.XtraGrid.Columns.GridColumn)(frm, "colDataProximaDescarga")

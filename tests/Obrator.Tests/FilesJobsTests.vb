@@ -51,8 +51,13 @@ Public Class FilesJobsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' The remote-download sending server stays off for the tests of other classes that follow.
-        Cfg.ActiveProfessionalToDescarregaRemota = False
+        ' The sending options go back off, as other tests of the run expect them.
+        With Cfg
+            .ActiveMultiplesFTP = False
+            .PermitirEnvioObratorWeb = False
+            .EnvioAutomaticoObratorWeb = False
+            .ActiveProfessionalToDescarregaRemota = False
+        End With
         Assert.Empty(m_Errors)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().Name = "PrintPreviewFormEx" Then f.Close()
@@ -117,7 +122,7 @@ Public Class FilesJobsTests
     End Function
 
     Private Shared Function Scalar(ByVal sql As String, ParamArray values As Object()) As Object
-        Using cn As New MySql.Data.MySqlClient.MySqlConnection("Server=127.0.0.1;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None;Database=" & ProgramHarness.DbName)
+        Using cn As New MySql.Data.MySqlClient.MySqlConnection("Server=localhost;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None;Database=" & ProgramHarness.DbName)
             cn.Open()
             Using cmd As New MySql.Data.MySqlClient.MySqlCommand(sql, cn)
                 For i As Integer = 0 To values.Length - 1
@@ -221,7 +226,7 @@ Public Class FilesJobsTests
         Dim ftpDir As String = FtpFolder()
         With Cfg
             .ActiveProfessionalToDescarregaRemota = True
-            .ServerFTPIPEnviamentDescRemota = "127.0.0.1"
+            .ServerFTPIPEnviamentDescRemota = "localhost"
             .ServerFTPPortEnviamentDescRemota = 2121
             .ServerFTPUsuariEnviamentDescRemota = "obrator"
             .ServerFTPContrasenyaEnviamentDescRemota = Encrypted(password)
@@ -259,7 +264,7 @@ Public Class FilesJobsTests
 
     Private Shared Function Answers(ByVal port As Integer) As Boolean
         Try
-            Using c As New System.Net.Sockets.TcpClient("127.0.0.1", port)
+            Using c As New System.Net.Sockets.TcpClient("localhost", port)
             End Using
             Return True
         Catch
@@ -540,7 +545,7 @@ Public Class FilesJobsTests
         Dim destination As String = Folder("received")
         With Cfg
             .ActiveDescarregaRemotaToProfessional = True
-            .ServerFTPIPRecepcioDescRemota = "127.0.0.1"
+            .ServerFTPIPRecepcioDescRemota = "localhost"
             .ServerFTPPortRecepcioDescRemota = 2121
             .ServerFTPUsuariRecepcioDescRemota = "obrator"
             .ServerFTPContrasenyaRecepcioDescRemota = Encrypted("obrator")
