@@ -467,6 +467,20 @@ Namespace DevExpress.XtraEditors
             Return New ListBox
         End Function
 
+        ''' <summary>
+        ''' A list bound before it was on a form binds again once it is there: Mono raises no
+        ''' BindingContextChanged down the controls when their container joins a form.
+        ''' </summary>
+        Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            EnsureBound()
+        End Sub
+
+        Private Sub EnsureBound()
+            If List.DataSource Is Nothing OrElse List.Items.Count > 0 OrElse FindForm() Is Nothing Then Return
+            List.BindingContext = FindForm().BindingContext
+        End Sub
+
         Protected Overrides Sub OnAppearanceChanged()
             MyBase.OnAppearanceChanged()
             If List IsNot Nothing Then Appearance.ApplyTo(List)
@@ -524,6 +538,7 @@ Namespace DevExpress.XtraEditors
         End Property
 
         Public Sub SetSelected(ByVal index As Integer, ByVal value As Boolean)
+            EnsureBound()
             List.SetSelected(index, value)
         End Sub
 

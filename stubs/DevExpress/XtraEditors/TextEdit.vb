@@ -287,6 +287,8 @@ Namespace DevExpress.XtraEditors
         Public Sub New()
             Box.Multiline = True
             Box.AcceptsReturn = True
+            ' Mono gives the text box one line's height when its window is made: it fills the editor again.
+            AddHandler Box.HandleCreated, Sub(s, e) PerformLayout()
             Height = 60
             OnPropertiesChanged()
         End Sub
