@@ -10,6 +10,11 @@ Namespace My
             Dim _home As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.UserProfile)
 
             For Each _prop As System.Configuration.SettingsProperty In Me.Properties
+                ' Mono keeps no serialized value for a setting that holds its default, and
+                ' Config.ToPlainText sends serialized values to the server: give it the default's.
+                Dim _pv As System.Configuration.SettingsPropertyValue = Me.PropertyValues(_prop.Name)
+                Dim _read As Object = _pv.PropertyValue
+                If _pv.UsingDefaultValue Then _pv.SerializedValue = _prop.DefaultValue
                 If _prop.PropertyType IsNot GetType(String) Then Continue For
                 If Not _prop.Attributes.ContainsKey(GetType(System.Configuration.UserScopedSettingAttribute)) Then Continue For
 
@@ -28,6 +33,8 @@ Namespace My
         Public Overrides Sub Save()
             For Each _prop As System.Configuration.SettingsProperty In Me.Properties
                 If Not _prop.Attributes.ContainsKey(GetType(System.Configuration.UserScopedSettingAttribute)) Then Continue For
+                ' Config.FromPlainText puts the text of a value in its place: it is turned back into the value.
+                If TypeOf Me(_prop.Name) Is String AndAlso _prop.PropertyType IsNot GetType(String) Then Me(_prop.Name) = System.ComponentModel.TypeDescriptor.GetConverter(_prop.PropertyType).ConvertFromInvariantString(CStr(Me(_prop.Name))) : Continue For
                 Me(_prop.Name) = Me(_prop.Name)
             Next
             MyBase.Save()
