@@ -307,22 +307,18 @@ Namespace DevExpress.XtraLayout
         End Sub
     End Class
 
+    ''' <summary>Empty space; with TextVisible it shows its text, as a label item does.</summary>
     Public Class EmptySpaceItem
-        Inherits BaseLayoutItem
-
-        Public Sub New()
-            TextVisible = False
-        End Sub
-    End Class
-
-    Public Class SimpleLabelItem
         Inherits BaseLayoutItem
 
         Friend Caption As Label
 
-        Public Property ImageAlignment As ContentAlignment
+        Public Sub New()
+            TextVisible = False
+        End Sub
 
         Friend Overrides Sub Arrange(ByVal layout As LayoutControl, ByVal host As Control, ByVal designRect As Rectangle, ByVal visible As Boolean, ByVal enabled As Boolean)
+            If Caption Is Nothing AndAlso Not TextVisible Then Return
             If Caption Is Nothing Then Caption = New Label With {.AutoSize = False, .TextAlign = ContentAlignment.MiddleLeft, .UseMnemonic = False}
             If Caption.Parent IsNot host Then host.Controls.Add(Caption)
             Caption.Text = Text
@@ -330,6 +326,16 @@ Namespace DevExpress.XtraLayout
             Caption.Bounds = layout.Scale(designRect)
             Caption.Visible = visible AndAlso TextVisible
         End Sub
+    End Class
+
+    Public Class SimpleLabelItem
+        Inherits EmptySpaceItem
+
+        Public Sub New()
+            TextVisible = True
+        End Sub
+
+        Public Property ImageAlignment As ContentAlignment
     End Class
 
     ''' <summary>A bar between items; dragging it moves the edge the items on both sides share.</summary>
