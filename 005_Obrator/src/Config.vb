@@ -479,6 +479,9 @@ Public Class Config
                             Case Ixtavex.DB.eConnectionType.SQLServer.ToString
                                 My.Settings.ConnectionType = Ixtavex.DB.eConnectionType.SQLServer
 
+                            Case Ixtavex.DB.eConnectionType.MySQL50.ToString
+                                My.Settings.ConnectionType = Ixtavex.DB.eConnectionType.MySQL50
+
                             Case Else
                                 My.Settings.ConnectionType = Ixtavex.DB.eConnectionType.None
 

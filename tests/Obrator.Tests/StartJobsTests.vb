@@ -55,7 +55,6 @@ Public Class StartJobsTests
         Dim s As MySettings = MySettings.Default
         Dim previous As String = s.LastImportFolder
         Dim previousLicense As String = s.FileLicense
-        ' Config.FromPlainText knows only the ADO, ODBC and SQLServer kinds by name; others come back as None.
         Dim previousConnection As Ixtavex.DB.eConnectionType = s.ConnectionType
         Dim value As String = "/tmp/obrator-t-start-" & Guid.NewGuid.ToString("N")
         Try
@@ -72,6 +71,7 @@ Public Class StartJobsTests
             Assert.Equal(2525, s.Incidencia_Port)
             Assert.Equal(Drawing.Color.Firebrick, s.Color_Drive)
             Assert.Equal("es-ES", s.Language)
+            Assert.Equal(previousConnection, s.ConnectionType)
         Finally
             s.LastImportFolder = previous
             s.FileLicense = previousLicense
