@@ -41,7 +41,7 @@ Public Class AnalogReader
 #Region "Variables de instancia"
 
     ''' <summary>
-    ''' The port is read on a thread of its own (OpenChannel), so ActivityReceived handlers and the
+    ''' SerialPort raises DataReceived on a secondary thread, so ActivityReceived handlers and the
     ''' m_initialized update also run off the UI thread.
     ''' </summary>
     Private WithEvents sp As SerialPort
@@ -167,7 +167,7 @@ Public Class AnalogReader
             ' moves on to the next setting.
             sp.Open()
             sp.DtrEnable = True
-            ' Mono's SerialPort raises no DataReceived: this thread reads the data until the port closes.
+            ' Mono's SerialPort raises no DataReceived: there this thread reads the data until the port closes.
             Dim reading As New Threading.Thread(Sub()
                                                     Try
                                                         While sp.IsOpen
@@ -178,7 +178,7 @@ Public Class AnalogReader
                                                     End Try
                                                 End Sub)
             reading.IsBackground = True
-            reading.Start()
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then reading.Start()
             ' This wait gives the reader time to answer before AutoConfigure checks Initialized
             ' again.
             Threading.Thread.Sleep(100)
@@ -249,7 +249,7 @@ Public Class AnalogReader
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub _port_DataReceived(ByVal sender As Object, ByVal e As SerialDataReceivedEventArgs)
+    Private Sub _port_DataReceived(ByVal sender As Object, ByVal e As SerialDataReceivedEventArgs) Handles sp.DataReceived
         ReadData()
     End Sub
 

@@ -3,7 +3,7 @@ Imports MySql.Data.MySqlClient
 
 ''' <summary>
 ''' Brings the program up as its start does, from behind the licence check: a database of its own
-''' on the shared MariaDB (127.0.0.1:3306), loaded with the base schema and upgraded by the
+''' on the shared MariaDB (localhost:3306), loaded with the base schema and upgraded by the
 ''' program's Migration to the version it requires; the settings point at it; App connects and
 ''' DigitalData.Engine runs on the program's own Config. One database serves the whole test run.
 ''' </summary>
@@ -22,12 +22,19 @@ Public Module ProgramHarness
     End Function
 
     Public Sub Start()
-        If m_Started Then Return
-        m_Started = True
+        ' The program's culture for every test (a test may have left another: the program's start sets it from the settings' language).
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
         Threading.Thread.CurrentThread.CurrentUICulture = Threading.Thread.CurrentThread.CurrentCulture
+        ' The settings point at the run's database on every test (a test may have reloaded them from the file).
+        Dim s As Obrator.My.MySettings = Obrator.My.MySettings.Default
+        s.DatabaseNameSQL = DbName
+        Dim work As String = IO.Path.Combine(IO.Path.GetTempPath(), DbName)
+        s.path_XOF = IO.Path.Combine(work, "xof")
+        s.path_VEH = IO.Path.Combine(work, "veh")
+        If m_Started Then Return
+        m_Started = True
 
-        Using cn As New MySqlConnection("Server=127.0.0.1;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None")
+        Using cn As New MySqlConnection("Server=localhost;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None")
             cn.Open()
             Using cmd As New MySqlCommand("DROP DATABASE IF EXISTS " & DbName & "; CREATE DATABASE " & DbName, cn)
                 cmd.ExecuteNonQuery()
@@ -37,12 +44,7 @@ Public Module ProgramHarness
             Call New MySqlScript(cn, schema).Execute()
         End Using
         AddHandler AppDomain.CurrentDomain.ProcessExit, AddressOf DropDatabase
-
-        Dim s As Obrator.My.MySettings = Obrator.My.MySettings.Default
-        s.DatabaseNameSQL = DbName
-        Dim work As String = IO.Path.Combine(IO.Path.GetTempPath(), DbName)
-        s.path_XOF = IO.Path.Combine(work, "xof")
-        s.path_VEH = IO.Path.Combine(work, "veh")
+        AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf DropDatabase
 
         Dim app As Obrator.App = Obrator.App.GetInstance()
         If Not app.IsDBConnected Then Throw New InvalidOperationException("The program did not connect to " & DbName)
@@ -58,7 +60,7 @@ Public Module ProgramHarness
 
     Private Sub DropDatabase(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            Using cn As New MySqlConnection("Server=127.0.0.1;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None")
+            Using cn As New MySqlConnection("Server=localhost;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None")
                 cn.Open()
                 Using cmd As New MySqlCommand("DROP DATABASE IF EXISTS " & DbName, cn)
                     cmd.ExecuteNonQuery()

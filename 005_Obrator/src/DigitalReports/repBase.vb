@@ -78,13 +78,20 @@ Namespace DigitalReports
         ''' A total over its group (or over the whole report): the caller binds the field and sets
         ''' Summary.Func; Sum is the default.
         ''' </summary>
-        Protected Shared Function Total(ByVal name As String, ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal running As SummaryRunning, Optional ByVal font As Font = Nothing) As XRLabel
+        Protected Shared Function Sumario(ByVal name As String, ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal running As SummaryRunning, Optional ByVal font As Font = Nothing) As XRLabel
             Dim lbl As XRLabel = Etiqueta(name, String.Empty, x, y, width, 18, If(font, FuenteCabecera))
             lbl.Summary.Running = running
             lbl.Summary.Func = SummaryFunc.Sum
             lbl.TextAlignment = TextAlignment.MiddleRight
             Return lbl
         End Function
+
+        ''' <summary>Totals of minutes that show as h:mm, as the lines' times beside them.</summary>
+        Protected Shared Sub EnHorasMinutos(ByVal ParamArray labels() As XRLabel)
+            For Each lbl As XRLabel In labels
+                AddHandler lbl.SummaryCalculated, Sub(sender As Object, e As TextFormatEventArgs) If e.Value IsNot Nothing Then e.Text = Common.Format_hhmm(CDbl(e.Value))
+            Next
+        End Sub
 
         ''' <summary>A box holding other controls, so that the caller can hide them together.</summary>
         Protected Shared Function Panel(ByVal name As String, ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer, ByVal ParamArray controls() As XRControl) As XRPanel

@@ -569,8 +569,9 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return GetValueCore(_rows(rowHandle), column, rowHandle)
         End Function
 
+        ''' <summary>The value of the row's field: through the column bound to it, else from the row itself.</summary>
         Public Function GetRowCellValue(rowHandle As Integer, fieldName As String) As Object
-            Dim c = _columns(fieldName)
+            Dim c = _columns.ColumnByFieldName(fieldName)
             If c IsNot Nothing Then Return GetRowCellValue(rowHandle, c)
             If rowHandle < 0 OrElse rowHandle >= _rows.Count Then Return Nothing
             Return GetFieldValue(_list(_rows(rowHandle)), fieldName)
@@ -703,10 +704,10 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return If(h < 0, InvalidRowHandle, h)
         End Function
 
-        ''' <summary>Rows shown (group rows and the data rows of expanded groups).</summary>
+        ''' <summary>Rows shown (group rows and the data rows of expanded groups), and the new item row when it shows.</summary>
         Public ReadOnly Property RowCount As Integer
             Get
-                Return _visible.Count
+                Return _visible.Count + If(GridControl IsNot Nothing AndAlso GridControl.MainView Is Me AndAlso GridControl.HasNewItemRow, 1, 0)
             End Get
         End Property
 

@@ -279,7 +279,7 @@ Namespace DevExpress.XtraGrid
             _syncing = True
             Try
                 Dim cols = v.VisibleColumns
-                Dim same = cols.Count = _gridColumns.Count
+                Dim same = cols.Count = _gridColumns.Count AndAlso cols.Count = _dgv.Columns.Count
                 If same Then
                     For i = 0 To cols.Count - 1
                         If cols(i) IsNot _gridColumns(i) OrElse Not SameKind(cols(i), _dgv.Columns(i)) Then same = False : Exit For
@@ -300,7 +300,7 @@ Namespace DevExpress.XtraGrid
                     Dim focused = v.FocusedRowHandle
                     If _dgv.IsCurrentCellInEditMode Then _dgv.CancelEdit()
                     _dgv.RowCount = 0
-                    If _dgv.Columns.Count > 0 Then _dgv.RowCount = v.RowCount + If(HasNewItemRow, 1, 0)
+                    If _dgv.Columns.Count > 0 Then _dgv.RowCount = v.RowCount
                     Dim gvp = TryCast(v, GridView)
                     Dim preview = gvp IsNot Nothing AndAlso gvp.OptionsView.ShowPreview
                     Dim lineH = _dgv.Font.Height
@@ -431,7 +431,7 @@ Namespace DevExpress.XtraGrid
                 End If
                 If c.OptionsColumn.FixedWidth OrElse Not c.OptionsColumn.AllowSize Then
                     dc.Resizable = DataGridViewTriState.False
-                    If gv.OptionsView.ColumnAutoWidth Then dc.AutoSizeMode = DataGridViewAutoSizeColumnMode.None : dc.Width = Math.Max(c.Width, 5)
+                    If gv.OptionsView.ColumnAutoWidth Then dc.AutoSizeMode = DataGridViewAutoSizeColumnMode.None : dc.Width = Math.Max(c.Width, dc.MinimumWidth)
                 End If
                 dc.ReadOnly = c.OptionsColumn.ReadOnly OrElse Not c.OptionsColumn.AllowEdit
                 Dim al = c.AppearanceCell.TextOptions.HAlignment
@@ -441,7 +441,7 @@ Namespace DevExpress.XtraGrid
         End Sub
 
         ''' <summary>An editable view with NewItemRowPosition shows an empty row under the others that adds a row when edited.</summary>
-        Private ReadOnly Property HasNewItemRow As Boolean
+        Friend ReadOnly Property HasNewItemRow As Boolean
             Get
                 Dim gv = GView
                 Return gv IsNot Nothing AndAlso gv.OptionsView.NewItemRowPosition <> NewItemRowPosition.None AndAlso gv.OptionsBehavior.Editable AndAlso _dataSource IsNot Nothing
@@ -449,7 +449,7 @@ Namespace DevExpress.XtraGrid
         End Property
 
         Private Function IsNewItemRow(rowIndex As Integer) As Boolean
-            Return HasNewItemRow AndAlso rowIndex = GView.RowCount
+            Return HasNewItemRow AndAlso rowIndex = GView.RowCount - 1
         End Function
 
         Friend Sub ShowFocusedRow(v As ColumnView)
