@@ -211,15 +211,27 @@ Public Class StartJobsTests
         Dim shown As String = Nothing
         Dim mailDir As String = IO.Path.Combine(DataDir, "mail")
         Dim before As New HashSet(Of String)(IO.Directory.GetFiles(mailDir))
-        Using w As New FormWatcher(Of Obrator.frmMailErrorAplicacion)(
-            Sub(f)
-                shown = ProgramHarness.Field(Of Control)(f, "iReport").Text
-                ProgramHarness.Field(Of DevExpress.XtraEditors.SimpleButton)(f, "btnOk").PerformClick()
-            End Sub)
+        ' The report dialog is answered as soon as it shows (another test class's watcher closes such dialogs unsent: it is paused).
+        Dim others As Timer = CType(GetType(FilesJobsTests).GetField("m_ErrorWatch", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic)?.GetValue(Nothing), Timer)
+        If others IsNot Nothing Then others.Stop()
+        Dim seen As Integer = 0
+        Dim idle As EventHandler = Sub()
+                                       For Each f As Obrator.frmMailErrorAplicacion In Application.OpenForms.OfType(Of Obrator.frmMailErrorAplicacion)().ToList()
+                                           If Not f.Visible OrElse shown IsNot Nothing Then Continue For
+                                           seen += 1
+                                           shown = ProgramHarness.Field(Of Control)(f, "iReport").Text
+                                           ProgramHarness.Field(Of DevExpress.XtraEditors.SimpleButton)(f, "btnOk").PerformClick()
+                                       Next
+                                   End Sub
+        AddHandler System.Windows.Forms.Application.Idle, idle
+        Try
             CallPrivate(New MyApplication(), "MyApplication_UnhandledException", Nothing,
                         New Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs(True, New InvalidOperationException(mark)))
-            Assert.Single(w.Seen)
-        End Using
+        Finally
+            RemoveHandler System.Windows.Forms.Application.Idle, idle
+            If others IsNot Nothing Then others.Start()
+        End Try
+        Assert.Equal(1, seen)
         Assert.Contains(mark, shown)
         Assert.Contains(MySettings.Default.HardwareId, shown)
         Assert.Equal(Obrator.My.Resources.ObratorLocal.MensajeExcepcion, Dialogs.Texts.Single)
