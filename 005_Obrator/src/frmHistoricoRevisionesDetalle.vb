@@ -1,6 +1,6 @@
 ''' <summary>
-''' Edits a revision already done: its date, kilometres and notes. The date and kilometres pass
-''' the same checks as when it was registered, against the other revisions of its vehicle.
+''' Edits a revision already done: its date, kilometres and notes, written back as entered (the
+''' master's list is reloaded after it closes).
 ''' </summary>
 Public Class frmHistoricoRevisionesDetalle
     Private wctl As New wCtlRevisiones(App.GetInstance.User)
