@@ -104,12 +104,12 @@ Namespace Reports
                 oQuery.Where.String &= " and %dtveh%.CreateByCompanyYN=@pCreateByCompanyYN"
                 oQuery.Where.AddParam("pCreateByCompanyYN", CByte(1))
             End If
-            ' Both date literals are written year first (01/01 either way), which every supported
-            ' server reads, MySQL/MariaDB included.
+            ' Both date literals are 01/01, so they read the same under day-first or month-first
+            ' date settings.
             If _WithWarningLock Then
                 oQuery.Where.String &= " and %dtveh%.Bastidor<>'' and %dtveh%.CreateByCompanyYN=1"
                 oQuery.Where.String &= " and %dtveh%.CompanyOutDate>=@pDate"
-                oQuery.Where.String &= " and (%dtveh%.CompanyInTimeLastLock<'1900-01-01' or %dtveh%.CompanyOutTimeLastLock<'2100-01-01')"
+                oQuery.Where.String &= " and (%dtveh%.CompanyInTimeLastLock<'01/01/1900' or %dtveh%.CompanyOutTimeLastLock<'01/01/2100')"
 
             End If
 
