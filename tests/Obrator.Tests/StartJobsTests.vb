@@ -57,6 +57,10 @@ Public Class StartJobsTests
         Dim previousLicense As String = s.FileLicense
         Dim previousConnection As Ixtavex.DB.eConnectionType = s.ConnectionType
         Dim value As String = "/tmp/obrator-t-start-" & Guid.NewGuid.ToString("N")
+        ' The service keeps one copy per machine, which ./start.sh restores: it gets back what it had.
+        Dim service As Object = Activator.CreateInstance(GetType(Obrator.App).Assembly.GetType("Obrator.net.cyteza.dt.DTService"))
+        Dim machine As String = Ixtavex.Security.HardwareID.GetComputerID("DPC")
+        Dim stored As String = CStr(service.GetSettingsContent(machine))
         Try
             s.LastImportFolder = value
             ' As the parameters' Accept does.
@@ -77,6 +81,7 @@ Public Class StartJobsTests
             s.FileLicense = previousLicense
             s.ConnectionType = previousConnection
             s.Save()
+            service.UpdateSettings(machine, If(stored, ""))
         End Try
     End Sub
 
