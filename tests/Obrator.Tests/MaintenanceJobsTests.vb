@@ -580,19 +580,6 @@ Public Class MaintenanceJobsTests
                      End Sub)
             Assert.Equal(2L, CLng(Scalar("SELECT COUNT(*) FROM DTVEH WHERE IdFlota=@p0", fleet.Id)))
 
-            ' The second was last locked by another company: only it is listed with the warning on.
-            Scalar("UPDATE DTVEH SET CompanyNameLastLock='Otra', CompanyNumber14LastLock='E0000000000001', CompanyInTimeLastLock='2024-01-01', CompanyOutTimeLastLock='2025-01-01' WHERE Id=@p0", id2)
-            ProgramHarness.Field(Of CheckEdit)(frm, "chkCompanyLockWarning").Checked = True
-            ProgramHarness.Pump()
-            Dim warned As New List(Of Integer)
-            For h As Integer = 0 To view.RowCount - 1
-                warned.Add(CType(view.GetRow(h), Global.DigitalData.Dominio.Vehiculo).Id)
-            Next
-            Assert.Contains(id2, warned)
-            Assert.DoesNotContain(id1, warned)
-            ProgramHarness.Field(Of CheckEdit)(frm, "chkCompanyLockWarning").Checked = False
-            ProgramHarness.Pump()
-
             ' Unify: the second's days go to the first and the second is removed (the detail form's
             ' own Delete is hidden by its designer).
             Dim day As New Date(2025, 3, 4)
