@@ -45,6 +45,15 @@ Public Module ProgramHarness
         End Using
         AddHandler AppDomain.CurrentDomain.ProcessExit, AddressOf DropDatabase
         AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf DropDatabase
+        ' The web service keeps one copy of this machine's settings, which ./start.sh restores:
+        ' tests that send theirs give it back what it had when the run ends.
+        Try
+            m_Service = Activator.CreateInstance(GetType(Obrator.App).Assembly.GetType("Obrator.net.cyteza.dt.DTService"))
+            m_ServiceCopy = CStr(m_Service.GetSettingsContent(Ixtavex.Security.HardwareID.GetComputerID("DPC")))
+            AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf RestoreServiceCopy
+        Catch
+            m_Service = Nothing
+        End Try
 
         Dim app As Obrator.App = Obrator.App.GetInstance()
         If Not app.IsDBConnected Then Throw New InvalidOperationException("The program did not connect to " & DbName)
@@ -52,6 +61,16 @@ Public Module ProgramHarness
         If Not mig.ChangeDatabaseVersion() Then Throw New InvalidOperationException("Migration failed")
         Global.DigitalData.Engine.Inicialize(New Obrator.Config)
         Dialogs.Watch()
+    End Sub
+
+    Private m_Service As Object
+    Private m_ServiceCopy As String
+
+    Private Sub RestoreServiceCopy(ByVal sender As Object, ByVal e As EventArgs)
+        Try
+            m_Service.UpdateSettings(Ixtavex.Security.HardwareID.GetComputerID("DPC"), If(m_ServiceCopy, ""))
+        Catch
+        End Try
     End Sub
 
     Private Function mig_Current(ByVal app As Obrator.App) As Integer
