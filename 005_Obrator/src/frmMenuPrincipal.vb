@@ -55,6 +55,10 @@ Partial Public Class frmMenuPrincipal
         ' Always reached, whatever the value of disposing, so the base form frees its window
         ' handle even when the owned components were skipped.
         MyBase.Dispose(disposing)
+        ' Under Mono, menus built later take the application's main form as their owner, and a
+        ' maximized form closed while it is being shown is asked for its window: a disposed main
+        ' form is dropped from the application and left as a normal window, as .NET needs neither.
+        If My.Application.ApplicationContext.MainForm Is Me Then My.Application.ApplicationContext.MainForm = Nothing : WindowState = FormWindowState.Normal
     End Sub
 
 End Class
