@@ -2,6 +2,8 @@
 # Builds everything and runs every test under Mono. Last line: "N passed, N failed".
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
+# A native crash ends the process at once instead of waiting for a debugger backtrace.
+export MONO_DEBUG=no-gdb-backtrace
 # The user settings of this run (user.config) live in a folder of its own, so runs side by side don't share them.
 export XDG_DATA_HOME="$(mktemp -d /tmp/obrator-test-settings.XXXXXX)"
 trap 'rm -rf "$XDG_DATA_HOME"' EXIT
@@ -24,7 +26,14 @@ mkdir -p tests/out
 passed=0; failed=0
 for dll in tests/*/bin/Debug/*.Tests.dll; do
   name=$(basename "$dll" .dll)
-  timeout 1800 mono "$RUNNER" "$dll" -noshadow -parallel none -xml "tests/out/$name.xml" || true
+  # A run that dies natively (libgdiplus under Mono can abort while fonts are freed) or hangs writes no result
+  # file; it is run once more before it counts as a failure.
+  rm -f "tests/out/$name.xml"
+  for attempt in 1 2; do
+    timeout -k 20 900 mono "$RUNNER" "$dll" -noshadow -parallel none -xml "tests/out/$name.xml" || true
+    [ -f "tests/out/$name.xml" ] && break
+    echo "$name: no result (crashed or timed out), attempt $attempt"
+  done
   if [ -f "tests/out/$name.xml" ]; then
     p=$(grep -o '<assembly [^>]*' "tests/out/$name.xml" | grep -o ' passed="[0-9]*"' | grep -o '[0-9]*')
     f=$(grep -o '<assembly [^>]*' "tests/out/$name.xml" | grep -o ' failed="[0-9]*"' | grep -o '[0-9]*')
