@@ -26,22 +26,29 @@ mkdir -p tests/out
 passed=0; failed=0
 for dll in tests/*/bin/Debug/*.Tests.dll; do
   name=$(basename "$dll" .dll)
-  # A run that dies natively (libgdiplus under Mono can abort while fonts are freed) or hangs writes no result
-  # file; it is run once more before it counts as a failure.
+  # Under Mono the process can abort natively (heap corruption found while the test domain is freed) after
+  # every test ran and before the result file is written; then the verbose log counts. A run that dies
+  # earlier or hangs is run once more before it counts as a failure.
   rm -f "tests/out/$name.xml"
   for attempt in 1 2; do
-    timeout -k 20 900 mono "$RUNNER" "$dll" -noshadow -parallel none -xml "tests/out/$name.xml" || true
+    timeout -k 20 900 mono "$RUNNER" "$dll" -noshadow -parallel none -verbose -xml "tests/out/$name.xml" 2>&1 | tee "tests/out/$name.log"
     [ -f "tests/out/$name.xml" ] && break
+    grep -q "^  Finished: *$name\$" "tests/out/$name.log" && break
     echo "$name: no result (crashed or timed out), attempt $attempt"
   done
   if [ -f "tests/out/$name.xml" ]; then
     p=$(grep -o '<assembly [^>]*' "tests/out/$name.xml" | grep -o ' passed="[0-9]*"' | grep -o '[0-9]*')
     f=$(grep -o '<assembly [^>]*' "tests/out/$name.xml" | grep -o ' failed="[0-9]*"' | grep -o '[0-9]*')
     passed=$((passed + ${p:-0})); failed=$((failed + ${f:-0}))
+  elif grep -q "^  Finished: *$name\$" "tests/out/$name.log"; then
+    f=$(grep -c '\[FAIL\]$' "tests/out/$name.log")
+    p=$(( $(grep -c '\[FINISHED\] Time:' "tests/out/$name.log") - f ))
+    echo "$name: all tests ran, the runner died after them: $p passed, $f failed"
+    passed=$((passed + p)); failed=$((failed + f))
   else
     failed=$((failed + 1))
   fi
-  rm -f "tests/out/$name.xml"
+  rm -f "tests/out/$name.xml" "tests/out/$name.log"
 done
 echo "$passed passed, $failed failed"
 [ "$failed" -eq 0 ]
