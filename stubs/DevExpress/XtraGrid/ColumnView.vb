@@ -825,13 +825,51 @@ Namespace DevExpress.XtraGrid.Views.Base
             Dim text = g.Column.Caption & ": " & valueText
             Dim sums As New List(Of String)
             For Each item In _groupSummary
-                If item.SummaryType = SummaryItemType.None Then Continue For
+                If item.SummaryType = SummaryItemType.None OrElse InGroupFooter(item) Then Continue For
                 Dim v = CalcSummary(item, g.DataRows, True, rowHandle)
                 Dim s = item.GetDisplayText(v)
                 If s <> "" Then sums.Add(s)
             Next
             If sums.Count > 0 Then text &= " (" & String.Join(", ", sums) & ")"
             Return text
+        End Function
+
+        ''' <summary>A group summary given a column (ShowInGroupColumnFooter) shows under it in the group footer, not in the group row.</summary>
+        Private Shared Function InGroupFooter(item As GridSummaryItem) As Boolean
+            Dim gi = TryCast(item, GridGroupSummaryItem)
+            Return gi IsNot Nothing AndAlso gi.ShowInGroupColumnFooter IsNot Nothing
+        End Function
+
+        ''' <summary>
+        ''' The groups whose footer follows this shown row, innermost first: the expanded groups (all
+        ''' groups when printing) this row ends. None when no group summary shows in a footer.
+        ''' </summary>
+        Friend Function GetGroupFootersAfter(rowHandle As Integer, allExpanded As Boolean) As List(Of Integer)
+            Dim l As New List(Of Integer)
+            If Not _groupSummary.Any(AddressOf InGroupFooter) Then Return l
+            Dim g = GetGroup(rowHandle)
+            If g IsNot Nothing AndAlso (allExpanded OrElse g.Expanded) Then Return l
+            Dim node = If(g IsNot Nothing, g.Parent, _groups.FirstOrDefault(Function(x) x.Level = GroupedColumns.Count - 1 AndAlso x.Children.Contains(rowHandle)))
+            Dim child = rowHandle
+            While node IsNot Nothing AndAlso (allExpanded OrElse node.Expanded) AndAlso node.Children(node.Children.Count - 1) = child
+                l.Add(node.Handle)
+                child = node.Handle
+                node = node.Parent
+            End While
+            Return l
+        End Function
+
+        ''' <summary>The text of a group's footer under a column: the group summaries shown there.</summary>
+        Friend Function GetGroupFooterText(groupHandle As Integer, col As GridColumn) As String
+            Dim g = GetGroup(groupHandle)
+            If g Is Nothing Then Return ""
+            Dim texts As New List(Of String)
+            For Each item In _groupSummary
+                If item.SummaryType = SummaryItemType.None OrElse Not InGroupFooter(item) OrElse DirectCast(item, GridGroupSummaryItem).ShowInGroupColumnFooter IsNot col Then Continue For
+                Dim s = item.GetDisplayText(CalcSummary(item, g.DataRows, True, groupHandle))
+                If s <> "" Then texts.Add(s)
+            Next
+            Return String.Join(" ", texts)
         End Function
 
         ''' <summary>A summary over the given data rows (all rows for a footer); Custom asks CustomSummaryCalculate.</summary>
@@ -865,7 +903,8 @@ Namespace DevExpress.XtraGrid.Views.Base
                         If v Is Nothing OrElse v Is DBNull.Value Then Continue For
                         If TypeOf v Is TimeSpan Then v = DirectCast(v, TimeSpan).TotalMinutes
                         Dim d As Decimal
-                        If Decimal.TryParse(Convert.ToString(v), d) Then sum += d : n += 1
+                        If Not Decimal.TryParse(Convert.ToString(v), d) Then Return Nothing ' text such as "4:05" is not summed
+                        sum += d : n += 1
                     Next
                     If item.SummaryType = SummaryItemType.Average Then Return If(n = 0, CObj(Nothing), sum / n)
                     Return sum

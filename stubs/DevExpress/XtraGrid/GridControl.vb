@@ -94,6 +94,9 @@ Namespace DevExpress.XtraGrid
         Private _syncing As Boolean
         Private ReadOnly _gridColumns As New List(Of GridColumn)
         Private _useNavigator As Boolean
+        Private ReadOnly _groupPanel As New Panel
+        Private ReadOnly _rowFooters As New List(Of List(Of Integer))   ' by table row: the groups whose footer it shows under its cells
+        Private _dragColumn As GridColumn
 
         Public ReadOnly Property ViewCollection As New ViewRepositoryCollection
         Public ReadOnly Property LevelTree As New GridLevelNode
@@ -125,7 +128,14 @@ Namespace DevExpress.XtraGrid
                 AddHandler btn.Click, AddressOf NavigatorClick
                 _navigator.Controls.Add(btn)
             Next
+            _groupPanel.Dock = DockStyle.Top
+            _groupPanel.Height = 30
+            _groupPanel.Visible = False
+            AddHandler _groupPanel.Paint, AddressOf PaintGroupPanel
+            AddHandler _groupPanel.MouseDown, AddressOf GroupPanelMouseDown
+            AddHandler _groupPanel.MouseUp, AddressOf GroupPanelMouseUp
             Controls.Add(_dgv)
+            Controls.Add(_groupPanel)
             Controls.Add(_footer)
             Controls.Add(_navigator)
             Size = New Size(400, 200)
@@ -304,8 +314,15 @@ Namespace DevExpress.XtraGrid
                     Dim gvp = TryCast(v, GridView)
                     Dim preview = gvp IsNot Nothing AndAlso gvp.OptionsView.ShowPreview
                     Dim lineH = _dgv.Font.Height
+                    _rowFooters.Clear()
                     For i = 0 To _dgv.Rows.Count - 1
                         Dim h = v.GetVisibleRowHandle(i)
+                        _rowFooters.Add(v.GetGroupFootersAfter(h, False))
+                        If _rowFooters(i).Count > 0 Then
+                            ' The footers take the row's divider, under its cells.
+                            _dgv.Rows(i).DividerHeight = _rowFooters(i).Count * FooterLineHeight
+                            _dgv.Rows(i).Height = _dgv.RowTemplate.Height + _dgv.Rows(i).DividerHeight
+                        End If
                         If v.IsGroupRow(h) Then
                             _dgv.Rows(i).ReadOnly = True
                         ElseIf preview Then
@@ -313,7 +330,7 @@ Namespace DevExpress.XtraGrid
                             Dim text = gvp.GetPreviewText(h)
                             Dim lines = If(String.IsNullOrEmpty(text), 0, text.TrimEnd(ChrW(13), ChrW(10)).Split(ChrW(10)).Length)
                             If Not gvp.OptionsView.AutoCalcPreviewLineCount Then lines = Math.Min(lines, 1)
-                            _dgv.Rows(i).Height = _dgv.RowTemplate.Height + lines * lineH + If(lines > 0, 4, 0)
+                            _dgv.Rows(i).Height += lines * lineH + If(lines > 0, 4, 0)
                         End If
                     Next
                     If v.RowCount > 0 AndAlso v.FocusedRowHandle = InvalidRowHandle Then
@@ -323,10 +340,23 @@ Namespace DevExpress.XtraGrid
                 End If
                 _dgv.Invalidate()
                 _footer.Invalidate()
+                _groupPanel.Invalidate()
             Finally
                 _syncing = False
             End Try
         End Sub
+
+        ''' <summary>The groups whose footer a table row shows under its cells.</summary>
+        Private Function FootersOf(rowIndex As Integer) As List(Of Integer)
+            If rowIndex < 0 OrElse rowIndex >= _rowFooters.Count Then Return New List(Of Integer)
+            Return _rowFooters(rowIndex)
+        End Function
+
+        Private ReadOnly Property FooterLineHeight As Integer
+            Get
+                Return _dgv.Font.Height + 8
+            End Get
+        End Property
 
         Private Function Kind(c As GridColumn) As String
             Dim ri = c.ColumnEdit
@@ -418,6 +448,7 @@ Namespace DevExpress.XtraGrid
             _dgv.AllowUserToOrderColumns = False
             _dgv.AutoSizeColumnsMode = If(gv.OptionsView.ColumnAutoWidth, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.None)
             _footer.Visible = gv.OptionsView.ShowFooter
+            _groupPanel.Visible = gv.OptionsView.ShowGroupPanel
             If Not gv.Appearance.Empty.BackColor.IsEmpty Then _dgv.BackgroundColor = gv.Appearance.Empty.BackColor
             For i = 0 To _gridColumns.Count - 1
                 Dim c = _gridColumns(i)
@@ -766,10 +797,46 @@ Namespace DevExpress.XtraGrid
             Dim h = HandleOf(e.RowIndex)
             If v.IsGroupRow(h) Then
                 PaintGroupCell(v, h, e)
+                Return
+            End If
+            Dim up = MergesWith(e.RowIndex, e.ColumnIndex, -1)
+            Dim down = MergesWith(e.RowIndex, e.ColumnIndex, 1)
+            If up Then
+                ' A cell equal to the one above is part of that merged cell: no text, no line between.
+                e.Paint(e.ClipBounds, DataGridViewPaintParts.All And Not DataGridViewPaintParts.ContentForeground)
+                e.Handled = True
             ElseIf v.HasCustomDrawCell Then
                 PaintCustomCell(v, h, e)
+            ElseIf down Then
+                e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
+                e.Handled = True
+            End If
+            If down Then
+                Dim back = If((e.State And DataGridViewElementStates.Selected) <> 0, e.CellStyle.SelectionBackColor, e.CellStyle.BackColor)
+                Using p As New Pen(back)
+                    e.Graphics.DrawLine(p, e.CellBounds.Left, e.CellBounds.Bottom - 1, e.CellBounds.Right - 2, e.CellBounds.Bottom - 1)
+                End Using
             End If
         End Sub
+
+        ''' <summary>
+        ''' With AllowCellMerge, a data cell merges with the next one up (-1) or down (1) when that row is a
+        ''' data row showing the same text in this column; the topmost shown row keeps its text.
+        ''' </summary>
+        Private Function MergesWith(rowIndex As Integer, colIndex As Integer, dir As Integer) As Boolean
+            Dim gv = GView
+            If gv Is Nothing OrElse Not gv.OptionsView.AllowCellMerge Then Return False
+            Dim c = _gridColumns(colIndex)
+            If c.OptionsColumn.AllowMerge = DefaultBoolean.False OrElse Not Object.Equals(_dgv.Columns(colIndex).Tag, "text") Then Return False
+            Dim other = rowIndex + dir
+            If other < 0 OrElse other >= gv.RowCount OrElse IsNewItemRow(other) OrElse IsNewItemRow(rowIndex) Then Return False
+            If dir < 0 AndAlso rowIndex = _dgv.FirstDisplayedScrollingRowIndex Then Return False
+            If dir < 0 AndAlso FootersOf(other).Count > 0 OrElse dir > 0 AndAlso FootersOf(rowIndex).Count > 0 Then Return False
+            Dim h = HandleOf(rowIndex)
+            Dim oh = HandleOf(other)
+            If Not gv.IsDataRow(h) OrElse Not gv.IsDataRow(oh) Then Return False
+            Return gv.GetDisplayText(h, c, gv.GetRowCellValue(h, c)) = gv.GetDisplayText(oh, c, gv.GetRowCellValue(oh, c))
+        End Function
 
         Private Sub PaintHeader(v As ColumnView, e As DataGridViewCellPaintingEventArgs)
             If Not v.HasCustomDrawColumnHeader Then Return
@@ -785,6 +852,7 @@ Namespace DevExpress.XtraGrid
 
         Private Sub PaintGroupCell(v As ColumnView, h As Integer, e As DataGridViewCellPaintingEventArgs)
             Dim rowRect = _dgv.GetRowDisplayRectangle(e.RowIndex, False)
+            rowRect.Height -= FootersOf(e.RowIndex).Count * FooterLineHeight
             If _dgv.RowHeadersVisible Then rowRect = New Rectangle(rowRect.X + _dgv.RowHeadersWidth, rowRect.Y, rowRect.Width - _dgv.RowHeadersWidth, rowRect.Height)
             Dim g = e.Graphics
             Dim state = g.Save()
@@ -838,15 +906,44 @@ Namespace DevExpress.XtraGrid
         ''' <summary>Writes a row's preview text under its cells.</summary>
         Private Sub _dgv_RowPostPaint(sender As Object, e As DataGridViewRowPostPaintEventArgs) Handles _dgv.RowPostPaint
             Dim gv = GView
-            If gv Is Nothing OrElse Not gv.OptionsView.ShowPreview Then Return
+            If gv Is Nothing Then Return
+            Dim footers = FootersOf(e.RowIndex)
+            If footers.Count > 0 Then PaintGroupFooters(gv, footers, e)
+            If Not gv.OptionsView.ShowPreview Then Return
             Dim h = HandleOf(e.RowIndex)
             If Not gv.IsDataRow(h) Then Return
-            Dim extra = e.RowBounds.Height - _dgv.RowTemplate.Height
+            Dim extra = e.RowBounds.Height - _dgv.RowTemplate.Height - footers.Count * FooterLineHeight
             If extra <= 0 Then Return
             Dim x = e.RowBounds.X + If(_dgv.RowHeadersVisible, _dgv.RowHeadersWidth, 0) + gv.PreviewIndent + 4
             Dim r As New Rectangle(x, e.RowBounds.Y + _dgv.RowTemplate.Height - 2, e.RowBounds.Right - x, extra)
             Dim fore = If(gv.Appearance.Preview.ForeColor.IsEmpty, Color.RoyalBlue, gv.Appearance.Preview.ForeColor)
             TextRenderer.DrawText(e.Graphics, gv.GetPreviewText(h), _dgv.Font, r, fore, TextFormatFlags.Left Or TextFormatFlags.Top Or TextFormatFlags.WordBreak)
+        End Sub
+
+        ''' <summary>The footers of the groups a row ends, under its cells: each group summary under its column.</summary>
+        Private Sub PaintGroupFooters(gv As GridView, footers As List(Of Integer), e As DataGridViewRowPostPaintEventArgs)
+            Dim lineH = FooterLineHeight
+            Dim y = e.RowBounds.Bottom - footers.Count * lineH
+            Dim back = If(gv.Appearance.GroupFooter.BackColor.IsEmpty, Color.FromArgb(228, 232, 238), gv.Appearance.GroupFooter.BackColor)
+            Dim fore = If(gv.Appearance.GroupFooter.ForeColor.IsEmpty, SystemColors.ControlText, gv.Appearance.GroupFooter.ForeColor)
+            For Each gh In footers
+                Dim band As New Rectangle(e.RowBounds.X, y, e.RowBounds.Width, lineH)
+                Using br As New SolidBrush(back)
+                    e.Graphics.FillRectangle(br, band)
+                End Using
+                For i = 0 To _gridColumns.Count - 1
+                    Dim r = _dgv.GetColumnDisplayRectangle(i, False)
+                    If r.Width <= 0 Then Continue For
+                    Dim text = gv.GetGroupFooterText(gh, _gridColumns(i))
+                    If text = "" Then Continue For
+                    Dim cell As New Rectangle(r.X + 1, y + 2, r.Width - 3, lineH - 5)
+                    e.Graphics.FillRectangle(SystemBrushes.Window, cell)
+                    e.Graphics.DrawRectangle(SystemPens.ControlDark, cell)
+                    TextRenderer.DrawText(e.Graphics, text, _dgv.Font, cell, fore, TextFormatFlags.Right Or TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
+                Next
+                e.Graphics.DrawLine(Pens.Silver, band.Left, band.Bottom - 1, band.Right, band.Bottom - 1)
+                y += lineH
+            Next
         End Sub
 
         Private Sub PaintFooter(sender As Object, e As PaintEventArgs)
@@ -946,10 +1043,20 @@ Namespace DevExpress.XtraGrid
 
         Private Sub _dgv_MouseDown(sender As Object, e As MouseEventArgs) Handles _dgv.MouseDown
             ApplyOptions()
+            Dim ht = _dgv.HitTest(e.X, e.Y)
+            _dragColumn = If(e.Button = MouseButtons.Left AndAlso ht.Type = DataGridViewHitTestType.ColumnHeader AndAlso ht.ColumnIndex >= 0 AndAlso ht.ColumnIndex < _gridColumns.Count, _gridColumns(ht.ColumnIndex), Nothing)
             OnMouseDown(New MouseEventArgs(e.Button, e.Clicks, e.X + _dgv.Left, e.Y + _dgv.Top, e.Delta))
         End Sub
 
         Private Sub _dgv_MouseUp(sender As Object, e As MouseEventArgs) Handles _dgv.MouseUp
+            ' A column header let go over the group panel groups the rows by that column.
+            Dim c = _dragColumn
+            _dragColumn = Nothing
+            Dim gv = GView
+            If c IsNot Nothing AndAlso gv IsNot Nothing AndAlso _groupPanel.Visible AndAlso _groupPanel.Bounds.Contains(e.X + _dgv.Left, e.Y + _dgv.Top) AndAlso c.GroupIndex < 0 AndAlso
+                gv.OptionsCustomization.AllowGroup AndAlso c.OptionsColumn.AllowGroup <> DefaultBoolean.False Then
+                c.GroupIndex = gv.GroupedColumns.Count
+            End If
             OnMouseUp(New MouseEventArgs(e.Button, e.Clicks, e.X + _dgv.Left, e.Y + _dgv.Top, e.Delta))
         End Sub
 
@@ -959,11 +1066,58 @@ Namespace DevExpress.XtraGrid
 
         Private Sub _dgv_Scroll(sender As Object, e As ScrollEventArgs) Handles _dgv.Scroll
             _footer.Invalidate()
+            If GView IsNot Nothing AndAlso GView.OptionsView.AllowCellMerge Then _dgv.Invalidate()
         End Sub
 
         Private Sub _dgv_ColumnWidthChanged(sender As Object, e As DataGridViewColumnEventArgs) Handles _dgv.ColumnWidthChanged
             _footer.Invalidate()
             If Not _syncing AndAlso e.Column.Index < _gridColumns.Count AndAlso _dgv.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None Then _gridColumns(e.Column.Index).Width = e.Column.Width
+        End Sub
+
+        ''' <summary>The boxes of the grouping columns in the group panel, in grouping order.</summary>
+        Private Function GroupBoxes() As List(Of KeyValuePair(Of GridColumn, Rectangle))
+            Dim l As New List(Of KeyValuePair(Of GridColumn, Rectangle))
+            If View Is Nothing Then Return l
+            Dim x = 6
+            For Each c In View.GroupedColumns
+                Dim w = TextRenderer.MeasureText(c.Caption, _dgv.Font).Width + 16
+                l.Add(New KeyValuePair(Of GridColumn, Rectangle)(c, New Rectangle(x, 5, w, _groupPanel.Height - 10)))
+                x += w + 8
+            Next
+            Return l
+        End Function
+
+        ''' <summary>The group panel: the grouping columns as boxes, or a hint to drag a header there.</summary>
+        Private Sub PaintGroupPanel(sender As Object, e As PaintEventArgs)
+            Dim gv = GView
+            If gv Is Nothing Then Return
+            e.Graphics.Clear(If(gv.Appearance.GroupPanel.BackColor.IsEmpty, Color.FromArgb(208, 216, 228), gv.Appearance.GroupPanel.BackColor))
+            Dim fore = If(gv.Appearance.GroupPanel.ForeColor.IsEmpty, SystemColors.GrayText, gv.Appearance.GroupPanel.ForeColor)
+            Dim boxes = GroupBoxes()
+            If boxes.Count = 0 Then
+                TextRenderer.DrawText(e.Graphics, "Drag a column header here to group by that column", _dgv.Font, New Rectangle(6, 0, _groupPanel.Width - 12, _groupPanel.Height), fore, TextFormatFlags.Left Or TextFormatFlags.VerticalCenter)
+                Return
+            End If
+            For Each b In boxes
+                e.Graphics.FillRectangle(SystemBrushes.Control, b.Value)
+                e.Graphics.DrawRectangle(SystemPens.ControlDark, b.Value)
+                TextRenderer.DrawText(e.Graphics, b.Key.Caption, _dgv.Font, b.Value, SystemColors.ControlText, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+            Next
+        End Sub
+
+        Private Sub GroupPanelMouseDown(sender As Object, e As MouseEventArgs)
+            _dragColumn = Nothing
+            If e.Button <> MouseButtons.Left Then Return
+            For Each b In GroupBoxes()
+                If b.Value.Contains(e.Location) Then _dragColumn = b.Key
+            Next
+        End Sub
+
+        ''' <summary>A grouping column's box let go over the rows ungroups them by it.</summary>
+        Private Sub GroupPanelMouseUp(sender As Object, e As MouseEventArgs)
+            Dim c = _dragColumn
+            _dragColumn = Nothing
+            If c IsNot Nothing AndAlso _dgv.Bounds.Contains(e.X + _groupPanel.Left, e.Y + _groupPanel.Top) Then c.GroupIndex = -1
         End Sub
 
         Private Sub NavigatorClick(sender As Object, e As EventArgs)

@@ -81,6 +81,20 @@ Namespace DevExpress.XtraPrinting
                     Next
                 End If
                 _y += rowH
+                ' The footers of the groups this row ends, each group summary under its column.
+                If Not view.OptionsPrint.PrintGroupFooter Then Continue For
+                Dim gf = view.AppearancePrint.GroupFooter
+                For Each gh In view.GetGroupFootersAfter(h, True)
+                    If _y + rowH > _bottom Then NewPage()
+                    Dim x = _left
+                    For i = 0 To cols.Count - 1
+                        _page.Items.Add(New TextItem With {.Text = view.GetGroupFooterText(gh, cols(i)), .Font = If(gf.Font IsNot Nothing AndAlso gf.Options.UseFont, gf.Font, bold),
+                            .ForeColor = If(gf.ForeColor.IsEmpty, Color.Black, gf.ForeColor), .BackColor = If(gf.BackColor.IsEmpty, groupBack, gf.BackColor), .Bounds = New RectangleF(x, _y, widths(i), rowH),
+                            .Borders = BorderSide.Bottom, .BorderColor = Color.Gray, .Alignment = StringAlignment.Far, .LineAlignment = StringAlignment.Center, .WordWrap = False})
+                        x += widths(i)
+                    Next
+                    _y += rowH
+                Next
             Next
             If view.OptionsView.ShowFooter AndAlso view.OptionsPrint.PrintFooter Then
                 If _y + rowH > _bottom Then NewPage()
