@@ -801,12 +801,12 @@ Namespace DevExpress.XtraGrid
             End If
             Dim up = MergesWith(e.RowIndex, e.ColumnIndex, -1)
             Dim down = MergesWith(e.RowIndex, e.ColumnIndex, 1)
-            If up Then
+            If v.HasCustomDrawCell Then
+                PaintCustomCell(v, h, e, up)
+            ElseIf up Then
                 ' A cell equal to the one above is part of that merged cell: no text, no line between.
                 e.Paint(e.ClipBounds, DataGridViewPaintParts.All And Not DataGridViewPaintParts.ContentForeground)
                 e.Handled = True
-            ElseIf v.HasCustomDrawCell Then
-                PaintCustomCell(v, h, e)
             ElseIf down Then
                 e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
                 e.Handled = True
@@ -883,7 +883,7 @@ Namespace DevExpress.XtraGrid
             e.Handled = True
         End Sub
 
-        Private Sub PaintCustomCell(v As ColumnView, h As Integer, e As DataGridViewCellPaintingEventArgs)
+        Private Sub PaintCustomCell(v As ColumnView, h As Integer, e As DataGridViewCellPaintingEventArgs, merged As Boolean)
             Dim c = _gridColumns(e.ColumnIndex)
             Dim ap As New AppearanceObject With {.BackColor = e.CellStyle.BackColor, .ForeColor = e.CellStyle.ForeColor}
             Dim selected = (e.State And DataGridViewElementStates.Selected) <> 0
@@ -897,7 +897,7 @@ Namespace DevExpress.XtraGrid
                         e.CellStyle.ForeColor = ap.ForeColor
                         e.PaintBackground(e.ClipBounds, False)
                     End If
-                    e.PaintContent(e.ClipBounds)
+                    If Not merged Then e.PaintContent(e.ClipBounds)
                 End If
             End Using
             e.Handled = True
