@@ -33,11 +33,28 @@ Namespace DevExpress.XtraGrid.Views.Grid
     End Enum
 
     Public Class GridOptionsView
+        Private ReadOnly _view As GridView
+        Private _allowCellMerge As Boolean
+
+        Friend Sub New(view As GridView)
+            _view = view
+        End Sub
+
+        ''' <summary>Equal neighbouring cells of a column shown as one; the rows are painted again when it changes.</summary>
+        Public Property AllowCellMerge As Boolean
+            Get
+                Return _allowCellMerge
+            End Get
+            Set(value As Boolean)
+                _allowCellMerge = value
+                _view?.Invalidate()
+            End Set
+        End Property
+
         Public Property ShowGroupPanel As Boolean = True
         Public Property ShowVertLines As Boolean = True
         Public Property ShowHorzLines As Boolean = True
         Public Property ShowIndicator As Boolean = True
-        Public Property AllowCellMerge As Boolean
         Public Property ShowDetailButtons As Boolean = True
         Public Property AutoCalcPreviewLineCount As Boolean
         Public Property ShowFooter As Boolean
@@ -132,7 +149,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Me.GridControl = grid
         End Sub
 
-        Public ReadOnly Property OptionsView As New GridOptionsView
+        Public ReadOnly Property OptionsView As New GridOptionsView(Me)
         Public ReadOnly Property OptionsBehavior As New GridOptionsBehavior
         Public ReadOnly Property OptionsSelection As New GridOptionsSelection
         Public ReadOnly Property OptionsCustomization As New GridOptionsCustomization
