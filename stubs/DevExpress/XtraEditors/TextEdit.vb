@@ -196,6 +196,35 @@ Namespace DevExpress.XtraEditors
             Return sb.ToString()
         End Function
 
+        ''' <summary>
+        ''' Whether typing can still make the text one the mask takes: the text is the start of a match
+        ''' of the mask's atoms ([class], \escape or character, each with ?, *, + or {m,n}). A mask
+        ''' with groups or alternatives is checked only on leaving.
+        ''' </summary>
+        Private Function CanComplete(ByVal text As String) As Boolean
+            Dim m As String = ToRegex()
+            Dim atoms As MatchCollection = Regex.Matches(m, "(\[(?:\\.|[^\]])*\]|\\[pP]\{\w+\}|\\.|[^\\\[{}()|*+?^$])(\{(\d+)(?:,(\d*))?\}|[*+?])?")
+            If atoms.Cast(Of Match)().Sum(Function(a) a.Length) <> m.Length Then Return True
+            Return Fits(atoms, 0, text, 0)
+        End Function
+
+        Private Shared Function Fits(ByVal atoms As MatchCollection, ByVal ai As Integer, ByVal text As String, ByVal pos As Integer) As Boolean
+            If pos = text.Length Then Return True
+            If ai = atoms.Count Then Return False
+            Dim a As Match = atoms(ai)
+            Dim q As String = a.Groups(2).Value
+            Dim min As Integer = If(q = "" OrElse q = "+", 1, If(q = "?" OrElse q = "*", 0, CInt(a.Groups(3).Value)))
+            Dim max As Integer = If(q = "" OrElse q = "?", 1, If(q = "*" OrElse q = "+" OrElse (a.Groups(4).Success AndAlso a.Groups(4).Value = ""), Integer.MaxValue, If(a.Groups(4).Success, CInt(a.Groups(4).Value), min)))
+            Dim taken As Integer = 0
+            While taken < max AndAlso pos + taken < text.Length AndAlso Regex.IsMatch(text(pos + taken).ToString(), "^" & a.Groups(1).Value & "$")
+                taken += 1
+            End While
+            For k As Integer = taken To 0 Step -1
+                If (k >= min OrElse pos + k = text.Length) AndAlso Fits(atoms, ai + 1, text, pos + k) Then Return True
+            Next
+            Return False
+        End Function
+
         Private Shared Function ExpandDatePattern(ByVal mask As String) As String
             If mask.Length = 1 Then
                 Try
@@ -233,6 +262,8 @@ Namespace DevExpress.XtraEditors
                     Dim pattern As String = ExpandDatePattern(If(Properties.Mask.EditMask = "", "d", Properties.Mask.EditMask))
                     ok = Char.IsDigit(e.KeyChar) OrElse (Not Char.IsLetterOrDigit(e.KeyChar) AndAlso pattern.Contains(e.KeyChar)) OrElse
                         (Char.IsLetter(e.KeyChar) AndAlso (pattern.Contains("t") OrElse pattern.Contains("MMM")))
+                Case MaskType.RegEx, MaskType.Regular, MaskType.Simple
+                    ok = Properties.Mask.EditMask = "" OrElse CanComplete(Box.Text.Remove(Box.SelectionStart, Box.SelectionLength).Insert(Box.SelectionStart, e.KeyChar))
             End Select
             If Not ok Then
                 e.Handled = True
