@@ -512,6 +512,16 @@ Namespace DevExpress.XtraLayout
             Next
             For Each it As BaseLayoutItem In mItems
                 Dim r As New Rectangle(origin.X + off.X + it.Location.X, origin.Y + off.Y + it.Location.Y, it.Size.Width, it.Size.Height)
+                ' Items hidden in a column (same left and width) give their height to the first shown
+                ' item of the column that may grow (a container, no maximum height); those below move up.
+                Dim column As List(Of BaseLayoutItem) = mItems.Where(Function(o) o.Location.X = it.Location.X AndAlso o.Size.Width = it.Size.Width).OrderBy(Function(o) o.Location.Y).ToList()
+                Dim freed As Integer = column.Where(Function(o) Not o.Shown).Sum(Function(o) o.Size.Height)
+                Dim grower As BaseLayoutItem = column.FirstOrDefault(Function(o) o.Shown AndAlso o.MaxSize.Height = 0 AndAlso TypeOf o Is LayoutControlItem AndAlso Not TypeOf CType(o, LayoutControlItem).Control Is DevExpress.XtraEditors.BaseEdit AndAlso CType(o, LayoutControlItem).Control IsNot Nothing)
+                If it.Shown AndAlso freed > 0 AndAlso grower IsNot Nothing Then
+                    r.Y -= column.Where(Function(o) Not o.Shown AndAlso o.Location.Y < it.Location.Y).Sum(Function(o) o.Size.Height)
+                    If grower.Location.Y < it.Location.Y Then r.Y += freed
+                    If grower Is it Then r.Height += freed
+                End If
                 it.Arrange(layout, host, r, visible AndAlso mExpanded AndAlso it.Shown, enabled)
             Next
         End Sub
