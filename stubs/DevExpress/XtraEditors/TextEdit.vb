@@ -675,6 +675,8 @@ Namespace DevExpress.XtraEditors
             If mLink Is Nothing Then Return
             Box.Visible = False
             Properties.Appearance.ApplyTo(mLink)
+            ' The link is drawn in the appearance's colour.
+            If Properties.Appearance.Options.UseForeColor Then mLink.LinkColor = mLink.ForeColor
             UpdateDisplay()
         End Sub
 
