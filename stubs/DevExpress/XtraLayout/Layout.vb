@@ -273,6 +273,10 @@ Namespace DevExpress.XtraLayout
                 Dim gap As Integer = Math.Max(0, TextToControlDistance)
                 Select Case TextLocation
                     Case Locations.Top
+                        ' The caption gets the height its font needs; an item too low for it and its
+                        ' control drops its padding and gap, so both show.
+                        ts.Height = Math.Max(ts.Height, measured.Height)
+                        If r.Height - ts.Height - gap < 18 Then r = layout.Scale(designRect) : gap = 0
                         Caption.SetBounds(r.X, r.Y, r.Width, ts.Height)
                         r = New Rectangle(r.X, r.Y + ts.Height + gap, r.Width, Math.Max(0, r.Height - ts.Height - gap))
                     Case Locations.Bottom
