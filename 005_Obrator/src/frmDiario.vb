@@ -77,6 +77,8 @@ Partial Public Class frmDiario
 
         ' Carga inicial de la ventana: fecha actual
         Me.mCurrentDate = Date.Now
+        Me.year.Value = Me.mCurrentDate.Year
+        Me.month.EditValue = Me.mCurrentDate.Month
 
         ' Activa los eventos
         Me.mIgnoreControlsEvents = False

@@ -163,6 +163,11 @@ Public Class AnalysisJobsTests
             Assert.Empty(storage.Appointments)
             F.Raise(frm, "btnPrevius_Click")
             Assert.Equal(month.Count, storage.Appointments.Count)
+            ' The year and month fields open on this month; choosing the data's month loads it again.
+            F.Raise(frm, "btnNext_Click")
+            SetValue(frm, "year", First.Year)
+            SetValue(frm, "month", First.Month)
+            Assert.Equal(month.Count, storage.Appointments.Count)
             ' No driver chosen and an external code nobody has: the program's message.
             F.Field(Of DevExpress.XtraEditors.ImageComboBoxEdit)(frm, "cboConductores").SelectedIndex = 0
             SetValue(frm, "iExternalCodeD", "NADIE-" & Card14)

@@ -15,8 +15,6 @@ Public Class MaskedFieldsTests
         "viewKmRecorridos", "viewKmPerVehicle", "viewInfraccionesDetalladas", "frmHistoricoRevisionesMaster",
         "mantFlotas", "mantContactos", "mantModelosR", "mantTiposRevision", "frmParametrosGenerales",
         "frmConfiguracionEnvios"}
-    ' frmDiario's year spin is left out: the form opens with no month and year 0 behind the spin's
-    ' 1900, so its handlers fail on any change of either (nothing in frmDiario.vb sets them).
 
     ''' <summary>Field kinds by name: the mask type each needs, a good text (Nothing: made from the mask) and a bad one.</summary>
     Private Shared ReadOnly Kinds As (Name As String, Pattern As String, Type As MaskType, Good As String, Bad As String)() = {
