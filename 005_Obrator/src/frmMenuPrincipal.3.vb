@@ -132,6 +132,9 @@ Partial Public Class frmMenuPrincipal
 
         Estil.Look(Me.DefaultLookAndFeel1)
 
+        ' Under .NET a visible form maximized while it loads is shown at once, so the start's messages and the
+        ' licence manager show over it; Mono shows a form after its Load and maximizes only a shown one.
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Me.Visible Then Me.Visible = False : Me.Visible = True
         Me.WindowState = FormWindowState.Maximized
         Me.ShowInTaskbar = True
         Me.navBarLicense.Visible = False

@@ -87,8 +87,9 @@ Public Class StartJobsTests
 
     ''' <summary>
     ''' S3: no licence passes; the start shows its message and the licence manager, where a typed key
-    ''' is refused; then the main form closes. The hardware-active check and the version and
-    ''' database-type reports reach the web service.
+    ''' is refused; on Cancel the main form closes and the program ends by itself, without an error
+    ''' report. The hardware-active check and the version and database-type reports reach the web
+    ''' service.
     ''' </summary>
     <Fact>
     Public Sub TheLicenceCheckRefusesAndTheStartReportsToTheService()
@@ -96,8 +97,23 @@ Public Class StartJobsTests
         Dialogs.Clear()
         Dim licensed As Boolean = True
         Dim productShown As String = Nothing
-        Dim main As New Obrator.frmMenuPrincipal
-        Using w As New FormWatcher(Of Obrator.frmGestorLicencias)(
+        ' The program's main form, as its application model creates it (a new one, as in a new process).
+        Obrator.My.MyProject.Forms.frmMenuPrincipal = Nothing
+        Dim main As Obrator.frmMenuPrincipal = Obrator.My.MyProject.Forms.frmMenuPrincipal
+        ' Error reports of the run are seen here (another test class's watcher, closing them unseen, is paused).
+        Dim others As Timer = CType(GetType(FilesJobsTests).GetField("m_ErrorWatch", BindingFlags.Static Or BindingFlags.NonPublic)?.GetValue(Nothing), Timer)
+        If others IsNot Nothing Then others.Stop()
+        ' A run that does not end by itself is ended after a minute, and fails.
+        Dim hung As Boolean = False
+        Dim guard As New Timer With {.Interval = 60000}
+        AddHandler guard.Tick, Sub()
+                                   guard.Stop()
+                                   hung = True
+                                   System.Windows.Forms.Application.ExitThread()
+                               End Sub
+        Dim place() As Object = {Obrator.App.GetInstance.StartPoint, Obrator.App.GetInstance.StartPointB, Obrator.App.GetInstance.FormWidth, Obrator.App.GetInstance.FormHeigth}
+        Dim context As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
+        Using reports As New FormWatcher(Of Obrator.frmMailErrorAplicacion)(Sub(f) f.DialogResult = DialogResult.Cancel), w As New FormWatcher(Of Obrator.frmGestorLicencias)(
             Sub(f)
                 productShown = ProgramHarness.Field(Of Control)(f, "lblProductID").Text
                 ProgramHarness.Field(Of Control)(f, "txtLicense1").Text = "ABCDE"
@@ -112,8 +128,36 @@ Public Class StartJobsTests
                 licensed = f.IsLicensed
                 ProgramHarness.Raise(f, "btnCancel_Click")
             End Sub)
-            CallPrivate(main, "pValidaLlicencia")
+            ' The start's automatic jobs stay off here (their own tests run them).
+            Dim jobs() As String = {"Option_AutoIntegracio", "Option_AutoIntegracioTimer", "AvisoEnviarAutomaticamente", "PermitirEnvioObratorWeb"}
+            Dim jobsWere() As Object = jobs.Select(Function(j) MySettings.Default(j)).ToArray()
+            For Each j As String In jobs
+                MySettings.Default(j) = False
+            Next
+            guard.Start()
+            Try
+                ' The run as the application model makes it: the main form shown in its application
+                ' context (its Load runs the start), until the message loop ends.
+                CallPrivate(Obrator.My.MyProject.Application, "OnRun")
+            Finally
+                guard.Dispose()
+                ' What the run changed for the other tests of this process is put back: the thread's
+                ' synchronization context (Application.Run drops it), the place the main form gives the
+                ' other forms and the start's settings; quit messages still queued are taken.
+                Threading.SynchronizationContext.SetSynchronizationContext(context)
+                ProgramHarness.Pump(200)
+                Obrator.App.GetInstance.StartPoint = CType(place(0), Drawing.Point)
+                Obrator.App.GetInstance.StartPointB = CType(place(1), Drawing.Point)
+                Obrator.App.GetInstance.FormWidth = CInt(place(2))
+                Obrator.App.GetInstance.FormHeigth = CInt(place(3))
+                If others IsNot Nothing Then others.Start()
+                For i As Integer = 0 To jobs.Length - 1
+                    MySettings.Default(jobs(i)) = jobsWere(i)
+                Next
+            End Try
+            Assert.False(hung, "the program did not end after the licence manager's Cancel")
             Assert.Single(w.Seen)
+            Assert.Empty(reports.Seen)
         End Using
         Assert.Contains(Obrator.My.Resources.IniciLocal.LlicenciaError_linia1, Dialogs.Texts.First)
         Assert.False(licensed)
