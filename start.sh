@@ -22,9 +22,8 @@ if grep -q '<Compile Remove="\*\*/\*.vb" />' 005_Obrator/src/Obrator.vbproj; the
   exit 1
 fi
 EXE=005_Obrator/src/bin/Debug/Obrator.exe
-if [ ! -f "$EXE" ]; then
-  dotnet build 005_Obrator/src/Obrator.vbproj -nologo -v q -clp:ErrorsOnly || { echo "start.sh: 005_Obrator does not build" >&2; exit 1; }
-fi
+# Built each time (incrementally), so a start after a pull never runs an older build.
+dotnet build 005_Obrator/src/Obrator.vbproj -nologo -v q -clp:ErrorsOnly || { echo "start.sh: 005_Obrator does not build" >&2; exit 1; }
 cd "$(dirname "$EXE")"
 export MONO_IOMAP=all
 exec mono Obrator.exe "$@"
