@@ -447,6 +447,10 @@ Namespace DevExpress.XtraGrid
             _dgv.AllowUserToResizeColumns = gv.OptionsCustomization.AllowColumnResizing
             _dgv.AllowUserToOrderColumns = False
             _dgv.AutoSizeColumnsMode = If(gv.OptionsView.ColumnAutoWidth, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.None)
+            ' Columns fitted to the width scroll only up and down: with a horizontal bar, Mono's rounded fill widths
+            ' can pass the width by a pixel, and the two bars then show and hide in turn on every paint.
+            Dim bars = If(gv.OptionsView.ColumnAutoWidth, ScrollBars.Vertical, ScrollBars.Both)
+            If _dgv.ScrollBars <> bars Then _dgv.ScrollBars = bars
             _footer.Visible = gv.OptionsView.ShowFooter
             _groupPanel.Visible = gv.OptionsView.ShowGroupPanel
             If Not gv.Appearance.Empty.BackColor.IsEmpty Then _dgv.BackgroundColor = gv.Appearance.Empty.BackColor
