@@ -646,7 +646,8 @@ Namespace DevExpress.XtraEditors
         Private ReadOnly mLink As LinkLabel
 
         Public Sub New()
-            mLink = New LinkLabel With {.Dock = DockStyle.Fill, .TextAlign = ContentAlignment.MiddleLeft, .AutoSize = False}
+            ' Top-aligned: Mono's LinkLabel cuts off the top of large link text centred in a taller box.
+            mLink = New LinkLabel With {.Dock = DockStyle.Fill, .TextAlign = ContentAlignment.TopLeft, .AutoSize = False}
             Box.Visible = False
             Controls.Add(mLink)
             mLink.BringToFront()
