@@ -218,6 +218,11 @@ Namespace DevExpress.XtraLayout
         Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
 
+        ''' <summary>True when the item keeps its designed height: a maximum height, or (see the item kinds) one line of content.</summary>
+        Friend Overridable Function FixedHeight() As Boolean
+            Return MaxSize.Height > 0
+        End Function
+
         ''' <summary>Places what the item shows into the host control, at the scaled rectangle.</summary>
         Friend Overridable Sub Arrange(ByVal layout As LayoutControl, ByVal host As Control, ByVal designRect As Rectangle, ByVal visible As Boolean, ByVal enabled As Boolean)
         End Sub
@@ -255,8 +260,13 @@ Namespace DevExpress.XtraLayout
             End Set
         End Property
 
+        Friend Overrides Function FixedHeight() As Boolean
+            Dim c As Control = mControl
+            Return MyBase.FixedHeight() OrElse (TypeOf c Is DevExpress.XtraEditors.TextEdit AndAlso Not TypeOf c Is DevExpress.XtraEditors.MemoEdit) OrElse TypeOf c Is DevExpress.XtraEditors.CheckEdit OrElse TypeOf c Is DevExpress.XtraEditors.LabelControl OrElse TypeOf c Is ButtonBase OrElse TypeOf c Is Label OrElse TypeOf c Is DevExpress.XtraEditors.ProgressBarControl OrElse TypeOf c Is DevExpress.XtraEditors.TrackBarControl OrElse (TypeOf c Is TextBox AndAlso Not CType(c, TextBox).Multiline)
+        End Function
+
         Friend Overrides Sub Arrange(ByVal layout As LayoutControl, ByVal host As Control, ByVal designRect As Rectangle, ByVal visible As Boolean, ByVal enabled As Boolean)
-            Dim r As Rectangle = layout.Scale(designRect)
+            Dim r As Rectangle = layout.Scale(designRect, host)
             Dim pad As Padding = If(Padding.IsSet, Padding, New Padding(2))
             r = New Rectangle(r.X + pad.Left, r.Y + pad.Top, Math.Max(0, r.Width - pad.Left - pad.Right), Math.Max(0, r.Height - pad.Top - pad.Bottom))
             Dim showText As Boolean = visible AndAlso TextVisible
@@ -267,7 +277,8 @@ Namespace DevExpress.XtraLayout
                 AppearanceItemCaption.ApplyTo(Caption)
                 Dim ts As Size = TextSize
                 Dim measured As Size = TextRenderer.MeasureText(If(Text = "", " ", Text), Caption.Font)
-                If ts.Width <= 0 OrElse TextAlignMode = TextAlignModeItem.AutoSize Then ts.Width = measured.Width
+                ' A caption is at least as wide as its text: the designed widths were measured in a narrower font.
+                If ts.Width < measured.Width OrElse TextAlignMode = TextAlignModeItem.AutoSize Then ts.Width = measured.Width
                 If AutoCaption AndAlso SharedCaptionWidth > 0 Then ts.Width = SharedCaptionWidth
                 If ts.Height <= 0 Then ts.Height = measured.Height
                 Dim gap As Integer = Math.Max(0, TextToControlDistance)
@@ -276,7 +287,7 @@ Namespace DevExpress.XtraLayout
                         ' The caption gets the height its font needs; an item too low for it and its
                         ' control drops its padding and gap, so both show.
                         ts.Height = Math.Max(ts.Height, measured.Height)
-                        If r.Height - ts.Height - gap < 18 Then r = layout.Scale(designRect) : gap = 0
+                        If r.Height - ts.Height - gap < 18 Then r = layout.Scale(designRect, host) : gap = 0
                         Caption.SetBounds(r.X, r.Y, r.Width, ts.Height)
                         r = New Rectangle(r.X, r.Y + ts.Height + gap, r.Width, Math.Max(0, r.Height - ts.Height - gap))
                     Case Locations.Bottom
@@ -327,7 +338,7 @@ Namespace DevExpress.XtraLayout
             If Caption.Parent IsNot host Then host.Controls.Add(Caption)
             Caption.Text = Text
             AppearanceItemCaption.ApplyTo(Caption)
-            Caption.Bounds = layout.Scale(designRect)
+            Caption.Bounds = layout.Scale(designRect, host)
             Caption.Visible = visible AndAlso TextVisible
         End Sub
     End Class
@@ -338,6 +349,10 @@ Namespace DevExpress.XtraLayout
         Public Sub New()
             TextVisible = True
         End Sub
+
+        Friend Overrides Function FixedHeight() As Boolean
+            Return True
+        End Function
 
         Public Property ImageAlignment As ContentAlignment
     End Class
@@ -369,7 +384,7 @@ Namespace DevExpress.XtraLayout
             End If
             mBar.Cursor = If(IsVertical, Cursors.VSplit, Cursors.HSplit)
             If mBar.Parent IsNot host Then host.Controls.Add(mBar)
-            Dim r As Rectangle = layout.Scale(designRect)
+            Dim r As Rectangle = layout.Scale(designRect, host)
             If IsVertical Then r = New Rectangle(r.X + r.Width \ 2 - 2, r.Y, 4, r.Height) Else r = New Rectangle(r.X, r.Y + r.Height \ 2 - 2, r.Width, 4)
             mBar.Bounds = r
             mBar.Visible = visible
@@ -502,17 +517,18 @@ Namespace DevExpress.XtraLayout
 
         Friend Sub ArrangeItems(ByVal layout As LayoutControl, ByVal host As Control, ByVal origin As Point, ByVal visible As Boolean, ByVal enabled As Boolean, Optional ByVal isPage As Boolean = False)
             Dim off As Point = ClientOffset(isPage)
-            ' Left-hand captions of the group share one width: the widest text, at least the designed one.
-            Dim captionWidth As Integer = 0
+            ' Left-hand captions of a column of the group (same left edge) share one width: the widest text,
+            ' at least the designed one.
+            Dim captionWidth As New Dictionary(Of Integer, Integer)
             For Each it As BaseLayoutItem In mItems
                 Dim lci As LayoutControlItem = TryCast(it, LayoutControlItem)
                 If lci Is Nothing OrElse Not lci.AutoCaption OrElse Not lci.Shown Then Continue For
                 Dim f As Font = If(lci.AppearanceItemCaption.Font, host.Font)
-                captionWidth = Math.Max(captionWidth, Math.Max(lci.TextSize.Width, TextRenderer.MeasureText(lci.Text, f).Width))
+                captionWidth(it.Location.X) = Math.Max(If(captionWidth.ContainsKey(it.Location.X), captionWidth(it.Location.X), 0), Math.Max(lci.TextSize.Width, TextRenderer.MeasureText(lci.Text, f).Width))
             Next
             For Each it As BaseLayoutItem In mItems
                 Dim lci As LayoutControlItem = TryCast(it, LayoutControlItem)
-                If lci IsNot Nothing Then lci.SharedCaptionWidth = captionWidth
+                If lci IsNot Nothing Then lci.SharedCaptionWidth = If(captionWidth.ContainsKey(it.Location.X), captionWidth(it.Location.X), 0)
             Next
             For Each it As BaseLayoutItem In mItems
                 Dim r As New Rectangle(origin.X + off.X + it.Location.X, origin.Y + off.Y + it.Location.Y, it.Size.Width, it.Size.Height)
@@ -526,12 +542,15 @@ Namespace DevExpress.XtraLayout
                     If grower.Location.Y < it.Location.Y Then r.Y += freed
                     If grower Is it Then r.Height += freed
                 End If
+                ' The first pass only notes where the shown items lie (LayoutControl.Scale).
+                If layout.Measuring AndAlso Not TypeOf it Is LayoutGroup AndAlso it.Shown Then layout.Placed.Add(Tuple.Create(host, r, it))
+                If layout.Measuring AndAlso Not TypeOf it Is LayoutGroup AndAlso Not TypeOf it Is TabbedGroup Then Continue For
                 it.Arrange(layout, host, r, visible AndAlso mExpanded AndAlso it.Shown, enabled)
             Next
         End Sub
 
         Friend Overrides Sub Arrange(ByVal layout As LayoutControl, ByVal host As Control, ByVal designRect As Rectangle, ByVal visible As Boolean, ByVal enabled As Boolean)
-            If visible AndAlso mBorders Then layout.AddFrame(host, layout.Scale(designRect), If(TextVisible, Text, ""), AppearanceGroup)
+            If visible AndAlso mBorders AndAlso Not layout.Measuring Then layout.AddFrame(host, layout.Scale(designRect, host), If(TextVisible, Text, ""), AppearanceGroup)
             ArrangeItems(layout, host, designRect.Location, visible, enabled AndAlso mEnabled)
         End Sub
     End Class
@@ -592,7 +611,7 @@ Namespace DevExpress.XtraLayout
                                                       End Sub
             End If
             If Tabs.Parent IsNot host Then host.Controls.Add(Tabs)
-            Tabs.Bounds = layout.Scale(designRect)
+            Tabs.Bounds = layout.Scale(designRect, host)
             Tabs.Visible = visible
             Tabs.Enabled = enabled
             Dim wanted As New List(Of TabPage)
@@ -616,6 +635,8 @@ Namespace DevExpress.XtraLayout
             For Each it As BaseLayoutItem In mTabPages
                 Dim g As LayoutGroup = TryCast(it, LayoutGroup)
                 If g Is Nothing Then Continue For
+                ' A page gets the height its tab control got beyond the designed one.
+                layout.HostHeights(mPages(g)) = New Size(g.Size.Height, g.Size.Height + Tabs.Height - designRect.Height)
                 g.ArrangeItems(layout, mPages(g), Point.Empty, visible AndAlso g.Shown, enabled AndAlso g.Enabled, True)
             Next
         End Sub
@@ -721,8 +742,46 @@ Namespace DevExpress.XtraLayout
             PerformLayout()
         End Sub
 
-        ''' <summary>A designed rectangle in this control's pixels.</summary>
-        Friend Function Scale(ByVal r As Rectangle) As Rectangle
+        ''' <summary>True in the first pass of a layout, which notes in Placed where the shown items lie, per host.</summary>
+        Friend Measuring As Boolean
+        Friend ReadOnly Placed As New List(Of Tuple(Of Control, Rectangle, BaseLayoutItem))
+        ''' <summary>Per host (this control or a tab page): its designed height (Width) and the height it has (Height).</summary>
+        Friend ReadOnly HostHeights As New Dictionary(Of Control, Size)
+        Private ReadOnly mGrowing As New Dictionary(Of Control, List(Of Point))
+
+        ''' <summary>
+        ''' The designed rows of a host (between the tops and bottoms of its items) that may grow: no
+        ''' fixed-height item crosses them, and an item that may grow does. They share the height the
+        ''' host has beyond the designed one, in proportion; Nothing when none can take it.
+        ''' </summary>
+        Private Function Growing(ByVal host As Control) As List(Of Point)
+            If mGrowing.ContainsKey(host) Then Return mGrowing(host)
+            Dim rows As New List(Of Point)
+            Dim items = Placed.Where(Function(p) p.Item1 Is host).ToList()
+            Dim edges = items.SelectMany(Function(p) {p.Item2.Top, p.Item2.Bottom}).Distinct().OrderBy(Function(y) y).ToList()
+            For i As Integer = 0 To edges.Count - 2
+                Dim a As Integer = edges(i), b As Integer = edges(i + 1)
+                Dim crossing = items.Where(Function(p) p.Item2.Top <= a AndAlso p.Item2.Bottom >= b).Select(Function(p) p.Item3).ToList()
+                If Not crossing.Any(Function(it) it.FixedHeight()) AndAlso crossing.Any(Function(it) Not TypeOf it Is SplitterItem) Then rows.Add(New Point(a, b))
+            Next
+            Dim total As Integer = rows.Sum(Function(p) p.Y - p.X)
+            If Not HostHeights.ContainsKey(host) OrElse total = 0 OrElse total + HostHeights(host).Height - HostHeights(host).Width <= 0 Then rows = Nothing
+            mGrowing(host) = rows
+            Return rows
+        End Function
+
+        ''' <summary>A designed height on a host in its pixels: the growing rows above it take the extra height.</summary>
+        Private Function MapY(ByVal host As Control, ByVal rows As List(Of Point), ByVal y As Integer) As Integer
+            Dim total As Integer = rows.Sum(Function(p) p.Y - p.X)
+            Dim above As Integer = rows.Sum(Function(p) Math.Max(0, Math.Min(y, p.Y) - p.X))
+            Return y + CInt((HostHeights(host).Height - HostHeights(host).Width) * above / total)
+        End Function
+
+        ''' <summary>A designed rectangle on a host in its pixels: widths stretch; heights as Growing says, else
+        ''' rows stretch and items up to 40 high keep their height.</summary>
+        Friend Function Scale(ByVal r As Rectangle, ByVal host As Control) As Rectangle
+            Dim rows As List(Of Point) = If(Measuring, Nothing, Growing(host))
+            If rows IsNot Nothing Then Return New Rectangle(CInt(r.X * ScaleX), MapY(host, rows, r.Y), CInt(r.Width * ScaleX), MapY(host, rows, r.Bottom) - MapY(host, rows, r.Y))
             Dim h As Integer = If(r.Height > 40, CInt(r.Height * ScaleY), r.Height)
             Return New Rectangle(CInt(r.X * ScaleX), CInt(r.Y * ScaleY), CInt(r.Width * ScaleX), h)
         End Function
@@ -737,6 +796,12 @@ Namespace DevExpress.XtraLayout
                 ScaleY = If(mRoot.Size.Height > 0 AndAlso ClientSize.Height > 0, ClientSize.Height / mRoot.Size.Height, 1.0)
                 mFrames.Clear()
                 Invalidate()
+                Placed.Clear()
+                mGrowing.Clear()
+                HostHeights(Me) = New Size(mRoot.Size.Height, ClientSize.Height)
+                Measuring = True
+                mRoot.ArrangeItems(Me, Me, Point.Empty, mRoot.Shown, mRoot.Enabled)
+                Measuring = False
                 mRoot.ArrangeItems(Me, Me, Point.Empty, mRoot.Shown, mRoot.Enabled)
                 For Each it As BaseLayoutItem In mHiddenItems
                     it.Arrange(Me, Me, Rectangle.Empty, False, True)
