@@ -233,13 +233,13 @@ Namespace DevExpress.XtraLayout
 
         Private mControl As Control
         Friend Caption As Label
-        ''' <summary>The caption width shared by the group's left-hand captions (0: use TextSize).</summary>
+        ''' <summary>The caption width shared by the left-hand captions of the item's column (0: use TextSize).</summary>
         Friend SharedCaptionWidth As Integer
 
-        ''' <summary>True when the caption width follows the text rather than TextSize.</summary>
+        ''' <summary>True when a left-hand caption takes its column's shared width (AutoSize and CustomSize keep their own).</summary>
         Friend ReadOnly Property AutoCaption As Boolean
             Get
-                Return TextVisible AndAlso TextAlignMode <> TextAlignModeItem.CustomSize AndAlso (TextLocation = Locations.Default OrElse TextLocation = Locations.Left)
+                Return TextVisible AndAlso TextAlignMode <> TextAlignModeItem.CustomSize AndAlso TextAlignMode <> TextAlignModeItem.AutoSize AndAlso (TextLocation = Locations.Default OrElse TextLocation = Locations.Left)
             End Get
         End Property
 
@@ -752,7 +752,7 @@ Namespace DevExpress.XtraLayout
         ''' <summary>
         ''' The designed rows of a host (between the tops and bottoms of its items) that may grow: no
         ''' fixed-height item crosses them, and an item that may grow does. They share the height the
-        ''' host has beyond the designed one, in proportion; Nothing when none can take it.
+        ''' host has beyond the designed one, in proportion; Nothing when none can take it or the host is smaller.
         ''' </summary>
         Private Function Growing(ByVal host As Control) As List(Of Point)
             If mGrowing.ContainsKey(host) Then Return mGrowing(host)
@@ -765,7 +765,7 @@ Namespace DevExpress.XtraLayout
                 If Not crossing.Any(Function(it) it.FixedHeight()) AndAlso crossing.Any(Function(it) Not TypeOf it Is SplitterItem) Then rows.Add(New Point(a, b))
             Next
             Dim total As Integer = rows.Sum(Function(p) p.Y - p.X)
-            If Not HostHeights.ContainsKey(host) OrElse total = 0 OrElse total + HostHeights(host).Height - HostHeights(host).Width <= 0 Then rows = Nothing
+            If Not HostHeights.ContainsKey(host) OrElse total = 0 OrElse HostHeights(host).Height < HostHeights(host).Width Then rows = Nothing
             mGrowing(host) = rows
             Return rows
         End Function
