@@ -318,8 +318,9 @@ Namespace DevExpress.XtraEditors
         Public Sub New()
             Box.Multiline = True
             Box.AcceptsReturn = True
-            ' Mono gives the text box one line's height when its window is made: it fills the editor again.
+            ' Mono gives the text box one line's height when its window is made (or first shown, on a tab page): it fills the editor again.
             AddHandler Box.HandleCreated, Sub(s, e) PerformLayout()
+            AddHandler Box.VisibleChanged, Sub(s, e) PerformLayout()
             Height = 60
             OnPropertiesChanged()
         End Sub
