@@ -318,8 +318,9 @@ Namespace DevExpress.XtraEditors
         Public Sub New()
             Box.Multiline = True
             Box.AcceptsReturn = True
-            ' Mono gives the text box one line's height when its window is made: it fills the editor again.
+            ' Mono gives the text box one line's height when its window is made (or first shown, on a tab page): it fills the editor again.
             AddHandler Box.HandleCreated, Sub(s, e) PerformLayout()
+            AddHandler Box.VisibleChanged, Sub(s, e) PerformLayout()
             Height = 60
             OnPropertiesChanged()
         End Sub
@@ -646,7 +647,8 @@ Namespace DevExpress.XtraEditors
         Private ReadOnly mLink As LinkLabel
 
         Public Sub New()
-            mLink = New LinkLabel With {.Dock = DockStyle.Fill, .TextAlign = ContentAlignment.MiddleLeft, .AutoSize = False}
+            ' Top-aligned: Mono's LinkLabel cuts off the top of large link text centred in a taller box.
+            mLink = New LinkLabel With {.Dock = DockStyle.Fill, .TextAlign = ContentAlignment.TopLeft, .AutoSize = False}
             Box.Visible = False
             Controls.Add(mLink)
             mLink.BringToFront()
