@@ -13,6 +13,9 @@ export OBRATOR_DATA="${OBRATOR_DATA:-$HOME/.obrator}"
 ./scripts/servers.sh all || exit 1
 ./scripts/devices.sh all || exit 1
 export MONO_CONFIG="$OBRATOR_DATA/run/mono-config"
+# The program's default folders ("~/obrator/..." in its settings), as an installation leaves them: the
+# disc import lists and writes the scanned images' folder without creating it.
+mkdir -p "$HOME/obrator/professional/img-tmp" "$HOME/obrator/temp" "$HOME/obrator/backup" "$HOME/obrator/log"
 if [ -z "$DISPLAY" ]; then
   export DISPLAY=:99
   ./scripts/display.sh "$DISPLAY"
