@@ -35,13 +35,7 @@ Public Class MaskedFieldsTests
         Dim faults As New List(Of String)
         Dim current As Form = Nothing
         ' A dialog a form opens as it loads (e.g. the notices settings asking for an SMS user) is closed.
-        Dim closer As New Timer With {.Interval = 200}
-        AddHandler closer.Tick, Sub()
-                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                        If f IsNot current AndAlso f.Modal AndAlso f.Visible AndAlso f.GetType().Name <> "MessageBoxForm" Then f.DialogResult = DialogResult.Cancel
-                                    Next
-                                End Sub
-        closer.Start()
+        Dim closer As Timer = ProgramHarness.DialogCloser(Function() current)
         Try
             For Each name As String In MaskedForms
                 Dim frm As Form = CType(Activator.CreateInstance(GetType(Obrator.App).Assembly.GetType("Obrator." & name, True)), Form)

@@ -122,6 +122,21 @@ Public Module ProgramHarness
         Throw New MissingFieldException(target.GetType().Name, name)
     End Function
 
+    ''' <summary>
+    ''' Closes, as the user would, a dialog other than the form under test that shows while the timer
+    ''' runs (message boxes are left to Dialogs).
+    ''' </summary>
+    Public Function DialogCloser(ByVal underTest As Func(Of Form)) As Timer
+        Dim closer As New Timer With {.Interval = 200}
+        AddHandler closer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                        If f IsNot underTest() AndAlso f.Modal AndAlso f.Visible AndAlso f.GetType().Name <> "MessageBoxForm" Then f.DialogResult = DialogResult.Cancel
+                                    Next
+                                End Sub
+        closer.Start()
+        Return closer
+    End Function
+
 End Module
 
 ''' <summary>
