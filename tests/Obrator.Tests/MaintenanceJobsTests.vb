@@ -570,6 +570,17 @@ Public Class MaintenanceJobsTests
                      End Sub)
             Assert.Equal("EXT1", CStr(Scalar("SELECT ExternalCode FROM DTVEH WHERE Id=@p0", id1)))
 
+            ' The company-lock warning lists company vehicles whose last lock has ended (the first),
+            ' not those still locked (the second, whose lock ends at the unit's "no end" time).
+            Scalar("UPDATE DTVEH SET CompanyInTimeLastLock=@p0, CompanyOutTimeLastLock=@p1 WHERE Id=@p2", New Date(2024, 1, 1), New Date(2024, 6, 1), id1)
+            Scalar("UPDATE DTVEH SET CompanyInTimeLastLock=@p0, CompanyOutTimeLastLock=@p1 WHERE Id=@p2", New Date(2024, 1, 1), New Date(2106, 2, 7), id2)
+            ProgramHarness.Field(Of CheckEdit)(frm, "chkCompanyLockWarning").Checked = True
+            ProgramHarness.Pump()
+            HandleOf(view, Function(v) CType(v, Global.DigitalData.Dominio.Vehiculo).Id = id1)
+            Assert.Throws(Of InvalidOperationException)(Function() HandleOf(view, Function(v) CType(v, Global.DigitalData.Dominio.Vehiculo).Id = id2))
+            ProgramHarness.Field(Of CheckEdit)(frm, "chkCompanyLockWarning").Checked = False
+            ProgramHarness.Pump()
+
             ' The fleet of the two selected.
             marks.SelectRow(HandleOf(view, Function(v) CType(v, Global.DigitalData.Dominio.Vehiculo).Id = id1), True)
             marks.SelectRow(HandleOf(view, Function(v) CType(v, Global.DigitalData.Dominio.Vehiculo).Id = id2), True)

@@ -104,12 +104,13 @@ Namespace Reports
                 oQuery.Where.String &= " and %dtveh%.CreateByCompanyYN=@pCreateByCompanyYN"
                 oQuery.Where.AddParam("pCreateByCompanyYN", CByte(1))
             End If
-            ' Both date literals are 01/01, so they read the same under day-first or month-first
-            ' date settings.
+            ' The two limit dates are parameters, so every database reads them as dates.
             If _WithWarningLock Then
                 oQuery.Where.String &= " and %dtveh%.Bastidor<>'' and %dtveh%.CreateByCompanyYN=1"
                 oQuery.Where.String &= " and %dtveh%.CompanyOutDate>=@pDate"
-                oQuery.Where.String &= " and (%dtveh%.CompanyInTimeLastLock<'01/01/1900' or %dtveh%.CompanyOutTimeLastLock<'01/01/2100')"
+                oQuery.Where.String &= " and (%dtveh%.CompanyInTimeLastLock<@pLockIn or %dtveh%.CompanyOutTimeLastLock<@pLockOut)"
+                oQuery.Where.AddParam("pLockIn", New Date(1900, 1, 1))
+                oQuery.Where.AddParam("pLockOut", New Date(2100, 1, 1))
 
             End If
 
