@@ -397,6 +397,8 @@ Namespace DevExpress.XtraEditors
             For Each b As EditorButton In list
                 Dim w As Integer = If(b.Width > 0, b.Width, If(b.Caption <> "", TextRenderer.MeasureText(b.Caption, Font).Width + 10, 18))
                 Dim btn As New Button With {.Text = b.FaceText(), .Image = b.Image, .Enabled = b.Enabled, .Width = w, .Dock = DockStyle.Left, .FlatStyle = FlatStyle.System, .TabStop = False, .Tag = b}
+                ' Mono drops a face glyph that does not fit a field's height at the field's font.
+                If b.Caption = "" Then btn.Font = New Font(Font.FontFamily, 6.75F)
                 AddHandler btn.Click, AddressOf ButtonClicked
                 mButtons.Controls.Add(btn)
                 btn.BringToFront()

@@ -121,10 +121,10 @@ Namespace DevExpress.XtraGrid
             _footer.Visible = False
             AddHandler _footer.Paint, AddressOf PaintFooter
             _navigator.Dock = DockStyle.Bottom
-            _navigator.Height = 24
+            _navigator.Height = 28
             _navigator.Visible = False
             For Each b In New String() {"|<", "<", ">", ">|"}
-                Dim btn As New Button With {.Text = b, .Width = 30, .Height = 20, .Tag = b}
+                Dim btn As New Button With {.Text = b, .Width = 30, .Height = 22, .Tag = b}
                 AddHandler btn.Click, AddressOf NavigatorClick
                 _navigator.Controls.Add(btn)
             Next
