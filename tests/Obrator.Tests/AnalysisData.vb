@@ -1,4 +1,3 @@
-Imports MySql.Data.MySqlClient
 
 ''' <summary>
 ''' The data the analysis jobs read: a driver card and a vehicle unit composed by TachoFiles, with a
@@ -32,8 +31,8 @@ Public Module AnalysisData
         m_Done = True
         Integrate("C_" & Card14 & "01_E_20240613_0800.TGD", Own(TachoFiles.DriverCard(1)))
         Integrate("V_" & Plate & "_E_20240613_0900.TGD", Own(TachoFiles.VehicleUnit()))
-        IdXof = CInt(Scalar("SELECT Id FROM DTXOF WHERE CardNumber14=@p", Card14))
-        IdVeh = CInt(Scalar("SELECT Id FROM DTVEH WHERE Matricula=@p", Plate))
+        IdXof = CInt(Scalar("SELECT Id FROM DTXOF WHERE CardNumber14=@p0", Card14))
+        IdVeh = CInt(Scalar("SELECT Id FROM DTVEH WHERE Matricula=@p0", Plate))
         Global.DigitalData.Engine.ClearCache()
     End Sub
 
@@ -64,16 +63,6 @@ Public Module AnalysisData
             If k = a.Length Then Array.Copy(b, 0, bytes, i, b.Length)
         Next
         Return bytes
-    End Function
-
-    Public Function Scalar(ByVal sql As String, Optional ByVal p As Object = Nothing) As Object
-        Using cn As New MySqlConnection("Server=localhost;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None;Database=" & ProgramHarness.DbName)
-            cn.Open()
-            Using cmd As New MySqlCommand(sql, cn)
-                If p IsNot Nothing Then cmd.Parameters.AddWithValue("@p", p)
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
     End Function
 
     ''' <summary>Opens a form of the program as its menu handler builds it, shown and painted.</summary>

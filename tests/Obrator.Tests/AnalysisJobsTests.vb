@@ -206,7 +206,7 @@ Public Class AnalysisJobsTests
         Dim plates As String() = NewFleetOfVehicles("J11 FLOTA PAGINAS", "ZZ11P", 27)
         Using frm As Obrator.frmDatosDescargados = Open(New Obrator.frmDatosDescargados)
             F.Field(Of DevExpress.XtraEditors.RadioGroup)(frm, "iTipo").SelectedIndex = 1
-            SetValue(frm, "iFlota", CInt(AnalysisData.Scalar("SELECT Id FROM DTFLOTA WHERE Name=@p", "J11 FLOTA PAGINAS")))
+            SetValue(frm, "iFlota", CInt(Scalar("SELECT Id FROM DTFLOTA WHERE Name=@p0", "J11 FLOTA PAGINAS")))
             SetValue(frm, "iFechaFinal", Last.AddDays(10))
             Dim chart As DevExpress.XtraCharts.ChartControl = F.Field(Of DevExpress.XtraCharts.ChartControl)(frm, "grafico")
             Dim shownRows As Func(Of String()) = Function() chart.Series(1).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Select(Function(p) CStr(p.Argument)).ToArray()
@@ -328,7 +328,7 @@ Public Class AnalysisJobsTests
         Dim user As DigitalData.UserInfo = Obrator.App.GetInstance.User
         DigitalData.ImportFileTGD.ImportAnalogDisc(user, user.IdOrg, day, IdVeh, IdXof, DigitalTacho.FileTGD.Dictionary.eCardSlotNumber.Driver,
                                                    6 * 3600, 11 * 3600, 200000, 200300, 14, 0, 14, 0, 0, 60, 0, 240, acts)
-        Return CInt(Scalar("SELECT MAX(Id) FROM DTDSK WHERE IdFileC=-1 AND IdXOF=@p", IdXof))
+        Return CInt(Scalar("SELECT MAX(Id) FROM DTDSK WHERE IdFileC=-1 AND IdXOF=@p0", IdXof))
     End Function
 
     <Fact>
@@ -376,7 +376,7 @@ Public Class AnalysisJobsTests
             Dialogs.Clear()
             F.Raise(frm, "btnDeleteDisk_Click")
             Assert.Equal({R.resDiscosAnalogicos.Question_EliminarDisco, R.resDiscosAnalogicos.Message_DiscoEliminado}, Dialogs.Texts.Skip(Dialogs.Texts.Count - 2))
-            Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM DTDSK WHERE IdXOF=@p AND DateDisk < '2024-06-01'", IdXof)))
+            Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM DTDSK WHERE IdXOF=@p0 AND DateDisk < '2024-06-01'", IdXof)))
         End Using
     End Sub
 
@@ -436,7 +436,7 @@ Public Class AnalysisJobsTests
         bytes = AnalysisData.Replace(bytes, New TachoFiles.Writer().Time(begin).Time([end]).ToArray(), New TachoFiles.Writer().Time(begin).Zero(4).ToArray())
         bytes = AnalysisData.Replace(bytes, New TachoFiles.Writer().Time([end]).U8(1).U8(TachoFiles.Spain).ToArray(), New TachoFiles.Writer().Time([end]).U8(0).U8(TachoFiles.Spain).ToArray())
         AnalysisData.Integrate("C_5550004445556601_E_20240613_0800.TGD", bytes)
-        Return CInt(Scalar("SELECT Id FROM DTVEH WHERE Matricula=@p", "5555JSM"))
+        Return CInt(Scalar("SELECT Id FROM DTVEH WHERE Matricula=@p0", "5555JSM"))
     End Function
 
     Private Shared Function CellColour(ByVal frm As Form, ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal handle As Integer) As Color

@@ -65,17 +65,6 @@ Public Class DeviceTests
         Return New Integer() {driver.Id, vehicle.Id}
     End Function
 
-    ''' <summary>The program's database, read directly (to look at what the program wrote).</summary>
-    Private Shared Function Scalar(ByVal _Sql As String, Optional ByVal _P As Object = Nothing) As Object
-        Using cn As New MySql.Data.MySqlClient.MySqlConnection("Server=localhost;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None;Database=" & ProgramHarness.DbName)
-            cn.Open()
-            Using cmd As New MySql.Data.MySqlClient.MySqlCommand(_Sql, cn)
-                If _P IsNot Nothing Then cmd.Parameters.AddWithValue("@p", _P)
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
-    End Function
-
     ''' <summary>
     ''' The driver's one disc of the day, read back as the program reads discs: its vehicle, kms, minutes
     ''' (driving, work, pause, availability) and its activities with their start.
@@ -125,9 +114,9 @@ Public Class DeviceTests
         disc.Actividades = activities
         Call New AnalogDiskController(disc).GrabarDisco(disc)
         Call New AnalogDiskControllerWin().GrabarImagen(image.ImgDisc, disc)
-        Dim id As Integer = CInt(Scalar("SELECT Id FROM DTDSK WHERE IdXOF=@p", ids(0)))
-        Assert.Equal(210, CInt(Scalar("SELECT TotalMinutesDrive FROM DTDSK WHERE Id=@p", id)))
-        Assert.Equal(100300, CInt(Scalar("SELECT EndKms FROM DTDSK WHERE Id=@p", id)))
+        Dim id As Integer = CInt(Scalar("SELECT Id FROM DTDSK WHERE IdXOF=@p0", ids(0)))
+        Assert.Equal(210, CInt(Scalar("SELECT TotalMinutesDrive FROM DTDSK WHERE Id=@p0", id)))
+        Assert.Equal(100300, CInt(Scalar("SELECT EndKms FROM DTDSK WHERE Id=@p0", id)))
         ' The disc's image, in the driver's folder.
         Assert.Single(Directory.GetFiles(Obrator.My.MySettings.Default.path_XOF, "1616DSK_E0000000000016_*.jpg"))
     End Sub

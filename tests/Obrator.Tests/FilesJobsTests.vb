@@ -121,18 +121,6 @@ Public Class FilesJobsTests
         Return path
     End Function
 
-    Private Shared Function Scalar(ByVal sql As String, ParamArray values As Object()) As Object
-        Using cn As New MySql.Data.MySqlClient.MySqlConnection("Server=localhost;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None;Database=" & ProgramHarness.DbName)
-            cn.Open()
-            Using cmd As New MySql.Data.MySqlClient.MySqlCommand(sql, cn)
-                For i As Integer = 0 To values.Length - 1
-                    cmd.Parameters.AddWithValue("@p" & i, values(i))
-                Next
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
-    End Function
-
     Private Shared Function Stored(ByVal fileName As String) As Integer
         Return CInt(Scalar("SELECT COUNT(*) FROM DTFILE WHERE FileName=@p0", fileName))
     End Function

@@ -1,4 +1,3 @@
-Imports MySql.Data.MySqlClient
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraGrid.Views.Grid
 
@@ -9,19 +8,6 @@ Imports DevExpress.XtraGrid.Views.Grid
 Public Class MaintenanceJobsTests
 
     Private Shared ReadOnly Tag As String = Guid.NewGuid.ToString("N").Substring(0, 6)
-
-    ''' <summary>A value read from the program's database with the test's own parameters.</summary>
-    Friend Shared Function Scalar(ByVal sql As String, ParamArray values() As Object) As Object
-        Using cn As New MySqlConnection("Server=127.0.0.1;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None;Database=" & ProgramHarness.DbName)
-            cn.Open()
-            Using cmd As New MySqlCommand(sql, cn)
-                For i As Integer = 0 To values.Length - 1
-                    cmd.Parameters.AddWithValue("@p" & i, values(i))
-                Next
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
-    End Function
 
     Private Shared Function Spain() As Global.DigitalData.Dictionary.Country
         Return Global.DigitalData.Dictionary.Country.All.First(Function(c) c.Prefix = 34)

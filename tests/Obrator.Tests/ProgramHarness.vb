@@ -34,15 +34,7 @@ Public Module ProgramHarness
         If m_Started Then Return
         m_Started = True
 
-        Using cn As New MySqlConnection("Server=localhost;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None")
-            cn.Open()
-            Using cmd As New MySqlCommand("DROP DATABASE IF EXISTS " & DbName & "; CREATE DATABASE " & DbName, cn)
-                cmd.ExecuteNonQuery()
-            End Using
-            cn.ChangeDatabase(DbName)
-            Dim schema As String = IO.File.ReadAllText(IO.Path.Combine(RepoRoot(), "001_DigitalData", "src", "Database", "obrator-base-v1.sql"))
-            Call New MySqlScript(cn, schema).Execute()
-        End Using
+        CreateDatabase(DbName)
         AddHandler AppDomain.CurrentDomain.ProcessExit, AddressOf DropDatabase
         AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf DropDatabase
         ' The web service keeps one copy of this machine's settings, which ./start.sh restores:
@@ -79,15 +71,45 @@ Public Module ProgramHarness
 
     Private Sub DropDatabase(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            Using cn As New MySqlConnection("Server=localhost;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None")
-                cn.Open()
-                Using cmd As New MySqlCommand("DROP DATABASE IF EXISTS " & DbName, cn)
-                    cmd.ExecuteNonQuery()
-                End Using
-            End Using
+            DropDatabase(DbName)
         Catch
         End Try
     End Sub
+
+    ''' <summary>A new database of that name with the program's base schema (version 1).</summary>
+    Public Sub CreateDatabase(ByVal name As String)
+        Using cn As New MySqlConnection("Server=localhost;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None")
+            cn.Open()
+            Using cmd As New MySqlCommand("DROP DATABASE IF EXISTS " & name & "; CREATE DATABASE " & name, cn)
+                cmd.ExecuteNonQuery()
+            End Using
+            cn.ChangeDatabase(name)
+            Dim schema As String = IO.File.ReadAllText(IO.Path.Combine(RepoRoot(), "001_DigitalData", "src", "Database", "obrator-base-v1.sql"))
+            Call New MySqlScript(cn, schema).Execute()
+        End Using
+    End Sub
+
+    Public Sub DropDatabase(ByVal name As String)
+        Using cn As New MySqlConnection("Server=localhost;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None")
+            cn.Open()
+            Using cmd As New MySqlCommand("DROP DATABASE IF EXISTS " & name, cn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>A value read from the program's database, the values given as @p0, @p1...</summary>
+    Public Function Scalar(ByVal sql As String, ParamArray values() As Object) As Object
+        Using cn As New MySqlConnection("Server=localhost;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None;Database=" & DbName)
+            cn.Open()
+            Using cmd As New MySqlCommand(sql, cn)
+                For i As Integer = 0 To values.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, values(i))
+                Next
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
 
     ''' <summary>Lets the forms paint and run their timers for a while.</summary>
     Public Sub Pump(Optional ByVal milliseconds As Integer = 50)

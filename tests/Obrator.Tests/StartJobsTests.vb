@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports MySql.Data.MySqlClient
 Imports Obrator.My
 
 ''' <summary>
@@ -194,14 +193,7 @@ Public Class StartJobsTests
         Dim s As MySettings = MySettings.Default
         Dim harnessDb As String = s.DatabaseNameSQL
         Dim instance As FieldInfo = GetType(Obrator.App).GetField("m_Instance", BindingFlags.Static Or BindingFlags.NonPublic)
-        Using cn As New MySqlConnection("Server=127.0.0.1;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None")
-            cn.Open()
-            Using cmd As New MySqlCommand("CREATE DATABASE " & name, cn)
-                cmd.ExecuteNonQuery()
-            End Using
-            cn.ChangeDatabase(name)
-            Call New MySqlScript(cn, IO.File.ReadAllText(IO.Path.Combine(ProgramHarness.RepoRoot(), "001_DigitalData", "src", "Database", "obrator-base-v1.sql"))).Execute()
-        End Using
+        ProgramHarness.CreateDatabase(name)
         Try
             ' The program connects to the settings' database at its start.
             s.DatabaseNameSQL = name
@@ -242,12 +234,7 @@ Public Class StartJobsTests
             s.DatabaseNameSQL = harnessDb
             instance.SetValue(Nothing, Nothing)
             Obrator.App.GetInstance()
-            Using cn As New MySqlConnection("Server=127.0.0.1;Port=3306;Uid=obrator;Pwd=obrator;SslMode=None")
-                cn.Open()
-                Using cmd As New MySqlCommand("DROP DATABASE IF EXISTS " & name, cn)
-                    cmd.ExecuteNonQuery()
-                End Using
-            End Using
+            ProgramHarness.DropDatabase(name)
         End Try
     End Sub
 
