@@ -514,13 +514,16 @@ Public Class MaintenanceJobsTests
         Throw New InvalidOperationException("No such row")
     End Function
 
-    ''' <summary>Fills a vehicle's detail form and saves it; a bad e-mail is refused first.</summary>
+    ''' <summary>Fills a vehicle's detail form (notices to its own phone) and saves it; a bad e-mail is refused first.</summary>
     Private Shared Function FillVehicle(ByVal plate As String) As Action(Of Form)
         Return Sub(f)
                    ProgramHarness.Field(Of TextEdit)(f, "iMatricula").Text = plate
                    ProgramHarness.Field(Of TextEdit)(f, "iBastidor").Text = "VF1" & plate
                    ProgramHarness.Field(Of BaseEdit)(f, "iCompanyInDate").EditValue = New Date(2020, 1, 1)
                    ProgramHarness.Field(Of BaseEdit)(f, "iCompanyOutDate").EditValue = New Date(2030, 12, 31)
+                   ProgramHarness.Field(Of RadioButton)(f, "rBtnEnviarVehiculo").Checked = True
+                   Obrator.UI.Country.SelectItem(ProgramHarness.Field(Of ImageComboBoxEdit)(f, "cbCountryPhone"), Spain())
+                   ProgramHarness.Field(Of TextEdit)(f, "iPhoneNumber").Text = "612345678"
                    ProgramHarness.Field(Of TextEdit)(f, "iEMail").Text = "no-es-correo"
                    ProgramHarness.Field(Of Button)(f, "btnSave").PerformClick()
                    Assert.Equal(Obrator.My.Resources.resMantenimientos.CorreoEInvalido, LastMessage())
@@ -546,6 +549,7 @@ Public Class MaintenanceJobsTests
             OnModals(newVehicle, FillVehicle(p2))
             Dim id1 As Integer = CInt(Scalar("SELECT Id FROM DTVEH WHERE Matricula=@p0", p1))
             Dim id2 As Integer = CInt(Scalar("SELECT Id FROM DTVEH WHERE Matricula=@p0", p2))
+            Assert.Equal("flota@example.com 612345678 " & Spain().Code & " 0", CStr(Scalar("SELECT CONCAT_WS(' ', EMail, PhoneNumber, CountryPhoneId, UseFlotaContactYN) FROM DTVEH WHERE Id=@p0", id1)))
 
             ' Edit the first.
             FocusRow(view, Function(v As Global.DigitalData.Dominio.Vehiculo) v.Id = id1)

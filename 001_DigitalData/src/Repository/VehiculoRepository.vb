@@ -230,6 +230,12 @@ Public Class VehiculoRepository
 		qry.UpdateField("LastKm", veh.LastKm)
 		qry.UpdateField("Comments", veh.Comments)
 		qry.UpdateField("EnvioAvisosYN", veh.EnvioDeAvisos)
+		qry.UpdateField("UseFlotaContactYN", veh.UseFlotaContact)
+		qry.UpdateField("CountryPhoneId", veh.CountryPhone.Code)
+		qry.UpdateField("PhoneNumber", veh.PhoneNumber)
+		qry.UpdateField("EMail", veh.EMail)
+		qry.UpdateField("ModelRId", veh.ModeloRefrijeracion.Id)
+		qry.UpdateField("SendAvisosWithJokerPhoneYN", veh.SendAvisosWithJokerPhone)
 
 		Dim minDate As New DateTime(2000, 1, 1)
 
