@@ -582,8 +582,11 @@ Public Class MaintenanceJobsTests
             Assert.Equal(2L, CLng(Scalar("SELECT COUNT(*) FROM DTVEH WHERE IdFlota=@p0", fleet.Id)))
 
             ' Unify: the second's days go to the first and the second is removed (the detail form's
-            ' own Delete is hidden by its designer).
+            ' own Delete is hidden by its designer); the first keeps its model, the second having none.
             Dim day As New Date(2025, 3, 4)
+            Dim modelo As New Global.DigitalData.Dominio.ModeloVehiculo(-1, "Marca V" & Tag, "X")
+            Call New Global.DigitalData.Repository.ModeloVehiculoRepository(Obrator.App.GetInstance.User).Save(modelo)
+            Scalar("UPDATE DTVEH SET IdModel=@p0 WHERE Id=@p1", modelo.Id, id1)
             Scalar("INSERT INTO DTDSK (Id, IdORG, IdXOF, IdVEH, DateDisk) SELECT COALESCE(MAX(Id),0)+1, 1, 0, @p0, @p1 FROM DTDSK", id2, day)
             marks.ClearSelection()
             marks.SelectRow(HandleOf(view, Function(v) CType(v, Global.DigitalData.Dominio.Vehiculo).Id = id1), True)
@@ -593,6 +596,7 @@ Public Class MaintenanceJobsTests
             Assert.Equal(Obrator.My.Resources.resmantVehiculos.InfoUnify, LastMessage())
             Assert.Null(Scalar("SELECT Id FROM DTVEH WHERE Id=@p0", id2))
             Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM DTDSK WHERE IdVEH=@p0 AND DateDisk=@p1", id1, day)))
+            Assert.Equal(modelo.Id, CInt(Scalar("SELECT IdModel FROM DTVEH WHERE Id=@p0", id1)))
 
             ' Print: the preview holds the vehicles' rows.
             OnModals(Sub() ProgramHarness.Raise(frm, "btnImprimir_Click"), _

@@ -707,8 +707,8 @@ executeLastUpdate:
         If vehicle2.Bastidor.Length > vehicle1.Bastidor.Length Then edit.Add("Bastidor", vehicle2.Bastidor.ToUpper)
         If vehicle2.ManufacturerName.Length > vehicle1.ManufacturerName.Length Then edit.Add("ManufacturerName", vehicle2.ManufacturerName.ToUpper)
         If vehicle2.ManufacturingDate > vehicle1.ManufacturingDate Then edit.Add("ManufacturingDate", vehicle2.ManufacturingDate)
-        ' A zero model or a fleet that IsNinguna leaves vehicle1's value unchanged.
-        If Not vehicle2.IdModeloVehiculo = 0 Then edit.Add("IdModel", vehicle2.IdModeloVehiculo)
+        ' A model that IsNinguno or a fleet that IsNinguna leaves vehicle1's value unchanged.
+        If Not vehicle2.ModeloVehiculo.IsNinguno Then edit.Add("IdModel", vehicle2.IdModeloVehiculo)
         If Not vehicle2.Flota.IsNinguna Then edit.Add("IdFlota", vehicle2.Flota.Id)
         If vehicle2.CompanyInDate > vehicle1.CompanyInDate Then edit.Add("CompanyInDate", vehicle2.CompanyInDate)
         If vehicle2.CompanyOutDate < vehicle1.CompanyOutDate Then edit.Add("CompanyOutDate", vehicle2.CompanyOutDate)
