@@ -178,27 +178,6 @@ Partial Public Class frmParametrosGenerales
         My.Settings.DebugDatabaseFileName = iPathDebug.EditValue.ToString
         My.Settings.ActiveMultiplesFTP = ckMultiplesFTP.Checked
 
-        ' The exception text is kept so it can be appended to the not-connected message below.
-        Dim connectionError As String = String.Empty
-        Try
-            App.GetInstance().DefineConnections()
-        Catch ex As Exception
-            connectionError = ex.Message
-            MessageBox.Show(ex.Message, My.Resources.resParametrosGenerales.DatabaseConnectionError, MessageBoxButtons.OK, MessageBoxIcon.Warning)
-        End Try
-
-        ' When the connection fails, the values above remain changed in memory but are not saved,
-        ' and the form stays open so they can be corrected.
-        If (App.GetInstance().IsDBConnected) Then
-            My.Settings.Save()
-            Me.Close()
-        Else
-            MsgBox(My.Resources.resParametrosGenerales.msgDBnotConnectLine1 & vbCrLf & _
-                   My.Resources.resParametrosGenerales.msgDBnotConnectLine2 & vbCrLf & _
-                   connectionError, MsgBoxStyle.Exclamation)
-        End If
-
-        ' These assignments run after the Save() call above, whichever branch was taken.
         My.Settings.ActiveProfessionalToDescarregaRemota = iCheckProfessionalToDescarregaRemota.Checked
         My.Settings.ActiveDescarregaRemotaToProfessional = iCheckDescarregaRemotaToProfessional.Checked
 
@@ -236,6 +215,26 @@ Partial Public Class frmParametrosGenerales
             My.Settings.ServerFTPProveidorEnviamentDescRemota = objProveedor.Identificador
         Else
             My.Settings.ServerFTPProveidorEnviamentDescRemota = 0
+        End If
+
+        ' The exception text is kept so it can be appended to the not-connected message below.
+        Dim connectionError As String = String.Empty
+        Try
+            App.GetInstance().DefineConnections()
+        Catch ex As Exception
+            connectionError = ex.Message
+            MessageBox.Show(ex.Message, My.Resources.resParametrosGenerales.DatabaseConnectionError, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Try
+
+        ' When the connection fails, the values above remain changed in memory but are not saved,
+        ' and the form stays open so they can be corrected.
+        If (App.GetInstance().IsDBConnected) Then
+            My.Settings.Save()
+            Me.Close()
+        Else
+            MsgBox(My.Resources.resParametrosGenerales.msgDBnotConnectLine1 & vbCrLf & _
+                   My.Resources.resParametrosGenerales.msgDBnotConnectLine2 & vbCrLf & _
+                   connectionError, MsgBoxStyle.Exclamation)
         End If
     End Function
 

@@ -251,7 +251,8 @@ Public Class AdminJobsTests
     End Sub
 
     ' J36: the parameters load each tab from the settings, refuse a missing folder and a bad e-mail,
-    ' verify the remote FTP server, save and send the settings to the web service.
+    ' verify the remote FTP server, save (the remote FTP's too, to the settings file) and send the
+    ' settings to the web service.
     <Fact>
     Public Sub ParametersLoadRefuseBadValuesVerifyFtpSaveAndSendToTheWebService()
         ProgramHarness.Start()
@@ -263,6 +264,7 @@ Public Class AdminJobsTests
         Using New SettingsGuard
             S.Serial_PortName = "COM3"
             Dim baremo As Integer
+            Dim ftpFolder As String = AdminHarness.Unique("envios")
             Dialogs.Clear()
             Using frm As New frmParametrosGenerales
                 frm.Show()
@@ -311,6 +313,7 @@ Public Class AdminJobsTests
                 Assert.Equal(Res.resParametrosGenerales.VerificacionOk, Dialogs.Texts.Last)
 
                 ' Each tab's values are saved and sent.
+                Ed(frm, "iServerFTPCarpetaEnviamentDescRemota").Text = ftpFolder
                 Ed(frm, "iEmailNotificacioLogIntegracioAuto").Text = "trafico@obrator.localhost"
                 Ed(frm, "iColorDrive").EditValue = System.Drawing.Color.Navy
                 Ed(frm, "iSerial_Puerto").EditValue = "COM7"
@@ -339,6 +342,7 @@ Public Class AdminJobsTests
             Assert.Equal("Par9", S.PasswordPar)
             Assert.Equal("en-GB", S.Language)
             Assert.Equal(baremo, CInt(S.BaremoSancionador))
+            Assert.Contains(IO.Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "user.config", IO.SearchOption.AllDirectories), Function(f) IO.File.ReadAllText(f).Contains(ftpFolder))
             Dim sent As String = IO.File.ReadAllText(stored)
             Assert.Contains("Serial_PortName=" & ConvHex.Manager.ConvertirTextHexadecimal("COM7") & ";", sent)
         End Using
