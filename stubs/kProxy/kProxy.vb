@@ -41,11 +41,12 @@ Public Class kProxy
         Return "false"
     End Function
 
-    ''' <summary>Mails the customer's credentials to the address kept for them, through the SMTP server on localhost.</summary>
+    ''' <summary>Mails the credentials of the customer found by user name, else by e-mail ("ko" when none), to the address kept for them, through the SMTP server on localhost.</summary>
     <WebMethod()>
     Public Function SendCredentials(ByVal user As String, ByVal email As String, ByVal cookie As String) As String
         Dim c As SmsStore.Customer = SmsStore.FindCustomer(user)
-        If c Is Nothing OrElse Not String.Equals(c.EMail, email, StringComparison.OrdinalIgnoreCase) Then Return NoValidCustomer
+        If c Is Nothing AndAlso Not String.IsNullOrEmpty(email) Then c = SmsStore.AllCustomers().Find(Function(x) String.Equals(x.EMail, email, StringComparison.OrdinalIgnoreCase))
+        If c Is Nothing Then Return "ko"
         Try
             SmsStore.Mail(c.EMail, "SMS gateway credentials", "User: " & c.UserName & vbCrLf & "Password: " & c.Password)
         Catch ex As Exception

@@ -411,8 +411,8 @@ Public Class AdminJobsTests
         End Using
     End Sub
 
-    ' J38: the SMS user is registered and checked with the gateway, a template edited, a test mail
-    ' sent to the SMTP sink and everything saved.
+    ' J38: the SMS user is registered and checked with the gateway, its data asked for again, a
+    ' template edited, a test mail sent to the SMTP sink and everything saved.
     <Fact>
     Public Sub NoticeConfigurationRegistersUserEditsTemplateMailsAndSaves()
         ProgramHarness.Start()
@@ -442,6 +442,13 @@ Public Class AdminJobsTests
                 Assert.Equal(Res.resConfiguracionEnvios.UsuarioRegistroOK, Dialogs.Texts.Last)
                 Assert.Equal(user, S.AvisoSMSUsuario)
                 Assert.True(Global.DigitalData.Dominio.SMS.CheckUser(user, "clave123"))
+                ' Its data asked for by the user name alone are mailed; an unknown user is not found.
+                Ed(frm, "iUsuarioPerdidoNombre").Text = user
+                ProgramHarness.Raise(frm, "btnSolicitar_Click")
+                Assert.Equal(Res.resConfiguracionEnvios.CorreoEnvioDatosSolicitados, Dialogs.Texts.Last)
+                Ed(frm, "iUsuarioPerdidoNombre").Text = AdminHarness.Unique("nadie")
+                ProgramHarness.Raise(frm, "btnSolicitar_Click")
+                Assert.Equal(Res.resConfiguracionEnvios.UsuarioNoEncontradoSegunDatos, Dialogs.Texts.Last)
 
                 ProgramHarness.Raise(frm, "btnSMSActivar_Click")
                 Assert.Equal(Res.resConfiguracionEnvios.Activado, Ed(frm, "infoSMS").Text)
