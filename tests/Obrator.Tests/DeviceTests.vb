@@ -21,7 +21,7 @@ Public Class DeviceTests
         Directory.Delete(m_Folder, True)
     End Sub
 
-    ''' <summary>A disc 400 px in radius: its rim, the time band over half a day and two drives (30 and 22.5 degrees).</summary>
+    ''' <summary>A disc 400 px in radius, as a BMP page: its rim, the time band over half a day and two drives (30 and 22.5 degrees).</summary>
     Private Shared Sub DrawDisc(ByVal _File As String)
         Using page As New Bitmap(1000, 1100)
             Using g As Graphics = Graphics.FromImage(page)
@@ -31,7 +31,7 @@ Public Class DeviceTests
                 g.DrawArc(New Pen(Color.Black, 16), 278, 278, 404, 404, 200, 30)
                 g.DrawArc(New Pen(Color.Black, 16), 278, 278, 404, 404, 250, 22.5F)
             End Using
-            page.Save(_File, Imaging.ImageFormat.Png)
+            page.Save(_File, Imaging.ImageFormat.Bmp)
         End Using
     End Sub
 
@@ -84,7 +84,7 @@ Public Class DeviceTests
     <Fact>
     Public Sub AScannedPageIsReadIntoTheActivitiesOfItsDiscAndSaved()
         ProgramHarness.Start()
-        Dim page As String = Path.Combine(m_Folder, "page.png")
+        Dim page As String = Path.Combine(m_Folder, "page.bmp")
         DrawDisc(page)
         Environment.SetEnvironmentVariable("OBRATOR_WIA_IMAGE", page)
         ' As frmImportarDiscos: DetectarEscaner, AdquirirImagen, ImagenAdquirida, ProcesarImg, CapturarActividades.
