@@ -348,9 +348,13 @@ Public Class AnalysisJobsTests
             Pick(frm, Function(d) d.DateDisk = TachoFiles.Day(1) AndAlso d.TotalMinutesDrive > 0)
             Assert.NotNull(F.Field(Of PictureBox)(frm, "imgDisc").Image)
             Assert.False(F.Field(Of Control)(frm, "btnEditDisk").Visible)
-            ' The day report: the disc, its activities and the day's sums.
+            ' The day report: its title, a caption row over a value row for the day and for the day's
+            ' sums, then the heading of its activities.
             Dim shown As List(Of Previews.Page) = Previews.Take(Sub() F.Raise(frm, "SimpleButton1_Click"))
-            Assert.Contains("06:45", shown.Single().Rows)
+            Dim day As String() = shown.Single().Rows.Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+            Assert.Contains(Surname, day(0))
+            Assert.Equal({"Fecha;Inicio;Fin;Km", "Conducción;Trabajo;Disponibilidad;Descanso", "Duración;Hora;Actividad"}, {day(1), day(3), day(5)})
+            Assert.StartsWith("06:45;", day(4))
             Dim acts As List(Of Obrator.Activitat) = Rows(frm, "gridActividades").Cast(Of Obrator.Activitat).ToList()
             Assert.Equal({"04:00", "02:45"}, acts.Where(Function(a) a.IdActivitat = DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Conduccion).Select(Function(a) a.Temps))
             Dim pie As DevExpress.XtraCharts.Series = F.Field(Of DevExpress.XtraCharts.ChartControl)(frm, "mChartControl").Series(0)
