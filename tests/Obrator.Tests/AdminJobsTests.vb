@@ -93,7 +93,7 @@ Public Class AdminJobsTests
         End Try
     End Sub
 
-    ' J45: the licence manager shows this computer's id and no key passes (the licence server refuses).
+    ' J45: the licence manager shows its name under its header and this computer's id, and no key passes (the licence server refuses).
     <Fact>
     Public Sub LicenceManagerShowsHardwareIdAndRefusesEveryKey()
         ProgramHarness.Start()
@@ -106,6 +106,7 @@ Public Class AdminJobsTests
             Using frm As New frmGestorLicencias
                 frm.Show()
                 ProgramHarness.Pump(100)
+                Assert.Equal(frm.Text, ProgramHarness.Field(Of Label)(frm, "lblSubTitol").Text)
                 Assert.Equal(Ixtavex.Security.HardwareID.GetVisualHardwareID(hw), ProgramHarness.Field(Of TextBox)(frm, "lblProductID").Text)
                 For i As Integer = 1 To 4
                     ProgramHarness.Field(Of TextBox)(frm, "txtLicense" & i).Text = "ABCDE"
