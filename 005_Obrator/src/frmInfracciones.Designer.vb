@@ -299,10 +299,10 @@ Partial Class frmInfracciones
         Me.VScrollBar1.LargeChange = 1
         resources.ApplyResources(Me.VScrollBar1, "VScrollBar1")
         Me.VScrollBar1.Maximum = 3
+        Me.VScrollBar1.Value = 2
         Me.VScrollBar1.Minimum = 1
         Me.VScrollBar1.Name = "VScrollBar1"
         Me.ToolTipController1.SetToolTip(Me.VScrollBar1, resources.GetString("VScrollBar1.ToolTip"))
-        Me.VScrollBar1.Value = 2
         '
         'GraficHores
         '

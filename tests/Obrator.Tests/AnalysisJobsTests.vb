@@ -264,7 +264,11 @@ Public Class AnalysisJobsTests
 
     <Fact>
     Public Sub J13_InfraccionesAnalysesTheDriversDaysShowsTheDetailAndPrints()
-        Using frm As Obrator.frmInfracciones = Open(New Obrator.frmInfracciones)
+        ' It opens without a message: nothing is analysed before a driver is chosen.
+        Dialogs.Clear()
+        Using frm As Obrator.frmInfracciones = New Obrator.frmInfracciones
+            Assert.Empty(Dialogs.Texts)
+            Open(frm)
             ' No driver chosen: the program's message.
             F.Raise(frm, "btnAnalize_Click")
             Assert.Equal(R.infraccionesDetalladas.SinConductorSeleccionado, Dialogs.Texts.Single())
