@@ -286,12 +286,18 @@ Public Class AnalysisJobsTests
             ' The detail of the focused one.
             Dim view As DevExpress.XtraGrid.Views.Grid.GridView = F.Field(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "gvInfracciones")
             view.FocusedRowHandle = 1
-            Dim name As String = Nothing
+            Dim name As String = Nothing, amount As String = Nothing
             Assert.True(Modal.Take(Of Obrator.frmInfraccionesDetail)(Sub() F.Raise(frm, "gvInfracciones_DoubleClick"),
-                                                                     Sub(d) name = F.Field(Of Control)(d, "xFechaFin").Text))
+                                                                     Sub(d)
+                                                                         name = F.Field(Of Control)(d, "xFechaFin").Text
+                                                                         amount = F.Field(Of Control)(d, "xImporte").Text
+                                                                     End Sub))
             Assert.Equal(found(1).FechaFin.ToString("d"), name)
+            ' The fine as the printed report gives it.
+            Assert.Equal(found(1).ImporteSancion, amount)
             Dim shown As List(Of Previews.Page) = Previews.Take(Sub() F.Raise(frm, "btnPrint_Click"))
             Assert.Contains(Surname, shown.Single().Rows)
+            Assert.Contains(amount, shown.Single().Rows)
             Assert.Single(Dialogs.Texts)
             ' One day on the slider: only the night after the first day.
             SetValue(frm, "iTrackBar", 1)
