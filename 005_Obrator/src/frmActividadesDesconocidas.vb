@@ -442,15 +442,21 @@ Public Class frmActividadesDesconocidas
                 _ItmAct = DirectCast(_ActivitatsTotals.Item(1), DigitalData.Reports.Activitat)
             End If
             _ItmAct.SetDateDisk(_ItmDiskPosterior.DateDisk)
+            ' It ends where the disk's next activity begins, or with the disk.
+            If _ActivitatsTotals.IndexOf(_ItmAct) < _ActivitatsTotals.Count - 1 Then
+                _ItmAct.SetEndSeconds(DirectCast(_ActivitatsTotals.Item(_ActivitatsTotals.IndexOf(_ItmAct) + 1), DigitalData.Reports.Activitat).BeginSeconds)
+            Else
+                _ItmAct.SetEndSeconds(_ItmDiskPosterior.EndSeconds)
+            End If
             Dim _ActitatDesconegutPosterior As ActividadConDisco = _
                     _actividades.Find( _
                             Function(x As ActividadConDisco) _
                                 x.IdIncidencia = _itm.IdIncidencia)
 
-            ' La actividad posterior es la primera del disco posterior
+            ' La actividad posterior es la primera conocida del disco posterior
             If Not _ActitatDesconegutPosterior Is Nothing Then
                 _ActitatDesconegutPosterior.SetActividadPosterior( _
-                    _ActivitatsTotals.Item(0), _
+                    _ItmAct, _
                     _ItmDiskPosterior _
                 )
             End If

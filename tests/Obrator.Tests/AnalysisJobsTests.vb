@@ -73,8 +73,20 @@ Public Class AnalysisJobsTests
             Assert.Equal({TachoFiles.Day(0), TachoFiles.Day(1)}, unknown.Select(Function(u) u.ActividadDesconocida.DateDisk))
             Assert.All(unknown, Sub(u) Assert.Equal("15:30", u.DuracionActividadDesconocida))
             Assert.All(unknown, Sub(u) Assert.Equal(IdXof, u.DiscoDesconocido.IdXof))
+            ' After each, the next morning's work, 06:00-06:30.
+            Dim after As Func(Of Obrator.ActividadConDisco, String()) = Function(u) {u.ActividadPosterior.IdActivitat.ToString(), u.ActividadPosterior.HoraInici.ToString("HH:mm"), u.ActividadPosterior.HoraFi.ToString("HH:mm")}
+            Dim work As String = DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Trabajo.ToString()
+            Assert.All(unknown, Sub(u) Assert.Equal({work, "06:00", "06:30"}, after(u)))
             Dim shown As List(Of Previews.Page) = Previews.Take(Sub() F.Raise(frm, "btnPrint_Click"))
             Assert.Contains(Surname, shown.Single().Rows)
+            ' Analogue days: one ends unknown, the next begins so; after the first comes the next day's work.
+            Dim analogDay As New Date(2024, 8, 5)
+            AnalogDisc(analogDay, 6, DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Trabajo, 10, DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Desconocida)
+            AnalogDisc(analogDay.AddDays(1), 6, DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Desconocida, 7, DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Trabajo, 8, DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Conduccion)
+            SetValue(frm, "iDataInicial", analogDay)
+            SetValue(frm, "iDataFinal", analogDay)
+            F.Raise(frm, "btnOk_Click")
+            Assert.Equal({work, "07:00", "08:00"}, after(Rows(frm, "GridActividadesDesconocidas").Cast(Of Obrator.ActividadConDisco).Single()))
             ' A range that ends before it starts: nothing to show, printing off.
             SetValue(frm, "iDataInicial", Last)
             SetValue(frm, "iDataFinal", First.AddDays(-30))
@@ -330,11 +342,16 @@ Public Class AnalysisJobsTests
         Throw New InvalidOperationException("No such disc in the list")
     End Function
 
-    ''' <summary>An analogue disc of this module's driver and vehicle, saved as the program's disc import does.</summary>
-    Private Shared Function AnalogDisc(ByVal day As Date) As Integer
+    ''' <summary>
+    ''' An analogue disc of this module's driver and vehicle, 06:00-11:00, saved as the program's disc
+    ''' import does: work at 6 and driving at 7, or the activities given as hour, activity, hour...
+    ''' </summary>
+    Private Shared Function AnalogDisc(ByVal day As Date, ParamArray hourAndActivity() As Integer) As Integer
+        If hourAndActivity.Length = 0 Then hourAndActivity = {6, DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Trabajo, 7, DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Conduccion}
         Dim acts As New DigitalTacho.FileTGD.Dictionary.Analize_ActivityRecordCollection
-        acts.Add(New DigitalTacho.FileTGD.Dictionary.Analize_ActivityRecord(day.AddHours(6), DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Trabajo, DigitalTacho.FileTGD.Dictionary.eDrivingMode.Solitario, DigitalTacho.FileTGD.Dictionary.eCardState.Insertada, DigitalTacho.FileTGD.Dictionary.eCardSlotNumber.Driver, False))
-        acts.Add(New DigitalTacho.FileTGD.Dictionary.Analize_ActivityRecord(day.AddHours(7), DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Conduccion, DigitalTacho.FileTGD.Dictionary.eDrivingMode.Solitario, DigitalTacho.FileTGD.Dictionary.eCardState.Insertada, DigitalTacho.FileTGD.Dictionary.eCardSlotNumber.Driver, False))
+        For i As Integer = 0 To hourAndActivity.Length - 1 Step 2
+            acts.Add(New DigitalTacho.FileTGD.Dictionary.Analize_ActivityRecord(day.AddHours(hourAndActivity(i)), CType(hourAndActivity(i + 1), DigitalTacho.FileTGD.Dictionary.eActivitatInfo), DigitalTacho.FileTGD.Dictionary.eDrivingMode.Solitario, DigitalTacho.FileTGD.Dictionary.eCardState.Insertada, DigitalTacho.FileTGD.Dictionary.eCardSlotNumber.Driver, False))
+        Next
         Dim user As DigitalData.UserInfo = Obrator.App.GetInstance.User
         DigitalData.ImportFileTGD.ImportAnalogDisc(user, user.IdOrg, day, IdVeh, IdXof, DigitalTacho.FileTGD.Dictionary.eCardSlotNumber.Driver,
                                                    6 * 3600, 11 * 3600, 200000, 200300, 14, 0, 14, 0, 0, 60, 0, 240, acts)
