@@ -208,6 +208,10 @@ Partial Public Class frmDiario
         ' AddMonths clamps the day. For example, 31 January becomes 28 or 29 February. This does
         ' not affect which month is loaded.
         Me.mCurrentDate = Me.CurrentDate.AddMonths(1)
+        Me.mIgnoreControlsEvents = True
+        Me.year.Value = Me.mCurrentDate.Year
+        Me.month.EditValue = Me.mCurrentDate.Month
+        Me.mIgnoreControlsEvents = False
         CargarDatos()
 
     End Sub
@@ -220,6 +224,10 @@ Partial Public Class frmDiario
     Private Sub btnPrevius_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrevius.Click
 
         Me.mCurrentDate = Me.CurrentDate.AddMonths(-1)
+        Me.mIgnoreControlsEvents = True
+        Me.year.Value = Me.mCurrentDate.Year
+        Me.month.EditValue = Me.mCurrentDate.Month
+        Me.mIgnoreControlsEvents = False
         CargarDatos()
 
     End Sub

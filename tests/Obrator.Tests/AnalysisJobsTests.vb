@@ -175,7 +175,11 @@ Public Class AnalysisJobsTests
             Assert.Empty(storage.Appointments)
             F.Raise(frm, "btnPrevius_Click")
             Assert.Equal(month.Count, storage.Appointments.Count)
-            ' The year and month fields open on this month; choosing the data's month loads it again.
+            ' The year and month fields follow the buttons: changing the year keeps the month shown.
+            SetValue(frm, "year", First.Year + 1)
+            SetValue(frm, "year", First.Year)
+            Assert.Equal(month.Count, storage.Appointments.Count)
+            ' Choosing the data's month from the next one loads it again.
             F.Raise(frm, "btnNext_Click")
             SetValue(frm, "year", First.Year)
             SetValue(frm, "month", First.Month)
