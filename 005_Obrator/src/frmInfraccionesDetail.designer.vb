@@ -305,7 +305,7 @@ Partial Class frmInfraccionesDetail
         Me.xImporte.Properties.Mask.BeepOnError = CType(resources.GetObject("xImporte.Properties.Mask.BeepOnError"), Boolean)
         Me.xImporte.Properties.Mask.EditMask = resources.GetString("xImporte.Properties.Mask.EditMask")
         Me.xImporte.Properties.Mask.IgnoreMaskBlank = CType(resources.GetObject("xImporte.Properties.Mask.IgnoreMaskBlank"), Boolean)
-        Me.xImporte.Properties.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.None
+        Me.xImporte.Properties.Mask.MaskType = CType(resources.GetObject("xImporte.Properties.Mask.MaskType"), DevExpress.XtraEditors.Mask.MaskType)
         Me.xImporte.Properties.Mask.PlaceHolder = CType(resources.GetObject("xImporte.Properties.Mask.PlaceHolder"), Char)
         Me.xImporte.Properties.Mask.SaveLiteral = CType(resources.GetObject("xImporte.Properties.Mask.SaveLiteral"), Boolean)
         Me.xImporte.Properties.Mask.ShowPlaceHolders = CType(resources.GetObject("xImporte.Properties.Mask.ShowPlaceHolders"), Boolean)
