@@ -436,6 +436,9 @@ Public Class CreateCommon
         Next
 
         If timeA.Count > 0 Then
+            ' Sorted first, as each disc's N comes before its activities: the last entry is
+            ' then the latest, the last disc's N, and its last activity keeps its end.
+            timeA.SortingItems()
             Dim lastTA As DigitalTacho.Dictionary.TimeActivity = timeA.Item(timeA.Count - 1)
             ' If the last entry is a real activity, an N entry one minute later closes the
             ' timeline. For example, a last activity at 18:05 gets N at 18:06.

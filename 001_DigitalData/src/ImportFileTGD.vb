@@ -1024,7 +1024,7 @@ Public Class ImportFileTGD
             fechaInicio = oCardIW.Activities(oCardIW.Activities.Count - 1).DateHour
             'Des de CardIW el disc pot acabar amb Warning! sent la hora de finalizció infefrior
             'a la hora de l'últim descans
-            If fechaInicio < oCardIW.EndDate Then
+            If fechaInicio > oCardIW.EndDate Then
                 'Treballarem amb minuts
                 oDsk.EndSeconds = CInt((fechaInicio.AddMinutes(1) - BeginDateDay).TotalSeconds)
             End If

@@ -33,6 +33,8 @@ Public Class IntegrateTests
         Assert.Equal(1, db.Count("DTXOF", "CardNumber14=@p", T.CardNumber14))
         Assert.Equal(1, db.Count("DTVEH", "Matricula=@p", T.Plate))
         Assert.Equal(T.Days, db.Count("DTDSK", "CardSlotNumber=0 AND EndKms-BeginKms=@p", T.KmDay))
+        ' The newest day as every other: its disc ends when the card comes out (14:30), its work kept.
+        Assert.Equal(T.Days, db.Count("DTDSK", "CardSlotNumber=0 AND EndSeconds=@p AND TotalMinutesWork=60", T.EndMinute * 60 - 1))
         Assert.True(db.Count("DTACT") > 0)
         Assert.Equal(2, db.Count("DTFAULT"))
         Assert.Equal(1, db.Count("DTFERRY"))
@@ -58,6 +60,11 @@ Public Class IntegrateTests
         Assert.Equal(T.Days * T.KmDay, discs.Cast(Of Disk)().Sum(Function(d) d.EndKms - d.BeginKms))
         Assert.Equal(1, XoferCollection.DoRead(db.User, eActualSituation.All).Count)
         Assert.Equal(T.Plate, CType(UsedVehByXOFCollection.DoRead_FromXof(db.User, Dominio.Flota.TODAS, idXof, first, last)(0), UsedVehByXOF).Matricula.Trim())
+        ' The activities the analyses read: the newest day's start and last as the first day's, its work at 14:00 too.
+        Dim acts As DigitalTacho.Dictionary.TimeActivityCollection = CreateCommon.LoadTimeActivities(db.User, first, last, idXof)
+        acts.AsignarFechaFinYBorrarDuplicados()
+        Dim day As Func(Of Date, IEnumerable(Of String)) = Function(d) Enumerable.Range(0, acts.Count).Select(Function(i) acts(i)).Where(Function(a) a.DateStart.Date = d AndAlso Not a.IsActivityUnknown()).Select(Function(a) a.DateStart.TimeOfDay.ToString() & " " & a.ActividadNombreLargo & " " & (a.DateFinish - a.DateStart).TotalMinutes)
+        Assert.Equal(day(first), day(last))
     End Sub
 
     <Fact>
@@ -69,6 +76,8 @@ Public Class IntegrateTests
         Assert.Equal(1, db.Count("DTFILE", "TypeDV=2"))
         Assert.Equal(1, db.Count("DTVEH", "Matricula=@p", T.Plate))
         Assert.True(db.Count("DTDSK", "IdVEH>0") >= T.Days)
+        ' The newest day as every other: its disc ends when the card comes out, not a minute after its last change.
+        Assert.Equal(T.Days, db.Count("DTDSK", "IdVEH>0 AND EndSeconds=@p", T.EndMinute * 60 + 59))
         Assert.True(db.Count("DTFAULT") >= 1)
         Dim discs As Integer = db.Count("DTDSK")
 

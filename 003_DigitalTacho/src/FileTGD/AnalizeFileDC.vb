@@ -298,13 +298,13 @@ Public Class AnalizeFileDC
 
             ' The last disc is on the last activity day, and that day has more than two entries.
             ' The disc then ends one second before the latest entry that starts before the disc
-            ' end, searching from the second-to-last entry backwards. Entries at minutes 0, 480,
-            ' 600 and 1020 with a disc end of 17:30 check 600 first, giving an end of 09:59:59.
-            ' Otherwise the end moves back one minute.
+            ' end, searching from the last entry backwards (the card's withdrawal, so the activity
+            ' before it is kept). Entries at minutes 0, 480, 600 and 1020 with a disc end of 17:30
+            ' give an end of 16:59:59. Otherwise the end moves back one minute.
             If lastAnalizeDisc.DateDay = lasttActivityDay.Time AndAlso lasttActivityDay.items.Count > 2 Then
                 Dim ultimaDia As Date = lastAnalizeDisc.DateDay
                 Dim total As Integer = lasttActivityDay.items.Count - 1
-                For ilast As Integer = total - 1 To 0 Step -1
+                For ilast As Integer = total To 0 Step -1
                     Dim dataCalculada As Date = ultimaDia.AddMinutes(lasttActivityDay.items(ilast).Minuts)
                     If dataCalculada < lastAnalizeDisc.EndDate Then
                         lastAnalizeDisc.SetEndValues(dataCalculada.AddSeconds(-1), lastAnalizeDisc.EndKms)
