@@ -415,17 +415,19 @@ Public Class CreateCommon
             cardSlot = fd.GetCardSlotNumber(row, "CardSlotNumber")
             drivingMode = fd.GetDrivingMode(row, "DrivingMode")
             isManual = fd.GetBoolean(row, "IsManual")
-            ' The first row of each disc adds an N entry at the disc's end time, cut to whole
-            ' minutes. The disc's own activities follow it, in the order given by the query
-            ' sort. The vehicle is read only on this row and reused for the rest of the disc.
+            ' The first row of each disc adds an N entry at the second after the disc's end (the
+            ' stored end is the disc's last second), cut to whole minutes. The disc's own
+            ' activities follow it, in the order given by the query sort. The vehicle is read
+            ' only on this row and reused for the rest of the disc.
             If idDiscLast <> idDisk Then
                 idDiscLast = idDisk
                 egixo = fd.GetDate(row, "DateDisk")
                 idVEH = fd.GetInt32(row, "IdVEH")
 
                 DigitalData.ConvertSimulateEndDate(fd.GetInt32(row, "EndSeconds"), endSeconds, simEnd)
-                dateTime = egixo.AddSeconds(endSeconds)
-                ' For example, an end of 17:42:35 is recorded as 17:42:00.
+                dateTime = egixo.AddSeconds(endSeconds + 1)
+                ' For example, an end of 23:59:59 gives 00:00:00, where the next day's disc
+                ' starts, and an end of 17:42:35 gives 17:42:00.
                 dateTime = dateTime.AddSeconds(-dateTime.Second)
                 timeA.Add(dateTime, FileTGD.Dictionary.eActivitatInfo.N, cardSlot, idVEH, drivingMode, DigitalTacho.Dictionary.OrigenActividad.desconegut, isManual)
             End If

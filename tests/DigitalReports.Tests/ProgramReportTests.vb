@@ -134,28 +134,28 @@ Public Class ProgramReportTests
     Public Sub InfringementReportsPreviewTheIntegratedDriversInfringements()
         ' The card leaves two nights without activity: two very serious infringements.
         Dim conductor As String = TachoFiles.Surname & "," & TachoFiles.FirstNames & " - Tarjeta " & TachoFiles.CardNumber14
-        Dim inf1 As String = "Muy grave;Actividad desconocida;10/06/2024 14:29;11/06/2024 06:00;15:31;"
-        Dim inf2 As String = "Muy grave;Actividad desconocida;11/06/2024 14:29;12/06/2024 06:00;15:31;"
+        Dim inf1 As String = "Muy grave;Actividad desconocida;10/06/2024 14:30;11/06/2024 06:00;15:30;"
+        Dim inf2 As String = "Muy grave;Actividad desconocida;11/06/2024 14:30;12/06/2024 06:00;15:30;"
         ' Detailed: each infringement, its rule's text and its activities; the count is of infringements.
         Dim detalle As String() = Infracciones(True, True, True)
         Dim n As Integer = Array.IndexOf(detalle, conductor)
         Assert.True(n > 0, String.Join("|", detalle))
         Assert.StartsWith(inf1, detalle(n + 2))
-        Assert.StartsWith(";Actividad desconocida desde el 10/06/2024 14:29", detalle(n + 3))
-        Assert.StartsWith(";   Desconocida;10/06/2024 14:29;11/06/2024 06:00;", detalle(n + 4))
+        Assert.StartsWith(";Actividad desconocida desde el 10/06/2024 14:30", detalle(n + 3))
+        Assert.StartsWith(";   Desconocida;10/06/2024 14:30;11/06/2024 06:00;", detalle(n + 4))
         Assert.StartsWith(inf2, detalle(n + 5))
         Assert.Equal("Total;2", detalle(n + 8))
         ' By driver and by severity, from the adapters.
         Dim porConductor As String() = Infracciones(False, False, True)
         n = Array.IndexOf(porConductor, TachoFiles.Surname & "," & TachoFiles.FirstNames & " " & TachoFiles.CardNumber14)
         Assert.True(n > 0, String.Join("|", porConductor))
-        Assert.StartsWith("Actividad desconocida;10/06/2024 14:29;11/06/2024 06:00;15:31h;", porConductor(n + 2))
-        Assert.StartsWith("Actividad desconocida;11/06/2024 14:29;12/06/2024 06:00;15:31h;", porConductor(n + 3))
+        Assert.StartsWith("Actividad desconocida;10/06/2024 14:30;11/06/2024 06:00;15:30h;", porConductor(n + 2))
+        Assert.StartsWith("Actividad desconocida;11/06/2024 14:30;12/06/2024 06:00;15:30h;", porConductor(n + 3))
         Assert.Equal("Total;2", porConductor(n + 4))
         Dim porGravedad As String() = Infracciones(False, False, False)
         n = Array.IndexOf(porGravedad, "Gravedad: Muy grave")
         Assert.True(n > 0, String.Join("|", porGravedad))
-        Assert.StartsWith(TachoFiles.Surname & "," & TachoFiles.FirstNames & " " & TachoFiles.CardNumber14 & ";Actividad desconocida;10/06/2024 14:29;", porGravedad(n + 2))
+        Assert.StartsWith(TachoFiles.Surname & "," & TachoFiles.FirstNames & " " & TachoFiles.CardNumber14 & ";Actividad desconocida;10/06/2024 14:30;", porGravedad(n + 2))
         Assert.Equal("Total;2", porGravedad(n + 4))
     End Sub
 

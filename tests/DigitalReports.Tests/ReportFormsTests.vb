@@ -19,7 +19,7 @@ Partial Public Class ProgramReportTests
     Public Sub InfringementsFormPreviewsByDriverAndBySeverity()
         ' Without the detail options: sorted by driver (0) or not, under each severity (2).
         Dim conductor As String = TachoFiles.Surname & "," & TachoFiles.FirstNames & " " & TachoFiles.CardNumber14
-        Dim inf As String() = {"Actividad desconocida;10/06/2024 14:29;11/06/2024 06:00;15:31h;", "Actividad desconocida;11/06/2024 14:29;12/06/2024 06:00;15:31h;"}
+        Dim inf As String() = {"Actividad desconocida;10/06/2024 14:30;11/06/2024 06:00;15:30h;", "Actividad desconocida;11/06/2024 14:30;12/06/2024 06:00;15:30h;"}
         Dim porConductor As String() = Validar(New Obrator.viewInfraccionesDetalladas, "btnOK_Click", "iDataInicial", TachoFiles.Day(0), "iDataFinal", TachoFiles.Day(TachoFiles.Days), _
                                                "chkDetalle.Checked", False, "chkDetalleInfracciones.Checked", False, "optionSort.SelectedIndex", 0)
         Dim n As Integer = Array.IndexOf(porConductor, conductor)
