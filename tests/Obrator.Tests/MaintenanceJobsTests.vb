@@ -455,6 +455,19 @@ Public Class MaintenanceJobsTests
             OnModals(Sub() ProgramHarness.Raise(frm, "gridView_DoubleClick"), _
                      Sub(f) OnModals(Sub() ProgramHarness.Field(Of Button)(f, "btnEditarFlota").PerformClick(), _
                                      Sub(fl) Assert.Equal(fleet.Name, ProgramHarness.Field(Of TextEdit)(fl, "iName").Text)))
+            ' Once the fleet has a contact (not the list's first), the detail opens that contact's
+            ' maintenance on it, to edit.
+            Global.DigitalData.Dominio.Contacto.CreateNew("Primero " & Tag, Spain(), "611111111", "")
+            Dim contact As Global.DigitalData.Dominio.Contacto = Global.DigitalData.Dominio.Contacto.CreateNew("Segundo " & Tag, Spain(), "622222222", "")
+            Scalar("UPDATE DTFLOTA SET IdContact=@p0 WHERE Id=@p1", contact.Id, fleet.Id)
+            Global.DigitalData.Dominio.Contacto.Cache.Refresh()
+            Global.DigitalData.Dominio.Flota.Cache.Refresh()
+            OnModals(Sub() ProgramHarness.Raise(frm, "gridView_DoubleClick"), _
+                     Sub(f) OnModals(Sub() ProgramHarness.Field(Of Button)(f, "btnEditarContacto").PerformClick(), _
+                                     Sub(c)
+                                         Assert.Equal(contact.Name, ProgramHarness.Field(Of TextEdit)(c, "iName").Text)
+                                         Assert.True(ProgramHarness.Field(Of TextEdit)(c, "iName").Enabled)
+                                     End Sub))
 
             ' Unify: the second's days and files go to the first.
             Dim day As New Date(2025, 3, 4)

@@ -106,6 +106,8 @@ Namespace DevExpress.XtraGrid
         Public Sub New()
             _dgv.Dock = DockStyle.Fill
             _dgv.VirtualMode = True
+            ' A table rebinds, back to its first cell, when its binding context changes: it keeps one of its own.
+            _dgv.BindingContext = New BindingContext
             _dgv.AllowUserToAddRows = False
             _dgv.AllowUserToDeleteRows = False
             _dgv.AllowUserToResizeRows = False
@@ -968,7 +970,8 @@ Namespace DevExpress.XtraGrid
 
 #Region "Interaction"
         Private Sub _dgv_CurrentCellChanged(sender As Object, e As EventArgs) Handles _dgv.CurrentCellChanged
-            If _syncing OrElse View Is Nothing OrElse _dgv.CurrentCell Is Nothing Then Return
+            ' While its window is made the table moves to its first cell on its own: the view keeps its row (OnCreateControl shows it).
+            If _syncing OrElse View Is Nothing OrElse _dgv.CurrentCell Is Nothing OrElse Not _dgv.Created Then Return
             _syncing = True
             Try
                 View.SetFocusedCore(HandleOf(_dgv.CurrentCell.RowIndex), False)
@@ -1140,6 +1143,11 @@ Namespace DevExpress.XtraGrid
         Protected Overrides Sub OnHandleCreated(e As EventArgs)
             MyBase.OnHandleCreated(e)
             RefreshDataSource()
+        End Sub
+
+        Protected Overrides Sub OnCreateControl()
+            MyBase.OnCreateControl()
+            If View IsNot Nothing Then ShowFocusedRow(View)
         End Sub
 #End Region
 
