@@ -204,12 +204,16 @@ Public Class StartJobsTests
             Dim positions As New List(Of Integer)
             Dim seen As New HashSet(Of Form)
             Dim hiddenButtons As Boolean = True
+            Dim ending As String = Nothing
             ' Each progress report the worker posts is shown on the UI thread, which then goes idle.
             Dim idle As EventHandler = Sub()
                                            For Each f As Obrator.frmDatabaseUpdate In Application.OpenForms.OfType(Of Obrator.frmDatabaseUpdate)().ToList()
                                                If seen.Add(f) Then hiddenButtons = Not ProgramHarness.Field(Of Control)(f, "btnSalir").Visible
                                                Dim bar As DevExpress.XtraEditors.ProgressBarControl = ProgramHarness.Field(Of DevExpress.XtraEditors.ProgressBarControl)(f, "ProgressBarControl1")
                                                If positions.Count = 0 OrElse positions.Last <> bar.Position Then positions.Add(bar.Position)
+                                               ' The upgrade's last words show whole.
+                                               Dim label As Control = ProgramHarness.Field(Of Control)(f, "labelStatus")
+                                               If label.Width >= TextRenderer.MeasureText(label.Text, label.Font).Width Then ending = label.Text
                                                ' The user closes it with its button once the upgrade has ended.
                                                If ProgramHarness.Field(Of Control)(f, "btnSalir").Visible Then ProgramHarness.Field(Of DevExpress.XtraEditors.SimpleButton)(f, "btnSalir").PerformClick()
                                            Next
@@ -224,6 +228,7 @@ Public Class StartJobsTests
             Assert.True(hiddenButtons, "the form offered to close before the upgrade ended")
             Assert.Equal(Obrator.My.Resources.ObratorLocal.DatabaseMigrationInformation, Dialogs.Texts.Single)
             Assert.Equal(100, positions.Last)
+            Assert.Equal(Obrator.My.Resources.ObratorLocal.DatabaseMigrationFinish, ending)
             Assert.True(positions.Count >= 3, "progress shown: " & String.Join(",", positions))
             Assert.Equal(Obrator.App.GetInstance.DatabaseVersionRequired, New Global.DigitalData.Migration(Obrator.App.GetInstance.User).CurrentDatabaseVersion())
             ' Once upgraded, the next start goes on without asking.

@@ -86,13 +86,21 @@ Namespace DevExpress.XtraEditors
             SetStyle(ControlStyles.Selectable, False)
             BackColor = Color.Transparent
             TabStop = False
+            ' AutoSizeMode Default: the label takes its text's size; a layout that places it turns this off.
+            AutoSize = True
         End Sub
 
         Public Property BorderStyle As BorderStyles
 
         Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
             MyBase.OnTextChanged(e)
+            If AutoSize Then Size = GetPreferredSize(Size.Empty)
             Invalidate()
+        End Sub
+
+        Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
+            MyBase.OnFontChanged(e)
+            If AutoSize Then Size = GetPreferredSize(Size.Empty)
         End Sub
 
         Private Function Flags() As TextFormatFlags
