@@ -539,14 +539,19 @@ Public Class AdminJobsTests
 
         ' J39: listed in the notices manager, opened as its menu item opens it.
         Dim listed As Boolean = False
+        Dim dateShown As Boolean = False
         AdminHarness.WhenShown(Of frmGestorEnvios)(
             Sub(f)
                 listed = ProgramHarness.Field(Of Global.DigitalData.Dominio.Aviso.Collection)(f, "m_avisos").Items.Any(Function(a) a.SmsPhoneNumber = phoneA)
+                ' The focused row shows its date as the others do.
+                Dim rows As DataGridView = ProgramHarness.Field(Of DataGridView)(ProgramHarness.Field(Of Object)(f, "gridSMS"), "_dgv")
+                dateShown = GridJobsTests.Colours(rows, rows.Columns("GridColumn1").Index, rows.CurrentCell.RowIndex) > 1
                 AdminHarness.CloseForm(f)
             End Sub)
         Dialogs.Clear()
         Run(Obrator.My.MyProject.Forms.frmMenuPrincipal, "pGestionEnvios")
         Assert.True(listed)
+        Assert.True(dateShown)
         Assert.Empty(Dialogs.Texts)
 
         ' Sent now: without credit the program says so; with it, SMS and e-mail go.

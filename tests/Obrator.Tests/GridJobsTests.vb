@@ -18,7 +18,7 @@ Public Class GridJobsTests
     End Function
 
     ''' <summary>How many colours a shown cell is painted with (one: no text in it).</summary>
-    Private Shared Function Colours(ByVal table As DataGridView, ByVal col As Integer, ByVal row As Integer) As Integer
+    Friend Shared Function Colours(ByVal table As DataGridView, ByVal col As Integer, ByVal row As Integer) As Integer
         Dim r As Rectangle = table.GetCellDisplayRectangle(col, row, False)
         Using bmp As New Bitmap(table.Width, table.Height)
             table.DrawToBitmap(bmp, New Rectangle(0, 0, table.Width, table.Height))

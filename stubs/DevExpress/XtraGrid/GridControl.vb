@@ -893,7 +893,8 @@ Namespace DevExpress.XtraGrid
             Dim c = _gridColumns(e.ColumnIndex)
             Dim ap As New AppearanceObject With {.BackColor = e.CellStyle.BackColor, .ForeColor = e.CellStyle.ForeColor}
             Dim selected = (e.State And DataGridViewElementStates.Selected) <> 0
-            e.PaintBackground(e.ClipBounds, selected)
+            ' Under Mono PaintBackground(..., True) paints no selection colour: a focused row's text, drawn in the selection's white, vanished.
+            e.Paint(e.ClipBounds, DataGridViewPaintParts.Background Or DataGridViewPaintParts.Border Or If(selected, DataGridViewPaintParts.SelectionBackground, DataGridViewPaintParts.None))
             Using cache As New GraphicsCache(e.Graphics)
                 Dim args As New RowCellCustomDrawEventArgs(cache, e.CellBounds, ap, h, c, v.GetRowCellValue(h, c), CStr(If(TypeOf e.FormattedValue Is String, e.FormattedValue, "")))
                 v.OnCustomDrawCell(args)
