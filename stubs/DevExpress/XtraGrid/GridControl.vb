@@ -106,6 +106,8 @@ Namespace DevExpress.XtraGrid
         Public Sub New()
             _dgv.Dock = DockStyle.Fill
             _dgv.VirtualMode = True
+            ' A table rebinds, back to its first cell, when its binding context changes: it keeps one of its own.
+            _dgv.BindingContext = New BindingContext
             _dgv.AllowUserToAddRows = False
             _dgv.AllowUserToDeleteRows = False
             _dgv.AllowUserToResizeRows = False
@@ -891,7 +893,8 @@ Namespace DevExpress.XtraGrid
             Dim c = _gridColumns(e.ColumnIndex)
             Dim ap As New AppearanceObject With {.BackColor = e.CellStyle.BackColor, .ForeColor = e.CellStyle.ForeColor}
             Dim selected = (e.State And DataGridViewElementStates.Selected) <> 0
-            e.PaintBackground(e.ClipBounds, selected)
+            ' Under Mono PaintBackground(..., True) paints no selection colour: a focused row's text, drawn in the selection's white, vanished.
+            e.Paint(e.ClipBounds, DataGridViewPaintParts.Background Or DataGridViewPaintParts.Border Or If(selected, DataGridViewPaintParts.SelectionBackground, DataGridViewPaintParts.None))
             Using cache As New GraphicsCache(e.Graphics)
                 Dim args As New RowCellCustomDrawEventArgs(cache, e.CellBounds, ap, h, c, v.GetRowCellValue(h, c), CStr(If(TypeOf e.FormattedValue Is String, e.FormattedValue, "")))
                 v.OnCustomDrawCell(args)
@@ -968,7 +971,8 @@ Namespace DevExpress.XtraGrid
 
 #Region "Interaction"
         Private Sub _dgv_CurrentCellChanged(sender As Object, e As EventArgs) Handles _dgv.CurrentCellChanged
-            If _syncing OrElse View Is Nothing OrElse _dgv.CurrentCell Is Nothing Then Return
+            ' While its window is made the table moves to its first cell on its own: the view keeps its row (OnCreateControl shows it).
+            If _syncing OrElse View Is Nothing OrElse _dgv.CurrentCell Is Nothing OrElse Not _dgv.Created Then Return
             _syncing = True
             Try
                 View.SetFocusedCore(HandleOf(_dgv.CurrentCell.RowIndex), False)
@@ -1140,6 +1144,11 @@ Namespace DevExpress.XtraGrid
         Protected Overrides Sub OnHandleCreated(e As EventArgs)
             MyBase.OnHandleCreated(e)
             RefreshDataSource()
+        End Sub
+
+        Protected Overrides Sub OnCreateControl()
+            MyBase.OnCreateControl()
+            If View IsNot Nothing Then ShowFocusedRow(View)
         End Sub
 #End Region
 
