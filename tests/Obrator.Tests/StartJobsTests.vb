@@ -211,9 +211,9 @@ Public Class StartJobsTests
                                                If seen.Add(f) Then hiddenButtons = Not ProgramHarness.Field(Of Control)(f, "btnSalir").Visible
                                                Dim bar As DevExpress.XtraEditors.ProgressBarControl = ProgramHarness.Field(Of DevExpress.XtraEditors.ProgressBarControl)(f, "ProgressBarControl1")
                                                If positions.Count = 0 OrElse positions.Last <> bar.Position Then positions.Add(bar.Position)
-                                               ' The upgrade's last words show whole.
+                                               ' The upgrade's last words show whole, clear of the bar.
                                                Dim label As Control = ProgramHarness.Field(Of Control)(f, "labelStatus")
-                                               If label.Width >= TextRenderer.MeasureText(label.Text, label.Font).Width Then ending = label.Text
+                                               If label.Width >= TextRenderer.MeasureText(label.Text, label.Font).Width AndAlso Not label.Bounds.IntersectsWith(bar.Bounds) Then ending = label.Text
                                                ' The user closes it with its button once the upgrade has ended.
                                                If ProgramHarness.Field(Of Control)(f, "btnSalir").Visible Then ProgramHarness.Field(Of DevExpress.XtraEditors.SimpleButton)(f, "btnSalir").PerformClick()
                                            Next

@@ -428,12 +428,12 @@ Namespace DevExpress.XtraCharts
             Return rel <= sweep
         End Function
 
-        ''' <summary>A slice's label: Pattern ({A} argument, {V} value) or as PointView says.</summary>
+        ''' <summary>A slice's label: Pattern ({A} argument, {V} value) or, when the pattern is blank, as PointView says.</summary>
         Private Function LabelText(ByVal po As PointOptions, ByVal p As SeriesPoint, ByVal value As Double, ByVal total As Double) As String
             Dim pie As PiePointOptions = TryCast(po, PiePointOptions)
             Dim v As String = If(pie IsNot Nothing AndAlso pie.PercentOptions.ValueAsPercent, (value / total).ToString("0%"), value.ToString("0.##"))
             Dim a As String = Convert.ToString(p.Argument)
-            If po.Pattern <> "" Then Return po.Pattern.Replace("{A}", a).Replace("{V}", v)
+            If po.Pattern.Trim() <> "" Then Return po.Pattern.Replace("{A}", a).Replace("{V}", v)
             Select Case po.PointView
                 Case PointView.Argument : Return a
                 Case PointView.ArgumentAndValues : Return a & ": " & v
