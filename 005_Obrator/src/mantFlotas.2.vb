@@ -49,8 +49,6 @@ Partial Public Class mantFlotas
             Throw New ArgumentException("item")
         End If
 
-        Me.InitializeComponent()
-        Me.pDefineScreen()
         m_item = _item
         pLoadCurrentItem()
         ' Selecting the row can fire FocusedRowChanged, which reloads the item and switches to

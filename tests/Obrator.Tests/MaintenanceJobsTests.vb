@@ -449,12 +449,16 @@ Public Class MaintenanceJobsTests
                          ProgramHarness.Field(Of Button)(f, "btnAceptar").PerformClick()
                      End Sub)
             Assert.Equal(2L, CLng(Scalar("SELECT COUNT(*) FROM DTXOF WHERE IdFlota=@p0", fleet.Id)))
-            ' The driver's detail opens its fleet's maintenance on that fleet.
+            ' The driver's detail opens its fleet's maintenance focused on that fleet, which saves it.
             marks.ClearSelection()
             FocusRow(view, Function(x As Object) CInt(Cell(x, "Id")) = id1)
             OnModals(Sub() ProgramHarness.Raise(frm, "gridView_DoubleClick"), _
                      Sub(f) OnModals(Sub() ProgramHarness.Field(Of Button)(f, "btnEditarFlota").PerformClick(), _
-                                     Sub(fl) Assert.Equal(fleet.Name, ProgramHarness.Field(Of TextEdit)(fl, "iName").Text)))
+                                     Sub(fl)
+                                         Assert.Equal(fleet.Name, ProgramHarness.Field(Of TextEdit)(fl, "iName").Text)
+                                         Assert.Equal(fleet.Id, CType(ProgramHarness.Field(Of GridView)(fl, "gridViewFlotas").GetFocusedRow(), Global.DigitalData.Dominio.Flota).Id)
+                                         ProgramHarness.Raise(fl, "btnSave_Click")
+                                     End Sub))
             ' Once the fleet has a contact (not the list's first), the detail opens that contact's
             ' maintenance on it, to edit.
             Global.DigitalData.Dominio.Contacto.CreateNew("Primero " & Tag, Spain(), "611111111", "")
