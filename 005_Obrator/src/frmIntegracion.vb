@@ -527,13 +527,14 @@ Public Class frmIntegracion
     End Sub
 
     ''' <summary>
-    ''' One grid row per file found; FullName and StatusName are bound by field name, and StatusEnd
+    ''' One grid row per file found; FullName, dateCreation and StatusName are bound by field name, and StatusEnd
     ''' is read by RowCellStyle.
     ''' </summary>
     Private Class FileItem
         Private m_fullName As String
         Private m_statusName As String
         Private m_actionEnd As DigitalData.Dictionary.ProcessResult
+        Private m_dateCreation As Date
 
         ''' <summary>
         ''' StatusEnd keeps the enum's default value until bOk resets or sets it.
@@ -541,6 +542,7 @@ Public Class frmIntegracion
         Public Sub New(ByVal _fullName As String, ByVal _statusName As String)
             m_fullName = _fullName
             m_statusName = _statusName
+            m_dateCreation = System.IO.File.GetCreationTime(_fullName)
         End Sub
         Public Property FullName() As String
             Get
@@ -549,6 +551,11 @@ Public Class frmIntegracion
             Set(ByVal Value As String)
                 m_fullName = Value
             End Set
+        End Property
+        Public ReadOnly Property dateCreation() As Date
+            Get
+                Return m_dateCreation
+            End Get
         End Property
         Public Property StatusName() As String
             Get

@@ -280,6 +280,9 @@ Public Class FilesJobsTests
             Dim view As DevExpress.XtraGrid.Views.Grid.GridView = ProgramHarness.Field(Of DevExpress.XtraGrid.Views.Grid.GridView)(frm, "GridView1")
             Dim selection As GridCheckMarksSelection = ProgramHarness.Field(Of GridCheckMarksSelection)(frm, "m_selection")
             Assert.Equal({bad, france, spain, europe}.OrderBy(Function(x) x), Rows(view).Select(Function(r) CStr(Prop(r, "FullName"))).OrderBy(Function(x) x))
+            ' Each file shows its creation date; the result kept for the colours is no column.
+            Assert.Equal(File.GetCreationTime(spain), view.GetRowCellValue(Rows(view).FindIndex(Function(r) CStr(Prop(r, "FullName")) = spain), view.Columns("dateCreation")))
+            Assert.False(view.Columns("statusEnd").Visible)
 
             ' Nothing selected: the program asks for a file.
             ProgramHarness.Raise(frm, "btnContenido_Click")
