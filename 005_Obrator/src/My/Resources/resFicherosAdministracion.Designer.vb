@@ -59,7 +59,7 @@ Namespace My.Resources
         End Property
         
         '<summary>
-        '  Looks up a localized string similar to Ficheros de conductor.
+        '  Looks up a localized string similar to Ficheros de conductor: .
         '</summary>
         Public Shared ReadOnly Property NumFicherosConductor() As String
             Get
@@ -68,7 +68,7 @@ Namespace My.Resources
         End Property
         
         '<summary>
-        '  Looks up a localized string similar to Ficheros de vehículo.
+        '  Looks up a localized string similar to Ficheros de vehículo: .
         '</summary>
         Public Shared ReadOnly Property NumFicherosVehiculo() As String
             Get
