@@ -127,7 +127,8 @@ Public Class AnalysisJobsTests
                 Dim shown As List(Of Previews.Page) = Previews.Take(Sub() F.Raise(frm, "btnImprimir_Click"))
                 Assert.Contains(Plate, shown.Single().Rows)
                 Assert.Contains(Surname, shown.Single().Rows)
-                ' Only those due within "low" days: the vehicle stays, the card goes.
+                ' Only those due within "low" days, as its caption says: the vehicle stays, the card goes.
+                Assert.Contains(s.Option_ShowInfoLow.ToString, F.Field(Of DevExpress.XtraEditors.CheckEdit)(frm, "CheckFilter").Text)
                 F.Field(Of DevExpress.XtraEditors.CheckEdit)(frm, "CheckFilter").Checked = True
                 Assert.True(FindRow(view, Function(d) d = Plate) >= 0)
                 Assert.Equal(-1, FindRow(view, Function(d) d.Contains(Surname)))
