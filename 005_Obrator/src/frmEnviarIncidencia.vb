@@ -131,7 +131,7 @@ Public Class frmEnviarIncidencia
 
         Dim sen As New SupportEmailNotification(_mailTo, _mailFrom, _customerName, _hardwareName, _hardwareId, _softwareVersion, _body, _subject, m_archivosAdjuntos)
 
-        sen.Send(My.Settings.Incidencia_SMTP, My.Settings.Incidencia_Port, My.Settings.Incidencia_EnableSSL, My.Resources.resEnviarIncidencia.mailSent, My.Resources.ObratorLocal.MensajeExcepcion)
+        sen.Send(My.Settings.Incidencia_SMTP, My.Settings.Incidencia_Port, My.Settings.Incidencia_EnableSSL, My.Resources.resEnviarIncidencia.mailSent, My.Resources.ObratorLocal.MensajeExcepcionIncorrecto)
 
         ' The form closes once Send returns, so the typed text and attachment list are not kept.
         Me.Cursor = Cursors.Default

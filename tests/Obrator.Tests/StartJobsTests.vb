@@ -270,7 +270,7 @@ Public Class StartJobsTests
         Assert.Equal(1, seen)
         Assert.Contains(mark, shown)
         Assert.Contains(MySettings.Default.HardwareId, shown)
-        Assert.Equal(Obrator.My.Resources.ObratorLocal.MensajeExcepcion, Dialogs.Texts.Single)
+        Assert.Equal("Se ha producido un error inesperado y se ha informado de él.", Dialogs.Texts.Single)
         Dim found As String = Nothing
         Dim until As Date = Date.Now.AddSeconds(10)
         While found Is Nothing AndAlso Date.Now < until
