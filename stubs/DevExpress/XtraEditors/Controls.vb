@@ -240,9 +240,9 @@ Namespace DevExpress.XtraEditors.Controls
         Public Property ToolTip As String = ""
         Public Property Tag As Object
 
-        ''' <summary>The text the button face shows for its kind.</summary>
+        ''' <summary>The text the button face shows for its kind: a predefined kind shows its own sign, only a Glyph button its caption.</summary>
         Public Function FaceText() As String
-            If Caption <> "" Then Return Caption
+            If Caption <> "" AndAlso Kind = ButtonPredefines.Glyph Then Return Caption
             Select Case Kind
                 Case ButtonPredefines.Combo, ButtonPredefines.DropDown, ButtonPredefines.Down, ButtonPredefines.SpinDown : Return "▾"
                 Case ButtonPredefines.Up, ButtonPredefines.SpinUp : Return "▴"

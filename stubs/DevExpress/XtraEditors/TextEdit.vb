@@ -395,10 +395,11 @@ Namespace DevExpress.XtraEditors
             If Properties.Buttons.Count = 0 Then list.Add(mDefault)
             Dim x As Integer = 0
             For Each b As EditorButton In list
-                Dim w As Integer = If(b.Width > 0, b.Width, If(b.Caption <> "", TextRenderer.MeasureText(b.Caption, Font).Width + 10, 18))
+                Dim captioned As Boolean = b.Kind = ButtonPredefines.Glyph AndAlso b.Caption <> ""
+                Dim w As Integer = If(b.Width > 0, b.Width, If(captioned, TextRenderer.MeasureText(b.Caption, Font).Width + 10, 18))
                 Dim btn As New Button With {.Text = b.FaceText(), .Image = b.Image, .Enabled = b.Enabled, .Width = w, .Dock = DockStyle.Left, .FlatStyle = FlatStyle.System, .TabStop = False, .Tag = b}
                 ' Mono drops a face glyph that does not fit a field's height at the field's font.
-                If b.Caption = "" Then btn.Font = New Font(Font.FontFamily, 6.75F)
+                If Not captioned Then btn.Font = New Font(Font.FontFamily, 6.75F)
                 AddHandler btn.Click, AddressOf ButtonClicked
                 mButtons.Controls.Add(btn)
                 btn.BringToFront()
