@@ -443,8 +443,9 @@ Public Class frmActividadesDesconocidas
             End If
             _ItmAct.SetDateDisk(_ItmDiskPosterior.DateDisk)
             ' It ends where the disk's next activity begins, or with the disk.
-            If _ActivitatsTotals.IndexOf(_ItmAct) < _ActivitatsTotals.Count - 1 Then
-                _ItmAct.SetEndSeconds(DirectCast(_ActivitatsTotals.Item(_ActivitatsTotals.IndexOf(_ItmAct) + 1), DigitalData.Reports.Activitat).BeginSeconds)
+            Dim _Seguent As Integer = _ActivitatsTotals.IndexOf(_ItmAct) + 1
+            If _Seguent < _ActivitatsTotals.Count Then
+                _ItmAct.SetEndSeconds(DirectCast(_ActivitatsTotals.Item(_Seguent), DigitalData.Reports.Activitat).BeginSeconds)
             Else
                 _ItmAct.SetEndSeconds(_ItmDiskPosterior.EndSeconds)
             End If

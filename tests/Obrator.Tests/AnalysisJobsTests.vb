@@ -279,6 +279,49 @@ Public Class AnalysisJobsTests
         End Using
     End Sub
 
+    Private Const ContinuousCard14 As String = "55500077788899"
+
+    ''' <summary>
+    ''' For J13 on a card of its own: TachoFiles' card with the card in from 00:00 to 23:59:59 each
+    ''' day (rest before 06:00 and after 14:30), and on the second day out from 13:00 to 14:00 in
+    ''' place of the 11:15 drive; the driver's id.
+    ''' </summary>
+    Private Shared Function ContinuousCard() As Integer
+        Dim bytes As Byte() = TachoFiles.DriverCard(1)
+        bytes = AnalysisData.Replace(bytes, TachoFiles.CardNumber14, ContinuousCard14)
+        bytes = AnalysisData.Replace(bytes, TachoFiles.Surname, "GIL PRIETO")
+        bytes = AnalysisData.Replace(bytes, TachoFiles.Plate, "7777JCC")
+        For d As Integer = 0 To TachoFiles.Days - 1
+            Dim was As New TachoFiles.Writer(), [is] As New TachoFiles.Writer()
+            was.Time(TachoFiles.Day(d)).U16(d + 1).U16(TachoFiles.KmDay)
+            [is].Time(TachoFiles.Day(d)).U16(d + 1).U16(TachoFiles.KmDay)
+            For k As Integer = 0 To TachoFiles.DayChanges.GetLength(0) - 1
+                was.U16(TachoFiles.ActivityChange(k))
+                ' Bit 13 is the card out: cleared, but for the change at 13:00 (780 minutes).
+                [is].U16(If(d = 1 AndAlso k = 4, &H2000 Or 780, TachoFiles.ActivityChange(k) And Not &H2000))
+            Next
+            bytes = AnalysisData.Replace(bytes, was.ToArray(), [is].ToArray())
+            Dim begin As Date = TachoFiles.Day(d).AddMinutes(TachoFiles.BeginMinute), [end] As Date = TachoFiles.Day(d).AddMinutes(TachoFiles.EndMinute)
+            bytes = AnalysisData.Replace(bytes, New TachoFiles.Writer().Time(begin).Time([end]).ToArray(), New TachoFiles.Writer().Time(TachoFiles.Day(d)).Time(TachoFiles.Day(d + 1).AddSeconds(-1)).ToArray())
+        Next
+        AnalysisData.Integrate("C_" & ContinuousCard14 & "01_E_20240613_0800.TGD", bytes)
+        Return CInt(Scalar("SELECT Id FROM DTXOF WHERE CardNumber14=@p0", ContinuousCard14))
+    End Function
+
+    <Fact>
+    Public Sub J13_InfraccionesGivesTheHourTheCardWasOutAndNoUnknownMinuteAtMidnight()
+        Dim idXof As Integer = ContinuousCard()
+        Using frm As Obrator.frmInfracciones = Open(New Obrator.frmInfracciones)
+            SetValue(frm, "iConductor", idXof)
+            SetValue(frm, "iDataInicial", TachoFiles.Day(-1))
+            SetValue(frm, "iTrackBar", TachoFiles.Days + 1)
+            F.Raise(frm, "btnAnalize_Click")
+            Dim found As IEnumerable(Of DigitalRules.Infraccion) = Rows(frm, "gridInfracciones").Cast(Of DigitalRules.Infraccion)()
+            Dim unknown As DigitalRules.Infraccion = Assert.Single(found, Function(i) i.Tipo = DigitalRules.Infraccion.TipoInfraccion.ActividadDesconocida)
+            Assert.Equal({TachoFiles.Day(1).AddHours(13), TachoFiles.Day(1).AddHours(14)}, {unknown.FechaInicio, unknown.FechaFin})
+        End Using
+    End Sub
+
     <Fact>
     Public Sub J13_InfraccionesAnalysesTheDriversDaysShowsTheDetailAndPrints()
         ' It opens without a message: nothing is analysed before a driver is chosen.
