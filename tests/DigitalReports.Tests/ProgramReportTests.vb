@@ -52,6 +52,8 @@ Public Class ProgramReportTests
         Assert.Contains(contenido, Function(l) l.Contains(TachoFiles.Surname) AndAlso l.Contains(TachoFiles.FirstNames))
         Dim analisis As String() = File.ReadAllLines(exportar("analysisdriverfile", "csv", CardName))
         Assert.Contains(analisis, Function(l) l.Contains(TachoFiles.KmStart & ";" & (TachoFiles.KmStart + TachoFiles.KmDay) & ";" & TachoFiles.KmDay))
+        ' The newest day keeps its last activity: the work from 14:00, before the card is withdrawn.
+        Assert.Contains(TachoFiles.Day(TachoFiles.Days - 1).AddMinutes(840).ToString("dd/MM/yyyy HH:mm") & ";;Trabajo;;Conductor;;;;", analisis)
         Dim vehiculo As String() = File.ReadAllLines(exportar("contentvehiclefile", "csv", VuName))
         Assert.Contains(vehiculo, Function(l) l.Contains("VF1234567890ABCDE"))
     End Sub

@@ -57,6 +57,11 @@ Public Class ReportTests
             Assert.Contains(analisis, Function(l) l.Contains(TachoFiles.Day(d).ToString("dd/MM/yyyy")) AndAlso l.Contains(km & ";" & (km + TachoFiles.KmDay) & ";" & TachoFiles.KmDay))
         Next
         Assert.Contains(analisis, Function(l) l.StartsWith("10/06/2024 06:30;10/06/2024 10:30;") AndAlso l.Contains(";4:00;"))
+
+        ' The card left in the slot after the day's use: the night rest from 14:30, whole minutes.
+        conductor = New HandlerFicheroConductor(Guardar("C_1234567890123401_E_20240613_0800.TGD", TachoFiles.DriverCard(1, leftIn:=True)), True, True)
+        analisis = Csv(conductor.getReportAnalysis(DigitalRules.eBaremoSancionador.DEFAULT_ReglamentoCEE, True, False, False, Nothing, Date.MaxValue))
+        Assert.Contains("10/06/2024 14:30;11/06/2024 06:00;Descanso;15:30;Conductor;;;;", analisis)
     End Sub
 
     <Fact>

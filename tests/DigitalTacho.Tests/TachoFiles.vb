@@ -88,8 +88,8 @@ Public Class TachoFiles
         If signed Then f.U16(fid).U8(appendix + 1).U16(128).Zero(128)
     End Sub
 
-    ''' <summary>A driver card of the given generation (1 or 2); a block id left out with skipFid.</summary>
-    Public Shared Function DriverCard(generation As Integer, Optional skipFid As Integer = -1) As Byte()
+    ''' <summary>A driver card of the given generation (1 or 2); a block id left out with skipFid; with leftIn the card is never withdrawn.</summary>
+    Public Shared Function DriverCard(generation As Integer, Optional skipFid As Integer = -1, Optional leftIn As Boolean = False) As Byte()
         Dim g2 As Boolean = generation = 2
         Dim app As Integer = If(g2, 2, 0)
         Dim blocks As New List(Of KeyValuePair(Of Integer, Writer))
@@ -121,7 +121,7 @@ Public Class TachoFiles
         For d As Integer = 0 To Days - 1
             buffer.U16(If(d = 0, 0, recordLen)).U16(recordLen).Time(Day(d)).U16(d + 1).U16(KmDay)
             For k As Integer = 0 To DayChanges.GetLength(0) - 1
-                buffer.U16(ActivityChange(k))
+                buffer.U16(ActivityChange(k) And If(leftIn, Not &H2000, &HFFFF))
             Next
         Next
         w = New Writer().U16(0).U16((Days - 1) * recordLen).Bytes(buffer.ToArray()).Zero(5544 - buffer.Length)

@@ -1491,14 +1491,15 @@ Public Class AnalizeFileDC
             disco.Subdiscos.Add(oSub)
         End If
 
-        ' A last activity within one minute of its subdisco's end is moved onto that end.
+        ' A last activity within one minute of its subdisco's end is moved onto that end's minute,
+        ' with seconds dropped: a rest from 15:30 in a subdisco ending at 15:30:59 stays at 15:30.
         For i As Integer = 0 To disco.Subdiscos.Count - 1
             oSub = disco.Subdiscos(i)
             If oSub.Activities.Count > 0 Then
                 Dim oLastActivity As Dictionary.Analize_ActivityRecord = oSub.Activities(oSub.Activities.Count - 1)
                 Dim dif As TimeSpan = oSub.EndDate - oLastActivity.DateHour
                 If dif.TotalMinutes <= 1 Then
-                    oLastActivity.m_DateHour = oSub.EndDate
+                    oLastActivity.m_DateHour = oSub.EndDate.AddSeconds(-oSub.EndDate.Second)
                 End If
             End If
         Next

@@ -91,8 +91,14 @@ Namespace DigitalReports
                 rep.AgregarColumna(Nothing, If(i = 1, 2, 1))
             Next
 
-            Dim discos As List(Of Analize_DiscoRecord) = c.GetDiscs()
-            Dim actividades As TimeActivityCollection = CreateCommon.LoadTimeActivities(c)
+            ' The card is analysed once for the whole report: the analysis changes the card (it
+            ' drops the last withdrawal), so a second one would end the newest day a change early.
+            Dim analizado As AnalizeFileDC = AnalizeFileDC.DoAnalize(c)
+            Dim discos As New List(Of Analize_DiscoRecord)
+            For i As Integer = 0 To analizado.Discos.Count - 1
+                discos.Add(analizado.Discos(i))
+            Next
+            Dim actividades As TimeActivityCollection = CreateCommon.LoadTimeActivities(analizado)
 
             For Each d As Analize_DiscoRecord In discos
                 If d.IsSimulatByDescansManual AndAlso Not omplirDiesDeDescansManual Then Continue For
