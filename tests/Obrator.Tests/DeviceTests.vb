@@ -119,6 +119,28 @@ Public Class DeviceTests
         Assert.Equal(100300, CInt(Scalar("SELECT EndKms FROM DTDSK WHERE Id=@p0", id)))
         ' The disc's image, in the driver's folder.
         Assert.Single(Directory.GetFiles(Obrator.My.MySettings.Default.path_XOF, "1616DSK_E0000000000016_*.jpg"))
+
+        ' The wizard on the scanned page: its last step shows the disc's dark lines on screen.
+        Using frm As New frmImportarDiscos
+            frm.Show()
+            frm.iPathImg.Text = m_Folder
+            ProgramHarness.Raise(frm, "LinkFile_OpenLink", New DevExpress.XtraEditors.Controls.OpenLinkEventArgs(Nothing))
+            frm.ListBoxImagenesPendientes.SelectedItem = "img.bmp"
+            ProgramHarness.Raise(frm, "btnNext_Click")
+            frm.iFechaInicial.EditValue = New Date(2024, 6, 10)
+            frm.iConductor.EditValue = ids(0)
+            frm.iVehiculo.EditValue = ids(1)
+            frm.iPaisOrigen.EditValue = 14
+            frm.iPaisDestino.EditValue = 14
+            frm.iKmOrigen.EditValue = 100000
+            frm.iKmDestino.EditValue = 100300
+            ProgramHarness.Raise(frm, "btnNext_Click")
+            ProgramHarness.Pump(200)
+            Using shown As New Bitmap(frm.PictureView.Width, frm.PictureView.Height)
+                Graphics.FromImage(shown).CopyFromScreen(frm.PictureView.PointToScreen(Point.Empty), Point.Empty, shown.Size)
+                Assert.InRange(Enumerable.Range(0, shown.Width * shown.Height).Count(Function(p) shown.GetPixel(p Mod shown.Width, p \ shown.Width).GetBrightness() < 0.5), 1000, Integer.MaxValue)
+            End Using
+        End Using
     End Sub
 
     <Fact>

@@ -632,9 +632,10 @@ Public Class MaintenanceJobsTests
     ''' A revision type, a vehicle model and an active vehicle of that model under that type, saved
     ''' through the program's repositories; the vehicle gets its first revision on saving.
     ''' </summary>
-    Private Shared Function NewRevisedVehicle(ByVal plate As String, ByRef tipo As Global.DigitalData.Dominio.TipoRevision, ByRef modelo As Global.DigitalData.Dominio.ModeloVehiculo) As Global.DigitalData.Dominio.Vehiculo
+    Private Shared Function NewRevisedVehicle(ByVal plate As String, ByRef tipo As Global.DigitalData.Dominio.TipoRevision, ByRef modelo As Global.DigitalData.Dominio.ModeloVehiculo, Optional ByVal byTime As Boolean = True) As Global.DigitalData.Dominio.Vehiculo
         Dim user As Global.DigitalData.UserInfo = Obrator.App.GetInstance.User
         tipo = New Obrator.wCtlTiposRevision(user).CreateNewDataObject()
+        tipo.ActivarRevisionPorTiempo = byTime
         tipo.Nombre = "Rev " & plate
         tipo.Descripcion = "Prueba"
         tipo.Periodo = Global.DigitalData.Dominio.TipoRevision.TiempoProximaRevision.Meses
@@ -676,7 +677,8 @@ Public Class MaintenanceJobsTests
         Dim tipo As Global.DigitalData.Dominio.TipoRevision = Nothing
         Dim modelo As Global.DigitalData.Dominio.ModeloVehiculo = Nothing
         Dim plate As String = "R" & Tag.ToUpper
-        Dim veh As Global.DigitalData.Dominio.Vehiculo = NewRevisedVehicle(plate, tipo, modelo)
+        ' A type by kilometres only: no next date nor notice date.
+        Dim veh As Global.DigitalData.Dominio.Vehiculo = NewRevisedVehicle(plate, tipo, modelo, False)
         Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM DTREVISION WHERE IdVehicle=@p0 AND IdRevision=@p1", veh.Id, tipo.Id)))
         Using frm As New Obrator.frmProximasRevisiones
             frm.Show()
@@ -708,9 +710,11 @@ Public Class MaintenanceJobsTests
                      End Sub)
             Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM DTREVISION WHERE IdVehicle=@p0 AND KmRevision=5000 AND Comments='Cambio de aceite'", veh.Id)))
 
-            ' Print.
+            ' Print: the dates it has not are blank, as in the grid.
             ProgramHarness.Raise(frm, "btnPrint_Click")
-            Assert.Contains(plate, PreviewedRows())
+            Dim printed As String = PreviewedRows()
+            Assert.Contains(plate, printed)
+            Assert.DoesNotContain("01/01/0001", printed)
             frm.Close()
         End Using
         ' Opened from the upcoming-revisions link, every type and model is chosen.

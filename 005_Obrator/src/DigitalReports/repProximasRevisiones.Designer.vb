@@ -64,10 +64,10 @@ Namespace DigitalReports
             Me.lblFechaUltimaRevision = Campo("lblFechaUltimaRevision", 390, 0, 90, "FechaUltimaRevision", "{0:dd/MM/yyyy}")
             Me.lblKmsUltimaRevision = Campo("lblKmsUltimaRevision", 480, 0, 80, "KmsUltimaRevision", Nothing)
             Me.lblKmsUltimaRevision.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
-            Me.lblFechaProximaRevision = Campo("lblFechaProximaRevision", 560, 0, 90, "FechaProximaRevision", "{0:dd/MM/yyyy}")
+            Me.lblFechaProximaRevision = Campo("lblFechaProximaRevision", 560, 0, 90)
             Me.lblKmsProximaRevision = Campo("lblKmsProximaRevision", 650, 0, 80, "KmsProximaRevision", Nothing)
             Me.lblKmsProximaRevision.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
-            Me.lblFechaPreaviso = Campo("lblFechaPreaviso", 730, 0, 90, "FechaPreaviso", "{0:dd/MM/yyyy}")
+            Me.lblFechaPreaviso = Campo("lblFechaPreaviso", 730, 0, 90)
             Me.lblKmsPreaviso = Campo("lblKmsPreaviso", 820, 0, 80, "KmsPreaviso", Nothing)
             Me.lblKmsPreaviso.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
             Me.lblKmActual = Campo("lblKmActual", 900, 0, 149)

@@ -258,7 +258,10 @@ Namespace DevExpress.XtraEditors
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             e.Graphics.Clear(BackColor)
             Dim img As Image = Image
+            ' Within the border: under Mono a 24-bit image drawn over the whole of a double-buffered control blanks its paint.
+            e.Graphics.SetClip(Rectangle.Inflate(ClientRectangle, -1, -1))
             If img IsNot Nothing Then e.Graphics.DrawImage(img, ImageBounds())
+            e.Graphics.ResetClip()
             ControlPaint.DrawBorder3D(e.Graphics, ClientRectangle, Border3DStyle.SunkenOuter)
             MyBase.OnPaint(e)
         End Sub
