@@ -322,6 +322,63 @@ Public Class AnalysisJobsTests
         End Using
     End Sub
 
+    Private Const SplitCard14 As String = "55500033344455"
+
+    ''' <summary>
+    ''' For J13 on a card of its own, from Mon 10/03/2025: a night shift to Tue 04:00 (two
+    ''' vehicle records, split at midnight); on Wed 12/03 06:00-10:00 on one vehicle record, the card
+    ''' out 10:00-11:00, 11:00-15:00 on a second record; no card until Fri 14/03 06:00-10:00. The
+    ''' driver's id.
+    ''' </summary>
+    Private Shared Function SplitCard() As Integer
+        Dim monday As New Date(2025, 3, 10)
+        ' Each day: its number from monday, then minute and activity (0 rest .. 3 drive) of each
+        ' change; a rest is the card out.
+        Dim days As Integer()() = {New Integer() {0, 0, 0, 1200, 3}, New Integer() {1, 0, 3, 240, 0},
+                                   New Integer() {2, 0, 0, 360, 3, 600, 0, 660, 3, 720, 2, 780, 1, 840, 3, 900, 0}, New Integer() {4, 0, 0, 360, 2, 420, 3, 600, 0}}
+        Dim buffer As New TachoFiles.Writer(), previous As Integer = 0
+        For Each d As Integer() In days
+            Dim length As Integer = 12 + (d.Length - 1)
+            buffer.U16(previous).U16(length).Time(monday.AddDays(d(0))).U16(d(0) + 1).U16(300)
+            For k As Integer = 1 To d.Length - 1 Step 2
+                buffer.U16(If(d(k + 1) = 0, &H2000, 0) Or (d(k + 1) << 11) Or d(k))
+            Next
+            previous = length
+        Next
+        Dim activity As New TachoFiles.Writer()
+        activity.U16(0).U16(buffer.Length - previous).Bytes(buffer.ToArray()).Zero(5544 - buffer.Length)
+        ' The vehicle records: from and to, in minutes from monday.
+        Dim uses As Integer(,) = {{1200, 1440}, {1440, 1680}, {3240, 3480}, {3540, 3780}, {6120, 6360}}
+        Dim vehicles As TachoFiles.Writer = New TachoFiles.Writer().U16(uses.GetLength(0) - 1)
+        For u As Integer = 0 To uses.GetLength(0) - 1
+            vehicles.U24(1000 + 300 * u).U24(1300 + 300 * u).Time(monday.AddMinutes(uses(u, 0))).Time(monday.AddMinutes(uses(u, 1))).Vehicle(If(u = 3, "7777JST", "7777JSS")).U16(u)
+        Next
+        Dim bytes As Byte() = TachoFiles.DriverCard(1)
+        bytes = AnalysisData.Replace(bytes, TachoFiles.CardNumber14, SplitCard14)
+        bytes = AnalysisData.Replace(bytes, TachoFiles.Surname, "RUIZ SOTO   ")
+        bytes = AnalysisData.Replace(bytes, New TachoFiles.Writer().Time(TachoFiles.Day(TachoFiles.Days).AddHours(8)).ToArray(), New TachoFiles.Writer().Time(monday.AddDays(4).AddHours(12)).ToArray())
+        bytes = AnalysisData.Replace(bytes, New Byte() {5, 4, 0, &H15, &HAC}, New Byte() {5, 4, 0, &H15, &HAC}.Concat(activity.ToArray()).ToArray())
+        bytes = AnalysisData.Replace(bytes, New Byte() {5, 5, 0, &HA, &H2E}, New Byte() {5, 5, 0, &HA, &H2E}.Concat(vehicles.ToArray()).ToArray())
+        AnalysisData.Integrate("C_" & SplitCard14 & "01_E_20250314_1200.TGD", bytes)
+        Return CInt(Scalar("SELECT Id FROM DTXOF WHERE CardNumber14=@p0", SplitCard14))
+    End Function
+
+    <Fact>
+    Public Sub J13_InfraccionesKeepsTheUnknownTimeBetweenTwoVehicleUsesApart()
+        ' Each disc's closing N falls on the minute where the next disc, known or unknown, starts.
+        Dim idXof As Integer = SplitCard()
+        Using frm As Obrator.frmInfracciones = Open(New Obrator.frmInfracciones)
+            SetValue(frm, "iConductor", idXof)
+            SetValue(frm, "iDataInicial", New Date(2025, 3, 10))
+            SetValue(frm, "iTrackBar", 6)
+            F.Raise(frm, "btnAnalize_Click")
+            Dim unknown As IEnumerable(Of String) = From i In Rows(frm, "gridInfracciones").Cast(Of DigitalRules.Infraccion)()
+                                                    Where i.Tipo = DigitalRules.Infraccion.TipoInfraccion.ActividadDesconocida
+                                                    Select i.FechaInicio.ToString("dd HH:mm") & "-" & i.FechaFin.ToString("dd HH:mm")
+            Assert.Equal({"11 04:00-12 06:00", "12 10:00-12 11:00", "12 15:00-14 06:00"}, unknown)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub J13_InfraccionesAnalysesTheDriversDaysShowsTheDetailAndPrints()
         ' It opens without a message: nothing is analysed before a driver is chosen.
