@@ -315,14 +315,14 @@ Public Class frmInfracciones
             horesInterval(0) = previous.DateHour.Hour + previous.DateHour.Minute / 60
             horesInterval(1) = actual.DateHour.Hour + actual.DateHour.Minute / 60
             DisplayPoint(previous, horesInterval)
-        ElseIf System.DateTime.Compare(previous.DateHour.Date, actual.DateHour.Date.AddDays(1)) = 0 Then
+        ElseIf System.DateTime.Compare(previous.DateHour.Date.AddDays(1), actual.DateHour.Date) = 0 Then
             ' La activitat comença el dia 1 a una hora concreta i acaba el dia 2 a altra hora.
             horesInterval(0) = previous.DateHour.Hour + previous.DateHour.Minute / 60
             ' The first part of a split activity is closed at 24, the top of the fixed Y axis.
             horesInterval(1) = 24
             DisplayPoint(previous, horesInterval)
             horesInterval(0) = 0.0F
-            horesInterval(1) = actual.DateHour.Hour + previous.DateHour.Minute / 60
+            horesInterval(1) = actual.DateHour.Hour + actual.DateHour.Minute / 60
             DisplayPoint(actual, horesInterval)
         End If
     End Sub

@@ -52,8 +52,9 @@ Public Class ProgramReportTests
         Assert.Contains(contenido, Function(l) l.Contains(TachoFiles.Surname) AndAlso l.Contains(TachoFiles.FirstNames))
         Dim analisis As String() = File.ReadAllLines(exportar("analysisdriverfile", "csv", CardName))
         Assert.Contains(analisis, Function(l) l.Contains(TachoFiles.KmStart & ";" & (TachoFiles.KmStart + TachoFiles.KmDay) & ";" & TachoFiles.KmDay))
-        ' The newest day keeps its last activity: the work from 14:00, before the card is withdrawn.
-        Assert.Contains(TachoFiles.Day(TachoFiles.Days - 1).AddMinutes(840).ToString("dd/MM/yyyy HH:mm") & ";;Trabajo;;Conductor;;;;", analisis)
+        ' The newest day keeps its last activity: the work from 14:00, up to 14:30 where the card is withdrawn and its day ends.
+        Dim ultimo As Date = TachoFiles.Day(TachoFiles.Days - 1)
+        Assert.Contains(ultimo.AddMinutes(840).ToString("dd/MM/yyyy HH:mm") & ";" & ultimo.AddMinutes(TachoFiles.EndMinute).ToString("dd/MM/yyyy HH:mm") & ";Trabajo;0:30;Conductor;;;;", analisis)
         Dim vehiculo As String() = File.ReadAllLines(exportar("contentvehiclefile", "csv", VuName))
         Assert.Contains(vehiculo, Function(l) l.Contains("VF1234567890ABCDE"))
     End Sub
@@ -182,13 +183,17 @@ Public Class ProgramReportTests
         ' their lists.
         Dim vehiculo As Global.DigitalData.Dominio.Vehiculo = Global.DigitalData.Dominio.Vehiculo.Cache.FindByMatricula(TachoFiles.Plate)
         Dim tipo As New Global.DigitalData.Dominio.TipoRevision(1, "ITV", String.Empty, True, True, 60000, 12, Global.DigitalData.Dominio.TipoRevision.TiempoProximaRevision.Meses, 5000, 30, False)
-        Dim revisiones As New List(Of Global.DigitalData.Dominio.Revision) From {New Global.DigitalData.Dominio.Revision(1, vehiculo, tipo, New Date(2024, 1, 10), 120000, "Frenos")}
+        ' And a tachograph check every 24 months, with no distance control: its kilometres are blank, as in the grid.
+        Dim bienal As New Global.DigitalData.Dominio.TipoRevision(2, "Tacografo bienal", String.Empty, False, True, 0, 24, Global.DigitalData.Dominio.TipoRevision.TiempoProximaRevision.Meses, 0, 60, False)
+        Dim revisiones As New List(Of Global.DigitalData.Dominio.Revision) From {New Global.DigitalData.Dominio.Revision(1, vehiculo, tipo, New Date(2024, 1, 10), 120000, "Frenos"),
+                                                                                 New Global.DigitalData.Dominio.Revision(2, vehiculo, bienal, New Date(2024, 1, 10), 120000, String.Empty)}
 
         Dim proximas As New Obrator.DigitalReports.repProximasRevisiones
         proximas.DataSource = revisiones
         Obrator.DigitalReports.Util.PreviewReport(proximas)
         Dim lineas As String() = Vista("proximas")
         Assert.Contains(String.Join(";", TachoFiles.Plate, vehiculo.ModeloVehiculo, "ITV", "10/01/2024", "120000", "10/01/2025", "180000", "11/12/2024", "175000", vehiculo.LastKm), lineas)
+        Assert.Contains(String.Join(";", TachoFiles.Plate, vehiculo.ModeloVehiculo, "Tacografo bienal", "10/01/2024", "120000", "10/01/2026", "", "11/11/2025", "", vehiculo.LastKm), lineas)
 
         Dim historico As New Obrator.DigitalReports.repHistoricoRevisiones
         historico.DataSource = New BindingSource With {.DataSource = revisiones}

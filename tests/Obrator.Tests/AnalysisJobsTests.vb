@@ -376,6 +376,10 @@ Public Class AnalysisJobsTests
                                                     Where i.Tipo = DigitalRules.Infraccion.TipoInfraccion.ActividadDesconocida
                                                     Select i.FechaInicio.ToString("dd HH:mm") & "-" & i.FechaFin.ToString("dd HH:mm")
             Assert.Equal({"11 04:00-12 06:00", "12 10:00-12 11:00", "12 15:00-14 06:00"}, unknown)
+            ' The day chart draws the night shift's drive across midnight: 20:00-24 on the Monday, 0-04:00 on the Tuesday.
+            Dim drive As IEnumerable(Of DevExpress.XtraCharts.SeriesPoint) = F.Field(Of DevExpress.XtraCharts.ChartControl)(frm, "GraficHores").Series(3).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint)()
+            Dim driven As Func(Of Integer, Double) = Function(day) drive.Where(Function(p) CDate(p.Argument) = New Date(2025, 3, day)).Sum(Function(p) p.Values(1) - p.Values(0))
+            Assert.Equal({4.0, 4.0}, {driven(10), driven(11)})
         End Using
     End Sub
 

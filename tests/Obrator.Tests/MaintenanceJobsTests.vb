@@ -632,10 +632,11 @@ Public Class MaintenanceJobsTests
     ''' A revision type, a vehicle model and an active vehicle of that model under that type, saved
     ''' through the program's repositories; the vehicle gets its first revision on saving.
     ''' </summary>
-    Private Shared Function NewRevisedVehicle(ByVal plate As String, ByRef tipo As Global.DigitalData.Dominio.TipoRevision, ByRef modelo As Global.DigitalData.Dominio.ModeloVehiculo, Optional ByVal byTime As Boolean = True) As Global.DigitalData.Dominio.Vehiculo
+    Private Shared Function NewRevisedVehicle(ByVal plate As String, ByRef tipo As Global.DigitalData.Dominio.TipoRevision, ByRef modelo As Global.DigitalData.Dominio.ModeloVehiculo, Optional ByVal byTime As Boolean = True, Optional ByVal byDistance As Boolean = True) As Global.DigitalData.Dominio.Vehiculo
         Dim user As Global.DigitalData.UserInfo = Obrator.App.GetInstance.User
         tipo = New Obrator.wCtlTiposRevision(user).CreateNewDataObject()
         tipo.ActivarRevisionPorTiempo = byTime
+        tipo.ActivarRevisionPorDistancia = byDistance
         tipo.Nombre = "Rev " & plate
         tipo.Descripcion = "Prueba"
         tipo.Periodo = Global.DigitalData.Dominio.TipoRevision.TiempoProximaRevision.Meses
@@ -723,6 +724,31 @@ Public Class MaintenanceJobsTests
             ProgramHarness.Pump()
             Dim rows As List(Of Global.DigitalData.Dominio.Revision) = ProgramHarness.Field(Of BindingSource)(frm, "RevisionBindingSource").DataSource
             Assert.Contains(rows, Function(r) r.Vehiculo.Id = veh.Id AndAlso r.TipoRevision.Id = tipo.Id)
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J30_OnlyDueRevisionsListADateOnlyTypeOnceItsNoticeDateHasCome()
+        ProgramHarness.Start()
+        Dim tipo As Global.DigitalData.Dominio.TipoRevision = Nothing
+        Dim modelo As Global.DigitalData.Dominio.ModeloVehiculo = Nothing
+        ' Every 6 months with a 30-day notice and no distance control, last done today.
+        Dim veh As Global.DigitalData.Dominio.Vehiculo = NewRevisedVehicle("D" & Tag.ToUpper, tipo, modelo, True, False)
+        Using frm As New Obrator.frmProximasRevisiones(True)
+            frm.Show()
+            ProgramHarness.Pump()
+            Dim soloProximas As CheckEdit = ProgramHarness.Field(Of CheckEdit)(frm, "iProximasRevisiones")
+            Dim listed As Func(Of Boolean) = Function() CType(ProgramHarness.Field(Of BindingSource)(frm, "RevisionBindingSource").DataSource, List(Of Global.DigitalData.Dominio.Revision)).Exists(Function(r) r.Vehiculo.Id = veh.Id)
+            soloProximas.Checked = True
+            ProgramHarness.Pump()
+            Assert.False(listed())
+            ' Done six months ago: due today, past its notice date.
+            Scalar("UPDATE DTREVISION SET DateRevision=@p0 WHERE IdVehicle=@p1", Today.AddMonths(-6), veh.Id)
+            soloProximas.Checked = False
+            soloProximas.Checked = True
+            ProgramHarness.Pump()
+            Assert.True(listed())
             frm.Close()
         End Using
     End Sub

@@ -265,7 +265,7 @@ Public Class RevisionRepository
                                 'Sólo añadimos las que estén cercanas a su revisión... o las que ya deberían estar.
                                 'Si no está informado, será porque hay que ponerle km directamente.
                                 If rev.FechaPreaviso <> #12:00:00 AM# AndAlso rev.FechaPreaviso <= Today Then
-                                ElseIf rev.KmsPreaviso <= rev.Vehiculo.LastKm Then
+                                ElseIf rev.KmsProximaRevision <> 0 AndAlso rev.KmsPreaviso <= rev.Vehiculo.LastKm Then
                                 Else
                                     'Si no está informada la fecha ni el Km del preaviso (elseif y else anteriores), 
                                     '   no sé si llegará a estar en el estado aviso o incorrecto...

@@ -109,15 +109,17 @@ Namespace DigitalReports
                              DigitalTacho.Util.GethhmmFromMinutes(d.GetMinutesAvailable), DigitalTacho.Util.GethhmmFromMinutes(d.GetMinutesPause))
             Next
 
+            Dim finUltimoDisco As Date = If(discos.Count = 0, Date.MinValue, discos.Max(Function(d) d.EndDateOfLastDisk).AddSeconds(1))
             For i As Integer = 0 To actividades.Count - 1
                 Dim act As TimeActivity = actividades(i)
                 Dim fila As FilaListado = AnalisisFichero.Fila(rep, 2, resReports.SeccionActividades, resReports.FechaInicio, resReports.FechaFin, resReports.Actividad, resReports.Duracion, _
                                                               resReports.Ranura, resReports.Manual)
-                ' An activity lasts until the next one starts; the last one's end is not known.
+                ' An activity lasts until the next one starts; the last one until the newest disc ends (the second after its last).
                 Dim fin As String = String.Empty, duracion As String = String.Empty
-                If i < actividades.Count - 1 Then
-                    fin = actividades(i + 1).DateStart.ToString("dd/MM/yyyy HH:mm")
-                    duracion = ManagerRepInfracciones.Duracion(actividades(i + 1).DateStart - act.DateStart)
+                Dim hasta As Date = If(i < actividades.Count - 1, actividades(i + 1).DateStart, finUltimoDisco)
+                If hasta <> Date.MinValue Then
+                    fin = hasta.ToString("dd/MM/yyyy HH:mm")
+                    duracion = ManagerRepInfracciones.Duracion(hasta - act.DateStart)
                 End If
                 fila.Valores(act.DateStart.ToString("dd/MM/yyyy HH:mm"), fin, act.ActividadNombreLargo, duracion, act.CardSlotNumber.ToString, If(act.IsManual, resReports.Si, String.Empty))
                 If colores IsNot Nothing Then fila.Color = colores.De(act)

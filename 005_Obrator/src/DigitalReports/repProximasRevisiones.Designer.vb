@@ -65,10 +65,10 @@ Namespace DigitalReports
             Me.lblKmsUltimaRevision = Campo("lblKmsUltimaRevision", 480, 0, 80, "KmsUltimaRevision", Nothing)
             Me.lblKmsUltimaRevision.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
             Me.lblFechaProximaRevision = Campo("lblFechaProximaRevision", 560, 0, 90)
-            Me.lblKmsProximaRevision = Campo("lblKmsProximaRevision", 650, 0, 80, "KmsProximaRevision", Nothing)
+            Me.lblKmsProximaRevision = Campo("lblKmsProximaRevision", 650, 0, 80)
             Me.lblKmsProximaRevision.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
             Me.lblFechaPreaviso = Campo("lblFechaPreaviso", 730, 0, 90)
-            Me.lblKmsPreaviso = Campo("lblKmsPreaviso", 820, 0, 80, "KmsPreaviso", Nothing)
+            Me.lblKmsPreaviso = Campo("lblKmsPreaviso", 820, 0, 80)
             Me.lblKmsPreaviso.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight
             Me.lblKmActual = Campo("lblKmActual", 900, 0, 149)
             Me.lblKmActual.TextAlignment = DevExpress.XtraPrinting.TextAlignment.MiddleRight

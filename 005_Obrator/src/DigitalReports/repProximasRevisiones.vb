@@ -11,7 +11,7 @@ Namespace DigitalReports
             InitializeComponent()
         End Sub
 
-        ''' <summary>Vehicle, model, revision type, present kilometres and the next and notice dates (blank when none, as in the grid) come from the revision.</summary>
+        ''' <summary>Vehicle, model, revision type, present kilometres and the next and notice dates and kilometres (blank when none, as in the grid) come from the revision.</summary>
         Private Sub Detail_BeforePrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles Detail.BeforePrint
             Dim revision As Object = GetCurrentRow()
             If revision Is Nothing Then Exit Sub
@@ -27,6 +27,8 @@ Namespace DigitalReports
             Me.lblTipoRevision.Text = If(revision.TipoRevision Is Nothing, String.Empty, CStr(revision.TipoRevision.Nombre))
             Me.lblFechaProximaRevision.Text = If(revision.FechaProximaRevision = Date.MinValue, String.Empty, Format(revision.FechaProximaRevision, "dd/MM/yyyy"))
             Me.lblFechaPreaviso.Text = If(revision.FechaPreaviso = Date.MinValue, String.Empty, Format(revision.FechaPreaviso, "dd/MM/yyyy"))
+            Me.lblKmsProximaRevision.Text = If(revision.KmsProximaRevision = 0, String.Empty, CStr(revision.KmsProximaRevision))
+            Me.lblKmsPreaviso.Text = If(revision.KmsPreaviso = 0, String.Empty, CStr(revision.KmsPreaviso))
         End Sub
 
     End Class
