@@ -117,6 +117,8 @@ Public Class ctlRevisiones
             fichRep.UpdateLastFileProcessed(lastFich)
 
             TacoRep.TransactionCommit()
+            ' The repository read the vehicles' km when built; a fresh one lists by the new km.
+            m_revRep = New Repository.RevisionRepository(m_user)
         Catch ex As Exception
             ' Any exception ends in a rollback and is not rethrown, so callers cannot tell success
             ' from failure.

@@ -323,7 +323,8 @@ Public Class frmInfracciones
             DisplayPoint(previous, horesInterval)
             horesInterval(0) = 0.0F
             horesInterval(1) = actual.DateHour.Hour + actual.DateHour.Minute / 60
-            DisplayPoint(actual, horesInterval)
+            ' The second part keeps the crossing activity's kind, drawn on the next day.
+            DisplayPoint(New TimeActivity(actual.DateHour, previous.Activity, previous.CardSlotNumber, previous.IdVEH, previous.IsManual), horesInterval)
         End If
     End Sub
     Private Sub DisplayPoint(ByVal myActivity As TimeActivity, ByVal horesInterval() As Double)

@@ -384,6 +384,20 @@ Public Class AnalysisJobsTests
     End Sub
 
     <Fact>
+    Public Sub J13_InfraccionesDrawsThePartAfterMidnightInTheCrossingActivitysSeries()
+        Using frm As Obrator.frmInfracciones = Open(New Obrator.frmInfracciones)
+            Dim display As Reflection.MethodInfo = frm.GetType().GetMethod("DisplayActivity", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            Dim at As Func(Of Date, DigitalTacho.FileTGD.Dictionary.eActivitatInfo, DigitalTacho.Dictionary.TimeActivity) = Function(d, a) New DigitalTacho.Dictionary.TimeActivity(d, a, DigitalTacho.FileTGD.Dictionary.eCardSlotNumber.Driver, 0, False)
+            ' A drive from 23:15 to a work at 00:30, then an unknown night from 15:01 to a work at 06:00.
+            display.Invoke(frm, {at(New Date(2025, 3, 10, 23, 15, 0), DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Conduccio), at(New Date(2025, 3, 11, 0, 30, 0), DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Treball)})
+            display.Invoke(frm, {at(New Date(2025, 3, 11, 15, 1, 0), DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Desconeguda), at(New Date(2025, 3, 12, 6, 0, 0), DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Treball)})
+            Dim series As DevExpress.XtraCharts.SeriesCollection = F.Field(Of DevExpress.XtraCharts.ChartControl)(frm, "GraficHores").Series
+            Assert.Equal({"10 23.25-24", "11 0-0.5"}, From p In series(3).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint)() Select CDate(p.Argument).ToString("dd") & " " & p.Values(0).ToString(Globalization.CultureInfo.InvariantCulture) & "-" & p.Values(1).ToString(Globalization.CultureInfo.InvariantCulture))
+            Assert.Empty(series(2).Points)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub J13_InfraccionesAnalysesTheDriversDaysShowsTheDetailAndPrints()
         ' It opens without a message: nothing is analysed before a driver is chosen.
         Dialogs.Clear()
