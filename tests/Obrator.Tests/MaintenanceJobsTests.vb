@@ -759,11 +759,17 @@ Public Class MaintenanceJobsTests
         Dim tipo As Global.DigitalData.Dominio.TipoRevision = Nothing
         Dim modelo As Global.DigitalData.Dominio.ModeloVehiculo = Nothing
         Dim veh As Global.DigitalData.Dominio.Vehiculo = NewRevisedVehicle("K" & Tag.ToUpper, tipo, modelo)
+        ' Due every 150.000 km from its last revision at 1.000 km, with 1.000 km' notice.
+        Scalar("UPDATE DTREVTYPE SET Distance=150000, KmsWarning=1000 WHERE Id=@p0", tipo.Id)
+        Scalar("UPDATE DTREVISION SET KmRevision=1000 WHERE IdVehicle=@p0", veh.Id)
         ' A disc of a file integrated since the last update takes the vehicle from 1.000 to 200.000 km.
         Dim lastFile As Integer = CInt(Scalar("SELECT LastVehicleFile FROM DTORG WHERE Id=@p0", Obrator.App.GetInstance.User.IdOrg))
         Scalar("INSERT INTO DTDSK (Id, IdVEH, IdFileV, EndKms) SELECT IFNULL(MAX(Id), 0) + 1, @p0, @p1, 200000 FROM DTDSK", veh.Id, lastFile + 1)
         Using frm As New Obrator.frmProximasRevisiones(True)
             frm.Show()
+            ProgramHarness.Pump()
+            ' Only the due ones: it is listed, with the new km.
+            ProgramHarness.Field(Of CheckEdit)(frm, "iProximasRevisiones").Checked = True
             ProgramHarness.Pump()
             Dim rows As List(Of Global.DigitalData.Dominio.Revision) = ProgramHarness.Field(Of BindingSource)(frm, "RevisionBindingSource").DataSource
             Assert.Equal(200000, rows.Single(Function(r) r.Vehiculo.Id = veh.Id).Vehiculo.LastKm)
