@@ -62,7 +62,7 @@ Public Class ArrayDataVEH
             ' Si llega aquí es que no existe y la crea.
             ' Le da de alta    
             oVeh = New DataVEH
-            oVeh.IdORG = Me.m_UserInfo.IdOrg
+            oVeh.IdORG = Me.m_IdORG
             oVeh.CountryCode = vehicle.Nation.NumericCode
             oVeh.Matricula = vehicle.Matricula
             oVeh.m_IsCreatedByCompany = False
