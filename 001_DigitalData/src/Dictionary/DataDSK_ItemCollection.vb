@@ -503,6 +503,7 @@ Friend Class DataDSK_Item
                 ' Old activity rows go first, so that the new set is the only one under this
                 ' IdDSK.
                 If Not DataDSK_ActivityCollection.DoDeleteActivitiesOfDisk(userInfo, Me.Id) Then Return False
+                If Not DataDSK_GNSSCollection.DoDeleteGNSSOfDisk(userInfo, Me.Id) Then Return False
                 If Not Me.Activities.DoInsertAll(userInfo, Me.Id) Then Return False
                 If Not Me.GNSS.DoInsertAll(userInfo, Me.Id) Then Return False
             End If
