@@ -325,6 +325,8 @@ Namespace Dictionary
 
 			Dim query As New Ixtavex.DB.QuerySQL(userInfo.WorksDB)
 			Dim whereText As String = String.Empty
+			whereText &= "(IdORG=@pIdORG) AND "
+			query.Where.AddParam("pIdORG", userInfo.IdOrg)
 			' The filter includes a variable number of search terms
 			If typeDV <> eTypeDV.UNDEFINED Then
 				whereText &= "(TypeDV=@fileType) AND "
