@@ -107,9 +107,11 @@ Namespace Dictionary
             Me.m_Nation = fd.GetByte(oDataRow, "Nation")
             Me.m_Region = fd.GetByte(oDataRow, "Region")
             Me.m_DateGNSS = fd.GetDate(oDataRow, "DateGNSS")
+            Me.m_Accuracy = fd.GetByte(oDataRow, "Accuracy")
             Me.m_Latitude = fd.GetInt32(oDataRow, "Latitude")
             Me.m_Longitude = fd.GetInt32(oDataRow, "Longitude")
             Me.m_IdFile = fd.GetInt32(oDataRow, "IdFile")
+            Me.m_IdXof = fd.GetInt32(oDataRow, "IdXof")
             Me.m_IdOrg = fd.GetInt32(oDataRow, "IdOrg")
         End Sub
 
@@ -245,6 +247,7 @@ Namespace Dictionary
                 place.m_Date = fd.GetDate(oDataRow, "Date")
                 place.m_DateGNSS = fd.GetDate(oDataRow, "DateGNSS")
                 place.m_IdFile = fd.GetInt32(oDataRow, "IdFile")
+                place.m_IdXof = fd.GetInt32(oDataRow, "IdXof")
                 place.m_Kms = fd.GetInt32(oDataRow, "Kms")
                 place.m_Latitude = fd.GetInt32(oDataRow, "Latitude")
                 place.m_Longitude = fd.GetInt32(oDataRow, "Longitude")
