@@ -835,7 +835,7 @@ continue_for_i:
             End If
 
             ' Pasamos los valores de oRecord a oEdit
-            oEdit.Add("IdORG", Convert.ToByte(oRecord.m_IdORG))
+            oEdit.Add("IdORG", oRecord.m_IdORG)
             oEdit.Add("IdXOF", oRecord.m_IdXOF)
             oEdit.Add("Type", Convert.ToByte(oRecord.m_Type))
             oEdit.add("BeginDate", oRecord.m_BeginDate)
