@@ -83,14 +83,15 @@ Public Class SmsResponseStatus
             ' Built on first read. Undefined is not added here, and Add would skip it anyway, so
             ' All never contains it.
             If (m_collection Is Nothing) Then
-                m_collection = New SmsResponseStatus.Collection()
-                With m_collection
+                Dim l_collection As New SmsResponseStatus.Collection()
+                With l_collection
                     .Add(SmsResponseStatus.OutOfService)
                     .Add(SmsResponseStatus.OK)
                     .Add(SmsResponseStatus.Fail)
                     .Add(SmsResponseStatus.InvalidCustomer)
                     .Add(SmsResponseStatus.NoValidQuote)
                 End With
+                m_collection = l_collection
             End If
             Return m_collection
         End Get
