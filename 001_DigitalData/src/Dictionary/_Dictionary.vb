@@ -184,7 +184,7 @@ Namespace Dictionary
 		Public Shared Greece As New Country(44, "30", "Greece")
 		Public Shared Guadeloupe As New Country(45, "590", "Guadeloupe")
 		Public Shared Guatemala As New Country(46, "502", "Guatemala")
-		Public Shared Guinea As New Country(47, "244", "Guinea")
+		Public Shared Guinea As New Country(47, "224", "Guinea")
 		Public Shared GuineaBissau As New Country(48, "245", "Guinea - Bissau")
 		Public Shared Haiti As New Country(49, "509", "Haiti")
 		Public Shared Honduras As New Country(50, "504", "Honduras")
