@@ -200,11 +200,14 @@ Public Class DigitalData
         where = WorksDB.ReplaceTableName(where, "%dtflota%", TableName_FLEET)
         where = WorksDB.ReplaceTableName(where, "%dtusu%", TableName_USU)
         where = WorksDB.ReplaceTableName(where, "%dtorg%", TableName_ORG)
+        where = WorksDB.ReplaceTableName(where, "%dtact%", TableName_ACT)
+        where = WorksDB.ReplaceTableName(where, "%dtfault%", TableName_FAULT)
         where = WorksDB.ReplaceTableName(where, "%dtmodel%", TableName_MODEL)
 
         where = WorksDB.ReplaceTableName(where, "%dtrevision%", TableName_REVISIONS)
 
         where = WorksDB.ReplaceTableName(where, "%dtgnss%", TableName_GNSS)
+        where = WorksDB.ReplaceTableName(where, "%dtplace%", TableName_PLACE)
 
         Return userInfo.WorksDB.DoCount(sTables, where)
     End Function
