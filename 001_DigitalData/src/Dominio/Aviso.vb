@@ -692,6 +692,12 @@ Namespace Dominio
                 Return
             End If
 
+            ' Valores anteriores, restaurados si falla la escritura
+            Dim oldStatus As SmsStatus = m_smsStatus
+            Dim oldEMailNotifyDate As Date = m_dateSendEMailNotify
+            Dim oldSmsNotifyDate As Date = m_dateSendSmsNotify
+            Dim oldNotifyStatus As SmsStatus = m_SMSNotifyStatus
+
             ' Asignamos el nuevo status
             m_smsStatus = _status
 
@@ -726,6 +732,10 @@ Namespace Dominio
                 db.TransEnd(True)
             Catch ex As Exception
                 db.TransEnd(False)
+                m_smsStatus = oldStatus
+                m_dateSendEMailNotify = oldEMailNotifyDate
+                m_dateSendSmsNotify = oldSmsNotifyDate
+                m_SMSNotifyStatus = oldNotifyStatus
                 Throw New ApplicationException("UpdateStatus failed at " & Fields.Table & ". " & ex.Message)
             End Try
         End Sub
@@ -1847,8 +1857,8 @@ Namespace Dominio
             If Not CheckPhoneNumber(_smsCountry, _smsPhoneNumber) Then Return False
             If _eMails IsNot Nothing AndAlso Not CheckEMails(_eMails) Then Return False
             If Not CheckContent(_content) Then Return False
-            ' DateNull means immediate send and is not checked. Any other date must be later than
-            ' now.
+            ' DateNull means immediate send and is not checked. Any other date must not be
+            ' earlier than the current date.
             If _dateSendProgramed <> DateNull AndAlso Not CheckDateSendProgramed(_dateSendProgramed) Then Return False
 
             ' The notify phone is validated if either its country or its number is given, so a
@@ -1880,7 +1890,7 @@ Namespace Dominio
         ''' <param name="_value">Data a verificar.</param>
         ''' <remarks></remarks>
         Public Shared Function CheckDateSendProgramed(ByVal _value As Date) As Boolean
-            Return _value > Engine.Current.Date
+            Return _value >= Engine.Current.Date
         End Function
 
         ''' <summary>
