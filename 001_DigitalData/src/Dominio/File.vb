@@ -439,6 +439,7 @@ Public Class File
 
         crc = New Crc32
         zipStream = New ZipOutputStream(System.IO.File.Create(PathFichero))
+        Try
         ' Level 6 is on SharpZipLib's 0 to 9 scale.
         zipStream.SetLevel(6)
 
@@ -469,7 +470,10 @@ Public Class File
         ' Finish writes the zip central directory, and Close also closes the file stream from
         ' File.Create.
         zipStream.Finish()
-        zipStream.Close()
+        Finally
+            If fs IsNot Nothing Then fs.Close()
+            zipStream.Close()
+        End Try
     End Sub
 
 #End Region
