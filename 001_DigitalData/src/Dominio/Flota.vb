@@ -640,7 +640,7 @@ Namespace Dominio
             Dim cmd As New Ixtavex.DB.EditSQL(db)
             cmd.Table = Flota.Fields.Table
             cmd.Add(Flota.Fields.Code, Code)
-            cmd.Add(Flota.Fields.Enable, Enable)
+            cmd.Add(Flota.Fields.Enable, ConvertBooleanToYN(Enable))
             cmd.Add(Flota.Fields.IdContact, Contact.Id)
             cmd.Add(Flota.Fields.IdORG, IdORG)
             cmd.Add(Flota.Fields.Name, Name)
@@ -759,7 +759,7 @@ Namespace Dominio
             If Not CheckContact(_contact) Then Return False
             If Not CheckName(_id, _name) Then Return False
             If _activeftp Then If Not CheckServerFTP(_serverftp) Then Return False
-            If _activeftp Then CheckUserFTP(_userftp)
+            If _activeftp Then If Not CheckUserFTP(_userftp) Then Return False
             If _activeftp Then If Not CheckPasswordFTP(_passwordftp) Then Return False
             If Not CheckCIF(_CIF) Then Return False
             If Not CheckWorkplace(_Workplace) Then Return False
