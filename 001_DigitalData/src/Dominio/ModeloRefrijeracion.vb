@@ -35,7 +35,7 @@ Namespace Dominio
                 cmd.Table = Fields.Table
                 cmd.Add(Fields.Id, newId)
                 cmd.Add(Fields.Name, _name)
-                cmd.Add(Fields.Enable, _enable)
+                cmd.Add(Fields.Enable, ConvertBooleanToYN(_enable))
                 cmd.Add(Fields.WorkHours, _workHours)
 
                 If Not cmd.DoInsert() Then
