@@ -1073,10 +1073,10 @@ Namespace Dominio
             objSql.Where.String = String.Format("{0}=@p{0}", Fields.Matricula)
             objSql.Where.AddParam("p" & Fields.Matricula, _value)
             Dim Resultado As Vehiculo
+            If objSql.DoQuery = False Then
+                Return Nothing
+            End If
             Try
-                If objSql.DoQuery = False Then
-                    Throw New Exception("DoQuery")
-                End If
                 Resultado = New Vehiculo(objSql.ResultsRows(0))
             Catch ex As Exception
                 Resultado = Nothing
@@ -1120,14 +1120,19 @@ Namespace Dominio
             Dim objBBDD As WorksDB = Engine.Current.User.WorksDB
             objBBDD.TransBegin()
 
-            Dim cmd As EditSQL = New EditSQL(objBBDD)
-            cmd.Table = Fields.Table
-            cmd.Fields.Add(Fields.IdFlota, _flotaId)
-            cmd.Where.String = Fields.Id & " = " & _vehicleId
-            If cmd.DoUpdate() = False Then
-                Throw New Exception("DoUpdate")
-            End If
-            objBBDD.TransEnd(True)
+            Try
+                Dim cmd As EditSQL = New EditSQL(objBBDD)
+                cmd.Table = Fields.Table
+                cmd.Fields.Add(Fields.IdFlota, _flotaId)
+                cmd.Where.String = Fields.Id & " = " & _vehicleId
+                If cmd.DoUpdate() = False Then
+                    Throw New Exception("DoUpdate")
+                End If
+                objBBDD.TransEnd(True)
+            Catch
+                objBBDD.TransEnd(False)
+                Throw
+            End Try
 
         End Sub
 
