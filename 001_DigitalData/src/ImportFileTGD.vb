@@ -109,8 +109,6 @@ Public Class ImportFileTGD
     Private Shared Function pGetIdOfFileVU(fileVU As DigitalTacho.FileTGD.FileVU) As Integer
         If fileVU Is Nothing Then Return -1
 
-        If Not fileVU.IsCertificateValid OrElse Not fileVU.IsSignatureValid Then Return -1
-
         Dim idVehicle As Integer = DataVEH.GetIdByVehicle(fileVU.vuResumHeader.VehicleRegistration)
         If idVehicle = -1 Then Return -1
         Dim creationDate As DateTime = DigitalTacho.FileTGD.Tools.GetCreationDateFromFile(System.IO.Path.GetFileName(fileVU.PathFileName))
@@ -442,6 +440,7 @@ Public Class ImportFileTGD
                 user.WorksDB.TransEnd(tmpBoolean)
             Catch ex As Exception
                 user.WorksDB.TransEnd(False)
+                Throw
             End Try
         End If
     End Sub
@@ -501,10 +500,11 @@ Public Class ImportFileTGD
                 Next
             End If
 
+            If Not esitOK Then Throw New System.ApplicationException("Error during SaveDisk operation")
             user.WorksDB.TransEnd(esitOK)
         Catch ex As Exception
             user.WorksDB.TransEnd(False)
-
+            Throw
         End Try
     End Sub
 
