@@ -197,11 +197,13 @@ Public Class Migration
 
         ' Loops from initial version to final version
         For i As Int32 = Me.InitialVersion + 1 To Me.FinalVersion
-            ' Errors from starting or ending the transaction are ignored, so the result
-            ' depends only on MigrateToVersion.
+            ' An error starting or ending the transaction fails the run, as a failed
+            ' MigrateToVersion does.
             Try
                 m_userInfo.WorksDB.TransBegin()
             Catch ex As Exception
+                blnOK = False
+                Exit For
             End Try
 
             blnOK = MigrateToVersion(i)
@@ -212,6 +214,7 @@ Public Class Migration
                 ' step is ended with False together with its version number.
                 m_userInfo.WorksDB.TransEnd(blnOK)
             Catch ex As Exception
+                blnOK = False
             End Try
 
             If Not blnOK Then
@@ -1484,7 +1487,7 @@ Public Class Migration
         Try
             ' NULL lets tempValue be added to a table that already has rows.
             strExec = "ALTER TABLE " & table & " ADD tempValue " & newType & " NULL"
-            m_userInfo.WorksDB.DoDirectExecute(table, strExec)
+            If Not m_userInfo.WorksDB.DoDirectExecute(table, strExec) Then Return False
         Catch ex As Exception
             Return False
         End Try
@@ -1494,7 +1497,10 @@ Public Class Migration
             ' Values are converted to newType in this copy, before the original column is
             ' dropped.
             strExec = "UPDATE " & table & " SET tempValue = " & field
-            m_userInfo.WorksDB.DoDirectExecute(table, strExec)
+            If Not m_userInfo.WorksDB.DoDirectExecute(table, strExec) Then
+                MsgBox("Error updating table " & table & " during update of field " & field)
+                Return False
+            End If
         Catch ex As Exception
             MsgBox("Error updating table " & table & " during update of field " & field)
             Return False
