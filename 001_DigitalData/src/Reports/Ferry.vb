@@ -84,6 +84,8 @@ Public Class Ferry
 
         Dim oQuery As New Ixtavex.DB.QuerySQL(_userInfo.WorksDB)
         pSetDateWhere(oQuery.Where, _BeginDate, _EndDate)
+        oQuery.Where.String &= " and %dtferry%.IdORG=@pIdORG"
+        oQuery.Where.AddParam("pIdORG", _userInfo.IdOrg)
         If _IdXof > 0 Then
             oQuery.Where.String &= " and %dtferry%.IdXof=@pIdXof"
             oQuery.Where.AddParam("pIdXof", _IdXof)
