@@ -50,6 +50,7 @@ Public Class FileCollection
         End If
 
         Dim oQuery As QuerySQL = wf_GetQuery(userInfo, FileCriteria.Creation, creationBeginDate, creationEndDate, _flota, fileType, idXofVehs)
+        If oQuery Is Nothing Then Return 0
         Return DigitalData.DoCount(userInfo, oQuery.Where)
     End Function
 
@@ -237,11 +238,12 @@ Public Class FileCollection
             For J As Integer = iniJ To Me.Count - 1
                 itemX = CType(Me.Item(J), DTFile)
                 If (ITEMI.Id = itemX.Id) OrElse itemX.TypeDV = 0 Then
-                    _llistaEliminar.Add(J)
+                    If Not _llistaEliminar.Contains(J) Then _llistaEliminar.Add(J)
                     Exit For
                 End If
             Next
         Next
+        _llistaEliminar.Sort()
         For ixJ = _llistaEliminar.Count - 1 To 0 Step -1
             RemoveAt(_llistaEliminar.Item(ixJ))
         Next
@@ -362,6 +364,7 @@ Public Class FileCollection
                 If (_itemICas.TypeDV = _itemIPlusUn.TypeDV) Then
                     If (_itemICas.InfoToDate < _dataInici) AndAlso (_itemIPlusUn.InfoToDate < _dataInici) Then
                         Me.RemoveAt(_Ix)
+                        Continue While
                     End If
                 End If
             End If
