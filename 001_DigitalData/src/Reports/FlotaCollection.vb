@@ -52,6 +52,7 @@ Public Class FlotaCollection
 
     Public Shared Function DoCount(ByVal userInfo As UserInfo) As Integer
         Dim oQuery As QuerySQL = wf_GetQuery(userInfo)
+        If oQuery Is Nothing Then Return 0
         Return DigitalData.DoCount(userInfo, oQuery.Where)
     End Function
 
