@@ -144,7 +144,7 @@ Public Class KmsVehicleAnual
                         Exit For
                     End If
                 Next
-                If (bUnificado = True) Then Continue For
+                If (bUnificado = True) OrElse ((_KmsVeh(iReg).BeginKms < 1) AndAlso (_KmsVeh(iReg).EndKms < 1)) Then Continue For
                 mKmsVeh.Add(_KmsVeh(iReg))
 
             End If
