@@ -174,6 +174,7 @@ Namespace Reports
 
         Private Shared Function wf_GetQuery(ByVal _userInfo As UserInfo, ByVal _responsable As Contacto, ByVal _flota As Dominio.Flota, ByVal _idXof As Integer, ByVal _idVeh As Integer, ByVal _fechaInicial As Date, ByVal _fechaFinal As Date) As QuerySQL
             Dim oQuery As New QuerySQL(_userInfo.WorksDB)
+            Dim bFlotaPorResponsable As Boolean = False
 
             If _userInfo.IsPropertyCard Then
                 oQuery.Where.String = "%dtxof%.countrycode=@pCountryCode"
@@ -206,6 +207,7 @@ Namespace Reports
                         oQuery.Where.AddParam("pIdResponsable", _responsable.Id)
                         oQuery.Where.String &= " and (%dtxof%.IdFlota=%dtflota%.Id"
                         oQuery.Where.String &= " or %dtveh%.IdFlota=%dtflota%.Id)"
+                        bFlotaPorResponsable = True
                     End If
                 Else
                     oQuery.Where.String &= " and (%dtxof%.IdFlota = " & _flota.Id
@@ -232,8 +234,13 @@ Namespace Reports
 
             oQuery.Where.String &= " and %dtxof%.Id=%dtdsk%.IdXOF"
             oQuery.Where.String &= " and %dtveh%.Id=%dtdsk%.IdVEH"
-            ' The fleet name in the results is the vehicle's fleet.
-            oQuery.Where.String &= " and %dtflota%.Id=%dtveh%.IdFlota"
+            ' The fleet name in the results is the vehicle's fleet; with a manager filter it is the
+            ' driver's fleet when the vehicle's fleet is not the manager's.
+            If Not bFlotaPorResponsable Then
+                oQuery.Where.String &= " and %dtflota%.Id=%dtveh%.IdFlota"
+            Else
+                oQuery.Where.String &= " and (%dtflota%.Id=%dtveh%.IdFlota or %dtveh%.IdFlota not in (select Id from %dtflota% where IdContact=@pIdResponsable))"
+            End If
 
             oQuery.RecTop = 0
             oQuery.Order = "%dtdsk%.DateDisk, %dtdsk%.BeginSeconds"
