@@ -285,7 +285,7 @@ Public Class Xofer
             m_CountryPhone = Value
         End Set
     End Property
-    Private m_PhoneNumber As String
+    Private m_PhoneNumber As String = String.Empty
     Public Property PhoneNumber() As String
         Get
             Return m_PhoneNumber
@@ -294,7 +294,7 @@ Public Class Xofer
             m_PhoneNumber = Value
         End Set
     End Property
-    Private m_EMail As String
+    Private m_EMail As String = String.Empty
     Public Property EMail() As String
         Get
             Return m_EMail
