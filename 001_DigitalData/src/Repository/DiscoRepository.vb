@@ -47,7 +47,7 @@ Public Class DiscoRepository
                 End If
             Next i
         Catch ex As Exception
-
+            Throw
         End Try
 
         Return idVehiculos
