@@ -55,6 +55,7 @@ Namespace Repository
           oList.Add(dr)
         Next
       Catch ex As Exception
+        Throw
       End Try
       Return oList
     End Function
@@ -172,6 +173,7 @@ Namespace Repository
     End Sub
 
     Public Sub Save(ByVal modelo As ModeloVehiculo)
+      Dim isNew As Boolean = (modelo.Id = -1)
       Try
         TransactionBegin()
         ' Insert writes the new id back into modelo, so the link delete and insert below use it.
@@ -187,6 +189,10 @@ Namespace Repository
         TransactionCommit()
       Catch ex As Exception
         TransactionRollback()
+        If isNew Then
+          modelo.Id = -1
+        End If
+        Throw
       End Try
     End Sub
 
