@@ -24,6 +24,7 @@ Public Class RevisionRepository
     Public Function UpdateRevision(ByVal rev As Revision) As Boolean
         Dim edit As New EditSQL(User.WorksDB)
         User.WorksDB.TransBegin()
+        Try
         edit.Table = "DTREVISION"
         edit.Where.String = "Id = " & rev.Id
         edit.Add("IdRevision", rev.TipoRevision.Id)
@@ -31,11 +32,16 @@ Public Class RevisionRepository
         edit.Add("KmRevision", rev.KmsUltimaRevision)
         edit.Add("Comments", rev.Observaciones)
         UpdateRevision = edit.DoUpdate()
+        Catch
+            User.WorksDB.TransEnd(False)
+            Throw
+        End Try
         User.WorksDB.TransEnd(UpdateRevision)
     End Function
     Public Function AddNewRevision(ByVal revision As Revision, ByVal fechaRevision As Date, ByVal kmRevision As Integer, ByVal observaciones As String) As Boolean
         Dim edit As New EditSQL(User.WorksDB)
         User.WorksDB.TransBegin()
+        Try
         edit.Table = "DTREVISION"
         ' The new Id is the last Id plus one, so a last Id of 57 gives 58. It is read inside the
         ' transaction opened above.
@@ -48,6 +54,10 @@ Public Class RevisionRepository
         ' Comments are cut to 1024 characters. A Nothing observaciones throws here.
         edit.Add("Comments", observaciones.Substring(0, Math.Min(observaciones.Length, 1024)))
         AddNewRevision = edit.DoInsert()
+        Catch
+            User.WorksDB.TransEnd(False)
+            Throw
+        End Try
         User.WorksDB.TransEnd(AddNewRevision)
     End Function
     Public Sub AddPrimerasRevisiones(ByVal vehiculo As Vehiculo, ByVal tipo As TipoRevision)
@@ -133,8 +143,8 @@ Public Class RevisionRepository
     End Sub
     ''' <summary>
     ''' Returns "vehicleId-typeId" pairs that are assigned in DTREVVEH but have no DTREVISION row
-    ''' yet. For example, assigned 7-1 and 7-2 with 7-1 recorded gives 7-2. If either query fails,
-    ''' the list is returned as it stood.
+    ''' yet. For example, assigned 7-1 and 7-2 with 7-1 recorded gives 7-2. If the first query fails,
+    ''' the list is returned as it stood; if the second fails, an empty list is returned.
     ''' </summary>
     Public Function GetRevisionesVehiculos(ByVal vehiculosKm As Hashtable) As List(Of String)
         'Nos devuelve una lista de Strings con los vehículos, y las revisiones que no tiene ya.
@@ -170,7 +180,7 @@ Public Class RevisionRepository
                 End If
             Next
         Catch ex As Exception
-
+            coll.Clear()
         End Try
         Return coll
     End Function
@@ -219,8 +229,7 @@ Public Class RevisionRepository
             'Recuperamos todas las revisiones de los vehículos anteriores, con sus datos justos.
             Dim dic As New Dictionary(Of String, Revision)
             Dim where As String = String.Empty
-            ' When no vehicle is left, there is no vehicle filter here and every vehicle's rows
-            ' are read. Only the fleet check below narrows them.
+            ' When no vehicle is left, an empty list is returned.
             If Not vehCol Is Nothing AndAlso vehCol.Count > 0 Then
                 filtroVehiculos = GetVehicleColIDs(vehCol)
                 If Not String.IsNullOrEmpty(filtroVehiculos) = True Then
@@ -229,6 +238,8 @@ Public Class RevisionRepository
                     End If
                     where = "IdVehicle In (" & filtroVehiculos & ")"
                 End If
+            Else
+                Return col
             End If
             ' A Nothing tipoCol fails here, and the outer Catch then returns an empty list.
             If tipoCol.Count > 0 Then
@@ -311,7 +322,7 @@ Public Class RevisionRepository
                 End If
             Next
         Catch ex As Exception
-
+            Throw
         End Try
         Return col
     End Function
