@@ -147,6 +147,7 @@ Namespace Repository
 
 #Region " save "
     Public Sub Save(ByVal tipo As TipoRevision)
+      Dim wasNew As Boolean = (tipo.Id = -1)
       Try
         MyBase.TransactionBegin()
 
@@ -165,6 +166,9 @@ Namespace Repository
 
       Catch ex As Exception
         MyBase.TransactionRollback()
+        If wasNew Then
+          tipo.Id = -1
+        End If
         Throw
       End Try
     End Sub
