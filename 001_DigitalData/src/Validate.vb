@@ -177,7 +177,7 @@ Class Validate
                                 246, 241, 252, 224, 13, 10, 27 _
                             }
 
-        ReDim values(temp.Length + memory.Length)
+        ReDim values(temp.Length + memory.Length - 1)
 
         cont = 0
 
