@@ -104,7 +104,7 @@ Namespace Validators
 
         Public Sub ValidateTipoPeriodoProximaRevision() Implements IValidateTipoRevision.ValidateTipoPeriodoProximaRevision
             If Me.dataObject.ActivarRevisionPorTiempo Then
-                If Me.dataObject.PeriodosProximaRevision <= 0 Then
+                If Me.dataObject.PeriodosProximaRevision <= 0 OrElse Me.dataObject.Periodo = TipoRevision.TiempoProximaRevision.UNDEFINED OrElse Not [Enum].IsDefined(GetType(TipoRevision.TiempoProximaRevision), Me.dataObject.Periodo) Then
                     Throw New ApplicationException(My.Resources.Validation.Empty)
                 End If
             End If
