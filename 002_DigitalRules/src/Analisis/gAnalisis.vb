@@ -669,7 +669,7 @@ Namespace Analisis
                 ' Searches the base period's activities backwards for the last driving one. Its
                 ' end is DateStart plus Duracion.
                 For i As Integer = (Me.Periodo.Actividades.Count - 1) To 0 Step -1
-                    If Me.Periodo.Actividades(i).Activity = DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Conduccio Then
+                    If Me.Periodo.Actividades(i).Activity = DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Conduccio AndAlso (Me.Periodo.Actividades(i).DateStart + Me.Periodo.Actividades(i).Duracion) <= Me.Fin Then
                         Return Me.Fin - (Me.Periodo.Actividades(i).DateStart + Me.Periodo.Actividades(i).Duracion)
                     End If
                 Next
