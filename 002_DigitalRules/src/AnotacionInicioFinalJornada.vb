@@ -70,8 +70,8 @@ Public Class AnotacionInicioFinalJornada
     End Function
 
     ''' <summary>
-    ''' Returns 0 when every activity is accident or unknown, so the first activity is still
-    ''' kept.
+    ''' Returns -1 when every activity is accident or unknown, or the list is empty, so no
+    ''' activity is kept.
     ''' </summary>
     Private Function GetLastActivity(ByVal _act As Periodo.ActividadesInnerClass) As Integer
         For i As Integer = _act.Count - 1 To 0 Step -1
@@ -80,7 +80,7 @@ Public Class AnotacionInicioFinalJornada
             End If
         Next
 
-        Return 0
+        Return -1
     End Function
 
     ''' <summary>
