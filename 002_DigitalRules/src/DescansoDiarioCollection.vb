@@ -474,6 +474,7 @@ End Function
             ' A pause is never cut at the window end. Returning False keeps it whole in the
             ' current period, and add() then extends Fin past the window.
             If _act.IsActivityPause Then Return False
+            If _act.DateStart >= dateEnd Then Return True
             Dim act As New DigitalTacho.Dictionary.TimeActivity(_act.DateStart, dateEnd, _act.Activity, _act.CardSlotNumber, _act.IdVEH, _act.DrivingMode, _act.IsManual)
             ultimoPeriodo.Fin = dateEnd
             ultimoPeriodo.Actividades.Add(act)
@@ -600,6 +601,7 @@ Next
 If esPausaOIgnotOPausaAmbixEstrat = True Then 'Android: Només seria una pausa de creiem que és de descans
 	Return False
 End If
+            If _act.DateStart >= dateEnd Then Return True
             Dim act As New DigitalTacho.Dictionary.TimeActivity(_act.DateStart, dateEnd, _act.Activity, _act.CardSlotNumber, _act.IdVEH, _act.DrivingMode, _act.IsManual)
             ultimoPeriodo.Fin = dateEnd
             ultimoPeriodo.Actividades.Add(act)
@@ -915,12 +917,12 @@ End If
                 End If
             Else
                 ' When the pause-drive-pause pattern breaks, the partial join is discarded,
-                ' the counters return to their starting values, and the scan moves back two
-                ' entries.
+                ' the counters return to their starting values, and, when the current entry
+                ' is a pause, the scan moves back two entries.
                 intMinAcumsConds = _MinutsAcumulatsConduccions
                 intMinAcumsPausesInterrumpudes = 0
                 llIdxsPausesObtingudes.Clear()
-                intIdx -= 1
+                If actPausa.IsActivityPause Then intIdx -= 1
             End If
         Next
         Return False
