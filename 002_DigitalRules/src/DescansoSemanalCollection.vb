@@ -265,6 +265,7 @@ Public Class DescansoSemanalCollection
         For Each per As Periodo In _periodos
             If per.Inicio >= periodoPorRecuperar.Fin AndAlso per.Inicio <= fechaMaxima Then
                 Dim actPrimerDescansoMaximo As DigitalTacho.Dictionary.TimeActivity = per.actPrimerDescansoMaximo()
+                If actPrimerDescansoMaximo Is Nothing Then Continue For
                 Dim tiempoADescontar As TimeSpan = actPrimerDescansoMaximo.Duracion.Subtract(TimeSpan.FromMinutes(Rules.getInstancia.DescansoSemanalMinimo))
                 Dim tiempoAFavor As DigitalTacho.Dictionary.TimeActivity = per.Item(periodoPorRecuperar.Inicio, fechaMaxima)
 
