@@ -286,12 +286,22 @@ Public Class GestorInfracciones
                     End If
                 End If
             End If
-            ' Everything from the 2019 start date onward goes to the 2019 gestor.
-            newActs = actividades.getRange(GestorInfracciones.FECHA_INICIO_REGLAMENTO_561_2019.Date, Date.MaxValue)
+            newActs = actividades.getRange(GestorInfracciones.FECHA_INICIO_REGLAMENTO_561_2019.Date, GestorInfracciones.FECHA_INICIO_REGLAMENTO_561_2020.Date.AddMinutes(-1))
             If Not newActs Is Nothing Then
                 If newActs.Count > 0 Then
                     Dim gest561_2019 As New GestorInfracciones561_2019(newActs, Me.m_discs, Me.m_unificarDescansos, m_IslasInferior2300M2, Me.SpecificConditionPeriods, Me.m_Places, False, _AfegirDescans3DiesFicticiAlFinal, m_FechaMaxima)
                     _InfraccionesCargar = gest561_2019.getInfracciones()
+                    If _InfraccionesCargar IsNot Nothing Then
+                        _Infracciones.AddRange(_InfraccionesCargar)
+                    End If
+                End If
+            End If
+            ' Everything from the 2020 start date onward goes to the 2020 gestor.
+            newActs = actividades.getRange(GestorInfracciones.FECHA_INICIO_REGLAMENTO_561_2020.Date, Date.MaxValue)
+            If Not newActs Is Nothing Then
+                If newActs.Count > 0 Then
+                    Dim gest561_2020 As New GestorInfracciones561_2020(newActs, Me.m_discs, Me.m_unificarDescansos, m_IslasInferior2300M2, m_CountryCompany, Me.SpecificConditionPeriods, Me.m_Places, False, _AfegirDescans3DiesFicticiAlFinal, m_FechaMaxima)
+                    _InfraccionesCargar = gest561_2020.getInfracciones()
                     If _InfraccionesCargar IsNot Nothing Then
                         _Infracciones.AddRange(_InfraccionesCargar)
                     End If
