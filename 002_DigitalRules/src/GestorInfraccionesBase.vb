@@ -626,7 +626,7 @@ Public MustInherit Class GestorInfraccionesBase
                 _infracciones = Me.calcularInfracciones()
             End If
 
-            If _anotacionInicioJornada.Periodos IsNot Nothing Then
+            If _anotacionFinalJornada.Periodos IsNot Nothing Then
                 periodos = _anotacionFinalJornada.Periodos
             End If
             Return periodos
