@@ -1275,8 +1275,8 @@ Public Class Infraccion
                 '65 a 67 horas
                 Me._importe = "1.001 €"
                 Me._immovilizacion = My.Resources.Baremo_ES.NoImmobilize
-                Me._norma = My.Resources.Baremo_ES.CA03_Norma
-                Me._articulo = My.Resources.Baremo_ES.CA03_Article
+                Me._norma = My.Resources.Baremo_ES.CA01_Norma
+                Me._articulo = My.Resources.Baremo_ES.CA01_Article
                 Me._nivel = NivelInfraccion.Muy_Grave
                 Me.m_PerdidaHonorabilidad = True
             ElseIf (ExcesoHoras >= 67 AndAlso ExcesoHoras <= 69) Then
