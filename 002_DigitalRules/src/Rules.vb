@@ -787,7 +787,7 @@ Public Class Rules
         End If
 
         If _SourcePlaces IsNot Nothing Then
-            For _IndexPlace = 0 To _SourcePlaces.Count
+            For _IndexPlace = 0 To _SourcePlaces.Count - 1
                 _DestPlaces.Add(New DigitalTacho.Dictionary.Place(_SourcePlaces.Items(_IndexPlace).Date, _SourcePlaces.Items(_IndexPlace).Kms, _SourcePlaces.Items(_IndexPlace).Type, _SourcePlaces.Items(_IndexPlace).Nation, _SourcePlaces.Items(_IndexPlace).Region, _SourcePlaces.Items(_IndexPlace).DateGNSS, _SourcePlaces.Items(_IndexPlace).Accuracy, _SourcePlaces.Items(_IndexPlace).Latitude, _SourcePlaces.Items(_IndexPlace).Longitude, _SourcePlaces.Items(_IndexPlace).IdFile, _SourcePlaces.Items(_IndexPlace).IdXof))
             Next
         End If
