@@ -110,6 +110,7 @@ Namespace DrawDisk
         If m_Subdiscos(_I).EndKms <> m_Subdiscos(_I + 1).BeginKms Then Return -1
       Next
 
+      If m_Subdiscos(m_Subdiscos.Count - 1).BeginKms = -1 OrElse m_Subdiscos(m_Subdiscos.Count - 1).EndKms = -1 Then Return -1
       Dim _LastKms As Integer = m_Subdiscos(m_Subdiscos.Count - 1).EndKms
       Dim _FirstKms As Integer = m_Subdiscos(0).BeginKms
       Return _LastKms - _FirstKms
