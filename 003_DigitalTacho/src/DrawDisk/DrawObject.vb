@@ -506,7 +506,7 @@ Public Class DrawObject
 
         Dim oSubDisco As SubDisco
         ' wf_DrawSumatoryHours reads the totals accumulated here, so this pass must run before it.
-        For i As Integer = 0 To 3
+        For i As Integer = 0 To 4
             m_SumaSeconds(i) = 0
         Next
 
@@ -614,7 +614,7 @@ Public Class DrawObject
 
         'Draw Desconeguda
         x0 = _x0 + _Width - 125
-        y0 = _y0 + 10
+        y0 = y0 + 14
         sText = My.Resources.DigitalTacho.Desconocida_Largo & ":"
         wf_DrawSumatoryHoursX(eActivitatInfo.Desconeguda, Color.Black, sText, 4, x0, y0)
 
@@ -661,7 +661,7 @@ Public Class DrawObject
             End If
             dData1 = m_Disco.Subdiscos(i).BeginDate
 
-            m_Graphics.DrawLine(New Pen(Color.Black), _x0 + 2, y, _x0 + _Width - 4, y)
+            m_Graphics.DrawLine(Pens.Black, _x0 + 2, y, _x0 + _Width - 4, y)
             y = y + 5
 
 
@@ -671,13 +671,13 @@ Public Class DrawObject
                 sText = "1"
             End If
             sText = sText
-            wf_DrawText(sText, m_Font4, New System.Drawing.SolidBrush(Color.Black), eAlignText.Left, x - 5, y)
+            wf_DrawText(sText, m_Font4, Brushes.Black, eAlignText.Left, x - 5, y)
             y = y + 14
 
             sText = m_Disco.Subdiscos(i).BeginDate & "->" & m_Disco.Subdiscos(i).EndDate
             ' "(*)" flags a period whose end time is SimulatedEndDate.
             If (m_Disco.Subdiscos(i).SimulatedEndDate) Then sText += " (*)"
-            wf_DrawText(sText, m_Font4, New System.Drawing.SolidBrush(Color.Black), eAlignText.Left, x - 5, y)
+            wf_DrawText(sText, m_Font4, Brushes.Black, eAlignText.Left, x - 5, y)
             y = y + 14
 
             For Ind As Integer = 0 To m_Disco.Subdiscos(i).Activities.Count - 1
@@ -696,7 +696,7 @@ Public Class DrawObject
             dData1 = m_Disco.Subdiscos(i).EndDate
             ' After a period ends, time until the next period is an undefined gap.
             oActivitat = fActivity_UnDefined
-            m_Graphics.DrawLine(New Pen(Color.Black), _x0 + 2, y, _x0 + _Width - 4, y)
+            m_Graphics.DrawLine(Pens.Black, _x0 + 2, y, _x0 + _Width - 4, y)
             y = y + 5
         Next
 
@@ -930,7 +930,7 @@ Public Class DrawObject
 
         sHTML += "<tr>"
         sHTML += "<td colspan=4><b>" & m_Disco.NombreConductor & "</b></td>"
-        sHTML += "<tr>" & sCrLf
+        sHTML += "</tr>" & sCrLf
 
         sStyleT1 = "style=" & Chr(34) & "border-top: 1px solid black;border-spacing:0px;" & Chr(34)
         sStyleT2 = "style=" & Chr(34) & "border-bottom: 1px solid black;border-spacing:0px;" & Chr(34)
