@@ -176,6 +176,9 @@ Namespace FileTGD
             wf_SetMoveKms(_item, oRet)
             wf_Activities(_item, oRet)
             wf_GNSS(_item, oRet)
+            If Not _item.vuEventsFaultsData Is Nothing Then
+                wf_Places(_item, oRet, _item.vuResumHeader.VehicleRegistration)
+            End If
             wf_Faults(_item, oRet, _item.vuResumHeader.VehicleRegistration)
 
             Return oRet
@@ -254,8 +257,8 @@ Namespace FileTGD
                     itmAct.m_EndRegion = oPlace.Region
                 End If
             Next
-            ' itmAct still holds the last period from the loop above, so on the first pass of this
-            ' loop itmAnt is that last period rather than Nothing.
+            ' itmAct is cleared here, so on the first pass of this loop itmAnt is Nothing.
+            itmAct = Nothing
             Dim sp As New TimeSpan(0, 0, 0)
             Dim ep As New TimeSpan(23, 59, 59)
             For x As Integer = 0 To oRet.m_CardIW.Count - 1
@@ -346,8 +349,8 @@ Namespace FileTGD
             Dim dTemp As Date
             If itmKCG1.EndDate < itmKCG1.BeginDate Then
                 dTemp = itmKCG1.EndDate
-                itmKCG1.f_EndDate = itmKCG1.BeginDate.Date
-                itmKCG1.f_BeginDate = itmKCG1.EndDate
+                itmKCG1.f_EndDate = itmKCG1.BeginDate
+                itmKCG1.f_BeginDate = dTemp
             End If
             ' The same insertion listed under two activity days (same begin, slot and card) is
             ' kept once, first occurrence wins.
@@ -571,6 +574,8 @@ Namespace FileTGD
                                     oRet.CardIW.Item(idx).Activities.MoveItem(idxL, idxL - 1)
                                 Next
                                 oRet.CardIW.Item(idx).Activities.RemoveLastItem()
+                                oItmAnt = oRet.CardIW.Item(idx).Activities.Item(idxItm - 1)
+                                Continue While
                             End If
                         End If
                         idxItm += 1
@@ -670,7 +675,7 @@ Namespace FileTGD
                             Continue Do
                         End If
                     Catch ex As Exception
-
+                        TempList.RemoveAt(0)
                     End Try
                 Loop
             Next
