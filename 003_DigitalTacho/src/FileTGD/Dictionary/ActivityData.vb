@@ -75,7 +75,7 @@ Public Class ActivityRecordCollection
     Friend Sub DeleteAtDate(ByVal fecha As DateTime)
         ' Drops the seconds so fecha can equal a day date plus a whole number of minutes.
         fecha = fecha.AddSeconds(-fecha.Second)
-        Dim d As DateTime = m_items(0).Time
+        Dim d As DateTime = m_items(0).Time.Date
         Dim I As Integer = 0
         While d < fecha.Date And I < m_MaxItems - 1
             I += 1
@@ -234,7 +234,6 @@ Public Class ActivityData
             For j1 = 0 To 1
                 If lIndice = lMaxTamañoBuffer Then
                     lIndice = 0
-                    If lLenRegDato = 0 Then Exit Do
                 End If
                 lIndice = lIndice + 1
             Next
@@ -281,7 +280,7 @@ Public Class ActivityData
                 TempActividad.Items.Add(tRegActividad)
 
                 ' Si dimos la vuelta completa al buffer, salir....
-                If lInicio = lLenRegDato Then Exit Do
+                If lInicio = lLenRegDato OrElse (lInicio = lMaxTamañoBuffer AndAlso lLenRegDato = 0) Then Exit Do
             Else
                 Exit Do
             End If
