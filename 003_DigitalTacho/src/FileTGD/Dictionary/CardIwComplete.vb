@@ -172,6 +172,7 @@ Public Class CardIwComplete
             ' An insertion exactly at midnight opens the day with a card range, so no leading gap
             ' is added.
             If iListResults.Count = 0 AndAlso iInsert.TimeOfDay = New TimeSpan(0) Then
+                If iExtract.Date > iDayRecordTime.Date Then iExtract = iDayRecordTime.Date.AddDays(1).AddMinutes(-1)
                 iListResults.Add(New RangDataHora(iInsert, iExtract, False, _vuActivityRecord, _KmsMidnightOld))
                 iInicio = iListResults(iListResults.Count - 1).DataHoraFiReal
                 Continue While
