@@ -70,9 +70,8 @@ Public Class GNSSPlaceRecord
 
         m_GNSSAccuracy = vDatos(4)
 
-        ' Replaces the coordinates built by the constructor, so the simulated flag no longer
-        ' reaches them after a read.
-        m_GeoCoodinates = New GeoCoordinates()
+        ' Replaces the coordinates built by the constructor, keeping the simulated flag.
+        m_GeoCoodinates = New GeoCoordinates(Me.m_Simulated)
 
         ' Out-of-range coordinates return False after time and accuracy have already been set.
         If Not m_GeoCoodinates.DoRead(BytesConvert.BytesToBytes(vDatos, 5, 6)) Then
