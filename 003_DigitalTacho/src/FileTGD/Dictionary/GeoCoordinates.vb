@@ -24,8 +24,8 @@ Namespace FileTGD.Dictionary
         End Function
 
         Private Shared Function ParseGNSSPosition(ByVal _value As Integer) As Double
-            ' Thousandths to decimal degrees: 41250 gives 41.25.
-            Return (_value / 1000)
+            ' Degrees and tenths of minutes to decimal degrees: 41300 gives 41.5.
+            Return (_value \ 1000) + ((_value Mod 1000) / 10.0) / 60.0
         End Function
 
         ''' <summary>
