@@ -93,7 +93,7 @@ Namespace FileTGD.Dictionary
 
             '-> Adjust the expected size
             If (Not _HasAuth) Then
-                If _Generation = eGenerationTacho.G2 Then
+                If _Generation = eGenerationTacho.G2 OrElse _Generation = eGenerationTacho.G2V2 Then
                     LenRecord = PlaceRecord.LenRecordG2
                 End If
             Else
@@ -200,7 +200,7 @@ Namespace FileTGD.Dictionary
 
         Public ReadOnly Property Latitude() As String
             Get
-                If (m_GNSSPlaceRecord Is Nothing AndAlso Me.GNSSPlaceRecord.GeoCoodinates IsNot Nothing) Then
+                If (m_GNSSPlaceRecord Is Nothing OrElse Me.GNSSPlaceRecord.GeoCoodinates Is Nothing) Then
                     Return String.Empty
                 End If
 
@@ -210,7 +210,7 @@ Namespace FileTGD.Dictionary
 
         Public ReadOnly Property Longitude() As String
             Get
-                If (m_GNSSPlaceRecord Is Nothing AndAlso Me.GNSSPlaceRecord.GeoCoodinates IsNot Nothing) Then
+                If (m_GNSSPlaceRecord Is Nothing OrElse Me.GNSSPlaceRecord.GeoCoodinates Is Nothing) Then
                     Return String.Empty
                 End If
 
@@ -223,7 +223,7 @@ Namespace FileTGD.Dictionary
         ''' </summary>
         Public ReadOnly Property GNSSAuthenticate() As Boolean
             Get
-                If (m_GNSSPlaceRecord Is Nothing AndAlso Me.GNSSPlaceRecord.GeoCoodinates IsNot Nothing) Then
+                If (m_GNSSPlaceRecord Is Nothing OrElse Me.GNSSPlaceRecord.GeoCoodinates Is Nothing) Then
                     Return False
                 End If
 
