@@ -95,14 +95,14 @@ Namespace FileTGD.Dictionary
                 If oNew.FirstRecord < 0 OrElse oNew.FirstRecord > _tAppDC.noOfSpecificConditionRecords - 1 Then Throw New Exception("'" & "SpecificConditions" & "': " & My.Resources.Errors.PosicionActualIncorrecta)
 
                 ' Probe the older part of the ring, the slots after the pointer. If any slot there
-                ' fails to parse, the ring has not wrapped yet and that whole part is skipped.
+                ' is empty or fails to parse, the ring has not wrapped yet and that whole part is skipped.
                 continuar = True
                 'Listado activites desde la m_FirstActivityRecord
                 For i As Integer = oNew.FirstRecord + 1 To _tAppDC.noOfSpecificConditionRecords - 1
                     p = i * LenRecord + 2
 
                     Dim nt As New SpecificConditionRecord
-                    If Not nt.DoRead(oBuffer.GetBytes(p, LenRecord)) Then
+                    If Not nt.DoRead(oBuffer.GetBytes(p, LenRecord)) OrElse (IsObsoleteDate(oBuffer.GetTimeReal(p)) AndAlso oBuffer.GetByte(p + 4) = 0) Then
                         continuar = False
                         Exit For
                     End If
