@@ -42,7 +42,7 @@ Public Class VehicleRegistrationIdentification
 
         ' Nations are compared only when both numeric codes are positive, so a code of 0 on either
         ' side matches any nation. Registrations must still match exactly, including case.
-        If (vehicle.m_Nation.NumericCode > 0) AndAlso (Me.m_Nation.NumericCode > 0) Then
+        If (vehicle.m_Nation IsNot Nothing) AndAlso (Me.m_Nation IsNot Nothing) AndAlso (vehicle.m_Nation.NumericCode > 0) AndAlso (Me.m_Nation.NumericCode > 0) Then
             If (vehicle.m_Nation.NumericCode <> Me.m_Nation.NumericCode) Then
                 Return False
             End If
