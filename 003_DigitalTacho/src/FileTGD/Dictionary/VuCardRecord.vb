@@ -185,12 +185,12 @@ Namespace FileTGD.Dictionary
             m_EventRecordPurporse = vDatos(1)
             m_EventBeginTime = BytesConvert.BytesToTimeReal(vDatos, 2)
             m_EventEndTime = BytesConvert.BytesToTimeReal(vDatos, 6)
-            ' In the byte layout both driver blocks come before both co-driver blocks: driver
-            ' begin, driver end, co-driver begin, co-driver end. This is not the order the fields
+            ' In the byte layout the begin blocks come before the end blocks: driver
+            ' begin, co-driver begin, driver end, co-driver end. This is the order the fields
             ' are declared in.
             m_DriverAndGenerationSlotBegin.DoReadG2(BytesConvert.BytesToBytes(vDatos, 10, 19))
-            m_DriverAndGenerationSlotEnd.DoReadG2(BytesConvert.BytesToBytes(vDatos, 29, 19))
-            m_CoDriverAndGenerationSlotBegin.DoReadG2(BytesConvert.BytesToBytes(vDatos, 48, 19))
+            m_DriverAndGenerationSlotEnd.DoReadG2(BytesConvert.BytesToBytes(vDatos, 48, 19))
+            m_CoDriverAndGenerationSlotBegin.DoReadG2(BytesConvert.BytesToBytes(vDatos, 29, 19))
             m_CoDriverAndGenerationSlotEnd.DoReadG2(BytesConvert.BytesToBytes(vDatos, 67, 19))
             ' Last byte, at offset 86, so the input must be at least 87 bytes long.
             m_SimilarEventsNumber = vDatos(86)
