@@ -52,7 +52,7 @@ Namespace FileTGD.Dictionary
         Public ReadOnly Property Number14() As String
             Get
                 If CompanyCardNumber Is Nothing AndAlso CompanyCardNumberAndGeneration Is Nothing Then Return String.Empty
-                If Not Me.CompanyCardNumber.CardNumber Is Nothing Then
+                If Me.CompanyCardNumber IsNot Nothing AndAlso Me.CompanyCardNumber.CardNumber IsNot Nothing Then
                     Return Me.CompanyCardNumber.CardNumber.Number14
                 Else
                     If CompanyCardNumberAndGeneration.FullCardNumber Is Nothing Then Return String.Empty
