@@ -512,6 +512,7 @@ Public Class FileVU
 
     Public Function DoRead(ByVal bArray As Byte()) As Boolean
         Try
+            Call pInitialize()
             wf_ReadStream(bArray)
 
             If Me.Errors.Count > 0 Then
@@ -530,6 +531,8 @@ Public Class FileVU
         m_vuEventsFaultsData = Nothing
         m_vuDetailedSpeedData = Nothing
         m_vuTechnicalData = Nothing
+
+        m_Generation = Dictionary.eGenerationTacho.G1
 
         m_MaxBlocks = 0
         ReDim m_Blocks(0)
@@ -583,7 +586,7 @@ Public Class FileVU
         'Verificación mínimo longitud de datos:
         '-------------------------------------------------------------------------------
         If vBytes.Length < 100 Then
-            wf_DisplayError(1003, My.Resources.Errors.e1002)
+            wf_DisplayError(1003, My.Resources.Errors.e1003)
         End If
 
         Dim tMemoryStream As New IO.MemoryStream(vBytes)
@@ -609,7 +612,7 @@ Public Class FileVU
         If m_Generation <> Dictionary.eGenerationTacho.G1 Then
             Dim _Response As Util.JSONRequest.ResultVerifyTGD = Nothing
             If Manager.Config.HasInfoTachoG2 Then
-                Call Util.JSONRequest.MyWebClient.UploadBytes(Of Util.JSONRequest.ResultVerifyTGD)(Manager.Config.UrlObratorSignatureG2 & "?fn=" & IO.Path.GetFileName(Me.PathFileName) & "&hn=" & Manager.Config.HardwareNumber & "&or=" & Manager.Config.Origen.ToString, vBytes, _Response)
+                Call Util.JSONRequest.MyWebClient.UploadBytes(Of Util.JSONRequest.ResultVerifyTGD)(Manager.Config.UrlObratorSignatureG2 & "?fn=" & Uri.EscapeDataString(IO.Path.GetFileName(Me.PathFileName)) & "&hn=" & Manager.Config.HardwareNumber & "&or=" & Manager.Config.Origen.ToString, vBytes, _Response)
 
                 If _Response IsNot Nothing Then
                     m_IsCertificateValid = _Response.IsValidCertificates
@@ -692,7 +695,11 @@ Public Class FileVU
                 '------------------------------------------------------------------------------------------
                 If m_vuDetailedSpeedData Is Nothing Then m_vuDetailedSpeedData = New Dictionary.vuDetailedSpeedData
                 m_vuDetailedSpeedData.DoReadAddG1(blockStream)
-                possibleError = My.Resources.Errors.e6004Format(m_vuDetailedSpeedData(m_vuDetailedSpeedData.Count - 1).BeginTime.ToString("d"))
+                If m_vuDetailedSpeedData.Count <> 0 Then
+                    possibleError = My.Resources.Errors.e6004Format(m_vuDetailedSpeedData(m_vuDetailedSpeedData.Count - 1).BeginTime.ToString("d"))
+                Else
+                    possibleError = "vuDetailedSpeedData"
+                End If
             Case 5
                 '------------------------------------------------------------------------------------------
                 '05 - VU Technical Data 
