@@ -321,7 +321,7 @@ Partial Public Class FranceFileDC
         ' The century is fixed by the "20" prefix, so "07" gives year 2007.
         _result += _fileName(17)
         _result += _fileName(18)
-        Return _result.Replace("_", "")
+        Return _result
     End Function
     Private Shared Function pCatchMonth(_fileName As String) As String
         '19= MM
