@@ -224,7 +224,7 @@ Namespace FileTGD
 			wf_CreateAdd(19, "FL", "LI", "Liechtenstein")
 			wf_CreateAdd(20, "FR", "FO", "Faroe Islands")
 			wf_CreateAdd(21, "UK", "GB", "United Kingdom")
-			wf_CreateAdd(22, "GR", "GE", "Georgia")
+			wf_CreateAdd(22, "GE", "GE", "Georgia")
 			wf_CreateAdd(23, "GR", "GR", "Greece")
 			wf_CreateAdd(24, "H", "HU", "Hungary")
 			wf_CreateAdd(25, "HR", "HR", "Croatia")
