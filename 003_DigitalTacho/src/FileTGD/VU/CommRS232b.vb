@@ -49,7 +49,7 @@ Namespace FileTGD.VU
         End Sub
         Public Sub Dispose() Implements IDisposable.Dispose
             Me.Close()
-            m_SerialPort.Dispose()
+            If m_SerialPort IsNot Nothing Then m_SerialPort.Dispose()
             m_SerialPort = Nothing
             Me.Dispose(True)
             GC.SuppressFinalize(Me)
@@ -109,6 +109,7 @@ Namespace FileTGD.VU
                     Threading.Thread.Sleep(100)
                 Catch ex As Exception
                 End Try
+                m_IsOpened = False
             End If
         End Sub
 
