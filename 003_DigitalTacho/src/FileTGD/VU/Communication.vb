@@ -434,15 +434,15 @@ Namespace FileTGD.VU
             LogFile.LogOperation(_Log)
             ' Si hay parametros de descarga, tomo los valores de estos.
             Dim _Fecha As Date = _ResumHeader.FechaMin.Date
-            If _ResumHeader.FechaMax.Date.AddDays(-m_daysToDownload) > _Fecha Then
-                _Fecha = _ResumHeader.FechaMax.Date.AddDays(-m_daysToDownload)
+            If _ResumHeader.FechaMax.Date.AddDays(-(m_daysToDownload - 1)) > _Fecha Then
+                _Fecha = _ResumHeader.FechaMax.Date.AddDays(-(m_daysToDownload - 1))
             End If
 
             '-- Escribimos en el fichero la actividad diaria del conductor
-            _Log = "Read ActivityData:  Start=" & _Fecha.ToString("d") & " End=" & _ResumHeader.FechaMax.Date.ToString("d") & " Days=" & (_ResumHeader.FechaMax.Date - _Fecha).TotalDays
+            _Log = "Read ActivityData:  Start=" & _Fecha.ToString("d") & " End=" & _ResumHeader.FechaMax.Date.ToString("d") & " Days=" & ((_ResumHeader.FechaMax.Date - _Fecha).TotalDays + 1)
             LogFile.LogOperation(_Log)
 
-            Do While _Fecha < _ResumHeader.FechaMax.Date
+            Do While _Fecha <= _ResumHeader.FechaMax.Date
                 ' Any failed day ends the transfer with False, and the technical, events and speed
                 ' blocks are then not requested.
                 If Not pWrite_DataActDay(_Writer, _Fecha) Then Return False
@@ -753,6 +753,8 @@ Namespace FileTGD.VU
                         pLogFile("ExtractedDataResum (Ret=" & CStr(_BytesExtraidos) & ")")
                     End If
                     pSaveDataOnDisk(_DatosRecibidos, _Writer, False)
+                Else
+                    Return False
                 End If
             Loop
 
