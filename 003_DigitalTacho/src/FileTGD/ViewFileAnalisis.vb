@@ -898,7 +898,7 @@ Public Class ViewFileAnalisis
       oEventFault = oFileDC.EventsData.Items(i)
 
       oRow = oTable.GetNewRow(sStyleValues)
-      oRow.GetNewCell("Evento", Ixtavex.Common.PageHTML.eAlign.Left)
+      oRow.GetNewCell(pGetIDI(oLanguage, "Evento", "Event", "Event"), Ixtavex.Common.PageHTML.eAlign.Left)
       oRow.GetNewCell(Common.getEventDescription(oEventFault.Type), Ixtavex.Common.PageHTML.eAlign.Left)
       oRow.GetNewCell(oEventFault.Vehicle.Matricula, Ixtavex.Common.PageHTML.eAlign.Left)
       oRow.GetNewCell(String.Format("{0:dd/MM/yyyy HH:mm}", oEventFault.BeginTime), Ixtavex.Common.PageHTML.eAlign.Center)
@@ -910,7 +910,7 @@ Public Class ViewFileAnalisis
       oEventFault = oFileDC.FaultsData.Items(i)
 
       oRow = oTable.GetNewRow(sStyleValues)
-      oRow.GetNewCell("FALTA", Ixtavex.Common.PageHTML.eAlign.Left)
+      oRow.GetNewCell(pGetIDI(oLanguage, "FALTA", "FALTA", "FAULT"), Ixtavex.Common.PageHTML.eAlign.Left)
       oRow.GetNewCell(Common.getEventDescription(oEventFault.Type), Ixtavex.Common.PageHTML.eAlign.Left)
       oRow.GetNewCell(oEventFault.Vehicle.Matricula, Ixtavex.Common.PageHTML.eAlign.Left)
       oRow.GetNewCell(String.Format("{0:dd/MM/yyyy HH:mm}", oEventFault.BeginTime), Ixtavex.Common.PageHTML.eAlign.Center)
@@ -1269,7 +1269,7 @@ Public Class ViewFileAnalisis
       oEvent = oEventsFaults.vuEventsData.Item(i)
 
       oRow = oTable.GetNewRow(sStyleValues)
-      oRow.GetNewCell("Evento", Ixtavex.Common.PageHTML.eAlign.Left)
+      oRow.GetNewCell(pGetIDI(oLanguage, "Evento", "Event", "Event"), Ixtavex.Common.PageHTML.eAlign.Left)
       oRow.GetNewCell(Common.getEventDescription(oEvent.Type), Ixtavex.Common.PageHTML.eAlign.Left)
       oRow.GetNewCell(oEvent.DriverSlotBegin.CardNumber.Number14, Ixtavex.Common.PageHTML.eAlign.Left)
       oRow.GetNewCell(String.Format("{0:dd/MM/yyyy HH:mm}", oEvent.BeginTime), Ixtavex.Common.PageHTML.eAlign.Center)
@@ -1281,7 +1281,7 @@ Public Class ViewFileAnalisis
       oFault = oEventsFaults.vuFaultsData.Item(i)
 
       oRow = oTable.GetNewRow(sStyleValues)
-      oRow.GetNewCell("FALTA", Ixtavex.Common.PageHTML.eAlign.Left)
+      oRow.GetNewCell(pGetIDI(oLanguage, "FALTA", "FALTA", "FAULT"), Ixtavex.Common.PageHTML.eAlign.Left)
       oRow.GetNewCell(Common.getEventDescription(oFault.Type), Ixtavex.Common.PageHTML.eAlign.Left)
       oRow.GetNewCell(oFault.DriverSlotBegin.CardNumber.Number14, Ixtavex.Common.PageHTML.eAlign.Left)
       oRow.GetNewCell(String.Format("{0:dd/MM/yyyy HH:mm}", oFault.BeginTime), Ixtavex.Common.PageHTML.eAlign.Center)
@@ -1300,7 +1300,7 @@ Public Class ViewFileAnalisis
       sTemp &= " " & String.Format(sTemp2, oOverSpeed.MaxSpeedValue, oOverSpeed.AverageSpeedValue)
 
       oRow = oTable.GetNewRow(sStyleValues)
-      oRow.GetNewCell("FALTA", Ixtavex.Common.PageHTML.eAlign.Left)
+      oRow.GetNewCell(pGetIDI(oLanguage, "FALTA", "FALTA", "FAULT"), Ixtavex.Common.PageHTML.eAlign.Left)
       oRow.GetNewCell(sTemp, Ixtavex.Common.PageHTML.eAlign.Left)
       oRow.GetNewCell(oOverSpeed.DriverSlotBegin.CardNumber.Number14, Ixtavex.Common.PageHTML.eAlign.Left)
       oRow.GetNewCell(String.Format("{0:dd/MM/yyyy HH:mm}", oOverSpeed.BeginTime), Ixtavex.Common.PageHTML.eAlign.Center)
