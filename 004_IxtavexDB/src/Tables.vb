@@ -174,6 +174,7 @@ End Class
         ' of Nothing throws a NullReferenceException.
         sNameId = sNameId.Trim().ToUpper()
         sReadConnectionId = sReadConnectionId.Trim().ToUpper()
+        sWriteConnectionId = sWriteConnectionId.Trim().ToUpper()
         '
         If sNameId.Length = 0 Then
             wf_DisplayError("TableId en blanco", String.Empty)
