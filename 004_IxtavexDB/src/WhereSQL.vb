@@ -38,8 +38,8 @@ Public Class WhereSQL
         Dim oParam As Parameter
 
         If oWhereSQL.String.Length > 0 Then
-            If (m_Where.Length > 0) Then m_Where &= " and "
-            m_Where &= oWhereSQL.String
+            If (m_Where.Length > 0) Then m_Where = "(" & m_Where & ") and "
+            m_Where &= "(" & oWhereSQL.String & ")"
         End If
         ' Parameters are copied even when the other condition is empty. A repeated name throws
         ' after m_Where has already been extended.
