@@ -308,6 +308,16 @@ Public Class WorksDB
 		Next
 
 		m_TransOpen = False
+
+		' With no nesting level open, the connections kept open for the transaction are closed
+		' now, except those marked AlwaysOpen.
+		If m_BucleNumber = 0 Then
+			For nCount As Integer = 0 To m_Connections.Count - 1
+				If m_Connections.Item(nCount).IsOpened AndAlso m_Connections.Item(nCount).AlwaysOpen = False Then
+					wf_CloseDBX(m_Connections.Item(nCount))
+				End If
+			Next
+		End If
 	End Sub
 	Private Sub wf_TransBegin(ByVal oConnectionDB As Connection)
 		wf_WriteDebug(fDebug_Trans, "TransBegin", oConnectionDB.DataBaseName)
@@ -550,17 +560,19 @@ Public Class WorksDB
 		bConnOpen = oConnectionDB.IsOpened
 		If bConnOpen = False Then wf_OpenDB(oConnectionDB)
 
-		wf_WriteDebug(fDebug_DSet, "Execute", sStrSQL)
-		oQuerySQL.m_ResultsDS = oConnectionDB.CreateNewDataSet(oDbCommand)
-		If oQuerySQL.m_ResultsDS Is Nothing Then
-			nNumRows = 0
-		Else
-			' Assumes the provider returns at least one table whenever it returns a DataSet.
-			nNumRows = oQuerySQL.m_ResultsDS.Tables(0).Rows.Count
-		End If
-		wf_WriteDebug(fDebug_DSet, "Results:", nNumRows.ToString & " row(s)")
-
-		If bConnOpen = False Then wf_CloseDB_Check(oConnectionDB)
+		Try
+			wf_WriteDebug(fDebug_DSet, "Execute", sStrSQL)
+			oQuerySQL.m_ResultsDS = oConnectionDB.CreateNewDataSet(oDbCommand)
+			If oQuerySQL.m_ResultsDS Is Nothing Then
+				nNumRows = 0
+			Else
+				' Assumes the provider returns at least one table whenever it returns a DataSet.
+				nNumRows = oQuerySQL.m_ResultsDS.Tables(0).Rows.Count
+			End If
+			wf_WriteDebug(fDebug_DSet, "Results:", nNumRows.ToString & " row(s)")
+		Finally
+			If bConnOpen = False Then wf_CloseDB_Check(oConnectionDB)
+		End Try
 
 		' Returns True only when rows came back. An empty result is False even though it is
 		' not an error.
@@ -615,18 +627,21 @@ Public Class WorksDB
 		bConnOpen = oConnectionDB.IsOpened
 		If bConnOpen = False Then wf_OpenDB(oConnectionDB)
 		oDs = New DataSet()
-		wf_WriteDebug(fDebug_DSet, "Execute", sStrSQL)
-		oDs = oConnectionDB.CreateNewDataSet(oDbCommand)
-		If oDs Is Nothing Then
-			nReturn = 0
-		Else
-			' COUNT returns one row with one column. Convert.ToInt32 accepts whichever numeric
-			' type the provider gives for it.
-			Dim nCampo As Object = oDs.Tables(0).Rows(0)(0)
-			nReturn = Convert.ToInt32(nCampo)
-		End If
-		wf_WriteDebug(fDebug_DSet, "Results:", "Count " & nReturn.ToString & " row(s)")
-		If bConnOpen = False Then wf_CloseDB_Check(oConnectionDB)
+		Try
+			wf_WriteDebug(fDebug_DSet, "Execute", sStrSQL)
+			oDs = oConnectionDB.CreateNewDataSet(oDbCommand)
+			If oDs Is Nothing Then
+				nReturn = 0
+			Else
+				' COUNT returns one row with one column. Convert.ToInt32 accepts whichever numeric
+				' type the provider gives for it.
+				Dim nCampo As Object = oDs.Tables(0).Rows(0)(0)
+				nReturn = Convert.ToInt32(nCampo)
+			End If
+			wf_WriteDebug(fDebug_DSet, "Results:", "Count " & nReturn.ToString & " row(s)")
+		Finally
+			If bConnOpen = False Then wf_CloseDB_Check(oConnectionDB)
+		End Try
 		Return nReturn
 	End Function
 
@@ -876,16 +891,19 @@ Public Class WorksDB
 		bConnOpen = oConnectionDB.IsOpened
 		If bConnOpen = False Then wf_OpenDB(oConnectionDB)
 
-		wf_WriteDebug(fDebug_DSet, "Execute", _StrSQL)
-		Dim _DataSetResults As DataSet = oConnectionDB.CreateNewDataSet(oDbCommand)
-		If _DataSetResults Is Nothing Then
-			nNumRows = 0
-		Else
-			nNumRows = _DataSetResults.Tables(0).Rows.Count
-		End If
-		wf_WriteDebug(fDebug_DSet, "Results:", nNumRows.ToString & " row(s)")
-
-		If bConnOpen = False Then wf_CloseDB_Check(oConnectionDB)
+		Dim _DataSetResults As DataSet = Nothing
+		Try
+			wf_WriteDebug(fDebug_DSet, "Execute", _StrSQL)
+			_DataSetResults = oConnectionDB.CreateNewDataSet(oDbCommand)
+			If _DataSetResults Is Nothing Then
+				nNumRows = 0
+			Else
+				nNumRows = _DataSetResults.Tables(0).Rows.Count
+			End If
+			wf_WriteDebug(fDebug_DSet, "Results:", nNumRows.ToString & " row(s)")
+		Finally
+			If bConnOpen = False Then wf_CloseDB_Check(oConnectionDB)
+		End Try
 
 		Return _DataSetResults
 	End Function
@@ -975,8 +993,7 @@ Public Class WorksDB
 
 	Private Function pRatUcase(ByVal _Texte As String, ByVal _OldValue As String, ByVal _NewValue As String) As String
 		_OldValue = _OldValue.ToUpper
-		_NewValue = _NewValue.ToUpper
-		If _OldValue = _NewValue Then Return _Texte
+		If _OldValue = _NewValue.ToUpper Then Return _Texte
 		Dim sTextMayus As String = _Texte.ToUpper
 		Dim PosValue As Integer = sTextMayus.IndexOf(_OldValue)
 		If PosValue = -1 Then Return _Texte
@@ -987,6 +1004,11 @@ Public Class WorksDB
 				sCadResult &= _Texte.Substring(LastPos)
 				Exit Do
 			Else
+				Dim nEndPos As Integer = PosValue + _OldValue.Length
+				If nEndPos < sTextMayus.Length AndAlso (Char.IsLetterOrDigit(sTextMayus(nEndPos)) OrElse sTextMayus(nEndPos) = "_"c) Then
+					PosValue = sTextMayus.IndexOf(_OldValue, PosValue + 1)
+					Continue Do
+				End If
 				sCadResult &= _Texte.Substring(LastPos, PosValue - LastPos) & _NewValue
 				LastPos = PosValue + _OldValue.Length
 				PosValue = sTextMayus.IndexOf(_OldValue, LastPos)
