@@ -135,7 +135,7 @@ Partial Public Class Connection
         Dim oTrans As IDbTransaction = Nothing
 
         ' Throws through wf_DisplayError unless the connection is open.
-        If m_ConnDB.State <> ConnectionState.Open Then
+        If m_ConnDB Is Nothing OrElse m_ConnDB.State <> ConnectionState.Open Then
             wf_DisplayError("Conexión no abierta", String.Empty)
             Return Nothing
         End If
@@ -155,6 +155,7 @@ Partial Public Class Connection
 
         oCommand.Transaction = oTrans
 
+        Try
         ' The cast requires a command made by CreateNewCommand for the same provider family.
         Select Case m_ConnectionSystem
 
@@ -172,6 +173,11 @@ Partial Public Class Connection
                 oDataAdapter.Fill(oData)
 
         End Select
+        Catch ex As Exception When m_TransDB Is Nothing
+            oTrans.Rollback()
+            oTrans.Dispose()
+            Throw
+        End Try
 
         If m_TransDB Is Nothing Then oTrans.Commit()
 
