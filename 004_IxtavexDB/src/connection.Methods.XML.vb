@@ -47,7 +47,7 @@ Partial Public Class Connection
                 ' Throws FormatException on non-numeric text. When the attribute is absent,
                 ' the port stays at 0.
                 m_PortNumber = Convert.ToInt32(oAttribute.Value)
-            Case "USEPARAMETERS"
+            Case "USEPARAMETERS", "USERPARAMETERS"
                 m_UseParameters = CBool(oAttribute.Value)
             Case "ALWAYSOPEN"
                 m_AlwaysOpen = CBool(oAttribute.Value)
@@ -62,7 +62,7 @@ Partial Public Class Connection
             Case "CHARDATESEP"
                 m_Char_DateSep = oAttribute.Value.Trim
             Case "FORMATDATELARGE"
-                m_Char_AlfaSep = oAttribute.Value.Trim
+                m_Char_FormatDateLarge = oAttribute.Value.Trim
             Case "CHARLIKE"
                 m_Char_Like = oAttribute.Value.Trim
             Case "CHARPARAMETERS"
