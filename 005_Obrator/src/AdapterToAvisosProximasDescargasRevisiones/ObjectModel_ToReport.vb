@@ -100,13 +100,13 @@ Namespace AdapterToAvisosProximasDescargasRevisiones
                 'Mirar si el conductor cambio de flota, para no mostrarle en la actual flota
                 If l_xofer.Flota.Name <> l_flotaName Then
                     ' When the fleets differ, the driver's fleet also gets the notice, but only if
-                    ' the SMS went out after the driver's last transfer. In that fleet,
+                    ' the SMS was never sent or went out after the driver's last transfer. In that fleet,
                     ' Flota.AddAviso skips the vehicle half because the vehicle's fleet name does
                     ' not match.
                     l_flotaName = l_xofer.Flota.Name
                     l_flota = pFindByName(l_flotaName)
 
-                    If _item.DateSmsSended > l_xofer.LastTransferDate AndAlso Not l_flota.IsEmpty Then
+                    If (DigitalData.Constants.DateNull = _item.DateSmsSended OrElse _item.DateSmsSended > l_xofer.LastTransferDate) AndAlso Not l_flota.IsEmpty Then
                         l_flota.AddAviso(_item)
                     End If
                 End If
