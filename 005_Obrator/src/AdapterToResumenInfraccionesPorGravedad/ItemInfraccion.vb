@@ -199,8 +199,8 @@ Namespace AdapterToResumenInfraccionesPorGravedad
                     Try
                         If Int32.Parse(numero) > resultado Then
                             resultado = Int32.Parse(numero)
-                            numero = String.Empty
                         End If
+                        numero = String.Empty
                     Catch ex As Exception
                         numero = String.Empty
                     End Try
@@ -247,8 +247,8 @@ Namespace AdapterToResumenInfraccionesPorGravedad
                     Try
                         If Int32.Parse(numero) < resultado Then
                             resultado = Int32.Parse(numero)
-                            numero = String.Empty
                         End If
+                        numero = String.Empty
                     Catch ex As Exception
                         numero = String.Empty
                     End Try
