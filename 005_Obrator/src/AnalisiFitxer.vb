@@ -77,6 +77,9 @@ Public Class AnalisiFitxer
             mDocument.Styles(i).StringStyle = _StringStyle
             '
         Next
+        fnormalbarral.Dispose()
+        fnormal.Dispose()
+        fpetit.Dispose()
         '
         mDocument.DoWriteHTML(_PathFileOutputHTML)
 
