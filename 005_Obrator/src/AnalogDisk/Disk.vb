@@ -328,9 +328,9 @@ Public Class Disk
                     If act.StartTime.AddMinutes(act.DurationMinutes).Date = fechaDisco Then
                         duracion += act.DurationMinutes
                     Else
-                        ' Crossing midnight counts up to 23:59 of the start day. Example: a start
-                        ' at 23:00 lasting 120 minutes adds 59.
-                        duracion += (act.StartTime.Date.AddDays(1).AddMinutes(-1) - act.StartTime).TotalMinutes
+                        ' Crossing midnight counts up to 00:00 of the following day. Example: a start
+                        ' at 23:00 lasting 120 minutes adds 60.
+                        duracion += (act.StartTime.Date.AddDays(1) - act.StartTime).TotalMinutes
                     End If
                 ElseIf act.StartTime.Date < fechaDisco Then
                     If act.StartTime.AddMinutes(act.DurationMinutes).Date = fechaDisco Then
