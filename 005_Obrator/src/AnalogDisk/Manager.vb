@@ -85,7 +85,7 @@ Public Class Manager
             ' Writes only when the generated XML text differs from the file's. Unchanged settings
             ' leave the file as it is. Because the comparison is textual, a change in element
             ' order or number formatting also counts as a change.
-            If l_DocXML.InnerXml <> l_XmlActual.InnerXml Then
+            If String.CompareOrdinal(l_DocXML.InnerXml, l_XmlActual.InnerXml) <> 0 Then
                 System.IO.File.Delete(m_PathFileName)
                 l_DocXML.Save(m_PathFileName)
             End If
