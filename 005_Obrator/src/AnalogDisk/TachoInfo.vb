@@ -959,9 +959,9 @@ Public Class TachoInfo
                     ' Each degree is 4 columns, so 360 degrees fill the 1440 columns, one column
                     ' per minute, and the column falls as the angle grows. Several 0.1-degree
                     ' steps land on the same column and the last one written wins. Only one wrap
-                    ' is applied, which covers pxAdd up to 1440.
+                    ' is applied, which covers pxAdd below 1440.
                     c = TOTAL_DAY - CInt(Angle * 4) + pxAdd
-                    If (c > TOTAL_DAY) Then
+                    If (c >= TOTAL_DAY) Then
                         c -= TOTAL_DAY
                     End If
 
