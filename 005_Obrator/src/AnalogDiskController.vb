@@ -186,10 +186,11 @@ Public Class AnalogDiskController
 
 
                 ' Intervals overlap when each starts no later than the other ends, so touching
-                ' ends also count. Entries with Id -1 are not reported.
+                ' ends also count. Entries with Id -1 and the stored record of this same disc
+                ' are not reported.
                 If fechaFinDiskImportado >= fechaInicioPrimeraActividad Then
                     If fechaInicioDiskImportado <= fechaInicioUltimaActividad Then
-                        If disk.Id <> -1 Then
+                        If disk.Id <> -1 AndAlso disk.Id <> disco.IdDisco Then
                             MsgBox(My.Resources.resDiscosAnalogicos.Error_ActividadesSolapadas, MsgBoxStyle.Exclamation)
                             Return False
                         End If
@@ -264,6 +265,8 @@ Public Class AnalogDiskController
         Dim totalKms As Integer = disco.KmsFinales - disco.KmsIniciales
         Dim kmsIniciales As Integer = disco.KmsIniciales
 
+        If totalMinutesTrabajoPrimerDia.TotalMinutes = 0 Then Return kmsIniciales
+
         Dim promedio As Integer = Math.Round((totalMinutesTrabajoSoloPrimerDia.TotalMinutes / totalMinutesTrabajoPrimerDia.TotalMinutes) * totalKms + kmsIniciales)
 
         Return promedio
@@ -312,9 +315,9 @@ Public Class AnalogDiskController
 
     Private Function getUltimaActividadDelDia(ByVal dia As DateTime) As Integer
         Dim iteraB As Integer = 0
-        ' Stops at the first activity not starting on dia or at the last index, whichever
+        ' Stops at the first activity starting after dia or at the last index, whichever
         ' comes first. The index before that is returned.
-        Do While disco.Actividades.Item(iteraB).StartTime().Date() = dia And iteraB < disco.Actividades.Count - 1
+        Do While disco.Actividades.Item(iteraB).StartTime().Date() <= dia.Date And iteraB < disco.Actividades.Count - 1
             iteraB += 1
         Loop
         Return iteraB - 1
