@@ -304,9 +304,9 @@ Public Class AnalogReader
         'Saco los simbolos, saco espacios, hago mayusculas
         Dim laLectura As String = lectura.Replace("?", "").Trim.ToUpper
         'primera palabra:
-        Dim keyWord As String = laLectura.Substring(0, 6).Trim
+        Dim keyWord As String = laLectura.PadRight(6).Substring(0, 6).Trim
         'resto:
-        Dim datos As String = laLectura.Substring(6).Trim
+        Dim datos As String = laLectura.PadRight(6).Substring(6).Trim
 
         Dim timedif As TimeSpan
         Select Case keyWord
@@ -375,15 +375,17 @@ Public Class AnalogReader
     End Sub
 
     Private Sub ReadData()
-        If sp.BytesToRead > 0 Then
+        While sp.IsOpen AndAlso sp.BytesToRead > 0
             Try
-                ' Each DataReceived event reads at most one CR-terminated line, and a line that
-                ' takes longer than ReadTimeout to arrive is dropped.
+                ' Each DataReceived event reads every CR-terminated line waiting in the buffer, and
+                ' a line that takes longer than ReadTimeout to arrive is dropped.
                 Me.ProcessMessage(sp.ReadLine())
             Catch ex As System.Reflection.TargetInvocationException
+            Catch ex As FormatException
             Catch ex As TimeoutException
+                Exit While
             End Try
-        End If
+        End While
     End Sub
 
 #End Region
