@@ -103,8 +103,9 @@ Public Class AnalogicImage
         Dim factorcelda As Integer = CInt(bmp.HorizontalResolution / 100) + 2
         For i As Integer = factorcelda To factorcelda + 16
             colChildRectangle = GetRectangles(200, i, bmp)
-            If colChildRectangle.Count > 0 Then Exit For
+            If colChildRectangle IsNot Nothing AndAlso colChildRectangle.Count > 0 Then Exit For
         Next
+        If colChildRectangle Is Nothing Then colChildRectangle = New List(Of Rectangle)
         Dim radio As Integer = 1
         Dim existenIntersect As Boolean = True
         ' Repeats until a full pass finds no overlap. Each merge grows rectangle i into the
@@ -196,6 +197,8 @@ Public Class AnalogicImage
                         If imgVector.IsValidate Then
                             If colChildRectangle.Count > 2500 Then
                                 'Si se encuentra incapaz, entonces deberá de devolver nulo
+                                ImgBW.Dispose()
+                                imgScan.Dispose()
                                 Return Nothing
                             End If
 
@@ -321,6 +324,7 @@ Public Class AnalogicImage
         tachoInfo.Threshold = threshold
 
         ' Kept in the field for painting; the file stays locked while this bitmap is alive.
+        If bmp IsNot Nothing Then bmp.Dispose()
         bmp = Bitmap.FromFile(m_imgDisc)
         Dim imgBW As EImage = Obrator.AnalogDisk.Utils.DoCreateImageBW(bmp)
 
@@ -333,6 +337,7 @@ Public Class AnalogicImage
         Me.pSetNewAngle(tacho.Angle00h, dsk)
 
         pRotateImage(Me.dsk, bmp, imgBW)
+        imgBW.Dispose()
 
         dsk.Actividades = Me.addPauses(dsk.Actividades)
 
@@ -501,7 +506,6 @@ Public Class AnalogicImage
         End If
 
         m_Bitmap.RotateFlip(RotateFlipType.Rotate270FlipNone)
-        m_ImageBW = Obrator.AnalogDisk.Utils.DoCreateImageBW(m_Bitmap)
 
     End Sub
 
@@ -537,7 +541,6 @@ Public Class AnalogicImage
         End If
 
         m_Bitmap.RotateFlip(RotateFlipType.Rotate90FlipNone)
-        m_ImageBW = Obrator.AnalogDisk.Utils.DoCreateImageBW(m_Bitmap)
 
     End Sub
 
@@ -689,6 +692,8 @@ Public Class AnalogicImage
 
             Me.pDrawActivityArc(gr, PenCurrent, m_disk.Center, alturaCirculos, StartAngle, SweepAngle)
         Next
+        penDrive.Dispose()
+        penPause.Dispose()
     End Sub
 
     ''' <summary>
