@@ -40,7 +40,7 @@ Public Class App
         MsgBox(My.Resources.ObratorLocal.base_Error1 & vbCrLf & vbCrLf & _
     My.Resources.ObratorLocal.base_Error2 & vbCrLf & _
     My.Resources.ObratorLocal.base_Error3 & vbCrLf & vbCrLf & _
-    "(" & detalleError & ")", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.SystemModal)
+    "(" & detalleError & ")", MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal)
     End Sub
 
     Public Shared Function GetInstance() As App
