@@ -63,7 +63,7 @@ Public Class Common
     End Enum
 
     ''' <summary>
-    ''' The text is converted to Date with the current culture's date order. These two dates mark an
+    ''' The start text is converted to Date with the current culture's date order. These two dates mark an
     ''' open start and an open end when stored.
     ''' </summary>
     Shared ReadOnly Property dDateIni() As Date
@@ -73,7 +73,7 @@ Public Class Common
     End Property
     Shared ReadOnly Property dDateOut() As Date
         Get
-            Return "31/12/2100"
+            Return New Date(2100, 12, 31)
         End Get
     End Property
 
