@@ -165,7 +165,7 @@ Public Class ctlViewInfraccionesDetalladas
         Return foundXofer
     End Function
     Private Function Retreive_PeriodosFueraDeAmbito(ByVal IdXofer As Integer, ByVal _NumDiesExtra As TimeSpan) As List(Of SpecificConditionPeriod)
-        Dim periodos As List(Of SpecificConditionPeriod) = Ferry.DoRead(Me.m_user, IdXofer, Me.m_dataObject.FechaInicio.Date, Me.m_dataObject.FechaFinal.Add(_NumDiesExtra))
+        Dim periodos As List(Of SpecificConditionPeriod) = Ferry.DoRead(Me.m_user, IdXofer, Me.m_dataObject.FechaInicio.Date, Me.m_dataObject.FechaFinal.Date.Add(_NumDiesExtra))
         Return periodos
     End Function
     Private Function Retreive_Actividades(ByVal IdXofer As Integer, ByVal _NumDiesExtra As TimeSpan) As TimeActivityCollection
