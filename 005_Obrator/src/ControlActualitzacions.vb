@@ -25,10 +25,12 @@ Public Class ControlActualitzacions
 
         Dim wr As WebRequest
         wr = WebRequest.Create(URI)
-        Dim response As WebResponse = wr.GetResponse
-
-        Dim reader As New StreamReader(response.GetResponseStream(), System.Text.Encoding.UTF7)
-        Dim strResponse = reader.ReadToEnd()
+        Dim strResponse As String
+        Using response As WebResponse = wr.GetResponse
+            Using reader As New StreamReader(response.GetResponseStream(), System.Text.Encoding.UTF7)
+                strResponse = reader.ReadToEnd()
+            End Using
+        End Using
 
         Dim label As String
         label = "<assemblyIdentity name=""Obrator.application"" version="
