@@ -56,6 +56,7 @@ Public Class DatosDescarga
     Public Sub AddPeriodo(ByVal beginDate As DateTime, ByVal endDate As DateTime)
         beginDate = MaxDate(beginDate, m_minDate)
         endDate = MinDate(endDate, m_maxDate)
+        If beginDate > endDate Then Return
         If m_periodosCol.Count = 0 Then
             m_periodosCol.Add(New Periodo(beginDate, endDate, eSerie.ConDatos))
         Else
