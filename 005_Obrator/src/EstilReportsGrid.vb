@@ -73,7 +73,7 @@ Public Class EstilReportsGrid
 #End Region
 
     Public Sub createHeader(ByVal text As String, ByVal tipusLletra As Font, ByVal alineacio As BrickAlignment, ByVal justificacio As Justificacio, ByRef printableLink As PrintableComponentLink)
-        createHeader(text, tipusLletra, BrickAlignment.Near, justificacio, Me.ImageCollection1.Images.Item(0), printableLink)
+        createHeader(text, tipusLletra, alineacio, justificacio, Me.ImageCollection1.Images.Item(0), printableLink)
     End Sub
 
     ''' <summary>
