@@ -100,8 +100,7 @@ Public Class FileStore
             ' Under Option Compare Text, a Nothing reference also compares equal to "".
             If Ref = "" Then
                 llistaArxius.Add(New ExisteixArxiu(_file.FileName, "", False, "", _file.StatusCompanyLock))
-            End If
-            If FileExists(_file.TransferFileDate, _
+            ElseIf FileExists(_file.TransferFileDate, _
                                      Ref, _
                                      _file.FileName, _
                                      My.Settings.path_XOF, My.Settings.path_VEH, _file.TypeDV) Then
@@ -165,7 +164,7 @@ Public Class RowCellStyleEventArgsForceDraw
         ' appearance.
         MyBase.New(rowHandle, Columna, DevExpress.XtraGrid.Views.Base.GridRowCellState.Selected, Columna.AppearanceCell)
 
-        _force = True
+        _force = ForceDraw
     End Sub
 End Class
 #End Region
