@@ -64,6 +64,9 @@ Public Class frmProgramacionEnvios
         ' The grid is emptied and repainted before validation and generation, so stale rows never
         ' stay visible while new notices are built.
         m_avisos.Dispose()
+        m_avisos = New Aviso.NoSavedCollection
+        btnSend.Enabled = False
+        colSelected.OptionsColumn.AllowEdit = False
         gridAvisos.DataSource = Nothing
         gridAvisos.RefreshDataSource()
         Application.DoEvents()
@@ -192,6 +195,7 @@ Public Class frmProgramacionEnvios
         ' One timestamp is used to register every notice in this batch.
         Dim DonAviso As Date = WebComm.GetCurrentDate
         Dim informaError As String
+        Dim bTodosOK As Boolean = True
         Dim avisos As Aviso.NoSavedCollection
 
         avisos = m_avisos.FilterByFlota(UI.Flota.SelectedItem(cbFlotas))
@@ -242,6 +246,7 @@ Public Class frmProgramacionEnvios
                     ' A failed notice does not stop the loop; its error text goes into the Result
                     ' column.
                     informaError = " " + My.Resources.resProgramacionEnvios.MensajeEnvioError + " " + ex.Message
+                    bTodosOK = False
                 End Try
                 avis.Result = informaError
                 ' Each row is deselected and the grid repainted after each notice, so progress is
@@ -250,7 +255,9 @@ Public Class frmProgramacionEnvios
                 gridAvisos.RefreshDataSource()
                 Application.DoEvents()
             Next
-            MsgBox(My.Resources.resProgramacionEnvios.MensajeEnvioTodosOK)
+            If bTodosOK Then
+                MsgBox(My.Resources.resProgramacionEnvios.MensajeEnvioTodosOK)
+            End If
 
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -263,6 +270,7 @@ Public Class frmProgramacionEnvios
         avisos = m_avisos.FilterByFlota(UI.Flota.SelectedItem(cbFlotas))
         gridAvisos.DataSource = avisos.Items
         btnSend.Enabled = (avisos.Items.Length > 0)
+        colSelected.OptionsColumn.AllowEdit = btnSend.Enabled
     End Sub
 
     Private Sub rBtnEnviarA_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rBtnNotifySentTo.CheckedChanged
