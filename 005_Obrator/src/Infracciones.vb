@@ -315,6 +315,7 @@ Public Class Infracciones
     Private Sub CalculateIncidents()
         ' Incidents cover all fleets and start at the original first day, not the earlier day used
         ' for activities.
+        _incidenciesList = New List(Of EventFaultRecord)
         Dim tmpIncidencies As IncidenciaCollection = DigitalData.Reports.IncidenciaCollection.DoRead(Me.m_userInfo, DigitalData.Dominio.Flota.TODAS, Me.m_Conductor, -1, -1, Me.m_dataInicial.AddDays(1), Me.m_dataFinal)
         pAddIncidencies(tmpIncidencies)
     End Sub
