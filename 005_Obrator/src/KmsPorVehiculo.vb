@@ -76,7 +76,7 @@ Public Class KmsPorVehiculo
             Vehiculo.FillCombo(iVehiculo, DigitalData.Dominio.Flota.TODAS, , Not My.Settings.VerSoloVehiculosEmpresa)
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Obrator")
         End Try
 
     End Sub
@@ -172,12 +172,16 @@ Public Class KmsPorVehiculo
         Dim Estandard As New EstilReportsGrid
         Dim label As String
 
-        ' Both date fields must hold a date: CDate throws on empty text, and this handler has no
-        ' Try.
-        label = String.Format(My.Resources.FormsLocal.totalVehicle, CDate(Me.iDataInicial.Text).ToShortDateString, CDate(Me.iDataFinal.Text).ToShortDateString)
-        Estandard.EstandardFormat(label, Me.localPrintableComponentLink)
-        Me.localPrintableComponentLink.CreateDocument()
-        DigitalReports.Util.PreviewReport(Me.localPrintingSystem)
+        ' Both date fields must hold a date: CDate throws on empty text, and the error is shown
+        ' to the user.
+        Try
+            label = String.Format(My.Resources.FormsLocal.totalVehicle, CDate(Me.iDataInicial.Text).ToShortDateString, CDate(Me.iDataFinal.Text).ToShortDateString)
+            Estandard.EstandardFormat(label, Me.localPrintableComponentLink)
+            Me.localPrintableComponentLink.CreateDocument()
+            DigitalReports.Util.PreviewReport(Me.localPrintingSystem)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Obrator")
+        End Try
 
     End Sub
 
