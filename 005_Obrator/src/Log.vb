@@ -12,6 +12,7 @@ Public Class Log
     Private Shared m_msg As String = String.Empty
     Private Shared m_TeContingut As Boolean = False
     Private Shared m_EnviarEmail As Boolean = False
+    Private Shared ReadOnly m_lock As New Object()
 
 #Region "Funcions Estàtiques"
 
@@ -43,6 +44,7 @@ Public Class Log
         End If
         _data &= " " & _value
 
+        SyncLock m_lock
         While (m_estat = estat.escrivint)
             System.Threading.Thread.Sleep(2)
         End While
@@ -59,6 +61,7 @@ Public Class Log
         Catch ex As Exception
         End Try
         m_estat = estat.esperantPerEscriure
+        End SyncLock
 
         RaiseEvent NouRegistre(_data)
     End Sub
