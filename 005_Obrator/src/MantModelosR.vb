@@ -230,6 +230,7 @@ Public Class mantModelosR
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Dim selectedRow As Integer = gridViewModeloR.FocusedRowHandle
         pClearModeloR()
+        pActiveModus(modus.view)
         ' A negative handle means no data row is focused, so the editors stay cleared.
         If selectedRow < 0 Then Return
         m_item = gridViewModeloR.GetRow(selectedRow)
