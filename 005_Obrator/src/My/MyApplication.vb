@@ -133,9 +133,9 @@ Namespace My
             For Each p As KeyValuePair(Of String, String) In files
                 singleVersion = p.Key.Split("\"c)(p.Key.Split("\"c).Length - 2).Split("."c)
 
-                ' Entries for which EsMesGran against newer is false are skipped, so what survives
-                ' depends on the dictionary's enumeration order.
-                If Not Config.EsMesGran(singleVersion, newer) Then
+                ' Entries other than the running version's for which EsMesGran against newer is
+                ' false are skipped.
+                If Not Config.EsMesGran(singleVersion, newer) AndAlso Not Config.EsIgual(singleVersion, VersionRef) Then
                     Continue For
                 End If
 
