@@ -232,10 +232,9 @@ Namespace UI
                 ' Nothing before reading its Id.
                 If (_lst(_idx).Id = _item.Id) Then
                     ' FocusedRowHandle takes a row handle of the view, while _idx is a position in
-                    ' the source array. The two agree only while the view shows rows in source
-                    ' order. With sorting, filtering or grouping, a different contact can end up
-                    ' focused.
-                    _grid.FocusedRowHandle = _idx
+                    ' the source array. GetRowHandle maps one to the other, so sorting, filtering
+                    ' or grouping do not change which contact gets focused.
+                    _grid.FocusedRowHandle = _grid.GetRowHandle(_idx)
                     ' The first matching row wins. With no match, the focus stays where it was.
                     Exit Sub
                 End If
