@@ -23,9 +23,10 @@ Public Class Parametres
             Dim horarioActual As Horario
 
             horarioActual = DirectCast(horarios.Item(i), Horario)
-            ' This check runs before the row is recorded, so liniainfractora and paisInfractor
-            ' still hold the previous row's values, or the caller's values on the first row.
+            ' An empty country reports this row, with no country name.
             If (String.IsNullOrEmpty(horarioActual.CodiPais)) Then
+                liniainfractora = i
+                paisInfractor = String.Empty
                 Me.nError = 9
                 Me.sError = My.Resources.resParametrosGenerales.msgPaisEmp
                 Return False
@@ -110,9 +111,8 @@ Public Class Parametres
             Dim SubPath As String
 
             ' The cut also drops the character before "%", the separator: "C:\Out\%year%" gives
-            ' "C:\Out". The path must not start with "%", or the length is -1 and Substring
-            ' throws.
-            SubPath = path.Substring(0, positionParameter - 1)
+            ' "C:\Out". A path that starts with "%" gives an empty folder, which does not exist.
+            SubPath = path.Substring(0, Math.Max(positionParameter - 1, 0))
             Return Me.PathCorrecte(SubPath)
 
         End If
@@ -133,7 +133,7 @@ Public Class Parametres
         Else
             Dim SubPath As String
 
-            SubPath = path.Substring(0, positionParameter - 1)
+            SubPath = path.Substring(0, Math.Max(positionParameter - 1, 0))
             Return SubPath
 
         End If
