@@ -28,6 +28,7 @@ Namespace Scanner
             Dim bmpStd As Bitmap = ImageTools.ConvertBitmapToStandard(_Bitmap)
             Dim nBmpStride As Integer
             Dim bytBmp As Byte() = pConvertImageToByteArray(bmpStd, nBmpStride)
+            If bmpStd IsNot _Bitmap Then bmpStd.Dispose()
             Dim nLeft As Integer = pSearchX(bytBmp, nBmpStride, _Bitmap.Width, _Bitmap.Height, 1)
             ' -1 means no pixel has content, so the other three searches would find nothing
             ' either.
