@@ -357,10 +357,9 @@ Public Class ScannerTwain32
                     Case MSG_DeviceEvent
                         Exit Do
                 End Select
-                If oWindowsMsg.hwnd <> 0 Then
-                    TranslateMessage(oWindowsMsg)
-                    DispatchMessage(oWindowsMsg)
-                End If
+            ElseIf oWindowsMsg.hwnd <> 0 Then
+                TranslateMessage(oWindowsMsg)
+                DispatchMessage(oWindowsMsg)
             End If
             Application.DoEvents()
         Loop
@@ -389,9 +388,8 @@ Public Class ScannerTwain32
             bOk = pAddImage(_Device, hDIB)
         Else
             bOk = False
+            GlobalFree(hDIB)
         End If
-
-        GlobalFree(hDIB)
 
         Return bOk
     End Function
@@ -627,7 +625,7 @@ Public Class ScannerTwain32
         'Deallocating
         Marshal.FreeHGlobal(pBMFH)
 
-        Dim fs As New IO.FileStream(_FileNameTMP, IO.FileMode.CreateNew, IO.FileAccess.Write, IO.FileShare.None)
+        Using fs As New IO.FileStream(_FileNameTMP, IO.FileMode.CreateNew, IO.FileAccess.Write, IO.FileShare.None)
 
         'writing
         Dim i As Integer
@@ -643,6 +641,7 @@ Public Class ScannerTwain32
 
         'close
         fs.Close()
+        End Using
 
         Return True
     End Function
