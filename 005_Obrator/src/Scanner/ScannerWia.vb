@@ -204,13 +204,13 @@ Public Class ScannerWIA
                         SetError(eErrorCode.Paperjam, _
                             "[" & Hex(ex.ErrorCode) & "] " & Err.Description)
                     Case -2145320957 'Without paper
-                        Err.Clear()
                         ' An empty feeder after at least one page is the normal end of a batch, so
                         ' it is reported only when nothing was scanned.
                         If f_ImagesAcquired = 0 Then
                             SetError(eErrorCode.WithoutPaper, _
                                 "[" & Hex(ex.ErrorCode) & "] " & Err.Description)
                         End If
+                        Err.Clear()
 
                     Case Else
                         SetError(eErrorCode.InternalError, _
