@@ -24,8 +24,8 @@ Public Class SupportEmailNotification
         Dim str() As String = p_toAdress.Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)
         Dim toAdressAdditional As List(Of Address)
         toAdressAdditional = New List(Of Address)
-        If (str Is Nothing OrElse str.Length = 1) Then
-            Me.toAdress = New Address(p_toAdress)
+        If (str Is Nothing OrElse str.Length <= 1) Then
+            Me.toAdress = New Address(If(str IsNot Nothing AndAlso str.Length = 1, str(0), p_toAdress))
         Else
             Me.toAdress = New Address(str(0))
             'primera posicion a toAdress resto a toAdressAdditional
@@ -52,7 +52,7 @@ Public Class SupportEmailNotification
         Me.msg.From = Me.fromAdress
         Me.msg.Subject = "Log Integración Automática: " & Now.ToString("dd/MM/yyyy HH:mm")
         Me.msg.BodyHTML = "<font face='Courier New'><b>Datos Empresa:</b><br>"
-        Me.msg.BodyHTML &= "Empresa: " & Me.customerName & "<br><br>"
+        Me.msg.BodyHTML &= "Empresa: " & HtmlText(Me.customerName) & "<br><br>"
         Me.msg.BodyHTML &= "<b>Detalle de la integración:</b><br>"
         Me.msg.BodyHTML &= Me.text & "</font>"
         Me.msg.Priority = Message.ePriorityType.Normal
@@ -77,7 +77,7 @@ Public Class SupportEmailNotification
         Me.msg.From = Me.fromAdress
         Me.msg.Subject = "Incidencia: " & p_subjectText
         Me.msg.BodyHTML = "<font face='Courier New'><b>Datos Empresa:</b><br>"
-        Me.msg.BodyHTML &= "Empresa: " & Me.customerName & "<br>"
+        Me.msg.BodyHTML &= "Empresa: " & HtmlText(Me.customerName) & "<br>"
         Me.msg.BodyHTML &= "Ordenador: " & Me.hardwareName & "<br>"
         Me.msg.BodyHTML &= "Hardware Id: " & p_hardwareId & "<br>"
         Me.msg.BodyHTML &= "Versión programa: " & p_productVersion & "<br><br>"
@@ -116,6 +116,11 @@ Public Class SupportEmailNotification
             End If
         End If
         Return res
+    End Function
+
+    Private Shared Function HtmlText(ByVal s As String) As String
+        If s Is Nothing Then Return String.Empty
+        Return s.Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;").Replace("""", "&quot;")
     End Function
 
 End Class
