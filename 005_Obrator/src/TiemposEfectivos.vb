@@ -74,7 +74,7 @@ Partial Public Class TiemposEfectivos
             Xofer.FillComboName(iConductor, Not My.Settings.VerSoloConductoresEmpresa)
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Obrator")
         End Try
     End Sub
 #End Region
@@ -117,14 +117,13 @@ Partial Public Class TiemposEfectivos
         Try
             Xofer.FillComboName(Me.iConductor, selectedFlota, Not My.Settings.VerSoloConductoresEmpresa)
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Obrator")
         End Try
     End Sub
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         Dim st As New EstilReportsGrid
-        ' The title is built from the editors' current text, not from the dates last loaded. CDate
-        ' throws if either date box is empty.
-        Dim mTitle As String = String.Format(My.Resources.FormsLocal.totalVehicle, CDate(iDataInicial.Text).ToShortDateString, CDate(iDataFinal.Text).ToShortDateString)
+        ' The title is built from the dates last loaded, not from the editors' current text.
+        Dim mTitle As String = String.Format(My.Resources.FormsLocal.totalVehicle, m_DataInicial.ToShortDateString, m_DataFinal.ToShortDateString)
         ' Set the format before CreateDocument so the title is in the built document.
         st.EstandardFormat(mTitle, localPrintableComponentLink)
         localPrintableComponentLink.CreateDocument()
