@@ -214,6 +214,7 @@ Public Class ModeloRefrijeracion
         Dim vItem As DevExpress.XtraEditors.Controls.ImageComboBoxItem
         vItem = _combo.SelectedItem
         '
+        If vItem Is Nothing Then Return DigitalData.Dominio.ModeloRefrijeracion.Ninguno
         Dim vId As Integer = CInt(vItem.Value)
         '
         Return DigitalData.Dominio.ModeloRefrijeracion.Cache.All.FindById(CInt(vItem.Value))
@@ -255,6 +256,7 @@ Public Class ModeloVehiculo
         Dim vItem As DevExpress.XtraEditors.Controls.ImageComboBoxItem
         vItem = _combo.SelectedItem
         '
+        If vItem Is Nothing Then Return DigitalData.Dominio.ModeloVehiculo.Ninguno
         Dim vId As Integer = CInt(vItem.Value)
         '
         Return DigitalData.Dominio.ModeloVehiculo.Cache.All.FindById(CInt(vItem.Value))
