@@ -37,6 +37,7 @@ Public Class Util
             End If
 
             autoIntegrar.Parar()
+            Try
             statusInfo.Clear()
             tp = getFormType(form.GetType().ToString)
             If tp Is Nothing Then
@@ -54,6 +55,7 @@ Public Class Util
                     Try
                         Dim frm As XtraForm = CType(obj, XtraForm)
                         frm.ShowDialog()
+                        frm.Dispose()
                     Catch ex As Exception
                         statusInfo.doRefresh(statusInfo.typeMessage.Critical, My.Resources.IniciLocal.FormDoError & " " & form.GetType().ToString() & " (" & ex.Message & ")")
                         Dim fEmail As New SupportEmailNotification(My.Settings.Incidencia_To, My.Settings.Incidencia_From, WebComm.getCustomerName(My.Settings.HardwareId), WebComm.getHardwareName(My.Settings.HardwareId), My.Settings.HardwareId, Application.ProductVersion, ex.Message & " <br><br> " & ex.StackTrace, "Program Error")
@@ -65,9 +67,12 @@ Public Class Util
                     End Try
                 End If
             End If
-            autoIntegrar.Iniciar()
+            Finally
+                autoIntegrar.Iniciar()
+            End Try
 
         Catch ex As Exception
+            statusInfo.doRefresh(statusInfo.typeMessage.Critical, My.Resources.IniciLocal.FormGoError & " (" & ex.Message & ")")
         End Try
     End Sub
 
@@ -149,10 +154,11 @@ Public Class Util
     End Sub
 
     Shared Function GetImage(ByVal fileName As String) As System.Drawing.Image
-        Dim f As New System.IO.FileStream(fileName, IO.FileMode.Open)
-        Dim photo As System.Drawing.Image = System.Drawing.Image.FromStream(f)
-        f.Close()
-        Return photo
+        Using f As New System.IO.FileStream(fileName, IO.FileMode.Open)
+            Using photo As System.Drawing.Image = System.Drawing.Image.FromStream(f)
+                Return New System.Drawing.Bitmap(photo)
+            End Using
+        End Using
     End Function
 
 End Class
