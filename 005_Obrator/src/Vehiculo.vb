@@ -29,7 +29,7 @@ Public Class Vehiculo
         imageCollection.Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem(My.Resources.ObratorLocal.Todos, TODOS, 0))
 
         Dim myApp As App = App.GetInstance
-        If Not myApp.IsDBConnected Then Exit Sub
+        If Not myApp.IsDBConnected Then imageCollection.EndUpdate() : Exit Sub
 
         Try
             Dim myVechicles As VehicleCollection = VehicleCollection.DoRead(myApp.User, _situationType, _responsable, _flota, _tipoVehiculo, True, True, False)
