@@ -49,7 +49,7 @@ Public Class viewOUTFerry
             Estil.DateEdit(iDataFinal)
             iDataInicial.EditValue = Today.AddMonths(-1)
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Obrator")
         End Try
 
     End Sub
