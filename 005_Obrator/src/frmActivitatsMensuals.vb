@@ -122,7 +122,9 @@ Public Class frmActivitatsMensuals
                     'si volem impimir imatge
                     grafico.ExportToImage(ms, Imaging.ImageFormat.Bmp)
 
-                    rep.imgMes.Image = Image.FromStream(ms)
+                    Using img As Image = Image.FromStream(ms)
+                        rep.imgMes.Image = New Bitmap(img)
+                    End Using
 
                     ' The title shows the driver's combo text and the range as dd/MM/yyyy.
                     rep.lblCondData.Text = String.Format("{0} ({1:dd/MM/yyyy} - {2:dd/MM/yyyy})", iConductor.Text, iDesde.EditValue, iHasta.EditValue)
@@ -288,7 +290,7 @@ Public Class frmActivitatsMensuals
                             ' Appends a Pause at the subdisc's end date, so the last real activity
                             ' of each subdisc has a closing point and its bar ends at EndDate
                             ' rather than at the next subdisc's first activity.
-                            If activitats(activitats.Count - 1).DateHour < ultimDisc.Subdiscos(x).EndDate Then
+                            If activitats.Count > 0 AndAlso activitats(activitats.Count - 1).DateHour < ultimDisc.Subdiscos(x).EndDate Then
                                 activitats.Add(DrawDisk.Activity.GetNew(FileTGD.Dictionary.eActivitatInfo.Pause, ultimDisc.Subdiscos(x).EndDate, FileTGD.Dictionary.eCardSlotNumber.NotDefined, FileTGD.Dictionary.eDrivingMode.NotDefined, False))
                             End If
                         Next
@@ -299,8 +301,8 @@ Public Class frmActivitatsMensuals
 
                 ' Activities are drawn as consecutive pairs, so N collected activities give at
                 ' most N-1 bars from this loop.
-                Dim myPrevActivity As DrawDisk.Activity = activitats(0)
-                Dim ultim As DrawDisk.Activity = Nothing
+                Dim myPrevActivity As DrawDisk.Activity = If(activitats.Count > 0, activitats(0), Nothing)
+                Dim ultim As DrawDisk.Activity = myPrevActivity
                 For x As Integer = 1 To activitats.Count - 1
                     ultim = activitats(x)
                     DisplayActivity(myPrevActivity, ultim)
@@ -309,7 +311,7 @@ Public Class frmActivitatsMensuals
 
                 ' The last activity has no successor, so it runs until the end date of the last
                 ' subdisc of the last disk loaded.
-                If Not ultimDisc Is Nothing Then
+                If Not ultimDisc Is Nothing AndAlso Not ultim Is Nothing Then
                     'Dibuixem l'últim punt
                     Dim hores(1) As Double
                     hores(0) = 0
@@ -380,13 +382,13 @@ Public Class frmActivitatsMensuals
             DisplayPoint(previous, hores)
 
 
-        ElseIf CDate(previous.DateHour.Date) = CDate(actual.DateHour.Date.AddDays(1)) Then
+        ElseIf CDate(actual.DateHour.Date) = CDate(previous.DateHour.Date.AddDays(1)) Then
             'Aqui pot haver canvi de dia. Com que només pintem un dia a la vegada, li hem de donar falsa informació, perque s'ha de pintar amb l'horari correcte.
             hores(0) = previous.DateHour.Hour + previous.DateHour.Minute / 60
             hores(1) = 24
             DisplayPoint(previous, hores)
             hores(0) = 0
-            hores(1) = actual.DateHour.Hour + previous.DateHour.Minute / 60
+            hores(1) = actual.DateHour.Hour + actual.DateHour.Minute / 60
             DisplayPoint(actual, hores)
 
         End If
