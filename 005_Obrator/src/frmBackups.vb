@@ -88,7 +88,11 @@ Public Class frmBackups
         ' Definescreen unchecks and disables this box, so this branch never runs for them.
         If chk_BkpBdd.Checked Then
             If BddBackUp(iPathBackupSQL.Text) Then
-                My.Settings.Path_Bakup = iPathBackupSQL.Text
+                If My.Settings.ConnectionType = Ixtavex.DB.eConnectionType.MSAccess Then
+                    My.Settings.path_bkpAcces = iPathBackupSQL.Text
+                Else
+                    My.Settings.Path_Bakup = iPathBackupSQL.Text
+                End If
                 My.Settings.Save()
                 MsgBox(My.Resources.frmBackupsLocal.msgCopyDBOk, MsgBoxStyle.Information)
             Else
@@ -127,15 +131,16 @@ Public Class frmBackups
 
         If My.Settings.path_XOF.IndexOf("%") = -1 Then
             tmpXOF = My.Settings.path_XOF
-        Else
+        ElseIf My.Settings.path_XOF.IndexOf("%") > 0 Then
             ' The character just before the first '%' is dropped as well. For example,
             ' "C:\Data\%X%" has '%' at index 8, so this keeps "C:\Data".
+            ' A path that starts with '%' has no folder before it, so tmpXOF stays empty.
             tmpXOF = My.Settings.path_XOF.Substring(0, My.Settings.path_XOF.IndexOf("%") - 1)
         End If
 
         If My.Settings.path_VEH.IndexOf("%") = -1 Then
             tmpVEH = My.Settings.path_VEH
-        Else
+        ElseIf My.Settings.path_VEH.IndexOf("%") > 0 Then
             ' This trims the path the same way as the driver path above, so the separator before
             ' '%' is also removed.
             tmpVEH = My.Settings.path_VEH.Substring(0, My.Settings.path_VEH.IndexOf("%") - 1)
@@ -178,9 +183,8 @@ Public Class frmBackups
         End If
 
         If Database.BddType = Ixtavex.DB.eConnectionType.MSAccess Then
-            ' Access backups are refused while the stored path_bkpAcces setting is empty, whatever
-            ' folder was chosen on screen.
-            If String.IsNullOrEmpty(My.Settings.path_bkpAcces) Then
+            ' Access backups are refused while the folder chosen on screen is empty.
+            If String.IsNullOrEmpty(pathBackup) Then
                 Me.m_error = My.Resources.frmBackupsLocal.msgCopyFolderError1 & vbCrLf & _
                             My.Resources.frmBackupsLocal.msgCopyFolderError2
                 Return False
