@@ -303,15 +303,17 @@ Partial Public Class frmConfiguracionEnvios
         MsgBox(My.Resources.resConfiguracionEnvios.UsuarioRegistroOK)
     End Sub
     Private Sub pActivateSMS()
+        Dim credencialesIncorrectas As Boolean = False
         Try
             If Not DigitalData.Dominio.SMS.CheckUser(iUsuarioNombre.Text, iUsuarioContrasena.Text) Then
+                credencialesIncorrectas = True
                 Throw New Exception(My.Resources.resConfiguracionEnvios.UsuarioOContraseñaIncorrecto)
             End If
             ' m_smsActivo changes only after CheckUser accepts the credentials. On any failure it
             ' keeps its old value.
             m_smsActivo = True
             pActiveModus()
-        Catch ex As Exception
+        Catch ex As Exception When Not credencialesIncorrectas
             Throw New Exception(My.Resources.resConfiguracionEnvios.ComprobacionUsuarioError)
         End Try
     End Sub
