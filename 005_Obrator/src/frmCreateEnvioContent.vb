@@ -40,7 +40,9 @@ Public Class frmCreateEnvioContent
         _frm.ShowDialog()
         ' Unless OK passed the checks, m_text still holds the original _text, so cancelling or
         ' closing returns it unchanged.
-        Return _frm.m_text
+        Dim _result As String = _frm.m_text
+        _frm.Dispose()
+        Return _result
     End Function
 
 #End Region
@@ -55,9 +57,8 @@ Public Class frmCreateEnvioContent
 
         If Not SMS.CheckContent(Me.iText.Text) Then Return False
 
-		' The limit is fixed at 135 counted characters, whatever m_maxContentLen the caller
-		' passed.
-		If Me.CurrentLen > 135 Then
+		' The limit is the m_maxContentLen the caller passed, the same one the counter shows.
+		If Me.CurrentLen > m_maxContentLen Then
 			Return False
 		End If
 
