@@ -90,9 +90,9 @@ Public Class frmDatabaseUpdate
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         ' Filled to 100 whatever the outcome.
         ProgressBarControl1.Position = 100
-        m_updateSuccessful = Not hasErrors
+        m_updateSuccessful = Not hasErrors AndAlso e.Error Is Nothing
 
-        If hasErrors Then
+        If hasErrors OrElse e.Error IsNot Nothing Then
             labelStatus.Text = My.Resources.ObratorLocal.UpdateDatabaseFailed
             labelStatus.Appearance.ForeColor = System.Drawing.Color.Firebrick
             ' On failure only btnQuit is offered. btnSalir closes the form with DialogResult OK.
