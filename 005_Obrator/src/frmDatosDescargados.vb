@@ -68,14 +68,19 @@ Public Class frmDatosDescargados
                           DigitalData.Dominio.Flota.Cache.All(False).FindById(CInt(iFlota.EditValue)), _
                           CType(CByte(iTipo.EditValue), DigitalTacho.Dictionary.eTypeDV))
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         ' Navigation and print are enabled only after the first load, and each load restarts on
         ' the first page.
-        LoadData()
+        Try
+            LoadData()
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        End Try
         wctl.ViewData(wCtlDatosDescargados.ePage.PageFirst)
 
         btnUp.Enabled = True
