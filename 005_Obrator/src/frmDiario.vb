@@ -257,13 +257,17 @@ Partial Public Class frmDiario
         Me.Cursor = Cursors.WaitCursor
 
         ' Only CustomAppointment entries carry a disk to open.
-        If Not e.Appointment.GetType.Equals(GetType(CustomAppointment)) Then Exit Sub
+        If Not e.Appointment.GetType.Equals(GetType(CustomAppointment)) Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
 
         ' Mostramos la imagen de trabajo
         Dim appointment As CustomAppointment = DirectCast(e.Appointment, CustomAppointment)
         ' The disk form is modal, so reloading happens only after it closes.
-        Dim f As New mantDiscos(appointment.Disk)
-        f.ShowDialog()
+        Using f As New mantDiscos(appointment.Disk)
+            f.ShowDialog()
+        End Using
 
         ' Reloads so the month shows whatever the disk form left stored.
         CargarDatos()
