@@ -84,6 +84,7 @@ Public Class frmFicherosAdministracion
             Me.GridView1.Columns(ultimacolumna).OptionsColumn.AllowEdit = True       'Per habilitar l'edició de l'últim TD de cada fila
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, My.Resources.ObratorLocal.msgError, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
@@ -106,6 +107,7 @@ Public Class frmFicherosAdministracion
             getParametersFromUser()
             ReloadData()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, My.Resources.ObratorLocal.msgError, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             Me.Cursor = Cursors.Default
@@ -338,8 +340,10 @@ Public Class frmFicherosAdministracion
         Dim destinationPath As String = ""
         Dim stores As New List(Of String)
         Dim pot_exportar As Boolean
-        If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            destinationPath = dlg.DestinationPath
+        Dim resultatDlg As Windows.Forms.DialogResult = dlg.ShowDialog()
+        If resultatDlg = Windows.Forms.DialogResult.OK Then destinationPath = dlg.DestinationPath
+        dlg.Dispose()
+        If resultatDlg = Windows.Forms.DialogResult.OK Then
 
             ' An OK with an empty path leaves before the wait cursor is set, so there is nothing
             ' to restore.
@@ -419,9 +423,9 @@ Public Class frmFicherosAdministracion
         Dim titolReport As String
         Dim subTitolReport As String = String.Empty
         Dim subtitol As String = My.Resources.resFicherosAdministracion.ConductoresYVehiculos
-        ' The title dates are parsed from the editors' text, so both date editors need a date
-        ' here.
-        titolReport = System.String.Format(My.Resources.FormsLocal.masterFitxerTrans, subtitol, CDate(Me.iDataDesde.Text).ToShortDateString, CDate(Me.iDataHasta.Text).ToShortDateString)
+        ' The title dates are parsed from the editors' text; an empty end date leaves its place
+        ' in the title empty.
+        titolReport = System.String.Format(My.Resources.FormsLocal.masterFitxerTrans, subtitol, CDate(Me.iDataDesde.Text).ToShortDateString, If(String.IsNullOrEmpty(Me.iDataHasta.Text), String.Empty, CDate(Me.iDataHasta.Text).ToShortDateString))
         Estilo.EstandardFormat(titolReport, Me.PrintableComponentLink1)
         Me.PrintableComponentLink1.CreateDocument()
         DigitalReports.Util.PreviewReport(Me.PrintingSystem1)
@@ -470,7 +474,8 @@ Public Class frmFicherosAdministracion
 
                     'Si no s'ha indicat l'acceleració temporal mínima, la demanem a l'usuari
                     While Not Config.CheckAcceleracionMS()
-                        ' This repeats until Config.CheckAcceleracionMS passes. The settings
+                        ' This repeats until Config.CheckAcceleracionMS passes, and the analysis
+                        ' stops when Util.IsPasswordParOK returns False. The settings
                         ' dialog opens only when Util.IsPasswordParOK returns True.
                         MsgBox(My.Resources.Mensajes.Aviso_ParametroAcceleracionNoDefinido)
                         If (Util.IsPasswordParOK()) Then
@@ -478,6 +483,8 @@ Public Class frmFicherosAdministracion
                             Using (DlgParamGeneral)
                                 DlgParamGeneral.ShowDialog()
                             End Using
+                        Else
+                            Exit Sub
 
                         End If
                     End While
@@ -506,6 +513,7 @@ Public Class frmFicherosAdministracion
             Xofer.FillComboName(Me.iConductor, Obrator.UI.Flota.SelectedItem(Me.iFlota), True)
             Vehiculo.FillCombo(Me.iVehiculo, Obrator.UI.Flota.SelectedItem(Me.iFlota), DigitalData.Dominio.Vehiculo.eVehicleType.TRACTOR, True)
         Catch ex As Exception
+            MessageBox.Show(ex.Message, My.Resources.ObratorLocal.msgError, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
