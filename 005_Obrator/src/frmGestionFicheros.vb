@@ -170,7 +170,7 @@ Public Class frmGestionFicheros
             Dim ok As Boolean = True
             Try
                 ' A parameter error is shown to the user and stops the reload. Errors from
-                ' ReloadData itself fall into the outer empty Catch.
+                ' ReloadData itself are shown by the outer Catch.
                 getParametersFromUser()
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Obrator")
@@ -179,7 +179,8 @@ Public Class frmGestionFicheros
             If ok Then
                 ReloadData()
             End If
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Obrator")
         Finally
             ' Restores the cursor on every path, including a failed reload.
             Me.Cursor = Cursors.Default
@@ -370,14 +371,16 @@ Public Class frmGestionFicheros
                 End If
 
                 If vGoOn Then
-                    ' Blocks until the acceleration parameter is defined. Declining or failing the
-                    ' password check shows the warning again, so the only exit is a valid setting.
+                    ' Blocks until the acceleration parameter is defined. Failing the password
+                    ' check cancels the report.
                     While Not Config.CheckAcceleracionMS()
                         MsgBox(My.Resources.Mensajes.Aviso_ParametroAcceleracionNoDefinido)
                         If Util.IsPasswordParOK() Then
                             Using frm As New frmParametrosGenerales()
                                 frm.ShowDialog()
                             End Using
+                        Else
+                            Exit Sub
                         End If
                     End While
 
@@ -414,6 +417,8 @@ Public Class frmGestionFicheros
                             Using frm As New frmParametrosGenerales()
                                 frm.ShowDialog()
                             End Using
+                        Else
+                            Exit Sub
                         End If
                     End While
 
@@ -515,13 +520,12 @@ Public Class frmGestionFicheros
 
                 If Info Is Nothing Then
                     myColor = Common.ColorHigh
-                End If
-                If Not Info.FileExist Then
+                ElseIf Not Info.FileExist Then
                     myColor = Common.ColorHigh
-                End If
-                If Info.FileExist Then
+                Else
                     myColor = Common.ColorLow
                 End If
+                e.Appearance.BackColor = myColor
 
                 If e.Column.FieldName = ("FileName") Then
                     e.Appearance.GradientMode = Drawing2D.LinearGradientMode.Horizontal
@@ -593,7 +597,7 @@ Public Class frmGestionFicheros
 
     Private Sub sbtt_Exportar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sbtt_Exportar.Click
 
-        Dim frm As New frmEscollirPathExportacio
+        Using frm As New frmEscollirPathExportacio
         Dim strSavePath As String = ""
         Dim origPaths As New List(Of String)
         Dim res As DialogResult = frm.ShowDialog()
@@ -662,6 +666,7 @@ Public Class frmGestionFicheros
                 MessageBox.Show(My.Resources.MasterFitxerLocal.msgExportError & " " & ex.Message, My.Resources.ObratorLocal.msgError, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
+        End Using
     End Sub
 
 
@@ -724,6 +729,8 @@ Public Class frmGestionFicheros
                             Using frm As New frmParametrosGenerales()
                                 frm.ShowDialog()
                             End Using
+                        Else
+                            Exit Sub
                         End If
                     End While
 
@@ -760,13 +767,18 @@ Public Class frmGestionFicheros
                 estado = eProcessResult.Ok
                 Try
 
-                    ' reinteg counts calls that returned without throwing; estado and msg from the
-                    ' call are not read afterwards.
+                    ' reinteg counts calls that returned an Ok status; any other status or an
+                    ' exception shows msg to the user.
                     DigitalData.Dominio.File.DisintegrateDB(df.FileName, msg, estado)
-                    reinteg += 1
+                    If estado = eProcessResult.Ok Then
+                        reinteg += 1
+                    Else
+                        MessageBox.Show(msg, My.Resources.ObratorLocal.msgError, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    End If
                 Catch ex As Exception
                     estado = eProcessResult.Error
                     msg = ex.Message
+                    MessageBox.Show(msg, My.Resources.ObratorLocal.msgError, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
             End If
@@ -814,16 +826,21 @@ Public Class frmGestionFicheros
                 estado = eProcessResult.Ok
 
                 Try
-                    ' The stored file is reopened from its path and handed to Reintegrate. As with
-                    ' disintegration, the count only reflects calls that did not throw.
+                    ' The stored file is reopened from its path and handed to Reintegrate. The count
+                    ' only reflects calls that did not fail; a warning still counts as reintegrated.
                     Dim strPath As String = DigitalData.Dominio.File.GetPathFileName(dtFil)
                     myFile = DigitalTacho.FileTGD.Factory.CreateNewInstance(strPath)
 
                     DigitalData.Dominio.File.Reintegrate(myFile, msg, estado)
-                    reinteg += 1
+                    If estado <> eProcessResult.Failed Then
+                        reinteg += 1
+                    Else
+                        MessageBox.Show(msg, My.Resources.ObratorLocal.msgError, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    End If
                 Catch ex As Exception
                     estado = eProcessResult.Error
                     msg = ex.Message
+                    MessageBox.Show(msg, My.Resources.ObratorLocal.msgError, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
             End If
@@ -1001,8 +1018,8 @@ Public Class frmGestionFicheros
                     End If
 
                 Catch ex As Exception
-                    FTPServer.DoSaveStatusFTP(dataFile, DigitalData.Dictionary.eStatusFTP.Enviado_Error)
-                    df.StatusFTP = DigitalData.Dictionary.eStatusFTP.Enviado_Error
+                    FTPServer.DoSaveStatusFTPRemote(dataFile, DigitalData.Dictionary.eStatusFTPProfessionalToServerRemotas.Enviado_Error)
+                    df.StatusFTPRemote = DigitalData.Dictionary.eStatusFTPProfessionalToServerRemotas.Enviado_Error
                 End Try
 
                 Me.GridView1.RefreshRow(i)
