@@ -70,8 +70,9 @@ Public Class frmHistoricoRevisionesMaster
         If revisionSel Is Nothing Then
             Return
         End If
-        Dim frm As New frmHistoricoRevisionesDetalle(revisionSel)
-        frm.ShowDialog()
+        Using frm As New frmHistoricoRevisionesDetalle(revisionSel)
+            frm.ShowDialog()
+        End Using
         'Refrescamos la rejilla
         LoadData()
         ' The saved handle picks a row by position in the reloaded, sorted list, so it may land on
