@@ -168,6 +168,7 @@ Partial Public Class frmImportarDiscos
         ShowPanel(Me.LayoutPanel2)
         LoadImagenesPendientes()
         Me.ListBoxImagenesPendientes.Focus()
+        Me.btnNext.Enabled = True
         Me.btnNext.Visible = True
         Me.btnPrevious.Visible = True
     End Sub
@@ -341,6 +342,7 @@ Partial Public Class frmImportarDiscos
     ''' Needs anImg, which is set only by selecting an entry in the pending list.
     ''' </summary>
     Private Sub ProcesarImg()
+        If anImg Is Nothing Then Return
         anImg.ProcesarImg()
         ImagenPendiente.Image = Nothing
         pic.Image = anImg.ImgDisc
@@ -405,11 +407,11 @@ Partial Public Class frmImportarDiscos
 
     Private Sub ShowImage(ByVal imgPath As String)
         Try
-            ' If loading throws, anImg and the preview keep the previous image.
+            ' If loading throws, anImg and the preview are cleared.
             anImg = New AnalogicImage(imgPath)
             ImagenPendiente.Image = anImg.ImgOriginal
         Catch ex As Exception
-
+            ClearImage()
         End Try
     End Sub
 #End Region
@@ -488,16 +490,16 @@ Partial Public Class frmImportarDiscos
 
     Private Sub btnNewDriver_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNewDriver.Click
         Dim Conductores As New mantConductoresMaster
-        Conductores.ShowDialog()
         Conductores.StartPosition = FormStartPosition.CenterParent
+        Conductores.ShowDialog()
         ' The combo is refilled after the dialog closes so a driver just created can be picked.
         Xofer.FillComboName(iConductor, False)
     End Sub
 
     Private Sub btnNewVehicle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNewVehicle.Click
         Dim Vehiculos As New mantVehiculosMaster
-        Vehiculos.ShowDialog()
         Vehiculos.StartPosition = FormStartPosition.CenterParent
+        Vehiculos.ShowDialog()
         Obrator.Vehiculo.FillCombo(iVehiculo, DigitalData.Dominio.Flota.TODAS, DigitalData.Dominio.Vehiculo.eVehicleType.Truck, False)
     End Sub
 
