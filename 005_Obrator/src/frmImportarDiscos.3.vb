@@ -14,6 +14,7 @@ Partial Public Class frmImportarDiscos
                 ' The next selection is worked out before the file is deleted. Deleting index 3
                 ' gives 2, and deleting index 0 with other items gives 1.
                 Dim nextIdx As Integer = ListBoxImagenesPendientes.SelectedIndex
+                Dim delIdx As Integer = nextIdx
                 If nextIdx > 0 Then
                     nextIdx -= 1
                 ElseIf ListBoxImagenesPendientes.ItemCount > 1 Then
@@ -39,7 +40,7 @@ Partial Public Class frmImportarDiscos
 
                 ' After the reload the list is one item shorter, so an item that was at index 1 is
                 ' now at 0.
-                If nextIdx > 1 Then
+                If nextIdx < delIdx Then
                     ListBoxImagenesPendientes.SelectedIndex = nextIdx
                 Else
                     ListBoxImagenesPendientes.SelectedIndex = 0
@@ -137,8 +138,8 @@ Partial Public Class frmImportarDiscos
             Select Case e.Column.Name
                 Case colHoraLocal.Name
                     Dim dtInicio As Date = CType(view.GetRowCellValue(e.RowHandle, "StartTime"), Date)
-                    ' StartTime is shown after conversion with ToUniversalTime.
-                    e.Value = dtInicio.ToUniversalTime
+                    ' StartTime is shown after conversion with ToLocalTime.
+                    e.Value = dtInicio.ToLocalTime
                 Case colDuracion.Name
                     Dim minutes As Integer = CInt(view.GetRowCellValue(e.RowHandle, "DurationMinutes"))
                     ' A zero duration shows as a blank cell rather than "00:00 h.".
