@@ -73,6 +73,7 @@ Public Class frmIntegracion
             GridView1.Appearance.FocusedRow.BackColor = Color.White
 
             'Afegir les opcionals dextensió de com hemós configurat aquest GRID
+            Dim primeraVegada As Boolean = m_selection Is Nothing
             If m_selection Is Nothing Then
                 m_selection = New GridCheckMarksSelection(Me.GridView1)
                 m_selection.CheckMarkColumn.VisibleIndex = 0
@@ -104,7 +105,7 @@ Public Class frmIntegracion
             ' Integer assignment rounds the quotient; with the designer width of 990 each label
             ' moves right by (990 - 710) / 4 = 70.
             marges = (Me.LayoutAvisoAlmacenajeDesactivado.Width - 710) / 4
-            If marges > 0 Then
+            If marges > 0 AndAlso primeraVegada Then
                 pos.X = Me.LabelControl2.Location.X + marges
                 pos.Y = Me.LabelControl2.Location.Y
                 Me.LabelControl2.Location = pos
@@ -144,7 +145,14 @@ Public Class frmIntegracion
                 pathToRead = iFolderName.Text
             End If
 
-            If Not System.IO.Directory.Exists(pathToRead) Then Exit Sub
+            If Not System.IO.Directory.Exists(pathToRead) Then
+                Me.grdForm.BeginUpdate()
+                grdForm.DataSource = Nothing
+                grdForm.DataSource = m_fileList
+                Me.grdForm.EndUpdate()
+                m_selection.ClearSelection()
+                Exit Sub
+            End If
             fileList2 = New List(Of String)
 
             ' Three formats times two equipment types give six searches, appended in this order;
@@ -172,6 +180,12 @@ Public Class frmIntegracion
             Me.grdForm.EndUpdate()
             m_selection.ClearSelection()
 
+        Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
+            m_fileList.Clear()
+            grdForm.DataSource = Nothing
+            grdForm.DataSource = m_fileList
+            If m_selection IsNot Nothing Then m_selection.ClearSelection()
+            MessageBox.Show(ex.Message, My.Resources.Mensajes.Caption_Aviso, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Catch ex As Exception
         End Try
     End Sub
@@ -408,8 +422,8 @@ Public Class frmIntegracion
                     Continue For 'no hi ha cap que funcioni
                 End If
 
-                ' The loop ends only when Config.CheckAcceleracionMS passes; a failed password
-                ' check shows the message again.
+                ' The loop ends when Config.CheckAcceleracionMS passes; a failed password
+                ' check leaves the handler.
                 While Not Config.CheckAcceleracionMS
                     MsgBox(My.Resources.Mensajes.Aviso_ParametroAcceleracionNoDefinido)
                     If Util.IsPasswordParOK() Then
@@ -417,6 +431,8 @@ Public Class frmIntegracion
                         Using myfrmparameters
                             myfrmparameters.ShowDialog()
                         End Using
+                    Else
+                        Exit Sub
                     End If
 
                 End While
@@ -461,6 +477,8 @@ Public Class frmIntegracion
                         Using myfrmparameters
                             myfrmparameters.ShowDialog()
                         End Using
+                    Else
+                        Exit Sub
                     End If
 
                 End While
