@@ -38,7 +38,7 @@ Partial Public Class frmParametrosGenerales
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, My.Resources.ObratorLocal.msgError, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' Restored in Finally so a failed load never leaves the wait cursor showing.
             Me.Cursor = Cursors.Default
