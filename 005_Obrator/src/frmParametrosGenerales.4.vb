@@ -281,7 +281,7 @@ Partial Public Class frmParametrosGenerales
             Return False
         End If
         If String.IsNullOrEmpty(Me.iServerFTPContrasenyaRecepcioDescRemota.Text) Then
-            MessageBox.Show(My.Resources.ObratorLocal.ServerReceiverRemoteNoUser, My.Resources.ObratorLocal.msgError, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(My.Resources.ObratorLocal.ServerReceiverRemoteNoPwd, My.Resources.ObratorLocal.msgError, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Me.iServerFTPContrasenyaRecepcioDescRemota.Focus()
             Return False
         End If
@@ -316,11 +316,11 @@ Partial Public Class frmParametrosGenerales
             If Not params.PathCorrecte(folder) Then Continue For
 
             Dim indexOfeRCeptions As Int32
-            ' This rejects the reception path whenever its text appears anywhere inside a custody
-            ' or import folder. That covers the same folder and any parent of it. For example,
-            ' path "c:\data" against folder "c:\data\xof" is rejected.
+            ' This rejects the reception path when it is a custody or import folder or a parent of
+            ' one. For example, path "c:\data" against folder "c:\data\xof" is rejected, while
+            ' folder "c:\database" is a sibling and passes.
             indexOfeRCeptions = folder.IndexOf(path)
-            If indexOfeRCeptions <> -1 Then
+            If indexOfeRCeptions > 0 OrElse (indexOfeRCeptions = 0 AndAlso (folder.Length = path.Length OrElse path.EndsWith("\") OrElse folder(path.Length) = "\"c)) Then
                 pErrorCarpetaRecepcions()
                 Return False
             End If
