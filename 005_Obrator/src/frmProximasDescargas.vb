@@ -142,6 +142,7 @@ Public Class frmProximasDescargas
          ApplyDataFilter()
 
       Catch ex As Exception
+         MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
       End Try
 
    End Sub
@@ -336,13 +337,14 @@ Public Class frmProximasDescargas
          If focusedRow.LineType = My.Resources.ObratorLocal.VEH Then
             Dim rep As New Repository.VehiculoRepository(App.GetInstance.User)
             ' The update and commit run in one transaction. Any exception rolls it back and is
-            ' swallowed, so the grid keeps the new text.
+            ' reported to the user.
             rep.TransactionBegin()
             Try
                rep.UpdateVehiculoComment(focusedRow.Id, newComment)
                rep.TransactionCommit()
             Catch ex As Exception
                rep.TransactionRollback()
+               MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
          Else
             ' Transportista
@@ -353,6 +355,7 @@ Public Class frmProximasDescargas
                xoferRep.TransactionCommit()
             Catch ex As Exception
                xoferRep.TransactionRollback()
+               MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
          End If
       End If
