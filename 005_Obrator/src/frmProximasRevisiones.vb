@@ -198,8 +198,9 @@ Public Class frmProximasRevisiones
         wctlRevisiones.GetVehiculoAndListOfTipoRevision(gridViewRevisiones, _
             RevisionBindingSource, vehiculo, revisionsSeleccionades)
 
-        Dim f As New frmRevision(vehiculo, revisionsSeleccionades)
-        f.ShowDialog()
+        Using f As New frmRevision(vehiculo, revisionsSeleccionades)
+            f.ShowDialog()
+        End Using
     End Sub
 
     Private Sub ViewAllPending()
