@@ -99,9 +99,12 @@ Public Class frmRecepcion
             iCarpetaDesti.Text = My.Settings.ServerFTPPathDestiRecepcioDescRemota
 
             GridFilesFTP.BeginUpdate()
-            GridFilesFTP.DataSource = Nothing
-            GridFilesFTP.DataSource = FileRecepcio.GetFitxers
-            GridFilesFTP.EndUpdate()
+            Try
+                GridFilesFTP.DataSource = Nothing
+                GridFilesFTP.DataSource = FileRecepcio.GetFitxers
+            Finally
+                GridFilesFTP.EndUpdate()
+            End Try
 
             ' Check marks refer to row positions, so they are cleared once the list is replaced.
             m_selection.ClearSelection()
