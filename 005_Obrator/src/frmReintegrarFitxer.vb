@@ -73,9 +73,9 @@ Public Class frmReintegrarFitxer
         End If
 
         If OpenFileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
-            ' String.Contains compares ordinally and case-sensitively, since Option Compare Text
-            ' does not apply to it. A non-matching pick clears the path and disables OK.
-            If OpenFileDialog.FileName.Contains(Me.cFileName) Then
+            ' The name is matched ordinally and without regard to case, since Option Compare Text
+            ' does not apply to String methods. A non-matching pick clears the path and disables OK.
+            If OpenFileDialog.FileName.IndexOf(Me.cFileName, System.StringComparison.OrdinalIgnoreCase) >= 0 Then
                 iFilePlace.Text = OpenFileDialog.FileName
                 bOK.Enabled = True
             Else
