@@ -89,10 +89,11 @@ Public Class frmRemotaEnviament
             m_Fitxers = Nothing
             m_Fitxers = DataFile.FindByPendingSendFTP_ProfessionalToServerRemotas()
             grdEnviament.DataSource = m_Fitxers
-            grdEnviament.EndUpdate()
         Catch ex As Exception
             ' Only the manual refresh shows load errors; the load and send refreshes stay silent.
             If _MostrarMsgError Then MsgBox(ex.Message, MsgBoxStyle.Critical)
+        Finally
+            grdEnviament.EndUpdate()
         End Try
     End Sub
 #End Region
