@@ -15,7 +15,7 @@ Public Class frmVersionUpdate
         If Me.existenActualizaciones Then
             Me.ProgressBarControl1.Focus()
             Me.btnOk.Enabled = False
-            ' Both buttons stay disabled until the restart, so the update cannot start twice.
+            ' Both buttons stay disabled until the restart or a failed update, so the update cannot start twice.
             Me.btnCancel.Enabled = False
             ad.UpdateAsync()
         End If
@@ -40,8 +40,14 @@ Public Class frmVersionUpdate
     End Function
 
     Private Sub ad_UpdateCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles ad.UpdateCompleted
-        ' Restarts into the installed version. This runs whether or not e.Error or e.Cancelled is
-        ' set.
+        ' Restarts into the installed version only when the update finished without error or
+        ' cancellation.
+        If e.Error IsNot Nothing OrElse e.Cancelled Then
+            Me.btnOk.Enabled = True
+            Me.btnCancel.Enabled = True
+            MessageBox.Show(My.Resources.ObratorLocal.UpdateProgramFailed, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End If
         Application.Restart()
     End Sub
 

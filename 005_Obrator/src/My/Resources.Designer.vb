@@ -555,6 +555,12 @@ Namespace My.Resources
             End Get
         End Property
         
+        Public Shared ReadOnly Property UpdateProgramFailed() As String
+            Get
+                Return ResourceManager.GetString("UpdateProgramFailed", resourceCulture)
+            End Get
+        End Property
+        
         Public Shared ReadOnly Property UpdateRequiredNotAvailable() As String
             Get
                 Return ResourceManager.GetString("UpdateRequiredNotAvailable", resourceCulture)
