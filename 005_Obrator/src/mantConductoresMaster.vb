@@ -315,6 +315,7 @@ Public Class mantConductoresMaster
 
         Catch ex As Exception
 
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
 	End Sub
 
@@ -415,15 +416,18 @@ Public Class mantConductoresMaster
 	Private Sub ViewDetail()
 		Dim nLastFocusedRow As Integer = gridView.FocusedRowHandle
 		Try
-			' With no data row focused, reading Id throws. The Catch below swallows it and no
-			' editor opens.
-			Dim idDriver As Integer = CType(gridView.GetFocusedRow(), visualXofer).Id
-			EditConductor(idDriver)
+			' With no data row focused there is no driver, and no editor opens.
+			Dim focusedDriver As visualXofer = CType(gridView.GetFocusedRow(), visualXofer)
+			If focusedDriver Is Nothing Then
+				Return
+			End If
+			EditConductor(focusedDriver.Id)
 
 			' RefrescarDatos replaced the data source. Restoring the handle keeps the same
 			' position, which is not necessarily the same driver.
 			gridView.FocusedRowHandle = nLastFocusedRow
 		Catch ex As Exception
+			MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 		End Try
 	End Sub
 
