@@ -24,8 +24,10 @@ Public Class mantConductoresSeleccionFlota
     End Sub
 
     Private Sub btnAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAceptar.Click
-        ' With no fleet chosen, EditValue is Nothing and CInt yields 0, not Nothing.
-        _idSelectedFlota = CInt(Me.iFlotaConductor.EditValue)
+        ' With no fleet chosen, EditValue is Nothing and CInt would yield 0, so the result stays Nothing.
+        If Me.iFlotaConductor.EditValue IsNot Nothing Then
+            _idSelectedFlota = CInt(Me.iFlotaConductor.EditValue)
+        End If
         Me.Close()
     End Sub
 End Class
