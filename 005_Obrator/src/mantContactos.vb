@@ -363,6 +363,8 @@ Public Class mantContactos
             End If
         End If
 
+        pActiveModus(modus.view)
+
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
