@@ -487,7 +487,10 @@ Partial Public Class mantDiscos
             Return myBitmap
         Catch ex As Exception
             ' Drawing exception returns no image
+            myBitmap.Dispose()
             Return Nothing
+        Finally
+            myGraphics.Dispose()
         End Try
 
     End Function
