@@ -125,6 +125,7 @@ Partial Public Class mantDiscos
 
 
     Private Sub SimpleButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintDay.Click
+        Dim printDrawn As Boolean = False
         Try
             Me.Cursor = Cursors.WaitCursor
             Dim report As New repAnalisisDisco()
@@ -154,6 +155,7 @@ Partial Public Class mantDiscos
             ' Redraws the focused row with the print-only arguments so the chart exported below is
             ' rendered that way. The plain redraw further down restores the on-screen chart, so
             ' keep both calls around the export.
+            printDrawn = True
             SelectRowAndDraw(GridViewDies, True, 420, Color.LightSteelBlue)
             ' The report lists the same activities shown in the activity grid.
             report.DataSource = gridActividades.DataSource
@@ -164,17 +166,24 @@ Partial Public Class mantDiscos
             ' this stream is not closed here.
             Dim mstream As New MemoryStream()
             Me.mChartControl.ExportToImage(mstream, System.Drawing.Imaging.ImageFormat.Bmp)
+            mstream.Position = 0
             report.imageGrafica.Image = Image.FromStream(mstream)
 
+            printDrawn = False
             SelectRowAndDraw(GridViewDies)
 
             DigitalReports.Util.PreviewReport(report)
 
         Catch ex As Exception
-            ' Any failure, including a null focused row when nothing is selected, ends here and
-            ' shows the same warning.
-            MessageBox.Show(My.Resources.Mensajes.SeleccionarDiasConDatosPanelIzquierda, "", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            ' A null focused row when nothing is selected shows the selection warning; any other
+            ' failure shows its own message.
+            If GridViewDies.GetFocusedRow Is Nothing Then
+                MessageBox.Show(My.Resources.Mensajes.SeleccionarDiasConDatosPanelIzquierda, "", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Else
+                MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
         Finally
+            If printDrawn Then SelectRowAndDraw(GridViewDies)
             Me.Cursor = Cursors.Default
         End Try
     End Sub
