@@ -77,7 +77,7 @@ Partial Public Class mantDiscosAnalogicos
                 gestor.StartListening()
 
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
 
         Else
