@@ -12,7 +12,7 @@ Partial Public Class mantDiscosAnalogicos
 
     Private Sub DefineScreen()
 
-        ' An exception in any step silently skips the remaining setup.
+        ' An exception in any step skips the remaining setup and is reported to the user.
         Try
 
             Estil.FormObsolete(Me, True)
@@ -41,7 +41,7 @@ Partial Public Class mantDiscosAnalogicos
             DefineComboActivitats()
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
@@ -390,6 +390,9 @@ Partial Public Class mantDiscosAnalogicos
                    DigitalData.Dominio.Flota.TODAS, _
                     -1)
 
+            ' DoRead gives Nothing when the driver has no disc in the range.
+            If discosCandidatos Is Nothing Then Return True
+
             For Each disco As DigitalData.Reports.Disk In discosCandidatos
 
                 Dim fecIn As Date = disco.DateDisk.AddSeconds(disco.BeginSeconds)
@@ -411,7 +414,8 @@ Partial Public Class mantDiscosAnalogicos
             Next
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+            Return False
         End Try
 
         Return True
