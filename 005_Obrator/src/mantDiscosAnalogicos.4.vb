@@ -104,7 +104,7 @@ Partial Public Class mantDiscosAnalogicos
             ' The disc is drawn square, fitted to the smaller side of the picture box.
             Dim wh As Integer = Math.Min(imgDisc.Width, imgDisc.Height)
             Dim Bitmap1 As New Bitmap(wh, wh, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
-            Dim tempGraphic As Graphics = Graphics.FromImage(Bitmap1)
+            Using tempGraphic As Graphics = Graphics.FromImage(Bitmap1)
             Dim oDrawObject As New DigitalTacho.DrawDisk.DrawObject(Ixtavex.Common.Idioma.eLanguage.ES_ES, tempGraphic)
             ' Start and end times are the disc date plus offsets in seconds taken from the
             ' activity list.
@@ -125,6 +125,7 @@ Partial Public Class mantDiscosAnalogicos
                 ' If drawing fails, the previous image stays in place.
                 Return
             End Try
+            End Using
             imgDisc.Image = Bitmap1
 
         Catch ex As Exception
