@@ -207,8 +207,10 @@ Partial Public Class mantDiscosVeh
         Dim objEstil As New EstilReportsGrid
         Dim strTitle As String
 
-        ' CType on the editor text throws if a date box is empty or does not hold a date.
-        strTitle = String.Format(My.Resources.FormsLocal.resumDiscs, CType(Me.iDataInicial.Text, Date).ToShortDateString, CType(Me.iDataFinal.Text, Date).ToShortDateString)
+        ' Nothing is printed if a date box is empty or does not hold a date.
+        Dim dIni, dFin As Date
+        If Not Date.TryParse(Me.iDataInicial.Text, dIni) OrElse Not Date.TryParse(Me.iDataFinal.Text, dFin) Then Exit Sub
+        strTitle = String.Format(My.Resources.FormsLocal.resumDiscs, dIni.ToShortDateString, dFin.ToShortDateString)
 
         Call objEstil.EstandardFormat(strTitle, Me.PrintableComponentLink1)
         Call Me.PrintableComponentLink1.CreateDocument()
@@ -288,10 +290,9 @@ Partial Public Class mantDiscosVeh
         ' 24:00 is not a valid time of day, so it is clamped to the last second of the disk's own
         ' day rather than rolling over to the next day.
         If hour = "24:00" Then hour = "23:59:59"
-        ' CType parses this text with the current culture, so a culture that does not read day
-        ' first will misread the date or throw. For example, a disk with end time 24:00 becomes
-        ' that same day at 23:59:59.
-        dt1 = CType(dsk.FechaDisco.ToString("dd/MM/yyyy") & " " & hour, DateTime)
+        ' The time of day is added to the disk's date, whatever the current culture. For example,
+        ' a disk with end time 24:00 becomes that same day at 23:59:59.
+        dt1 = dsk.FechaDisco.Date.Add(CDate(hour).TimeOfDay)
 
         FillTable(m_IdDisk, dt1)
     End Sub
@@ -433,8 +434,11 @@ Partial Public Class mantDiscosVeh
         Catch ex As Exception
 
             ' es fa que piri quan no puede dibujar el disco.
+            BMasica.Dispose()
             GetDrawnDisk = Nothing
             Exit Function
+        Finally
+            Grafico.Dispose()
         End Try
 
         Return BMasica
