@@ -71,8 +71,8 @@ Partial Public Class mantDiscosVeh
         If firstActivity = True Then
             Dim tmp As New Activitat
             tmp.DescripcioActivitat = My.Resources.ObratorLocal.Final
-            ' This gives 23:59 of today's date.
-            tmp.HoraInici = Today.AddDays(1).AddMinutes(-1)
+            ' This gives the disc's final time.
+            tmp.HoraInici = dHoraFinal
             arr.Add(tmp)
         End If
 
@@ -383,9 +383,13 @@ Partial Public Class mantDiscosVeh
         If e.Column.FieldName = CType("Semana", String) AndAlso e.IsGetData Then
             Dim dataValue As Date = view.GetRowCellValue(e.RowHandle, CType("DateDisk", String))
             ' The week is padded to two digits, so within one year "ano-semana" sorts in week
-            ' order. The year comes from the calendar year of DateDisk.
+            ' order. The year is the one the week belongs to, which near New Year can differ from
+            ' the calendar year of DateDisk.
             Dim semana As String = Format(DatePart(DateInterval.WeekOfYear, dataValue, My.Settings.FirsDayofWeek, My.Settings.FirsWeekofYear), "00")
-            Dim ano As String = DatePart(DateInterval.Year, dataValue)
+            Dim anoNum As Integer = dataValue.Year
+            If dataValue.Month = 12 AndAlso CInt(semana) = 1 Then anoNum += 1
+            If dataValue.Month = 1 AndAlso CInt(semana) >= 52 Then anoNum -= 1
+            Dim ano As String = anoNum.ToString()
             e.Value = ano + "-" + semana
         End If
 
@@ -517,6 +521,7 @@ Partial Public Class mantDiscosVeh
         End If
         With New mantDiscosAnalogicos(m_IdDisk)
             .ShowDialog()
+            .Dispose()
         End With
         ' Reloads whatever the dialog returned, so any edits show up.
         ReloadData()
