@@ -78,6 +78,7 @@ Partial Public Class mantDiscosVeh
             rep.imageDisco.Image = imgDisc.Image
             Dim mPicStream As New IO.MemoryStream
             mChartControl.ExportToImage(mPicStream, System.Drawing.Imaging.ImageFormat.Bmp)
+            mPicStream.Position = 0
             rep.imageGrafica.Image = Image.FromStream(mPicStream)
 
             ' Called without extra arguments, this clears the highlight once the chart image has
@@ -86,7 +87,12 @@ Partial Public Class mantDiscosVeh
 
             DigitalReports.Util.PreviewReport(rep)
         Catch ex As Exception
-            MessageBox.Show(My.Resources.Mensajes.SeleccionarDiasConDatosPanelIzquierda, "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            SelectRowAndDraw(GridViewDies) 'Desmarcamos el dia.
+            If GridViewDies.GetFocusedRow Is Nothing Then
+                MessageBox.Show(My.Resources.Mensajes.SeleccionarDiasConDatosPanelIzquierda, "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Else
+                MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            End If
         Finally
             ' Runs on success and on failure, so the wait cursor is always cleared.
             Me.Cursor = Cursors.Default
