@@ -200,6 +200,7 @@ Public Class mantTiposRevision
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         If MessageBox.Show(My.Resources.resmantTiposRevision.QuestionDelete, My.Resources.resmantTiposRevision.Caption, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
             wctl.Delete()
+            RefreshTiposRevision()
             wctl.FillComboTipoTiempoRevision(iTiposPeriodo)
             EnableForm(False)
         End If
