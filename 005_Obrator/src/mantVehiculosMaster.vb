@@ -214,8 +214,12 @@ Public Class mantVehiculosMaster
                 ' The merge runs inside a transaction, and its result is passed to TransEnd to
                 ' decide the outcome.
                 App.GetInstance.User.WorksDB.TransBegin()
-                Dim commited As Boolean = DigitalData.Dictionary.DataVEH.Unify(My.Settings.path_VEH, App.GetInstance.User, keepVehicle, removeVehicle)
-                App.GetInstance.User.WorksDB.TransEnd(commited)
+                Dim commited As Boolean = False
+                Try
+                    commited = DigitalData.Dictionary.DataVEH.Unify(My.Settings.path_VEH, App.GetInstance.User, keepVehicle, removeVehicle)
+                Finally
+                    App.GetInstance.User.WorksDB.TransEnd(commited)
+                End Try
 
                 If commited Then
                     MessageBox.Show(My.Resources.resmantVehiculos.InfoUnify, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -249,10 +253,11 @@ Public Class mantVehiculosMaster
             'Actualizamos los datos
             ReloadData()
             'Reposicionamos el cursor sobre el elemento editado
-            RefocusGrid(veh)
             gridView.FocusedRowHandle = currentFocusedRowHandle
+            RefocusGrid(veh)
 
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
     End Sub
