@@ -339,7 +339,7 @@ Public Class viewActividades
 
         oConductor = DigitalData.Reports.Xofer.DoRead(DigitalData.Engine.Current.User, m_Conductor)
         If Not oConductor Is Nothing AndAlso m_FechaDocumento <> Nothing AndAlso _
-            m_TipoActividad <> eTipoActividad.UNDEFINED AndAlso m_DataFinal <> Nothing AndAlso _
+            m_TipoActividad <> eTipoActividad.UNDEFINED AndAlso m_DataInicial <> Nothing AndAlso _
             m_DataFinal <> Nothing Then
 
             ' Cleared so the report always gets exactly one record.
