@@ -91,6 +91,7 @@ Public Class viewAvisosProximasDescargas
             UI.Contacto.Fill(iResponsable, SHOW_TODAS, ONLY_ENABLE)
             FillComboFlota()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
     ''' <summary>
