@@ -48,7 +48,7 @@ Public Class viewHorasTrabajo
             iDataFinal.EditValue = New DateTime(Today.Year, Today.Month, 1).AddMonths(1).AddDays(-1)
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Obrator")
         End Try
     End Sub
 
