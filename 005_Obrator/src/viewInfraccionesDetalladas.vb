@@ -22,6 +22,7 @@ Public Class viewInfraccionesDetalladas
             UI.TipoCategoriaInfraccion.Fill(iTipoCategoriaIncidencia)
             pUpdateOptionSortStatus()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, My.Resources.infraccionesDetalladas.Caption)
         End Try
     End Sub
     Private Sub FillComboFlota()
