@@ -64,8 +64,8 @@ Public Class viewKmAnuales
     End Sub
 
     Private Sub DefineScreen()
-        ' Any exception ends setup at that step with no message, and later controls keep their
-        ' designer values.
+        ' Any exception ends setup at that step and its message is shown, and later controls keep
+        ' their designer values.
         Try
             Estil.FormObsolete(Me, False, True)
             Estil.Look(mDefaultLookAndFeel)
@@ -87,6 +87,7 @@ Public Class viewKmAnuales
             Me.grpPeriode.SelectedIndex = 0
             iDataInicial.EditValue = New Date(Now.Year, 1, 1)
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Obrator")
         End Try
 
     End Sub
