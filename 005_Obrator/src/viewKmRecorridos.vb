@@ -293,10 +293,15 @@ Partial Public Class viewKmRecorridos
         Dim visYear As String
         Dim month As String
         Dim week As String
+        Dim weekYear As Integer
 
-        ' The week follows the first-day and first-week settings, but its year prefix is the
-        ' calendar year of the day.
+        ' The week follows the first-day and first-week settings, and its year prefix is the
+        ' year that week belongs to under those settings.
         week = Format(DatePart(DateInterval.WeekOfYear, usedVehicle.Day, My.Settings.FirsDayofWeek, My.Settings.FirsWeekofYear), "00")
+        weekYear = usedVehicle.Day.Year
+        If usedVehicle.Day.Month = 1 AndAlso CInt(week) = DatePart(DateInterval.WeekOfYear, New Date(weekYear - 1, 12, 31), My.Settings.FirsDayofWeek, My.Settings.FirsWeekofYear) Then
+            weekYear -= 1
+        End If
         ' Two-digit padding makes "Year-Month" keys sort in calendar order as text, e.g. "-09"
         ' before "-10".
         month = Format(DatePart(DateInterval.Month, usedVehicle.Day, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1), "00")
@@ -305,7 +310,7 @@ Partial Public Class viewKmRecorridos
         visYear = DatePart(DateInterval.Year, usedVehicle.Day, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
 
         myDadesFormatades.Year = visYear
-        myDadesFormatades.Week = visYear & "-" & week
+        myDadesFormatades.Week = weekYear.ToString() & "-" & week
         myDadesFormatades.Month = visYear & "-" & month
         myDadesFormatades.VisualMonth = visWeek.Replace("/", "")
 
