@@ -690,6 +690,12 @@ Partial Public Class viewResumenTiempos
             End Set
         End Property
 
+        'Temps CTD (hora i minut)
+        Public Property TotalTempsCTD As String = ""
+
+        'Temps CTD nocturn (hora i minut)
+        Public Property TotalTempsCTDNight As String = ""
+
         'Semana
         Public Property Week() As String
             Get
@@ -810,7 +816,7 @@ Partial Public Class viewResumenTiempos
 
 
             iDataInicial.EditValue = Today.AddMonths(-1)
-            iDataInicial.EditValue = Today.AddMonths(-1)
+            iDataFinal.EditValue = Today
 
             ' With night time turned off in the settings, the option is unchecked and disabled, so
             ' the user cannot switch it on here.
@@ -1444,6 +1450,7 @@ Partial Public Class viewResumenTiempos
         Dada.TotalTempsPauseWithoutManual = Common.Format_hhmm(Dada.TotalMinutesPauseWithoutManual)
         Dada.TotalTempsWork = Common.Format_hhmm(Dada.TotalMinutesWork)
         Dada.TotalTempsAvailable = Common.Format_hhmm(Dada.TotalMinutesAvailable)
+        Dada.TotalTempsCTD = Common.Format_hhmm(Dada.TotalMinutesCTD)
 
         Dada.TotalTempsDriveNight = Common.Format_hhmm(Dada.TotalMinutesDriveNight)
 
@@ -1453,6 +1460,7 @@ Partial Public Class viewResumenTiempos
 
         Dada.TotalTempsWorkNight = Common.Format_hhmm(Dada.TotalMinutesWorkNight)
         Dada.TotalTempsAvailableNight = Common.Format_hhmm(Dada.TotalMinutesAvailableNight)
+        Dada.TotalTempsCTDNight = Common.Format_hhmm(Dada.TotalMinutesCTDNight)
 
         Dada.CountryXof = Pais.GetNameCountryNum(myDisk.CountryCodeXOF)
 
