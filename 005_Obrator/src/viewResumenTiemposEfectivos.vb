@@ -77,7 +77,7 @@ Public Class viewResumenTiemposEfectivos
             Options.Items.Item(2).Value = My.Resources.ReportsLocal.optCountPausesManuals
 
             Me.iDataInicial.EditValue = Today.AddMonths(-1)
-            Me.iDataInicial.EditValue = Today.AddMonths(-1)
+            Me.iDataFinal.EditValue = Today
             ' When the night-time setting is off, the night option is unchecked and disabled, so
             ' the user cannot turn it on.
             If My.Settings.option_NightTime = True Then
@@ -742,12 +742,14 @@ Public Class viewResumenTiemposEfectivos
         Month = Format(DatePart(DateInterval.Month, myDisk.DateDisk), "00")
         VisualMonth = Format(myDisk.DateDisk, "y")
 
-        ' The year comes from the disk's calendar date, separate from the week number. Each key
-        ' therefore joins the calendar year to the WeekOfYear value from the settings' first day
-        ' and first week.
+        ' The year comes from the disk's calendar date. For the week key it is moved to the year
+        ' that owns the WeekOfYear value from the settings' first day and first week.
         Years = DatePart(DateInterval.Year, myDisk.DateDisk)
+        Dim WeekYears As String = Years
+        If CInt(Week) >= 52 AndAlso CInt(Month) = 1 Then WeekYears = CStr(CInt(Years) - 1)
+        If CInt(Week) = 1 AndAlso CInt(Month) = 12 Then WeekYears = CStr(CInt(Years) + 1)
 
-        DadesFormatades.Week = Years + "-" + Week
+        DadesFormatades.Week = WeekYears + "-" + Week
         DadesFormatades.Month = Years + "-" + Month
         DadesFormatades.VisualMonth = VisualMonth
         DadesFormatades.CardNumber = myDisk.VisualCardNumberXOF
