@@ -53,9 +53,10 @@ Public Class viewTiemposPerdidos
 
       ' Valors per defecte
       iDataInicial.EditValue = Today.AddMonths(-1)
-      iDataInicial.EditValue = Today.AddMonths(-1)
+      iDataFinal.EditValue = Today
 
     Catch ex As Exception
+      MessageBox.Show(ex.Message, "Obrator")
     End Try
 
   End Sub
