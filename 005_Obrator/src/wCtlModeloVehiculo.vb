@@ -49,6 +49,7 @@ Public Class wCtlModeloVehiculo : Inherits DigitalData.ctlModeloVehiculo
                     .Add(modelo.ToString, CheckState.Unchecked, True)
                 Next
             Catch ex As Exception
+                Throw
             Finally
                 .EndUpdate()
             End Try
@@ -58,9 +59,9 @@ Public Class wCtlModeloVehiculo : Inherits DigitalData.ctlModeloVehiculo
     Public Function GetModeloFromCheckedCombo(ByVal oCombo As CheckedComboBoxEdit) As List(Of ModeloVehiculo)
         Dim modelos As New List(Of ModeloVehiculo)
         Try
-            ' If reading the ticked text fails, the exception is swallowed and the models matched
-            ' so far are returned, possibly an empty list.
-            Dim s As String() = oCombo.EditValue.ToString.Split(oCombo.Properties.SeparatorChar)
+            ' If reading the ticked text or the models fails, the exception is passed on to the
+            ' caller; an unset value gives an empty list.
+            Dim s As String() = Convert.ToString(oCombo.EditValue).Split(oCombo.Properties.SeparatorChar)
             For Each item As String In s
                 item = item.Trim
                 If item <> String.Empty Then
@@ -75,6 +76,7 @@ Public Class wCtlModeloVehiculo : Inherits DigitalData.ctlModeloVehiculo
                 End If
             Next
         Catch ex As Exception
+            Throw
         End Try
         Return modelos
     End Function
