@@ -36,14 +36,13 @@ Partial Public Class wCtlTiposRevision
 #Region "Crud"
 
     ''' <summary>
-    ''' Any exception, including a Nothing EditValue, ends the loop and returns only the types found
-    ''' so far, possibly an empty list.
+    ''' A Nothing EditValue gives an empty list; any other exception is passed on to the caller.
     ''' </summary>
     Public Function GetTipoRevisionFromCheckedCombo(ByVal combo As CheckedComboBoxEdit) As List(Of TipoRevision)
         Dim lista As New List(Of TipoRevision)
 
         Try
-            Dim cadena As String = combo.EditValue.ToString
+            Dim cadena As String = If(combo.EditValue Is Nothing, String.Empty, combo.EditValue.ToString)
             Dim minimoStringList As String() = cadena.Split(combo.Properties.SeparatorChar)
             For Each nombre As String In minimoStringList
                 ' Entries are trimmed and blank ones skipped, so stray spaces or empty pieces
@@ -54,7 +53,7 @@ Partial Public Class wCtlTiposRevision
                 End If
             Next
         Catch ex As Exception
-
+            Throw
         End Try
         Return lista
     End Function
