@@ -499,9 +499,8 @@ Public Class wCtlViewInfraccionesDetalladas
         Next
 
         For i = 0 To _HorasTrabajoEfectivoSinExceso.Count - 1
-            ' Any exception while building one driver's days is discarded and nothing is added
-            ' for that driver. Result positions therefore match xofers only while no driver
-            ' fails.
+            ' Any exception while building one driver's days is discarded and an empty list is
+            ' added for that driver, so result positions keep matching xofers.
             Try
                 Dim discList As New List(Of Disk)
                 ' Disks are read again per driver for the requested range. They feed only the
@@ -857,7 +856,7 @@ Public Class wCtlViewInfraccionesDetalladas
                 Next
                 _HorasTrabajoEfectivoMenosLogs.Add(periodosSeparadoBimensual)
             Catch ex As Exception
-
+                _HorasTrabajoEfectivoMenosLogs.Add(New List(Of Periodo))
             End Try
         Next
         progres.Close()
