@@ -66,7 +66,7 @@ Public Class ImageTools
 		End If
 
 		' we need to duplicate the original bitmap, keeping the same resolution however
-		If pRectangle.X < 0 OrElse pRectangle.Y < 0 OrElse pRectangle.Width <= 0 OrElse pRectangle.Height <= 0 OrElse pRectangle.Width > pOriginal.Width OrElse pRectangle.Height > pOriginal.Height OrElse pRectangle.X > pOriginal.Width - 1 OrElse pRectangle.Y > pOriginal.Height - 1 Then
+		If pRectangle.X < 0 OrElse pRectangle.Y < 0 OrElse pRectangle.Width <= 0 OrElse pRectangle.Height <= 0 OrElse pRectangle.Width > pOriginal.Width OrElse pRectangle.Height > pOriginal.Height OrElse pRectangle.X > pOriginal.Width - 1 OrElse pRectangle.Y > pOriginal.Height - 1 OrElse pRectangle.Right > pOriginal.Width OrElse pRectangle.Bottom > pOriginal.Height Then
 			' A rectangle that fails these checks also returns the original rather than a
 			' partial crop.
 			Return pOriginal
