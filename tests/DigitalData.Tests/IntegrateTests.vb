@@ -81,6 +81,10 @@ Public Class IntegrateTests
         Assert.True(db.Count("DTFAULT") >= 1)
         Dim discs As Integer = db.Count("DTDSK")
 
+        ' Again: already integrated, though its signature cannot be checked here.
+        Assert.Equal(ProcessResult.Warning, Integrate(T.Save(VuName, T.VehicleUnit()), msg))
+        Assert.Equal("Fichero ya integrado", msg)
+
         ' Reintegrate: the same rows again, not twice as many.
         Dominio.File.Reintegrate(info, msg, result)
         Assert.True(result <> ProcessResult.Failed, msg)
