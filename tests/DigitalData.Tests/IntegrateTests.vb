@@ -68,6 +68,24 @@ Public Class IntegrateTests
     End Sub
 
     <Fact>
+    Public Sub DiscsOfAManagersDriverAreListedOnceWhateverTheVehiclesFleet()
+        Dim msg As String = Nothing
+        Assert.Equal(ProcessResult.Successfull, Integrate(T.Save(CardName, T.DriverCard(1)), msg))
+        Dim x As Dominio.Contacto = Dominio.Contacto.CreateNew("Jefe X", Country.Spain, "612345678", "")
+        Dim y As Dominio.Contacto = Dominio.Contacto.CreateNew("Jefe Y", Country.Spain, "612345679", "")
+        Dim a As Dominio.Flota = Dominio.Flota.CreateNew("Norte", True, x), b As Dominio.Flota = Dominio.Flota.CreateNew("Sur", True, y)
+        db.Scalar("UPDATE DTXOF SET IdFlota=@p", a.Id)
+        db.Scalar("UPDATE DTVEH SET IdFlota=@p", b.Id)
+        Dim discs As Integer = db.Count("DTDSK", "CardSlotNumber<>255")
+        Dim fleets As Func(Of List(Of String)) = Function() UsedVehByXOFCollection.DoRead(db.User, x, Dominio.Flota.TODAS, -1, -1, T.Day(0), T.Day(T.Days - 1)).Cast(Of UsedVehByXOF)().Select(Function(u) u.Flota).ToList()
+        ' The driver is in X's fleet, the vehicle in Y's: the discs are X's, under the driver's fleet.
+        Assert.Equal(Enumerable.Repeat("Norte", discs), fleets())
+        ' X manages the vehicle's fleet too: each disc once, under the vehicle's fleet.
+        db.Scalar("UPDATE DTFLOTA SET IdContact=@p", x.Id)
+        Assert.Equal(Enumerable.Repeat("Sur", discs), fleets())
+    End Sub
+
+    <Fact>
     Public Sub VehicleUnitFileIsIntegratedReintegratedDisintegratedAndExported()
         Dim msg As String = Nothing
         Dim result As ProcessResult
