@@ -504,7 +504,7 @@ Public Class FileCard
         m_IsSignatureValid = True
         If Not VerifySignatureWebService OrElse Not Manager.Config.HasInfoTachoG2 Then Return
         Dim _Response As Util.JSONRequest.ResultVerifyTGD = Nothing
-        Call Util.JSONRequest.MyWebClient.UploadBytes(Of Util.JSONRequest.ResultVerifyTGD)(Manager.Config.UrlObratorSignatureG2 & "?fn=" & System.IO.Path.GetFileName(Me.PathFileName) & "&hn=" & Manager.Config.HardwareNumber & "&or=" & Manager.Config.Origen.ToString, vBytes, _Response)
+        Call Util.JSONRequest.MyWebClient.UploadBytes(Of Util.JSONRequest.ResultVerifyTGD)(Manager.Config.UrlObratorSignatureG2 & "?fn=" & Uri.EscapeDataString(System.IO.Path.GetFileName(Me.PathFileName)) & "&hn=" & Manager.Config.HardwareNumber & "&or=" & Manager.Config.Origen.ToString, vBytes, _Response)
         If _Response Is Nothing Then Return
         m_IsCertificateValid = _Response.IsValidCertificates
         m_IsSignatureValid = _Response.IsValidSignatures
