@@ -144,7 +144,7 @@ Namespace FileTGD
             Dim _value As String = "20"
             _value &= _fileName.Chars(16)
             _value &= _fileName.Chars(17)
-            Return _value.Replace("_", "").Trim
+            Return _value.Trim
         End Function
 
         Private Shared Function pCatchMonth(ByVal _fileName As String) As String
