@@ -66,6 +66,8 @@ Public Class InfraccionesTests
             Dim inf As Infraccion = Assert.Single(infracciones, Function(i) i.Tipo = tipo)
             Assert.Equal(categoria, inf.Categoria)
             Assert.Equal(nivel, inf.Nivel)
+            ' 2024 activities fall under the regulation in force since 20/08/2020.
+            Assert.Equal(Rules.REGLAMENTO_561_CIRCULAR_15_07_2020, inf.Reglamento)
             Assert.Equal(actual, inf.ValorActual)
             Assert.Equal(limite, inf.ValorLimite)
             Assert.Contains(Util.HHmm(actual), inf.Descripcion)
