@@ -27,8 +27,8 @@ Public Class VuDownloadTests
             Dim vu As New FileVU(reader.Status.PathFileNameTGD)
             Assert.True(vu.ExistAllBlocks)
             Assert.Equal(T.Plate, vu.vuResumHeader.VehicleRegistration.Matricula)
-            ' The days from the first downloadable one up to, not including, the day of the last.
-            Assert.Equal(T.Days - 1, vu.vuActivityData.Count)
+            ' The days from the first downloadable one up to and including the day of the last.
+            Assert.Equal(T.Days, vu.vuActivityData.Count)
             Assert.Equal(1, vu.getFaults.Count)
         Finally
             devices.Arguments = "scripts/devices.sh stop"
