@@ -105,7 +105,7 @@ Public Class WorksDBTests
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = ci
         End Try
-        Assert.Contains("nom = 'O''NEIL'", Wk.fsGetStrSQL(Query("nom = @N", "N", "O'Neil"), True))
+        Assert.Contains("nom = 'O''Neil'", Wk.fsGetStrSQL(Query("nom = @N", "N", "O'Neil"), True))
         ' An unknown type is refused.
         Assert.ThrowsAny(Of Exception)(Function() Wk.fsGetStrSQL(Query("nom = @N", "N", True), True))
     End Sub
