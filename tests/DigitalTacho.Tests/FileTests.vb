@@ -90,6 +90,32 @@ Public Class FileTests
         Assert.Equal(T.Day(1).AddHours(16), ferry(0).EndDate)
     End Sub
 
+    ''' <summary>
+    ''' The activity ring turned so that the newest day starts at offset 0 and the day before it ends
+    ''' exactly at the buffer end: every day is still read.
+    ''' </summary>
+    <Fact>
+    Public Sub ActivityRingWrappedAtItsEndKeepsTheNewestDay()
+        Dim full As Byte() = T.DriverCard(1)
+        Dim at As Integer = 0
+        Do Until full(at) = &H5 AndAlso full(at + 1) = &H4 AndAlso full(at + 2) = 0 AndAlso full(at + 3) * 256 + full(at + 4) = 5548
+            at += 1
+        Loop
+        Dim ring As Integer = at + 9
+        Dim shift As Integer = (T.Days - 1) * (12 + 2 * T.DayChanges.GetLength(0))
+        Dim turned(5543) As Byte
+        For p As Integer = 0 To 5543
+            turned((p - shift + 5544) Mod 5544) = full(ring + p)
+        Next
+        Array.Copy(turned, 0, full, ring, 5544)
+        full(at + 5) = CByte((5544 - shift) \ 256) : full(at + 6) = CByte((5544 - shift) Mod 256)
+        full(at + 7) = 0 : full(at + 8) = 0
+
+        Dim card As New FileCard(T.Save(CardName, full), False)
+        Assert.Equal(T.Days, card.ActivityData.Items.Count)
+        Assert.Equal(T.Day(T.Days - 1), card.ActivityData.Items(T.Days - 1).Time)
+    End Sub
+
     <Fact>
     Public Sub BrokenCardFilesGiveTheErrorList()
         Dim full As Byte() = T.DriverCard(1)
