@@ -452,6 +452,7 @@ Partial Public Class mantFlotas
         ' form to view mode. With no focused data row the editors stay blank.
         Dim resultOfDrowDown As Integer = gridViewFlotas.FocusedRowHandle
         Me.pClearFlota()
+        Me.pActiveModus(modus.view)
         If resultOfDrowDown >= 0 Then
             m_item = gridViewFlotas.GetRow(resultOfDrowDown)
             If Not m_item Is Nothing Then
