@@ -144,6 +144,22 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
+    Public Sub ADiscRunningPastMidnightWithoutDrivingIsSavedOnBothDays()
+        ProgramHarness.Start()
+        ' Work from 22:00 to 01:00, then a pause to the disc's end at 02:00: no driving.
+        Dim ids As Integer() = NewDriverAndVehicle("E0000000000018", "1818DSK")
+        Dim day As New Date(2024, 6, 11)
+        Dim act As Func(Of Disk.Activity.eActivity, Date, Integer, Integer, Disk.Activity) = Function(k, d, m, n) New Disk.Activity(k, m, n) With {.FechaDisco = d}
+        Dim disc As New Disk(day, 14, 14, 0, 0, 100000, 100000, ids(0), ids(1))
+        disc.Actividades = New List(Of Disk.Activity) From {act(Disk.Activity.eActivity.DiskStart, day, 1320, 0), act(Disk.Activity.eActivity.Work, day, 1320, 180),
+                                                           act(Disk.Activity.eActivity.Pause, day.AddDays(1), 60, 60), act(Disk.Activity.eActivity.DiskEnd, day.AddDays(1), 120, 0)}
+        Call New AnalogDiskController(disc).GrabarDisco(disc)
+        ' Minutes driving, working, pausing, available on each day: the work up to midnight, then the rest.
+        Assert.Equal("minutes 0 120 0 0", SavedDisc(ids(0), day)(2))
+        Assert.Equal("minutes 0 60 60 0", SavedDisc(ids(0), day.AddDays(1))(2))
+    End Sub
+
+    <Fact>
     Public Sub TheSerialReadersDiscIsReadIntoTheForm()
         Dim disc As String = Path.Combine(m_Folder, "disc.txt")
         File.WriteAllLines(disc, {"START 06:30", "DRIVE 02:15", "REST 00:45", "WORK 01:00", "AVAILABILITY 00:30"})
