@@ -111,6 +111,9 @@ Public Class AnalysisJobsTests
             Assert.All(driven, Sub(d) Assert.Equal(New TimeSpan(6, 45, 0), d.TotalMinutesDriveDay.TimeOfDay))
             Dim shown As List(Of Previews.Page) = Previews.Take(Sub() F.Raise(frm, "btnPrint_Click"))
             Assert.Contains(Plate, shown.Single().Rows)
+            ' The end date emptied after the load, then printed.
+            SetValue(frm, "iDataFinal", Nothing)
+            Assert.Single(Previews.Take(Sub() F.Raise(frm, "btnPrint_Click")))
             ' A driver's external code that matches nobody: the program's message.
             SetValue(frm, "iExternalCodeD", "NADIE-" & Card14)
             F.Raise(frm, "btnOk_Click")
