@@ -608,6 +608,12 @@ Public Class FilesJobsTests
             Answer(Of frmEscollirPathExportacio)(Sub(f) ProgramHarness.Field(Of DevExpress.XtraEditors.ButtonEdit)(f, "iPath").Text = vehicles)
             ProgramHarness.Raise(frm, "btnExportVehiculos_Click")
             Assert.Equal({vu}, Directory.GetFiles(vehicles).Select(Function(f) Path.GetFileName(f)))
+
+            ' Searched with the end date left empty, as the form opens, and printed.
+            ProgramHarness.Field(Of DevExpress.XtraEditors.DateEdit)(frm, "iDataHasta").EditValue = Nothing
+            ProgramHarness.Raise(frm, "btnOK_Click")
+            ProgramHarness.Raise(frm, "btnImprimir_Click")
+            Assert.Contains(card, PreviewText())
         End Using
     End Sub
 
