@@ -332,7 +332,7 @@ Partial Public Class mantDiscos
             sHoraFinal = "23:59:59"
         End If
 
-        Dim dAuxFheure As Date = CDate(dsk.FechaDisco.ToString("dd/MM/yyyy") & " " & sHoraFinal)
+        Dim dAuxFheure As Date = dsk.FechaDisco.Date.Add(CDate(sHoraFinal).TimeOfDay)
 
         'Fill the table with activities corresponding to the disc displayed 
         FillTable(m_IdDisk, dAuxFheure)
