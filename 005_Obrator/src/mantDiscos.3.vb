@@ -180,8 +180,8 @@ Partial Public Class mantDiscos
         If hayFinal Then
             Dim filaFinal As New Activitat
             filaFinal.DescripcioActivitat = My.Resources.ObratorLocal.Final
-            ' The closing marker row shows 23:59 of the current day.
-            filaFinal.HoraInici = Today.AddDays(1).AddMinutes(-1)
+            ' The closing marker row shows the disc's final time.
+            filaFinal.HoraInici = dHoraFinal
             mArr.Add(filaFinal)
         End If
 
@@ -490,9 +490,10 @@ Partial Public Class mantDiscos
             ' The week number is padded to two digits so that year-week strings of equal length
             ' sort correctly. How weeks are counted comes from the settings.
             Dim Semana As String = Format(DatePart(DateInterval.WeekOfYear, _date, My.Settings.FirsDayofWeek, My.Settings.FirsWeekofYear), "00")
-            ' The year is the calendar year of the date and is worked out apart from the week
-            ' number. Near the turn of the year the two can belong to different years.
+            ' The year is the one the week belongs to, which in early January can be the year
+            ' before the calendar year of the date.
             Dim Anyo As String = DatePart(DateInterval.Year, _date)
+            If _date.Month = 1 AndAlso CInt(Semana) >= 52 Then Anyo = CStr(_date.Year - 1)
             e.Value = Anyo & "-" & Semana
         End If
         If e.Column.FieldName = "Mes" AndAlso e.IsGetData Then
