@@ -391,9 +391,13 @@ Public Class mantConductoresMaster
 		App.GetInstance.User.WorksDB.TransBegin()
 		' The main id goes first and the secondary id second. Swapping them reverses the direction
 		' of the merge.
-		Dim fResultTransaction As Boolean = DigitalData.Dictionary.DataXOF.Unify(My.Settings.path_XOF, App.GetInstance().User, idMain, idSecond)
-		' The transaction is committed only when Unify returns True, otherwise it is rolled back.
-		App.GetInstance.User.WorksDB.TransEnd(fResultTransaction)
+		Dim fResultTransaction As Boolean = False
+		Try
+			fResultTransaction = DigitalData.Dictionary.DataXOF.Unify(My.Settings.path_XOF, App.GetInstance().User, idMain, idSecond)
+		Finally
+			' The transaction is committed only when Unify returns True, otherwise it is rolled back.
+			App.GetInstance.User.WorksDB.TransEnd(fResultTransaction)
+		End Try
 		If fResultTransaction Then
 			MessageBox.Show(My.Resources.resmantConductores.InfoUnify, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
 			RefrescarDatos()
