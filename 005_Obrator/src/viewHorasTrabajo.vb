@@ -347,14 +347,14 @@ Public Class viewHorasTrabajo
         Dim Week As String
         Dim vMonth As String
 
-        ' Week keys look like "year-week". The year is the calendar year, so a late-December day
-        ' counted in week 01 still takes the year that is ending.
+        ' Week keys look like "year-week". The year is the one the week belongs to, so an
+        ' early-January day counted in the previous year's last week takes that year.
         Week = Format(DatePart(DateInterval.WeekOfYear, myDisk.DateDisk, My.Settings.FirsDayofWeek, My.Settings.FirsWeekofYear), "00")
         m = Format(DatePart(DateInterval.Month, myDisk.DateDisk, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1), "00")
         ' "y" gives the year-month pattern of the current culture.
         vMonth = Format(myDisk.DateDisk, "y")
         y = DatePart(DateInterval.Year, myDisk.DateDisk, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
-        d.Week = y & "-" & Week
+        d.Week = If(CInt(m) = 1 AndAlso CInt(Week) >= 52, CStr(CInt(y) - 1), y) & "-" & Week
         d.Month = y & "-" & m
         d.VisualMonth = vMonth
         d.CardNumber = myDisk.VisualCardNumberXOF
