@@ -372,7 +372,7 @@ Public Class viewKmPerVehicle
         reportFormatat.Year() = visualYear
         ' The week and month keys are "year-NN" with two digits, so they sort in order as text.
         ' For example, week 5 of 2023 gives "2023-05".
-        reportFormatat.Week() = visualYear & "-" & visualWeek
+        reportFormatat.Week() = If(CInt(visualMonth) = 1 AndAlso CInt(visualWeek) >= 52, CStr(CInt(visualYear) - 1), visualYear) & "-" & visualWeek
         reportFormatat.Month() = visualYear & "-" & visualMonth
         reportFormatat.VisualMonth() = visualDay
 
