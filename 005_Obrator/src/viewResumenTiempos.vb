@@ -1377,15 +1377,15 @@ Partial Public Class viewResumenTiempos
 
         ' Week and Month are the group keys, built as year, a dash, then a two-digit number. The
         ' zero padding lets the string sort follow the calendar, so "-09" comes before "-10". The
-        ' week number depends on the first-day and first-week settings, while the year is always
-        ' the calendar year of the disk date.
+        ' week number depends on the first-day and first-week settings, and the week's year is the
+        ' year that week belongs to, which in early January can be the year before.
         Semana = Format(DatePart(DateInterval.WeekOfYear, myDisk.DateDisk, My.Settings.FirsDayofWeek, My.Settings.FirsWeekofYear), "00")
         Month = Format(DatePart(DateInterval.Month, myDisk.DateDisk), "00")
         ' Month is used for grouping and sorting. VisualMonth is only the label, in the culture's
         ' year-month pattern.
         VisualMonth = Format(myDisk.DateDisk, "y")
         Ano = DatePart(DateInterval.Year, myDisk.DateDisk)
-        Dada.Week = Ano & "-" & Semana
+        Dada.Week = If(CInt(Month) = 1 AndAlso CInt(Semana) >= 52, CStr(CInt(Ano) - 1), Ano) & "-" & Semana
         Dada.Month = Ano & "-" & Month
         Dada.VisualMonth = VisualMonth
         Dada.Matricula = myDisk.VisualMatricula
