@@ -85,6 +85,30 @@ Public Class ProgramReportTests
     End Sub
 
     <Fact>
+    Public Sub TimeSummaryDetailShowsEachDaysCtd()
+        Using frm As New Obrator.viewResumenTiempos
+            frm.Show()
+            ProgramHarness.Pump(200)
+            ProgramHarness.Field(Of DevExpress.XtraEditors.DateEdit)(frm, "iDataInicial").EditValue = TachoFiles.Day(0)
+            ProgramHarness.Field(Of DevExpress.XtraEditors.DateEdit)(frm, "iDataFinal").EditValue = TachoFiles.Day(TachoFiles.Days)
+            ProgramHarness.Field(Of Object)(frm, "Agrupar").EditValue = "Sem"
+            ProgramHarness.Field(Of DevExpress.XtraEditors.CheckedListBoxControl)(frm, "Options").Items(2).CheckState = CheckState.Checked
+            ProgramHarness.Raise(frm, "btnPrint_Click")
+            ProgramHarness.Pump(200)
+            Dim preview As PrintPreviewFormEx = Application.OpenForms.OfType(Of PrintPreviewFormEx).Single
+            Dim csv As String = Path.Combine(m_Folder, "resumen-detalle.csv")
+            preview.ExportTo("csv", csv)
+            ' Each of the card's days: its CTD is its driving, work and availability.
+            Dim dias As List(Of String()) = File.ReadAllLines(csv).Select(Function(l) l.Split(";"c)).Where(Function(c) c.Length = 11 AndAlso c(6) = "06:45").ToList
+            Assert.Equal(TachoFiles.Days, dias.Count)
+            For Each c As String() In dias
+                Assert.Equal(TimeSpan.Parse(c(6)) + TimeSpan.Parse(c(8)) + TimeSpan.Parse(c(9)), TimeSpan.Parse(c(10)))
+            Next
+            preview.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub KilometreReportsPreviewTheIntegratedUses()
         ' The card's three days in the one vehicle, 300 km each.
         Dim desde As Date = TachoFiles.Day(0), hasta As Date = TachoFiles.Day(TachoFiles.Days)
