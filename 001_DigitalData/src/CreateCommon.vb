@@ -86,17 +86,17 @@ Public Class CreateCommon
         If userInfo.WorksDB.DoQuery(q) = False Then Return oDisc
         If q.ResultsRows.Count = 0 Then Return oDisc
 
-        Dim egixo As Date
+        Dim diskDate As Date
         ' With a date search the requested date is the base for every row. With an Id search
         ' the first row's DateDisk is used, since there is no requested date.
         If idDisk = -1 Then
-            egixo = dateDisk
+            diskDate = dateDisk
         Else
             'Aquest punt garanteix que el disc obert és l'apropat a la data indicada,
             'si el disc anterior de la targeta té els subdiscos a dia diferent, encara que
             'tingui 50 subdiscos, el que es mostra si se li indica que es vol veure el disc
             'a data X, és el que hi ha aquella data.
-            egixo = fd.GetDate(q.ResultsRows(0), "DateDisk")
+            diskDate = fd.GetDate(q.ResultsRows(0), "DateDisk")
         End If
 
         take = True
@@ -123,7 +123,7 @@ Public Class CreateCommon
             ' EndSeconds column is not used directly.
             DigitalData.ConvertSimulateEndDate(fd.GetInt32(row, "EndSeconds"), simEndSeconds, simEnd)
             idXof = fd.GetInt32(row, "IdXof")
-            subdisc = New DrawDisk.SubDisco(fd.GetInt32(row, "Id"), fd.GetCardSlotNumber(row, "CardSlotNumber"), egixo.AddSeconds(fd.GetInt32(row, "BeginSeconds")), egixo.AddSeconds(simEndSeconds), simEnd, fd.GetInt32(row, "BeginKms"), fd.GetInt32(row, "EndKms"), beginNation, endNation, fd.GetInt32(row, "IdFileC"), fd.GetInt32(row, "IdFileV"))
+            subdisc = New DrawDisk.SubDisco(fd.GetInt32(row, "Id"), fd.GetCardSlotNumber(row, "CardSlotNumber"), diskDate.AddSeconds(fd.GetInt32(row, "BeginSeconds")), diskDate.AddSeconds(simEndSeconds), simEnd, fd.GetInt32(row, "BeginKms"), fd.GetInt32(row, "EndKms"), beginNation, endNation, fd.GetInt32(row, "IdFileC"), fd.GetInt32(row, "IdFileV"))
             oDisc.Subdiscos.Add(subdisc)
         Next
         xof = String.Empty
@@ -153,7 +153,7 @@ Public Class CreateCommon
         Next
         ' When rows were read, idXof here holds the IdXof of the last row, not the argument
         ' that was passed in.
-        oDisc.SetValues(egixo, idXof, xof, xofNumber14, vehMatricula, False, cardSlot)
+        oDisc.SetValues(diskDate, idXof, xof, xofNumber14, vehMatricula, False, cardSlot)
         pLoadActivities(userInfo, oDisc)
         Return oDisc
     End Function
@@ -203,7 +203,7 @@ Public Class CreateCommon
                 Next
             End If
             ' Activity BeginSeconds are offsets from FechaDisco, which SetValues has just set
-            ' to egixo. Every subdisc therefore shares one base date, the same one pQuery used
+            ' to diskDate. Every subdisc therefore shares one base date, the same one pQuery used
             ' for the subdisc begin and end times.
             date1 = pDisco.FechaDisco.AddSeconds(fd.GetInt32(row, "BeginSeconds"))
             subd.Activities.Add(fd.GetActivitatInfo(row, "Activity"), date1, fd.GetCardSlotNumber(row, "CardSlotNumber"), fd.GetDrivingMode(row, "DrivingMode"), fd.GetBoolean(row, "IsManual"))
@@ -400,7 +400,7 @@ Public Class CreateCommon
         Dim idDisk As Integer
         Dim row As DataRow
         Dim dateTime As Date
-        Dim egixo As Date
+        Dim diskDate As Date
         Dim endSeconds As Integer
         Dim isManual As Boolean
         Dim cardSlot As FileTGD.Dictionary.eCardSlotNumber
@@ -421,18 +421,18 @@ Public Class CreateCommon
             ' only on this row and reused for the rest of the disc.
             If idDiscLast <> idDisk Then
                 idDiscLast = idDisk
-                egixo = fd.GetDate(row, "DateDisk")
+                diskDate = fd.GetDate(row, "DateDisk")
                 idVEH = fd.GetInt32(row, "IdVEH")
 
                 DigitalData.ConvertSimulateEndDate(fd.GetInt32(row, "EndSeconds"), endSeconds, simEnd)
-                dateTime = egixo.AddSeconds(endSeconds + 1)
+                dateTime = diskDate.AddSeconds(endSeconds + 1)
                 ' For example, an end of 23:59:59 gives 00:00:00, where the next day's disc
                 ' starts, and an end of 17:42:35 gives 17:42:00.
                 dateTime = dateTime.AddSeconds(-dateTime.Second)
                 timeA.Add(dateTime, FileTGD.Dictionary.eActivitatInfo.N, cardSlot, idVEH, drivingMode, DigitalTacho.Dictionary.OrigenActividad.desconegut, isManual)
             End If
 
-            dateTime = egixo.AddSeconds(fd.GetInt32(row, "BeginSeconds"))
+            dateTime = diskDate.AddSeconds(fd.GetInt32(row, "BeginSeconds"))
             activitatInfo = fd.GetActivitatInfo(row, "Activity")
             timeA.Add(dateTime, activitatInfo, cardSlot, idVEH, drivingMode, DigitalTacho.Dictionary.OrigenActividad.Dades, isManual)
         Next
