@@ -502,18 +502,18 @@ Dim minutesMFE As Integer = Rules.getInstancia.ConduccionDiariaDescansoMinimoCam
         ' This differs from DebeCrearPeriodo: unknown entries long enough for
         ' ConduccionDiariaDescansoMinimoCambioPeriodo count as pauses throughout, and there is
         ' no exception for successive pauses.
-        Dim esPausaOIgnotOPausaAmbixEstrat As Boolean = _act.IsActivityPauseOrLongUnknown(minutesMFE)
+        Dim esPausaODesconocidoLargo As Boolean = _act.IsActivityPauseOrLongUnknown(minutesMFE)
 
         If m_periodos.Count = 0 Then
             ' El primer periodo solo lo pueden iniciar actividades que no sean ni pausa ni desconocido
-            If esPausaOIgnotOPausaAmbixEstrat = True Then Return False
+            If esPausaODesconocidoLargo = True Then Return False
             Return True
         End If
 
 numHoras = 0
         Dim ultimoPeriodo As Periodo = m_periodos(m_periodos.Count - 1)
 
-        If ultimoPeriodo.DrivingMode = DigitalTacho.FileTGD.Dictionary.eDrivingMode.Solo AndAlso esPausaOIgnotOPausaAmbixEstrat = False AndAlso _act.DrivingMode = DigitalTacho.FileTGD.Dictionary.eDrivingMode.Solo Then
+        If ultimoPeriodo.DrivingMode = DigitalTacho.FileTGD.Dictionary.eDrivingMode.Solo AndAlso esPausaODesconocidoLargo = False AndAlso _act.DrivingMode = DigitalTacho.FileTGD.Dictionary.eDrivingMode.Solo Then
 
 
             ' No se crea nuevo periodo si la actividad es pausa y anterior a esta existe actividad conducción
@@ -598,7 +598,7 @@ Next
 
         If horaMinima OrElse condMinimaMFE Then
             Dim dateEnd As DateTime = ultimoPeriodo.Inicio.AddHours(numHoras)
-If esPausaOIgnotOPausaAmbixEstrat = True Then 'Android: Només seria una pausa de creiem que és de descans
+If esPausaODesconocidoLargo = True Then 'Android: Només seria una pausa de creiem que és de descans
 	Return False
 End If
             If _act.DateStart >= dateEnd Then Return True
