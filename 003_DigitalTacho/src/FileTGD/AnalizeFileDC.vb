@@ -1637,7 +1637,7 @@ Public Class AnalizeFileDC
             If disco.Subdiscos(isubdisc).BeginKms = -1 OrElse disco.Subdiscos(isubdisc).EndKms = -1 Then
                 For i As Integer = 0 To ficheroConductor.VehiclesUsed.Items.Count - 1
                     Dim FirtsOk As Boolean = False
-                    Dim LasstiscoOk As Boolean = False
+                    Dim LastOk As Boolean = False
                     ' wf_GetDiffMinutes is absolute, so both branches give the same result. A
                     ' vehicle record whose begin and end each lie within a minute of the
                     ' subdisco's fills its unknown km.
@@ -1647,11 +1647,11 @@ Public Class AnalizeFileDC
                         FirtsOk = wf_GetDiffMinutes(disco.Subdiscos(isubdisc).BeginDate, ficheroConductor.VehiclesUsed.Items(i).BeginTime) < 1
                     End If
                     If ficheroConductor.VehiclesUsed.Items(i).EndTime > disco.Subdiscos(isubdisc).EndDate Then
-                        LasstiscoOk = wf_GetDiffMinutes(ficheroConductor.VehiclesUsed.Items(i).EndTime, disco.Subdiscos(isubdisc).EndDate) < 1
+                        LastOk = wf_GetDiffMinutes(ficheroConductor.VehiclesUsed.Items(i).EndTime, disco.Subdiscos(isubdisc).EndDate) < 1
                     Else
-                        LasstiscoOk = wf_GetDiffMinutes(disco.Subdiscos(isubdisc).EndDate, ficheroConductor.VehiclesUsed.Items(i).EndTime) < 1
+                        LastOk = wf_GetDiffMinutes(disco.Subdiscos(isubdisc).EndDate, ficheroConductor.VehiclesUsed.Items(i).EndTime) < 1
                     End If
-                    If FirtsOk AndAlso LasstiscoOk Then
+                    If FirtsOk AndAlso LastOk Then
                         If disco.Subdiscos(isubdisc).BeginKms = -1 Then
                             disco.Subdiscos(isubdisc).f_BeginKms = ficheroConductor.VehiclesUsed.Items(i).BeginKm
                         End If
@@ -1681,20 +1681,20 @@ Public Class AnalizeFileDC
             Dim posLugar As Integer
             For i As Integer = 0 To oVehiculos.Items.Count - 1
                 Dim FirtsOk As Boolean = False
-                Dim LasstiscoOk As Boolean = False
+                Dim LastOk As Boolean = False
                 If oVehiculos.Items(i).BeginTime > disco.BeginDate Then
                     FirtsOk = wf_GetDiffMinutes(oVehiculos.Items(i).BeginTime, disco.BeginDate) < 1
                 Else
                     FirtsOk = wf_GetDiffMinutes(disco.BeginDate, oVehiculos.Items(i).BeginTime) < 1
                 End If
                 If oVehiculos.Items(i).EndTime > disco.EndDate Then
-                    LasstiscoOk = wf_GetDiffMinutes(oVehiculos.Items(i).EndTime, disco.EndDate) < 1
+                    LastOk = wf_GetDiffMinutes(oVehiculos.Items(i).EndTime, disco.EndDate) < 1
                 Else
-                    LasstiscoOk = wf_GetDiffMinutes(disco.EndDate, oVehiculos.Items(i).EndTime) < 1
+                    LastOk = wf_GetDiffMinutes(disco.EndDate, oVehiculos.Items(i).EndTime) < 1
                 End If
 
                 If FirtsOk Then
-                    If LasstiscoOk Then
+                    If LastOk Then
                         If disco.Subdiscos.Count > 2 Then
                             kmsFinal = oVehiculos.Items(i).EndKm
                             posLugar = -1
