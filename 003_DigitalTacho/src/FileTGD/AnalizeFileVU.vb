@@ -360,12 +360,12 @@ Namespace FileTGD
         End Sub
 
         Private Shared Function wf_GetIndexCardIW(ByVal oRet As AnalizeFileVU, ByVal oCardIW As Analize_CardIWRecord) As Integer
-            Dim lenka As Analize_CardIWRecord
+            Dim oListed As Analize_CardIWRecord
             For x As Integer = 0 To oRet.m_CardIW.Count - 1
-                lenka = oRet.m_CardIW.Item(x)
-                If (oCardIW.BeginDate = lenka.BeginDate) Then
-                    If oCardIW.m_CardSlotNumber = lenka.m_CardSlotNumber Then
-                        If oCardIW.m_FullCardNumber.IsSameValues(lenka.FullCardNumber) Then
+                oListed = oRet.m_CardIW.Item(x)
+                If (oCardIW.BeginDate = oListed.BeginDate) Then
+                    If oCardIW.m_CardSlotNumber = oListed.m_CardSlotNumber Then
+                        If oCardIW.m_FullCardNumber.IsSameValues(oListed.FullCardNumber) Then
                             Return x
                         End If
                     End If
