@@ -784,7 +784,7 @@ Namespace FileTGD.VU
             ' loop waiting until a real answer arrives or m_ReadContinue goes False. If no
             ' complete frame arrived, an empty array is returned.
             Do While _Secuencia < 3 AndAlso _Finished = False AndAlso m_ReadContinue
-                Dim _NumeroAguenerTemporal As Integer = 0
+                Dim _BytesRecibidosCuerpo As Integer = 0
                 Dim _longitudPaqueteRecibido As Integer = 0
                 _BytesRecibidosCopy = 0
                 _BytesRecibidos = 0
@@ -828,11 +828,11 @@ Namespace FileTGD.VU
                         ' The wait scales with the announced size at 20 per byte, so 256 bytes
                         ' gives 5120.
                         m_SerialPort.IntervalNextResponse = _longitudPaqueteRecibido * 20
-                        _NumeroAguenerTemporal = m_SerialPort.Receive(_Result, 4, _longitudPaqueteRecibido)
+                        _BytesRecibidosCuerpo = m_SerialPort.Receive(_Result, 4, _longitudPaqueteRecibido)
 
                         If (LogFile.IsLogEnabled) Then
                             If _BytesRecibidos >= 0 Then
-                                pLogFile("Receive: (offset=4 size=" & CStr(_NumeroAguenerTemporal) & ")")
+                                pLogFile("Receive: (offset=4 size=" & CStr(_BytesRecibidosCuerpo) & ")")
                             Else
                                 pLogError("Receive: " & m_SerialPort.LastError)
                             End If
@@ -840,7 +840,7 @@ Namespace FileTGD.VU
 
                         ' Only a body of exactly the announced size completes the frame. A short
                         ' read leaves the loop free to resend while sends remain.
-                        If _longitudPaqueteRecibido = _NumeroAguenerTemporal Then
+                        If _longitudPaqueteRecibido = _BytesRecibidosCuerpo Then
                             _Finished = True
                         End If
                     End If
@@ -855,9 +855,9 @@ Namespace FileTGD.VU
 
                     '----- Verificar el checksum
                     If Not _Finished Then
-                        If (_BytesRecibidos > 0 OrElse _NumeroAguenerTemporal > 0) Then
-                            If _BytesRecibidos + _NumeroAguenerTemporal = _BytesRecibidosCopy Then
-                                If Paquete.GetCheckSum(_Result, _BytesRecibidosCopy, True) = _Result(_BytesRecibidos + _NumeroAguenerTemporal - 1) Then
+                        If (_BytesRecibidos > 0 OrElse _BytesRecibidosCuerpo > 0) Then
+                            If _BytesRecibidos + _BytesRecibidosCuerpo = _BytesRecibidosCopy Then
+                                If Paquete.GetCheckSum(_Result, _BytesRecibidosCopy, True) = _Result(_BytesRecibidos + _BytesRecibidosCuerpo - 1) Then
                                     If _SendNew Then
                                         ' After a pending reply with a valid checksum, the header
                                         ' wait for the next read grows to 5080 (5000 + 80).
@@ -1039,8 +1039,8 @@ Namespace FileTGD.VU
                     Return VerifyRet.GetErrorServer(datosRecibidosRespuesta(6))
                 End If
 
-                Dim _PacketTypeExient As PaqueteEnum = Paquete.PaqueteCualSeraRespuesta(_PacketSended)
-                If _PacketTypeExient <> tipoMensaje Then
+                Dim _PacketTypeExpected As PaqueteEnum = Paquete.PaqueteCualSeraRespuesta(_PacketSended)
+                If _PacketTypeExpected <> tipoMensaje Then
                     Return VerifyRet.GetError("RESPONSE_NO_ESPARATE")
                 End If
 
