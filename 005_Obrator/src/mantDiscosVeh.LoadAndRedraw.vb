@@ -396,15 +396,15 @@ Partial Public Class mantDiscosVeh
     End Function
     Private Function GetDrawnDisk(ByVal width As Integer, ByVal height As Integer, ByVal pIdDisk As Integer, ByVal dDate As Date, ByVal nIdXOF As Integer, ByVal graphicColor As Color) As Image
         Dim Grafico As Graphics
-        Dim BMasica As Bitmap
+        Dim bmpDisco As Bitmap
 
         ' The drawn disk is square, sized to the smaller side. Both sides must be positive,
         ' because a Bitmap cannot have a zero size.
         Dim g As Integer = CType(IIf(width < height, width, height), Integer)
 
-        BMasica = New Bitmap(g, g, Imaging.PixelFormat.Format24bppRgb)
+        bmpDisco = New Bitmap(g, g, Imaging.PixelFormat.Format24bppRgb)
 
-        Grafico = Graphics.FromImage(BMasica)
+        Grafico = Graphics.FromImage(bmpDisco)
 
         Dim DibDisco As New DigitalTacho.DrawDisk.DrawObject(eLanguage.Spanish, Grafico)
 
@@ -434,14 +434,14 @@ Partial Public Class mantDiscosVeh
         Catch ex As Exception
 
             ' es fa que piri quan no puede dibujar el disco.
-            BMasica.Dispose()
+            bmpDisco.Dispose()
             GetDrawnDisk = Nothing
             Exit Function
         Finally
             Grafico.Dispose()
         End Try
 
-        Return BMasica
+        Return bmpDisco
     End Function
 
     Private Sub DrawGraphic(ByVal acts As sumActivities)
