@@ -375,14 +375,14 @@ Public Class frmActivitatsMensuals
         Dim hores(1) As Double
         hores(0) = 0
         hores(1) = 0
-        If CDate(previous.DateHour.Date) = CDate(actual.DateHour.Date) Then
+        If previous.DateHour.Date = actual.DateHour.Date Then
             hores(0) = previous.DateHour.Hour + previous.DateHour.Minute / 60
             hores(1) = actual.DateHour.Hour + actual.DateHour.Minute / 60
 
             DisplayPoint(previous, hores)
 
 
-        ElseIf CDate(actual.DateHour.Date) = CDate(previous.DateHour.Date.AddDays(1)) Then
+        ElseIf actual.DateHour.Date = previous.DateHour.Date.AddDays(1) Then
             'Aqui pot haver canvi de dia. Com que només pintem un dia a la vegada, li hem de donar falsa informació, perque s'ha de pintar amb l'horari correcte.
             hores(0) = previous.DateHour.Hour + previous.DateHour.Minute / 60
             hores(1) = 24

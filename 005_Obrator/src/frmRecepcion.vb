@@ -80,10 +80,10 @@ Public Class frmRecepcion
             Me.layoutAvis.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
         End If
 
-        Me.Panel2.BackColor = Color.FromArgb(CType(CType(251, Byte), Integer), CType(CType(179, Byte), Integer), CType(CType(198, Byte), Integer))
+        Me.Panel2.BackColor = Color.FromArgb(251, 179, 198)
         ' The link gets the same background as Panel2 so it does not stand out from the warning
         ' panel.
-        linkParametres.Appearance.BackColor = Color.FromArgb(CType(CType(251, Byte), Integer), CType(CType(179, Byte), Integer), CType(CType(198, Byte), Integer))
+        linkParametres.Appearance.BackColor = Color.FromArgb(251, 179, 198)
 
     End Sub
 
@@ -271,7 +271,7 @@ Public Class frmRecepcion
                         e.Appearance.BackColor = Color.LightYellow
                         e.Appearance.ForeColor = Color.Black
                     Case ProcessResult.Success
-                        e.Appearance.BackColor = Color.FromArgb(CInt(50), Color.Green)
+                        e.Appearance.BackColor = Color.FromArgb(50, Color.Green)
                         e.Appearance.ForeColor = Color.Black
                     Case Else
                         ' Descargado?
@@ -287,7 +287,7 @@ Public Class frmRecepcion
                 If (_isDescarregadoOK.HasValue) Then
                     ' Pendiente de integrar en el sistema
                     If (_isDescarregadoOK) Then
-                        e.Appearance.BackColor = Color.FromArgb(CInt(50), Color.Green)
+                        e.Appearance.BackColor = Color.FromArgb(50, Color.Green)
                         e.Appearance.ForeColor = Color.Black
                     Else
                         e.Appearance.BackColor = Color.LightYellow

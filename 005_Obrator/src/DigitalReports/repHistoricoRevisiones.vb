@@ -15,8 +15,8 @@ Namespace DigitalReports
         Private Sub Detail_BeforePrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles Detail.BeforePrint
             Dim revision As Object = GetCurrentRow()
             If revision Is Nothing Then Exit Sub
-            Me.lblVehiculo.Text = If(revision.Vehiculo Is Nothing, String.Empty, CStr(revision.Vehiculo.Matricula))
-            Me.lblTipoRevision.Text = If(revision.TipoRevision Is Nothing, String.Empty, CStr(revision.TipoRevision.Nombre))
+            Me.lblVehiculo.Text = If(revision.Vehiculo Is Nothing, String.Empty, revision.Vehiculo.Matricula)
+            Me.lblTipoRevision.Text = If(revision.TipoRevision Is Nothing, String.Empty, revision.TipoRevision.Nombre)
         End Sub
 
     End Class

@@ -20,11 +20,11 @@ Namespace DigitalReports
                 Me.lblModelo.Text = String.Empty
                 Me.lblKmActual.Text = String.Empty
             Else
-                Me.lblVehiculo.Text = CStr(revision.Vehiculo.Matricula)
+                Me.lblVehiculo.Text = revision.Vehiculo.Matricula
                 Me.lblModelo.Text = If(revision.Vehiculo.ModeloVehiculo Is Nothing, String.Empty, revision.Vehiculo.ModeloVehiculo.ToString)
                 Me.lblKmActual.Text = CStr(revision.Vehiculo.LastKm)
             End If
-            Me.lblTipoRevision.Text = If(revision.TipoRevision Is Nothing, String.Empty, CStr(revision.TipoRevision.Nombre))
+            Me.lblTipoRevision.Text = If(revision.TipoRevision Is Nothing, String.Empty, revision.TipoRevision.Nombre)
             Me.lblFechaProximaRevision.Text = If(revision.FechaProximaRevision = Date.MinValue, String.Empty, Format(revision.FechaProximaRevision, "dd/MM/yyyy"))
             Me.lblFechaPreaviso.Text = If(revision.FechaPreaviso = Date.MinValue, String.Empty, Format(revision.FechaPreaviso, "dd/MM/yyyy"))
             Me.lblKmsProximaRevision.Text = If(revision.KmsProximaRevision = 0, String.Empty, CStr(revision.KmsProximaRevision))
