@@ -36,7 +36,7 @@ Public Class DrawObject
             ' and timeline code work from the default Date. m_Date59 is the next midnight, 86400 s
             ' after m_Date00.
             m_Date00 = Value.FechaDisco.Date
-            m_Date59 = m_Date00.AddSeconds(86400)
+            m_Date59 = m_Date00.AddSeconds(fTotalSeconds)
         End Set
     End Property
 
@@ -481,7 +481,7 @@ Public Class DrawObject
         ' cy + r·sin(a), which is the clockwise-from-+x convention DrawArc uses. Points and arcs
         ' for the same time therefore line up. With rotation -90, 00:00 gives 180°, which is the
         ' top, and 12:00 gives 360°, which is the bottom.
-        nAngle = m_RotationAngle + CInt(360 * nSeconds / 86400) + 270
+        nAngle = m_RotationAngle + CInt(360 * nSeconds / fTotalSeconds) + 270
 
         ' Arc insets and point insets differ: wf_DrawCurveSec shrinks the diameter by nSubsSize,
         ' so the radius drops by nSubsSize/2, while here the radius drops by the full nSubsSize.
@@ -814,8 +814,8 @@ Public Class DrawObject
         ' Example: 06:00 is 21600 s, giving 90°, and with rotation -90 the start is 0°, the +x
         ' axis. A 2-hour span is 7200 s, giving 30°. CInt rounds, so spans of 120 s or less give
         ' 0° and are skipped by wf_DrawCurve.
-        pAngleStart = m_RotationAngle + CInt(360 * nSegundos1 / 86400)
-        pAngleLen = CInt(360 * (nSegundos2 - nSegundos1) / 86400)
+        pAngleStart = m_RotationAngle + CInt(360 * nSegundos1 / fTotalSeconds)
+        pAngleLen = CInt(360 * (nSegundos2 - nSegundos1) / fTotalSeconds)
     End Sub
 
 #End Region

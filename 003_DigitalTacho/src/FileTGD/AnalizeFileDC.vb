@@ -267,7 +267,7 @@ Public Class AnalizeFileDC
         If colDiscos.Count > 0 Then
             ' An end odometer below 0 or above 16,000,000 marks the last disc as unreadable. This
             ' can empty the collection, and the method still returns True.
-            If colDiscos(colDiscos.Count - 1).EndKms < 0 OrElse colDiscos(colDiscos.Count - 1).EndKms > 16000000 Then
+            If colDiscos(colDiscos.Count - 1).EndKms < 0 OrElse colDiscos(colDiscos.Count - 1).EndKms > Constants.MAXIM_KMS Then
                 colDiscos.RemoveLast()
             End If
         End If
@@ -1300,7 +1300,7 @@ Public Class AnalizeFileDC
     ''' </summary>
     Private Shared Sub wf_CorregirKmsPlaces(ficheroConductor As FileCard)
         For i As Integer = 1 To ficheroConductor.Places.Items.Count - 1
-            If ficheroConductor.Places.Items(i).Kms > 16000000 Then
+            If ficheroConductor.Places.Items(i).Kms > Constants.MAXIM_KMS Then
                 If ficheroConductor.Places.Items(i).IsCardInsertion Then
                     ficheroConductor.Places.Items(i).Kms = ficheroConductor.Places.Items(i - 1).Kms
                     ficheroConductor.Places.Items(i).TypeDailyWorkPeriod = Dictionary.eTypeDailyWorkPeriod.AssumedbyObratorBegin

@@ -51,7 +51,7 @@ Namespace FileTGD
 
             retorn._beginDateOfFirstDisk = _Data
 
-            retorn.MinutesPause = 1440
+            retorn.MinutesPause = Constants.MINUTES_DAY
 
             Return retorn
 

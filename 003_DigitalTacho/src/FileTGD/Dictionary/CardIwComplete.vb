@@ -386,7 +386,7 @@ Public Class CardIwComplete
         Get
             ' A reading at or above 16000000 at either end yields 0. Otherwise the result is the
             ' plain difference, which can be negative.
-            If VehicleKmsValueAtInsertion >= 16000000 OrElse VehicleKmsWithdrawal >= 16000000 Then Return 0
+            If VehicleKmsValueAtInsertion >= Constants.MAXIM_KMS OrElse VehicleKmsWithdrawal >= Constants.MAXIM_KMS Then Return 0
             Return VehicleKmsWithdrawal - VehicleKmsValueAtInsertion
         End Get
     End Property
