@@ -450,7 +450,7 @@ Public Class Disk
     Private Function pGetVisualTemps(ByVal _Minutes As Integer) As String
         ' A full day of 1440 minutes is returned as "24:00" directly and does not go through
         ' Util.GethhmmFromMinutes.
-        If _Minutes = 1440 Then
+        If _Minutes = DAY_IN_MINUTES Then
             Return "24:00"
         Else
             Return Util.GethhmmFromMinutes(_Minutes)
