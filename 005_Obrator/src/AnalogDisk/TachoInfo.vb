@@ -129,7 +129,7 @@ Public Class TachoInfo
                 ' Undo the column shift applied when projecting. Each 1440 columns is 360 degrees,
                 ' so pxAdd 400 adds 100 degrees and 800 adds 200. An exact 360 is kept, because
                 ' only values above 360 wrap.
-                m_Angle00h = nAngle + (_PxAdd * 360) / 1440
+                m_Angle00h = nAngle + (_PxAdd * 360) / TOTAL_DAY
                 If (m_Angle00h > 360) Then
                     m_Angle00h -= 360
                 End If
