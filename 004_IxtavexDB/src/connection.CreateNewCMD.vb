@@ -156,23 +156,23 @@ Partial Public Class Connection
         oCommand.Transaction = oTrans
 
         Try
-        ' The cast requires a command made by CreateNewCommand for the same provider family.
-        Select Case m_ConnectionSystem
+            ' The cast requires a command made by CreateNewCommand for the same provider family.
+            Select Case m_ConnectionSystem
 
-            Case eConnectionSystem.SQL
-                Dim oDataAdapter As New SqlDataAdapter(CType(oCommand, SqlCommand))
-                oDataAdapter.Fill(oData)
-            Case eConnectionSystem.MySQL
-                Dim oDataAdapter As New MySql.Data.MySqlClient.MySqlDataAdapter(CType(oCommand, MySql.Data.MySqlClient.MySqlCommand))
-                oDataAdapter.Fill(oData)
-            Case eConnectionSystem.OleDB
-                Dim oDataAdapter As New OleDbDataAdapter(CType(oCommand, OleDbCommand))
-                oDataAdapter.Fill(oData)
-            Case eConnectionSystem.ODBC
-                Dim oDataAdapter As New Odbc.OdbcDataAdapter(CType(oCommand, Odbc.OdbcCommand))
-                oDataAdapter.Fill(oData)
+                Case eConnectionSystem.SQL
+                    Dim oDataAdapter As New SqlDataAdapter(CType(oCommand, SqlCommand))
+                    oDataAdapter.Fill(oData)
+                Case eConnectionSystem.MySQL
+                    Dim oDataAdapter As New MySql.Data.MySqlClient.MySqlDataAdapter(CType(oCommand, MySql.Data.MySqlClient.MySqlCommand))
+                    oDataAdapter.Fill(oData)
+                Case eConnectionSystem.OleDB
+                    Dim oDataAdapter As New OleDbDataAdapter(CType(oCommand, OleDbCommand))
+                    oDataAdapter.Fill(oData)
+                Case eConnectionSystem.ODBC
+                    Dim oDataAdapter As New Odbc.OdbcDataAdapter(CType(oCommand, Odbc.OdbcCommand))
+                    oDataAdapter.Fill(oData)
 
-        End Select
+            End Select
         Catch ex As Exception When m_TransDB Is Nothing
             oTrans.Rollback()
             oTrans.Dispose()

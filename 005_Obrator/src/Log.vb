@@ -45,19 +45,19 @@ Public Class Log
         _data &= " " & _value
 
         SyncLock m_lock
-        While (m_estat = estat.escrivint)
-            System.Threading.Thread.Sleep(2)
-        End While
-        m_estat = estat.escrivint
-        _PathFitxer = pGetRutaINomFitxer()
-        Try
-            Using _writer As New System.IO.StreamWriter(_PathFitxer, True)
-                With _writer
-                    .WriteLine(_data)
-                    .Close()
-                End With
-                m_TeContingut = True
-            End Using
+            While (m_estat = estat.escrivint)
+                System.Threading.Thread.Sleep(2)
+            End While
+            m_estat = estat.escrivint
+            _PathFitxer = pGetRutaINomFitxer()
+            Try
+                Using _writer As New System.IO.StreamWriter(_PathFitxer, True)
+                    With _writer
+                        .WriteLine(_data)
+                        .Close()
+                    End With
+                    m_TeContingut = True
+                End Using
         Catch ex As Exception
         End Try
         m_estat = estat.esperantPerEscriure

@@ -38,35 +38,35 @@ Public Class Util
 
             autoIntegrar.Parar()
             Try
-            statusInfo.Clear()
-            tp = getFormType(form.GetType().ToString)
-            If tp Is Nothing Then
-                statusInfo.doRefresh(statusInfo.typeMessage.Critical, My.Resources.IniciLocal.FormGoError & " " & form.GetType().ToString())
-                Exit Sub
-            Else
-                ' Get the constructor of the dynamically loaded object and invoke it.
-                Dim types(-1) As Type
-                ci = tp.GetConstructor(types)
-                obj = ci.Invoke(Nothing)
-                If obj Is Nothing Then
+                statusInfo.Clear()
+                tp = getFormType(form.GetType().ToString)
+                If tp Is Nothing Then
                     statusInfo.doRefresh(statusInfo.typeMessage.Critical, My.Resources.IniciLocal.FormGoError & " " & form.GetType().ToString())
                     Exit Sub
                 Else
-                    Try
-                        Dim frm As XtraForm = CType(obj, XtraForm)
-                        frm.ShowDialog()
-                        frm.Dispose()
-                    Catch ex As Exception
-                        statusInfo.doRefresh(statusInfo.typeMessage.Critical, My.Resources.IniciLocal.FormDoError & " " & form.GetType().ToString() & " (" & ex.Message & ")")
-                        Dim fEmail As New SupportEmailNotification(My.Settings.Incidencia_To, My.Settings.Incidencia_From, WebComm.getCustomerName(My.Settings.HardwareId), WebComm.getHardwareName(My.Settings.HardwareId), My.Settings.HardwareId, Application.ProductVersion, ex.Message & " <br><br> " & ex.StackTrace, "Program Error")
-                        Dim fEmailErrorAplicacion As New frmMailErrorAplicacion(fEmail.msg.BodyHTML)
-                        Dim result As MsgBoxResult = CType(fEmailErrorAplicacion.ShowDialog(), MsgBoxResult)
-                        If result = MsgBoxResult.Ok Then
-                            fEmail.Send(My.Settings.Incidencia_SMTP, My.Settings.Incidencia_Port, My.Settings.Incidencia_EnableSSL, My.Resources.ObratorLocal.MensajeExcepcion, My.Resources.ObratorLocal.MensajeExcepcionIncorrecto)
-                        End If
-                    End Try
+                    ' Get the constructor of the dynamically loaded object and invoke it.
+                    Dim types(-1) As Type
+                    ci = tp.GetConstructor(types)
+                    obj = ci.Invoke(Nothing)
+                    If obj Is Nothing Then
+                        statusInfo.doRefresh(statusInfo.typeMessage.Critical, My.Resources.IniciLocal.FormGoError & " " & form.GetType().ToString())
+                        Exit Sub
+                    Else
+                        Try
+                            Dim frm As XtraForm = CType(obj, XtraForm)
+                            frm.ShowDialog()
+                            frm.Dispose()
+                        Catch ex As Exception
+                            statusInfo.doRefresh(statusInfo.typeMessage.Critical, My.Resources.IniciLocal.FormDoError & " " & form.GetType().ToString() & " (" & ex.Message & ")")
+                            Dim fEmail As New SupportEmailNotification(My.Settings.Incidencia_To, My.Settings.Incidencia_From, WebComm.getCustomerName(My.Settings.HardwareId), WebComm.getHardwareName(My.Settings.HardwareId), My.Settings.HardwareId, Application.ProductVersion, ex.Message & " <br><br> " & ex.StackTrace, "Program Error")
+                            Dim fEmailErrorAplicacion As New frmMailErrorAplicacion(fEmail.msg.BodyHTML)
+                            Dim result As MsgBoxResult = CType(fEmailErrorAplicacion.ShowDialog(), MsgBoxResult)
+                            If result = MsgBoxResult.Ok Then
+                                fEmail.Send(My.Settings.Incidencia_SMTP, My.Settings.Incidencia_Port, My.Settings.Incidencia_EnableSSL, My.Resources.ObratorLocal.MensajeExcepcion, My.Resources.ObratorLocal.MensajeExcepcionIncorrecto)
+                            End If
+                        End Try
+                    End If
                 End If
-            End If
             Finally
                 autoIntegrar.Iniciar()
             End Try

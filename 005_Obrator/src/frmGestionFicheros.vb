@@ -598,74 +598,74 @@ Public Class frmGestionFicheros
     Private Sub sbtt_Exportar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sbtt_Exportar.Click
 
         Using frm As New frmEscollirPathExportacio
-        Dim strSavePath As String = ""
-        Dim origPaths As New List(Of String)
-        Dim res As DialogResult = frm.ShowDialog()
+            Dim strSavePath As String = ""
+            Dim origPaths As New List(Of String)
+            Dim res As DialogResult = frm.ShowDialog()
 
 
-        If res = Windows.Forms.DialogResult.OK Then
+            If res = Windows.Forms.DialogResult.OK Then
 
-            strSavePath = frm.DestinationPath
+                strSavePath = frm.DestinationPath
 
-            ' An empty destination ends here, before the wait cursor is set.
-            If String.IsNullOrEmpty(strSavePath) Then Exit Sub
+                ' An empty destination ends here, before the wait cursor is set.
+                If String.IsNullOrEmpty(strSavePath) Then Exit Sub
 
-            'Cursot d'espera
-            Me.Cursor = Cursors.WaitCursor
+                'Cursot d'espera
+                Me.Cursor = Cursors.WaitCursor
 
-            Dim IntegDesing As ArrayList = New ArrayList
+                Dim IntegDesing As ArrayList = New ArrayList
 
-            Dim numFiles As Integer = Me.GridView1.RowCount
+                Dim numFiles As Integer = Me.GridView1.RowCount
 
-            Me.progBar_IntegracioDesintegracio.Properties.Maximum = numFiles
-            Me.progBar_IntegracioDesintegracio.Properties.Minimum = 0
-            Me.progBar_IntegracioDesintegracio.EditValue = 0
+                Me.progBar_IntegracioDesintegracio.Properties.Maximum = numFiles
+                Me.progBar_IntegracioDesintegracio.Properties.Minimum = 0
+                Me.progBar_IntegracioDesintegracio.EditValue = 0
 
-            Dim df As DigitalData.Reports.DTFile
-            For i As Integer = 0 To numFiles - 1
+                Dim df As DigitalData.Reports.DTFile
+                For i As Integer = 0 To numFiles - 1
 
-                ' One checked row whose file is not stored aborts the whole export before anything
-                ' is written, leaving the progress bar part-way.
-                If selection.IsRowSelected(i) Then
+                    ' One checked row whose file is not stored aborts the whole export before anything
+                    ' is written, leaving the progress bar part-way.
+                    If selection.IsRowSelected(i) Then
 
-                    df = CType(Me.GridView1.GetRow(i), DigitalData.Reports.DTFile)
+                        df = CType(Me.GridView1.GetRow(i), DigitalData.Reports.DTFile)
 
-                    If DigitalData.Dominio.File.IsStored(df) Then
-                        origPaths.Add(DigitalData.Dominio.File.GetPathFileName(df))
-                    Else
-                        MessageBox.Show(My.Resources.MasterFitxerLocal.msgExportFileNotFound, My.Resources.ObratorLocal.msgError, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        Me.Cursor = Cursors.Arrow
-                        Exit Sub
+                        If DigitalData.Dominio.File.IsStored(df) Then
+                            origPaths.Add(DigitalData.Dominio.File.GetPathFileName(df))
+                        Else
+                            MessageBox.Show(My.Resources.MasterFitxerLocal.msgExportFileNotFound, My.Resources.ObratorLocal.msgError, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            Me.Cursor = Cursors.Arrow
+                            Exit Sub
+                        End If
+
                     End If
 
-                End If
+                    Me.progBar_IntegracioDesintegracio.EditValue = i + 1
+                    ' Lets the progress bar repaint while the loop runs on the UI thread.
+                    System.Windows.Forms.Application.DoEvents()
 
-                Me.progBar_IntegracioDesintegracio.EditValue = i + 1
-                ' Lets the progress bar repaint while the loop runs on the UI thread.
-                System.Windows.Forms.Application.DoEvents()
+                Next
 
-            Next
+                Try
 
-            Try
+                    ' All collected paths are exported in one call; a failure is reported with the
+                    ' exception text and nothing is counted.
+                    DigitalData.Dominio.File.Export(strSavePath, origPaths.ToArray, My.Settings.Option_ComprimirAlExportar)
 
-                ' All collected paths are exported in one call; a failure is reported with the
-                ' exception text and nothing is counted.
-                DigitalData.Dominio.File.Export(strSavePath, origPaths.ToArray, My.Settings.Option_ComprimirAlExportar)
+                    'Torna a pintar el perfil del cursor
+                    Me.Cursor = Cursors.Arrow
 
-                'Torna a pintar el perfil del cursor
-                Me.Cursor = Cursors.Arrow
-
-                MessageBox.Show(My.Resources.MasterFitxerLocal.msgExportOK, My.Resources.MasterFitxerLocal.msgOK, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    MessageBox.Show(My.Resources.MasterFitxerLocal.msgExportOK, My.Resources.MasterFitxerLocal.msgOK, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
 
-            Catch ex As Exception
+                Catch ex As Exception
 
-                'Torna a pintar el perfil del cursor
-                Me.Cursor = Cursors.Arrow
+                    'Torna a pintar el perfil del cursor
+                    Me.Cursor = Cursors.Arrow
 
-                MessageBox.Show(My.Resources.MasterFitxerLocal.msgExportError & " " & ex.Message, My.Resources.ObratorLocal.msgError, MessageBoxButtons.OK, MessageBoxIcon.Error)
-            End Try
-        End If
+                    MessageBox.Show(My.Resources.MasterFitxerLocal.msgExportError & " " & ex.Message, My.Resources.ObratorLocal.msgError, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                End Try
+            End If
         End Using
     End Sub
 

@@ -105,22 +105,22 @@ Partial Public Class mantDiscosAnalogicos
             Dim wh As Integer = Math.Min(imgDisc.Width, imgDisc.Height)
             Dim Bitmap1 As New Bitmap(wh, wh, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
             Using tempGraphic As Graphics = Graphics.FromImage(Bitmap1)
-            Dim oDrawObject As New DigitalTacho.DrawDisk.DrawObject(Ixtavex.Common.Idioma.eLanguage.ES_ES, tempGraphic)
-            ' Start and end times are the disc date plus offsets in seconds taken from the
-            ' activity list.
-            Dim Disco As DigitalTacho.DrawDisk.Disco = DigitalData.CreateCommon.LoadDrawDisk(App.GetInstance.User, iXofer.EditValue, iVehiculo.EditValue, CDate(iFechaDisco.EditValue).AddSeconds(getSegundosIniciales(ds)), CDate(iFechaDisco.EditValue).AddSeconds(getSegundosUltimaActividad(ds)), iKmsIniciales.EditValue, iKmsFinales.EditValue, iPaisInicial.EditValue, iRegionInicial.EditValue, iPaisFinal.EditValue, iRegionFinal.EditValue, DigitalTacho.FileTGD.Dictionary.eCardSlotNumber.Desconocido, getActividades(ds, CDate(iFechaDisco.EditValue)))
-            oDrawObject.ColorBackground = Me.BackColor
-            oDrawObject.ColorBackgroundCercleInt = Me.BackColor
-            oDrawObject.ViewDetailedHours = False
-            oDrawObject.ViewSumatoryHours = False
-            oDrawObject.Disco = Disco
-            oDrawObject.ColorActivityDriver = My.Settings.Color_Drive
-            oDrawObject.ColorActivityDispone = My.Settings.Color_Available
-            oDrawObject.ColorActivityPause = My.Settings.Color_Pause
-            oDrawObject.ColorActivityWork = My.Settings.Color_Work
-            oDrawObject.ColorActivityUnknown = My.Settings.Color_Unknown
-            Try
-                oDrawObject.Draw(0, 0, wh, wh)
+                Dim oDrawObject As New DigitalTacho.DrawDisk.DrawObject(Ixtavex.Common.Idioma.eLanguage.ES_ES, tempGraphic)
+                ' Start and end times are the disc date plus offsets in seconds taken from the
+                ' activity list.
+                Dim Disco As DigitalTacho.DrawDisk.Disco = DigitalData.CreateCommon.LoadDrawDisk(App.GetInstance.User, iXofer.EditValue, iVehiculo.EditValue, CDate(iFechaDisco.EditValue).AddSeconds(getSegundosIniciales(ds)), CDate(iFechaDisco.EditValue).AddSeconds(getSegundosUltimaActividad(ds)), iKmsIniciales.EditValue, iKmsFinales.EditValue, iPaisInicial.EditValue, iRegionInicial.EditValue, iPaisFinal.EditValue, iRegionFinal.EditValue, DigitalTacho.FileTGD.Dictionary.eCardSlotNumber.Desconocido, getActividades(ds, CDate(iFechaDisco.EditValue)))
+                oDrawObject.ColorBackground = Me.BackColor
+                oDrawObject.ColorBackgroundCercleInt = Me.BackColor
+                oDrawObject.ViewDetailedHours = False
+                oDrawObject.ViewSumatoryHours = False
+                oDrawObject.Disco = Disco
+                oDrawObject.ColorActivityDriver = My.Settings.Color_Drive
+                oDrawObject.ColorActivityDispone = My.Settings.Color_Available
+                oDrawObject.ColorActivityPause = My.Settings.Color_Pause
+                oDrawObject.ColorActivityWork = My.Settings.Color_Work
+                oDrawObject.ColorActivityUnknown = My.Settings.Color_Unknown
+                Try
+                    oDrawObject.Draw(0, 0, wh, wh)
             Catch ex As Exception
                 ' If drawing fails, the previous image stays in place.
                 Return

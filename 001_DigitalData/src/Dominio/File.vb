@@ -440,36 +440,36 @@ Public Class File
         crc = New Crc32
         zipStream = New ZipOutputStream(System.IO.File.Create(PathFichero))
         Try
-        ' Level 6 is on SharpZipLib's 0 to 9 scale.
-        zipStream.SetLevel(6)
+            ' Level 6 is on SharpZipLib's 0 to 9 scale.
+            zipStream.SetLevel(6)
 
-        For Each _file In _files
+            For Each _file In _files
 
-            fs = System.IO.File.OpenRead(_file)
+                fs = System.IO.File.OpenRead(_file)
 
-            ' Each file is read whole into memory. Convert.ToInt32 throws OverflowException above
-            ' 2 GB, and an empty file gives ReDim buffer(-1), an empty array.
-            ReDim buffer(System.Convert.ToInt32(fs.Length - 1))
-            NombreFichero = System.IO.Path.GetFileName(_file)
-            ze = New ZipEntry(NombreFichero)
+                ' Each file is read whole into memory. Convert.ToInt32 throws OverflowException above
+                ' 2 GB, and an empty file gives ReDim buffer(-1), an empty array.
+                ReDim buffer(System.Convert.ToInt32(fs.Length - 1))
+                NombreFichero = System.IO.Path.GetFileName(_file)
+                ze = New ZipEntry(NombreFichero)
 
-            ifle = fs.Read(buffer, 0, buffer.Length)
-            ze.DateTime = System.DateTime.Now
-            ze.Size = fs.Length
-            fs.Close()
-            ' One Crc32 is shared by all entries, so it is reset per file. Size and CRC are set
-            ' before PutNextEntry.
-            crc.Reset()
-            crc.Update(buffer)
-            ze.Crc = crc.Value
-            zipStream.PutNextEntry(ze)
-            zipStream.Write(buffer, 0, buffer.Length)
+                ifle = fs.Read(buffer, 0, buffer.Length)
+                ze.DateTime = System.DateTime.Now
+                ze.Size = fs.Length
+                fs.Close()
+                ' One Crc32 is shared by all entries, so it is reset per file. Size and CRC are set
+                ' before PutNextEntry.
+                crc.Reset()
+                crc.Update(buffer)
+                ze.Crc = crc.Value
+                zipStream.PutNextEntry(ze)
+                zipStream.Write(buffer, 0, buffer.Length)
 
-        Next
+            Next
 
-        ' Finish writes the zip central directory, and Close also closes the file stream from
-        ' File.Create.
-        zipStream.Finish()
+            ' Finish writes the zip central directory, and Close also closes the file stream from
+            ' File.Create.
+            zipStream.Finish()
         Finally
             If fs IsNot Nothing Then fs.Close()
             zipStream.Close()

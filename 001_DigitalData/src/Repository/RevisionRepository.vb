@@ -25,13 +25,13 @@ Public Class RevisionRepository
         Dim edit As New EditSQL(User.WorksDB)
         User.WorksDB.TransBegin()
         Try
-        edit.Table = "DTREVISION"
-        edit.Where.String = "Id = " & rev.Id
-        edit.Add("IdRevision", rev.TipoRevision.Id)
-        edit.Add("DateRevision", rev.FechaUltimaRevision)
-        edit.Add("KmRevision", rev.KmsUltimaRevision)
-        edit.Add("Comments", rev.Observaciones)
-        UpdateRevision = edit.DoUpdate()
+            edit.Table = "DTREVISION"
+            edit.Where.String = "Id = " & rev.Id
+            edit.Add("IdRevision", rev.TipoRevision.Id)
+            edit.Add("DateRevision", rev.FechaUltimaRevision)
+            edit.Add("KmRevision", rev.KmsUltimaRevision)
+            edit.Add("Comments", rev.Observaciones)
+            UpdateRevision = edit.DoUpdate()
         Catch
             User.WorksDB.TransEnd(False)
             Throw
@@ -42,18 +42,18 @@ Public Class RevisionRepository
         Dim edit As New EditSQL(User.WorksDB)
         User.WorksDB.TransBegin()
         Try
-        edit.Table = "DTREVISION"
-        ' The new Id is the last Id plus one, so a last Id of 57 gives 58. It is read inside the
-        ' transaction opened above.
-        Dim id As Integer = User.WorksDB.DoGetLastInt32("DTREVISION", "Id") + 1
-        edit.Add("Id", id)
-        edit.Add("IdVehicle", revision.Vehiculo.Id)
-        edit.Add("IdRevision", revision.TipoRevision.Id)
-        edit.Add("DateRevision", fechaRevision)
-        edit.Add("KmRevision", kmRevision)
-        ' Comments are cut to 1024 characters. A Nothing observaciones throws here.
-        edit.Add("Comments", observaciones.Substring(0, Math.Min(observaciones.Length, 1024)))
-        AddNewRevision = edit.DoInsert()
+            edit.Table = "DTREVISION"
+            ' The new Id is the last Id plus one, so a last Id of 57 gives 58. It is read inside the
+            ' transaction opened above.
+            Dim id As Integer = User.WorksDB.DoGetLastInt32("DTREVISION", "Id") + 1
+            edit.Add("Id", id)
+            edit.Add("IdVehicle", revision.Vehiculo.Id)
+            edit.Add("IdRevision", revision.TipoRevision.Id)
+            edit.Add("DateRevision", fechaRevision)
+            edit.Add("KmRevision", kmRevision)
+            ' Comments are cut to 1024 characters. A Nothing observaciones throws here.
+            edit.Add("Comments", observaciones.Substring(0, Math.Min(observaciones.Length, 1024)))
+            AddNewRevision = edit.DoInsert()
         Catch
             User.WorksDB.TransEnd(False)
             Throw

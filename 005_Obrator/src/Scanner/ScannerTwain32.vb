@@ -627,20 +627,20 @@ Public Class ScannerTwain32
 
         Using fs As New IO.FileStream(_FileNameTMP, IO.FileMode.CreateNew, IO.FileAccess.Write, IO.FileShare.None)
 
-        'writing
-        Dim i As Integer
-        ' The file header goes first, then the DIB bytes unchanged: info header, palette, pixels.
-        For i = 0 To iSize - 1
-            fs.WriteByte(bHeader(i))
-        Next
+            'writing
+            Dim i As Integer
+            ' The file header goes first, then the DIB bytes unchanged: info header, palette, pixels.
+            For i = 0 To iSize - 1
+                fs.WriteByte(bHeader(i))
+            Next
 
-        fs.Write(bImage, 0, iLenFICH)
+            fs.Write(bImage, 0, iLenFICH)
 
-        'Writing the buffer
-        fs.Flush()
+            'Writing the buffer
+            fs.Flush()
 
-        'close
-        fs.Close()
+            'close
+            fs.Close()
         End Using
 
         Return True
