@@ -242,10 +242,10 @@ Public Class viewIncidencies
         ' Within each group, rows are ordered by start time.
         report.Detail.SortFields.Add(New GroupField("HoraInici", DevExpress.XtraReports.UI.XRColumnSortOrder.Ascending))
 
-        ' A nonzero driver value makes the driver the outer group and the vehicle the inner one;
+        ' A chosen driver (any value but Xofer.TODOS) makes the driver the outer group and the vehicle the inner one;
         ' otherwise the two swap. In XtraReports a group header with a higher Level sits farther
         ' from the detail band, so Level 2 is the outer group and Level 1 the inner.
-        If m_Conductor <> -1 Then
+        If m_Conductor <> Xofer.TODOS Then
             report.GroupHeaderConductorMain.Visible = True
             report.GroupHeaderConductorSub.Visible = False
             report.GroupHeaderVehiculoMain.Visible = False
