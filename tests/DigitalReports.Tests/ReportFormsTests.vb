@@ -1,8 +1,8 @@
 Imports DevExpress.XtraPrinting.Preview
 
 ''' <summary>
-''' The report forms ProgramReportTests does not open: annual km (J26), detailed infringements from
-''' its form (J23), notices of upcoming downloads (J24); each with a mistake the form answers.
+''' The report forms ProgramReportTests does not open: annual km, detailed infringements from
+''' its form, notices of upcoming downloads; each with a mistake the form answers.
 ''' Same program, integrated files and preview reading as ProgramReportTests.
 ''' </summary>
 Partial Public Class ProgramReportTests

@@ -37,7 +37,7 @@ Public Class AdminJobsTests
             End Sub)
     End Sub
 
-    ' S2: the start password (the program's Startup) and the parameters password (Util.IsPasswordParOK).
+    ' The start password (the program's Startup) and the parameters password (Util.IsPasswordParOK).
     <Fact>
     Public Sub StartAndParametersPasswordsAreAskedAndCompared()
         ProgramHarness.Start()
@@ -69,7 +69,7 @@ Public Class AdminJobsTests
         End Using
     End Sub
 
-    ' J44: the version history shows versions.rtf from the folder the program runs in.
+    ' The version history shows versions.rtf from the folder the program runs in.
     <Fact>
     Public Sub VersionHistoryShowsVersionsRtf()
         ProgramHarness.Start()
@@ -93,7 +93,7 @@ Public Class AdminJobsTests
         End Try
     End Sub
 
-    ' J45: the licence manager shows its name under its header and this computer's id, and no key passes (the licence server refuses).
+    ' The licence manager shows its name under its header and this computer's id, and no key passes (the licence server refuses).
     <Fact>
     Public Sub LicenceManagerShowsHardwareIdAndRefusesEveryKey()
         ProgramHarness.Start()
@@ -131,7 +131,7 @@ Public Class AdminJobsTests
         End Using
     End Sub
 
-    ' J37/S7: not network-deployed, the update check comes to "no update" by itself.
+    ' Not network-deployed, the update check comes to "no update" by itself.
     <Fact>
     Public Sub UpdateCheckAnswersNoUpdateWhenNotDeployed()
         ProgramHarness.Start()
@@ -160,7 +160,7 @@ Public Class AdminJobsTests
         End Try
     End Sub
 
-    ' J46: leaving the program saves which navigation groups are open.
+    ' Leaving the program saves which navigation groups are open.
     <Fact>
     Public Sub ExitSavesTheNavigationState()
         ProgramHarness.Start()
@@ -178,7 +178,7 @@ Public Class AdminJobsTests
         End Using
     End Sub
 
-    ' J43: the incident with its attachment reaches the SMTP sink; an empty description is refused.
+    ' The incident with its attachment reaches the SMTP sink; an empty description is refused.
     <Fact>
     Public Sub IncidentWithAttachmentReachesTheMailSink()
         ProgramHarness.Start()
@@ -213,7 +213,7 @@ Public Class AdminJobsTests
         End Try
     End Sub
 
-    ' J41: stored files zipped and the settings file copied; on MySQL no database backup is offered.
+    ' Stored files zipped and the settings file copied; on MySQL no database backup is offered.
     <Fact>
     Public Sub BackupZipsStoredFilesAndCopiesSettings()
         ProgramHarness.Start()
@@ -251,7 +251,7 @@ Public Class AdminJobsTests
         IO.Directory.Delete(dest, True)
     End Sub
 
-    ' J36: the parameters load each tab from the settings, refuse a missing folder and a bad e-mail,
+    ' The parameters load each tab from the settings, refuse a missing folder and a bad e-mail,
     ' verify the remote FTP server, save (the remote FTP's too, to the settings file) and send the
     ' settings to the web service.
     <Fact>
@@ -371,7 +371,7 @@ Public Class AdminJobsTests
         Return user
     End Function
 
-    ' J40: buying credit asks the SMS gateway for its payment page; the billing stays unpaid.
+    ' Buying credit asks the SMS gateway for its payment page; the billing stays unpaid.
     <Fact>
     Public Sub BuyingCreditOpensThePaymentPageOfTheGateway()
         ProgramHarness.Start()
@@ -412,7 +412,7 @@ Public Class AdminJobsTests
         End Using
     End Sub
 
-    ' J38: the SMS user is registered and checked with the gateway, its data asked for again, a
+    ' The SMS user is registered and checked with the gateway, its data asked for again, a
     ' template edited, a test mail sent to the SMTP sink and everything saved.
     <Fact>
     Public Sub NoticeConfigurationRegistersUserEditsTemplateMailsAndSaves()
@@ -500,7 +500,7 @@ Public Class AdminJobsTests
         If before Is Nothing Then IO.File.Delete(stored) Else IO.File.WriteAllBytes(stored, before)
     End Sub
 
-    ' S6/J39: the day's notices are created, listed in the manager, sent now by SMS and e-mail once the
+    ' The day's notices are created, listed in the manager, sent now by SMS and e-mail once the
     ' test has given credit (without it the program says so) and scheduled for a later day.
     <Fact>
     Public Sub DailyNoticesAreListedSentAndScheduled()
@@ -542,14 +542,14 @@ Public Class AdminJobsTests
         InsertDriver(phoneA, marker & "a@obrator.localhost")
         Dim since As Date = Date.Now
 
-        ' S6: the notices of the day.
+        ' The notices of the day.
         AdminHarness.WhenShown(Of FrmHtmlViewer)(AddressOf AdminHarness.CloseForm)
         mUtils.createAvisos()
         AdminHarness.ForgetPending()
         Dim mine As Global.DigitalData.Dominio.Aviso = Global.DigitalData.Dominio.Aviso.LoadAll().Items.Single(Function(a) a.SmsPhoneNumber = phoneA)
         Assert.True(mine.IsPendingToSend)
 
-        ' J39: listed in the notices manager, opened as its menu item opens it.
+        ' Listed in the notices manager, opened as its menu item opens it.
         Dim listed As Boolean = False
         Dim dateShown As Boolean = False
         AdminHarness.WhenShown(Of frmGestorEnvios)(

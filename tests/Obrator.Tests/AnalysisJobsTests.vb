@@ -24,7 +24,7 @@ Public Class AnalysisJobsTests
     End Function
 
     <Fact>
-    Public Sub J14_OutFerryListsTheDriversFerryCrossingAndPrintsIt()
+    Public Sub OutFerryListsTheDriversFerryCrossingAndPrintsIt()
         Using frm As Obrator.OutFerry = Open(New Obrator.OutFerry)
             SetValue(frm, "iConductor", IdXof)
             SetValue(frm, "iDataInicial", First)
@@ -44,7 +44,7 @@ Public Class AnalysisJobsTests
     End Sub
 
     <Fact>
-    Public Sub J16_KmsPorVehiculoListsTheVehicleAndItsDriverAndPrintsThem()
+    Public Sub KmsPorVehiculoListsTheVehicleAndItsDriverAndPrintsThem()
         Using frm As Obrator.KmsPorVehiculo = Open(New Obrator.KmsPorVehiculo)
             SetValue(frm, "iVehiculo", IdVeh)
             SetValue(frm, "iDataInicial", First)
@@ -62,7 +62,7 @@ Public Class AnalysisJobsTests
     End Sub
 
     <Fact>
-    Public Sub J15_ActividadesDesconocidasListsTheDriversUnknownPeriodsAndPrintsThem()
+    Public Sub ActividadesDesconocidasListsTheDriversUnknownPeriodsAndPrintsThem()
         Using frm As Obrator.frmActividadesDesconocidas = Open(New Obrator.frmActividadesDesconocidas)
             SetValue(frm, "iConductor", IdXof)
             SetValue(frm, "iDataInicial", First)
@@ -97,7 +97,7 @@ Public Class AnalysisJobsTests
     End Sub
 
     <Fact>
-    Public Sub J17_TiemposEfectivosSumsTheDriversDaysAndPrintsThem()
+    Public Sub TiemposEfectivosSumsTheDriversDaysAndPrintsThem()
         Using frm As Obrator.TiemposEfectivos = Open(New Obrator.TiemposEfectivos)
             SetValue(frm, "iConductor", IdXof)
             SetValue(frm, "iDataInicial", First)
@@ -122,7 +122,7 @@ Public Class AnalysisJobsTests
     End Sub
 
     <Fact>
-    Public Sub J29_ProximasDescargasColoursTheDueDownloadsByTheSettingsFiltersAndPrintsThem()
+    Public Sub ProximasDescargasColoursTheDueDownloadsByTheSettingsFiltersAndPrintsThem()
         Dim s As Obrator.My.MySettings = Obrator.My.MySettings.Default
         Dim keepVeh As Integer = s.Option_ShowInfoVEH, keepXof As Integer = s.Option_ShowInfoXOF
         ' Both were downloaded on the 13th: the vehicle falls due "middle" days from today, the card a day past "low".
@@ -163,7 +163,7 @@ Public Class AnalysisJobsTests
     End Function
 
     <Fact>
-    Public Sub J10_DiarioShowsTheDriversMonthAndMovesBetweenMonths()
+    Public Sub DiarioShowsTheDriversMonthAndMovesBetweenMonths()
         Using frm As Obrator.frmDiario = Open(New Obrator.frmDiario)
             SetValue(frm, "cboConductores", IdXof)
             ' The calendar opens on this month: back to the month of the data.
@@ -198,7 +198,7 @@ Public Class AnalysisJobsTests
     End Sub
 
     <Fact>
-    Public Sub J11_DatosDescargadosChartsTheDownloadsPagesAndPrintsThem()
+    Public Sub DatosDescargadosChartsTheDownloadsPagesAndPrintsThem()
         Using frm As Obrator.frmDatosDescargados = Open(New Obrator.frmDatosDescargados)
             F.Field(Of DevExpress.XtraEditors.RadioGroup)(frm, "iTipo").SelectedIndex = 1
             SetValue(frm, "iFechaFinal", Last.AddDays(10))
@@ -223,10 +223,10 @@ Public Class AnalysisJobsTests
         End Using
 
         ' A fleet of its own with 27 vehicles and no downloads: pages of 25 rows, by plate.
-        Dim plates As String() = NewFleetOfVehicles("J11 FLOTA PAGINAS", "ZZ11P", 27)
+        Dim plates As String() = NewFleetOfVehicles("FLOTA PAGINAS", "ZZ11P", 27)
         Using frm As Obrator.frmDatosDescargados = Open(New Obrator.frmDatosDescargados)
             F.Field(Of DevExpress.XtraEditors.RadioGroup)(frm, "iTipo").SelectedIndex = 1
-            SetValue(frm, "iFlota", CInt(Scalar("SELECT Id FROM DTFLOTA WHERE Name=@p0", "J11 FLOTA PAGINAS")))
+            SetValue(frm, "iFlota", CInt(Scalar("SELECT Id FROM DTFLOTA WHERE Name=@p0", "FLOTA PAGINAS")))
             SetValue(frm, "iFechaFinal", Last.AddDays(10))
             Dim chart As DevExpress.XtraCharts.ChartControl = F.Field(Of DevExpress.XtraCharts.ChartControl)(frm, "grafico")
             Dim shownRows As Func(Of String()) = Function() chart.Series(1).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Select(Function(p) CStr(p.Argument)).ToArray()
@@ -262,7 +262,7 @@ Public Class AnalysisJobsTests
     End Function
 
     <Fact>
-    Public Sub J12_ActivitatsMensualsChartsTheDriversActivitiesAndPrintsThem()
+    Public Sub ActivitatsMensualsChartsTheDriversActivitiesAndPrintsThem()
         Using frm As Obrator.frmActivitatsMensuals = Open(New Obrator.frmActivitatsMensuals)
             ' No driver chosen: the program's message.
             F.Raise(frm, "btnAnalize_Click")
@@ -285,7 +285,7 @@ Public Class AnalysisJobsTests
     Private Const ContinuousCard14 As String = "55500077788899"
 
     ''' <summary>
-    ''' For J13 on a card of its own: TachoFiles' card with the card in from 00:00 to 23:59:59 each
+    ''' For the infringements analysis on a card of its own: TachoFiles' card with the card in from 00:00 to 23:59:59 each
     ''' day (rest before 06:00 and after 14:30), and on the second day out from 13:00 to 14:00 in
     ''' place of the 11:15 drive; the driver's id.
     ''' </summary>
@@ -312,7 +312,7 @@ Public Class AnalysisJobsTests
     End Function
 
     <Fact>
-    Public Sub J13_InfraccionesGivesTheHourTheCardWasOutAndNoUnknownMinuteAtMidnight()
+    Public Sub InfraccionesGivesTheHourTheCardWasOutAndNoUnknownMinuteAtMidnight()
         Dim idXof As Integer = ContinuousCard()
         Using frm As Obrator.frmInfracciones = Open(New Obrator.frmInfracciones)
             SetValue(frm, "iConductor", idXof)
@@ -328,7 +328,7 @@ Public Class AnalysisJobsTests
     Private Const SplitCard14 As String = "55500033344455"
 
     ''' <summary>
-    ''' For J13 on a card of its own, from Mon 10/03/2025: a night shift to Tue 04:00 (two
+    ''' For the infringements analysis on a card of its own, from Mon 10/03/2025: a night shift to Tue 04:00 (two
     ''' vehicle records, split at midnight); on Wed 12/03 06:00-10:00 on one vehicle record, the card
     ''' out 10:00-11:00, 11:00-15:00 on a second record; no card until Fri 14/03 06:00-10:00. The
     ''' driver's id.
@@ -367,7 +367,7 @@ Public Class AnalysisJobsTests
     End Function
 
     <Fact>
-    Public Sub J13_InfraccionesKeepsTheUnknownTimeBetweenTwoVehicleUsesApart()
+    Public Sub InfraccionesKeepsTheUnknownTimeBetweenTwoVehicleUsesApart()
         ' Each disc's closing N falls on the minute where the next disc, known or unknown, starts.
         Dim idXof As Integer = SplitCard()
         Using frm As Obrator.frmInfracciones = Open(New Obrator.frmInfracciones)
@@ -387,7 +387,7 @@ Public Class AnalysisJobsTests
     End Sub
 
     <Fact>
-    Public Sub J13_InfraccionesDrawsThePartAfterMidnightInTheCrossingActivitysSeries()
+    Public Sub InfraccionesDrawsThePartAfterMidnightInTheCrossingActivitysSeries()
         Using frm As Obrator.frmInfracciones = Open(New Obrator.frmInfracciones)
             Dim display As Reflection.MethodInfo = frm.GetType().GetMethod("DisplayActivity", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
             Dim at As Func(Of Date, DigitalTacho.FileTGD.Dictionary.eActivitatInfo, DigitalTacho.Dictionary.TimeActivity) = Function(d, a) New DigitalTacho.Dictionary.TimeActivity(d, a, DigitalTacho.FileTGD.Dictionary.eCardSlotNumber.Driver, 0, False)
@@ -401,7 +401,7 @@ Public Class AnalysisJobsTests
     End Sub
 
     <Fact>
-    Public Sub J13_InfraccionesAnalysesTheDriversDaysShowsTheDetailAndPrints()
+    Public Sub InfraccionesAnalysesTheDriversDaysShowsTheDetailAndPrints()
         ' It opens without a message: nothing is analysed before a driver is chosen.
         Dialogs.Clear()
         Using frm As Obrator.frmInfracciones = New Obrator.frmInfracciones
@@ -485,7 +485,7 @@ Public Class AnalysisJobsTests
     End Function
 
     <Fact>
-    Public Sub J6_MantDiscosDrawsTheDriversDaySumsItPrintsItAndEditsAndDeletesAnAnalogueDisc()
+    Public Sub MantDiscosDrawsTheDriversDaySumsItPrintsItAndEditsAndDeletesAnAnalogueDisc()
         Dim analogDay As New Date(2024, 3, 4)
         Dim analog As Integer = AnalogDisc(analogDay)
         Using frm As Obrator.mantDiscos = Open(New Obrator.mantDiscos)
@@ -538,7 +538,7 @@ Public Class AnalysisJobsTests
     End Sub
 
     <Fact>
-    Public Sub J7_MantDiscosVehDrawsTheVehiclesDaySumsAndPrintsIt()
+    Public Sub MantDiscosVehDrawsTheVehiclesDaySumsAndPrintsIt()
         Using frm As Obrator.mantDiscosVeh = Open(New Obrator.mantDiscosVeh)
             ' A vehicle's external code that matches nobody: the program's message.
             SetValue(frm, "iExternalCodeV", "NADIE-" & Plate)

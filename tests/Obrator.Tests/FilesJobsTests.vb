@@ -4,9 +4,9 @@ Imports DigitalTacho.FileTGD
 Imports DigitalData.Dictionary
 
 ''' <summary>
-''' The jobs on tachograph files: integrate a folder (J1), manage the stored files (J2), files for
-''' the administration (J3), remote downloads received (J4) and sent (J5) by FTP, automatic
-''' integration (S5), the fleets' FTP (S8) and the command line export (S9). Each opens the form as
+''' The jobs on tachograph files: integrate a folder, manage the stored files, files for
+''' the administration, remote downloads received and sent by FTP, automatic
+''' integration, the fleets' FTP and the command line export. Each opens the form as
 ''' its menu handler does, on card and vehicle-unit files named as in Spain, France and the rest of
 ''' Europe, and checks what reached the database, the folders and the FTP server on localhost.
 ''' </summary>
@@ -262,9 +262,9 @@ Public Class FilesJobsTests
 
 #End Region
 
-    ''' <summary>J1: the configured folder's files are listed, the selected ones integrated and stored, shown and printed.</summary>
+    ''' <summary>The configured folder's files are listed, the selected ones integrated and stored, shown and printed.</summary>
     <Fact>
-    Public Sub J1_IntegrateTheConfiguredFoldersFiles()
+    Public Sub IntegrateTheConfiguredFoldersFiles()
         Dim d As New Driver
         Dim inbox As String = Folder("inbox")
         Cfg.Path_BuscarArXOF = inbox
@@ -347,9 +347,9 @@ Public Class FilesJobsTests
         End Using
     End Sub
 
-    ''' <summary>J1 with several FTP clients: the configured folder's subfolders are listed, and a file under ftpexplotacion\FLEET puts its driver in that fleet.</summary>
+    ''' <summary>With several FTP clients: the configured folder's subfolders are listed, and a file under ftpexplotacion\FLEET puts its driver in that fleet.</summary>
     <Fact>
-    Public Sub J1_MultipleFtpSubfoldersAssignTheFleet()
+    Public Sub MultipleFtpSubfoldersAssignTheFleet()
         Dim d As New Driver
         Dim inbox As String = Folder("inbox1b")
         Dim fleetName As String = "FLOTA" & d.Plate
@@ -371,9 +371,9 @@ Public Class FilesJobsTests
         Assert.Equal(fleetName, CStr(Scalar("SELECT f.Name FROM DTXOF x JOIN DTFLOTA f ON f.Id=x.IdFlota WHERE x.CardNumber14=@p0", d.Card)))
     End Sub
 
-    ''' <summary>J2: stored files searched, shown, exported (plain and zipped), reintegrated, disintegrated and queued.</summary>
+    ''' <summary>Stored files searched, shown, exported (plain and zipped), reintegrated, disintegrated and queued.</summary>
     <Fact>
-    Public Sub J2_ManageTheStoredFiles()
+    Public Sub ManageTheStoredFiles()
         Dim d As New Driver, v As New Driver
         Dim inbox As String = Folder("inbox2")
         Dim card As String = Path.GetFileName(d.CardFile(IFileInfo.eFormats.Spain, inbox))
@@ -444,9 +444,9 @@ Public Class FilesJobsTests
         End Using
     End Sub
 
-    ''' <summary>J5: the files queued for the remote-download server are sent to it; a wrong password leaves them in error.</summary>
+    ''' <summary>The files queued for the remote-download server are sent to it; a wrong password leaves them in error.</summary>
     <Fact>
-    Public Sub J5_SendPendingFilesToTheRemoteServer()
+    Public Sub SendPendingFilesToTheRemoteServer()
         Dim d As New Driver
         Dim inbox As String = Folder("inbox5")
         Dim served As String = RemoteServer("obrator")
@@ -482,9 +482,9 @@ Public Class FilesJobsTests
         End Using
     End Sub
 
-    ''' <summary>S8 (and J2's queue for the fleet's FTP): a file of a fleet with FTP active is uploaded to the fleet's server.</summary>
+    ''' <summary>With the stored files' queue for the fleet's FTP: a file of a fleet with FTP active is uploaded to the fleet's server.</summary>
     <Fact>
-    Public Sub S8_PendingFilesGoToTheFleetsFtp()
+    Public Sub PendingFilesGoToTheFleetsFtp()
         Dim d As New Driver
         Dim inbox As String = Folder("inbox8")
         Dim card As String = Path.GetFileName(d.CardFile(IFileInfo.eFormats.Spain, inbox))
@@ -525,9 +525,9 @@ Public Class FilesJobsTests
         Assert.Equal(CInt(eStatusFTP.Enviat), CInt(Scalar("SELECT StatusFTP FROM DTFILE WHERE FileName=@p0", card)))
     End Sub
 
-    ''' <summary>J4: the remote-download server's files are listed, downloaded to the destination folder, deleted there and integrated.</summary>
+    ''' <summary>The remote-download server's files are listed, downloaded to the destination folder, deleted there and integrated.</summary>
     <Fact>
-    Public Sub J4_ReceiveRemoteDownloadsAndIntegrate()
+    Public Sub ReceiveRemoteDownloadsAndIntegrate()
         Dim ftpDir As String = FtpFolder()
         Dim served As String = Path.Combine(FtpRoot, ftpDir)
         Dim spain As String = Path.GetFileName(New Driver().CardFile(IFileInfo.eFormats.Spain, served))
@@ -576,9 +576,9 @@ Public Class FilesJobsTests
         End Using
     End Sub
 
-    ''' <summary>J3: a driver's files for the administration (his card and the unit of the vehicle he drove) selected by period and exported.</summary>
+    ''' <summary>A driver's files for the administration (his card and the unit of the vehicle he drove) selected by period and exported.</summary>
     <Fact>
-    Public Sub J3_ExportTheFilesForTheAdministration()
+    Public Sub ExportTheFilesForTheAdministration()
         Dim d As New Driver
         Dim inbox As String = Folder("inbox3")
         Dim card As String = Path.GetFileName(d.CardFile(IFileInfo.eFormats.RestOfEurope, inbox))
@@ -618,11 +618,11 @@ Public Class FilesJobsTests
     End Sub
 
     ''' <summary>
-    ''' S5: the automatic integration, as the start (Option_AutoIntegracio) and the timer open it:
+    ''' The automatic integration, as the start (Option_AutoIntegracio) and the timer open it:
     ''' the driver and vehicle folders integrated, each file in the daily log and in the log mail.
     ''' </summary>
     <Fact>
-    Public Sub S5_AutomaticIntegrationWithItsLog()
+    Public Sub AutomaticIntegrationWithItsLog()
         Dim cards As String = Folder("auto_xof"), units As String = Folder("auto_veh"), log As String = Folder("auto_log")
         Dim d As New Driver, v As New Driver
         Dim card As String = Path.GetFileName(d.CardFile(IFileInfo.eFormats.France, cards))
@@ -679,11 +679,11 @@ Public Class FilesJobsTests
     End Sub
 
     ''' <summary>
-    ''' S9: the command line "exportreport {content|analysis}{driver|vehicle}file format stored-file out-file",
+    ''' The command line "exportreport {content|analysis}{driver|vehicle}file format stored-file out-file",
     ''' read by the main form's start as its Load reads it, writes each format; a name not stored writes nothing.
     ''' </summary>
     <Fact>
-    Public Sub S9_CommandLineExportReport()
+    Public Sub CommandLineExportReport()
         Dim d As New Driver, v As New Driver
         Dim inbox As String = Folder("inbox9"), out As String = Folder("out9")
         Dim card As String = Path.GetFileName(d.CardFile(IFileInfo.eFormats.Spain, inbox))

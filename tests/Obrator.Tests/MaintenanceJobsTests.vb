@@ -2,7 +2,7 @@ Imports DevExpress.XtraEditors
 Imports DevExpress.XtraGrid.Views.Grid
 
 ''' <summary>
-''' Jobs J30-J35: the maintenance forms of drivers, vehicles, fleets, contacts, models and
+''' The maintenance forms of drivers, vehicles, fleets, contacts, models and
 ''' revisions, opened as their menu handlers open them, on the program's database.
 ''' </summary>
 Public Class MaintenanceJobsTests
@@ -24,7 +24,7 @@ Public Class MaintenanceJobsTests
     End Function
 
     <Fact>
-    Public Sub J35_ContactsAreAddedEditedAndDeleted()
+    Public Sub ContactsAreAddedEditedAndDeleted()
         ProgramHarness.Start()
         Dialogs.Clear()
         Dim name As String = "Contacto " & Tag
@@ -103,7 +103,7 @@ Public Class MaintenanceJobsTests
     End Sub
 
     <Fact>
-    Public Sub J35_VehicleModelsAreAddedEditedAndDeleted()
+    Public Sub VehicleModelsAreAddedEditedAndDeleted()
         ProgramHarness.Start()
         Dialogs.Clear()
         Dim brand As String = "Marca" & Tag
@@ -146,7 +146,7 @@ Public Class MaintenanceJobsTests
     End Sub
 
     <Fact>
-    Public Sub J35_RefrigerationModelsAreAddedEditedAndDeleted()
+    Public Sub RefrigerationModelsAreAddedEditedAndDeleted()
         ProgramHarness.Start()
         Dialogs.Clear()
         Dim name As String = "Frio " & Tag
@@ -191,7 +191,7 @@ Public Class MaintenanceJobsTests
     End Sub
 
     <Fact>
-    Public Sub J35_RevisionTypesAreAddedEditedAndDeleted()
+    Public Sub RevisionTypesAreAddedEditedAndDeleted()
         ProgramHarness.Start()
         Dialogs.Clear()
         Dim name As String = "ITV " & Tag
@@ -230,7 +230,7 @@ Public Class MaintenanceJobsTests
     End Sub
 
     <Fact>
-    Public Sub J34_FleetsAreSavedEditedDeletedAndTheirFtpVerified()
+    Public Sub FleetsAreSavedEditedDeletedAndTheirFtpVerified()
         ProgramHarness.Start()
         Dialogs.Clear()
         Dim nameA As String = "Flota A " & Tag, nameB As String = "Flota B " & Tag, nameC As String = "Flota C " & Tag
@@ -396,7 +396,7 @@ Public Class MaintenanceJobsTests
     End Function
 
     <Fact>
-    Public Sub J32_DriversAreCreatedEditedGroupedUnifiedDeletedAndPrinted()
+    Public Sub DriversAreCreatedEditedGroupedUnifiedDeletedAndPrinted()
         ProgramHarness.Start()
         Dialogs.Clear()
         Dim fleet As Global.DigitalData.Dominio.Flota = NewFleet("Flota X " & Tag)
@@ -551,7 +551,7 @@ Public Class MaintenanceJobsTests
     End Function
 
     <Fact>
-    Public Sub J33_VehiclesAreCreatedEditedGroupedWarnedUnifiedAndPrinted()
+    Public Sub VehiclesAreCreatedEditedGroupedWarnedUnifiedAndPrinted()
         ProgramHarness.Start()
         Dialogs.Clear()
         Dim fleet As Global.DigitalData.Dominio.Flota = NewFleet("Flota V " & Tag)
@@ -672,7 +672,7 @@ Public Class MaintenanceJobsTests
     End Function
 
     <Fact>
-    Public Sub J30_PendingRevisionsByTypeAndModelAreRegisteredAndPrinted()
+    Public Sub PendingRevisionsByTypeAndModelAreRegisteredAndPrinted()
         ProgramHarness.Start()
         Dialogs.Clear()
         Dim tipo As Global.DigitalData.Dominio.TipoRevision = Nothing
@@ -729,7 +729,7 @@ Public Class MaintenanceJobsTests
     End Sub
 
     <Fact>
-    Public Sub J30_OnlyDueRevisionsListADateOnlyTypeOnceItsNoticeDateHasCome()
+    Public Sub OnlyDueRevisionsListADateOnlyTypeOnceItsNoticeDateHasCome()
         ProgramHarness.Start()
         Dim tipo As Global.DigitalData.Dominio.TipoRevision = Nothing
         Dim modelo As Global.DigitalData.Dominio.ModeloVehiculo = Nothing
@@ -754,7 +754,7 @@ Public Class MaintenanceJobsTests
     End Sub
 
     <Fact>
-    Public Sub J30_PendingRevisionsListByTheKmUpdatedOnOpening()
+    Public Sub PendingRevisionsListByTheKmUpdatedOnOpening()
         ProgramHarness.Start()
         Dim tipo As Global.DigitalData.Dominio.TipoRevision = Nothing
         Dim modelo As Global.DigitalData.Dominio.ModeloVehiculo = Nothing
@@ -778,7 +778,7 @@ Public Class MaintenanceJobsTests
     End Sub
 
     <Fact>
-    Public Sub J31_RevisionHistoryIsSearchedEditedAndPrinted()
+    Public Sub RevisionHistoryIsSearchedEditedAndPrinted()
         ProgramHarness.Start()
         Dialogs.Clear()
         Dim tipo As Global.DigitalData.Dominio.TipoRevision = Nothing

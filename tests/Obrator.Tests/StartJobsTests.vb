@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports Obrator.My
 
 ''' <summary>
-''' The background jobs of the program's start (S1, S3, S4, S10, S11), each run through the code the
+''' The background jobs of the program's start, each run through the code the
 ''' start runs, against the stand-in servers test.sh starts (DTService, SMTP sink).
 ''' </summary>
 Public Class StartJobsTests
@@ -47,7 +47,7 @@ Public Class StartJobsTests
         End Sub
     End Class
 
-    ''' <summary>S1: the settings go to the web service and the start restores them from it.</summary>
+    ''' <summary>The settings go to the web service and the start restores them from it.</summary>
     <Fact>
     Public Sub SettingsAreSentToTheServiceAndRestoredFromItAtStart()
         ProgramHarness.Start()
@@ -85,7 +85,7 @@ Public Class StartJobsTests
     End Sub
 
     ''' <summary>
-    ''' S3: no licence passes; the start shows its message and the licence manager, where a typed key
+    ''' No licence passes; the start shows its message and the licence manager, where a typed key
     ''' is refused; on Cancel the main form closes and the program ends by itself, without an error
     ''' report. The hardware-active check and the version and database-type reports reach the web
     ''' service.
@@ -183,7 +183,7 @@ Public Class StartJobsTests
     End Sub
 
     ''' <summary>
-    ''' S4: a database at version 1 is upgraded to the version the program needs when the start
+    ''' a database at version 1 is upgraded to the version the program needs when the start
     ''' checks it, with frmDatabaseUpdate showing the progress.
     ''' </summary>
     <Fact>
@@ -243,7 +243,7 @@ Public Class StartJobsTests
         End Try
     End Sub
 
-    ''' <summary>S10: an unhandled error offers the report, and on OK it arrives at the SMTP server.</summary>
+    ''' <summary>An unhandled error offers the report, and on OK it arrives at the SMTP server.</summary>
     <Fact>
     Public Sub AnUnhandledErrorOffersItsReportAndMailsIt()
         ProgramHarness.Start()
@@ -293,7 +293,7 @@ Public Class StartJobsTests
         Assert.Contains("To: " & MySettings.Default.Incidencia_To, found)
     End Sub
 
-    ''' <summary>S11: closing the main form keeps which navigation groups are open.</summary>
+    ''' <summary>Closing the main form keeps which navigation groups are open.</summary>
     <Fact>
     Public Sub TheNavigationGroupsStateIsSavedOnClosing()
         ProgramHarness.Start()
