@@ -63,6 +63,8 @@ Friend Module AdminHarness
 
     ''' <summary>Answers the file dialog a form holds with the files given, as a user picking them would.</summary>
     Public Sub PickFiles(ByVal dialog As FileDialog, ByVal ParamArray files As String())
+        ' Mono's dialog otherwise opens the folder it remembers from an earlier run, and hangs when that folder is gone.
+        dialog.InitialDirectory = IO.Path.GetDirectoryName(files(0))
         Dim ask As New Timer With {.Interval = 50}
         AddHandler ask.Tick,
             Sub()
