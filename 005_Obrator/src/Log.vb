@@ -58,9 +58,9 @@ Public Class Log
                     End With
                     m_TeContingut = True
                 End Using
-        Catch ex As Exception
-        End Try
-        m_estat = estat.esperantPerEscriure
+            Catch ex As Exception
+            End Try
+            m_estat = estat.esperantPerEscriure
         End SyncLock
 
         RaiseEvent NouRegistre(_data)

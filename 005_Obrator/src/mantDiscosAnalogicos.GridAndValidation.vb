@@ -121,10 +121,10 @@ Partial Public Class mantDiscosAnalogicos
                 oDrawObject.ColorActivityUnknown = My.Settings.Color_Unknown
                 Try
                     oDrawObject.Draw(0, 0, wh, wh)
-            Catch ex As Exception
-                ' If drawing fails, the previous image stays in place.
-                Return
-            End Try
+                Catch ex As Exception
+                    ' If drawing fails, the previous image stays in place.
+                    Return
+                End Try
             End Using
             imgDisc.Image = Bitmap1
 
