@@ -96,7 +96,7 @@ Public Class ImageVectorObject
 
     '-------------------------------------------------------------------------------------------------------------
     ' verify if the point lies on the border of the object
-    ' returns True : if the point touches the image border or a neighbour that is visited, missing or not black
+    ' returns True : if the point touches the image border or a neighbour that is missing or not black
     ' returns False : otherwise
     '-------------------------------------------------------------------------------------------------------------
     Private Function IsWeakArea(ByVal oo As DPoint) As Boolean
@@ -108,7 +108,6 @@ Public Class ImageVectorObject
         While (rick <= 7)
             Dim NewPoint As DPoint = Image.GetAdjacentPoint(oo, rick)
             If (NewPoint Is Nothing) Then Return True
-            If (Image.IsVisited(CInt(NewPoint.x), CInt(NewPoint.y))) Then Return True
             If (Not Image.IsBlackPixel(CInt(NewPoint.x), CInt(NewPoint.y))) Then Return True
             rick += 2
         End While

@@ -19,4 +19,18 @@ Public Class GeometryTests
         Assert.Equal(5.0, p.y)
     End Sub
 
+    <Fact>
+    Public Sub PerimeterOfAFilledSquareIsItsBorder()
+        ' A black 5 x 5 square at (5, 5) on a white 20 x 20 page: 16 border pixels, 9 inside.
+        Dim page As New EImage(20, 20)
+        For x As Integer = 5 To 9
+            For y As Integer = 5 To 9
+                page.SetColorGray(x, y, 0)
+            Next
+        Next
+        Dim square As New ImageVectorObject(New EImageScan(page, 1, 128), 5, 5, True)
+        Assert.Equal(25, square.Area)
+        Assert.Equal(16, square.PerimeterPOI.Count)
+    End Sub
+
 End Class
