@@ -742,8 +742,8 @@ executeLastUpdate:
         ' Files are copied, not moved, and the result is not checked.
         wf_MoveVehicleFiles(userInfo, pathVEH, vehicle1.Id, vehicle2.Id, False)
 
-        ' The return value is ignored, so the merge continues even if this update fails.
-        DataVEH.UpdateDTVEH(userInfo, vehicle1, vehicle2)
+        ' A failed update stops the merge before vehicle2 is deleted.
+        If DataVEH.UpdateDTVEH(userInfo, vehicle1, vehicle2) = False Then Return False
 
         ' Deleting last means vehicle2 still exists if any earlier step returned False.
         If DataVEH.DoDelete(userInfo, vehicle2.Id) = False Then Return False
