@@ -177,6 +177,8 @@ Public Class FileTests
             Assert.Equal(T.Plate, disc.Vehicle.Matricula)
             Assert.Equal(T.KmDay, disc.GetKmsDriven)
             Assert.Equal(240 + 165, disc.GetMinutesDrive)
+            ' The unknown time carried from the day before lasts from midnight to the card insertion.
+            If d > 0 Then Assert.Equal(T.BeginMinute, disc.Subdiscos(0).Activities(0).Durada)
         Next
         Assert.Equal(2, analysis.FaultEvents.Count)
         Dim kinds = Enumerable.Range(0, 2).Select(Function(i) CInt(analysis.FaultEvents(i).FaultEvent) & ":" & analysis.FaultEvents(i).Type).ToList()

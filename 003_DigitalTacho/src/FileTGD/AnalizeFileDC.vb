@@ -1107,7 +1107,7 @@ Public Class AnalizeFileDC
 
                 oSubDisc.f_BeginDate = oSubDiscAnterior.BeginDate.Date
                 oSubDisc.f_EndDate = oSubDiscAnterior.BeginDate.AddSeconds(-1)
-                act.Durada = CInt((oSubDisc.BeginDate - DiskSegunet.BeginDate.Date).TotalMinutes)
+                act.Durada = CInt((oSubDiscAnterior.BeginDate - oSubDisc.BeginDate).TotalMinutes)
                 oSubDisc.Activities.Add(act)
             Else
                 If DiskSegunet.Subdiscos.Count > 0 Then
