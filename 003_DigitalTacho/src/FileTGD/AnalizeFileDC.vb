@@ -164,10 +164,10 @@ Public Class AnalizeFileDC
                 Next
             End If
         Next
-        ' wf_Faults also reads EventsData, so events are collected only when the card has at least
-        ' one fault record.
-        If Not _item.FaultsData Is Nothing Then
-            If _item.FaultsData.Items.Count > 0 Then
+        ' wf_Faults reads both FaultsData and EventsData, so it runs when the card holds both blocks
+        ' and at least one fault or event record.
+        If Not _item.FaultsData Is Nothing AndAlso Not _item.EventsData Is Nothing Then
+            If _item.FaultsData.Items.Count > 0 OrElse _item.EventsData.Items.Count > 0 Then
                 If Not wf_Faults(_item, oRet) Then
                     Return New AnalizeFileDC
                 End If
