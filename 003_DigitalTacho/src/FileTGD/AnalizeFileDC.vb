@@ -2627,9 +2627,9 @@ Public Class AnalizeFileDC
         oDisco = oRet.m_Discos(nIndex)
         oFaultEventRecord.m_CardSlotNumber = Dictionary.eCardSlotNumber.Driver
         For i As Integer = 0 To oDisco.m_SubDiscos.Count - 1
-            If nBeginDate >= oDisco.m_SubDiscos(i).BeginDate AndAlso nBeginDate >= oDisco.m_SubDiscos(i).EndDate Then
+            If nBeginDate >= oDisco.m_SubDiscos(i).BeginDate AndAlso nBeginDate <= oDisco.m_SubDiscos(i).EndDate Then
 
-                oFaultEventRecord.m_CardSlotNumber = oFaultEventRecord.m_CardSlotNumber
+                oFaultEventRecord.m_CardSlotNumber = oDisco.m_SubDiscos(i).m_CardSlotNumber
 
                 Exit For
             End If
