@@ -131,7 +131,7 @@ Partial Public Class frmParametrosGenerales
             ' The selected language is matched by native name. If nothing matches, or the list is
             ' empty, the loop leaves i equal to cultures.Count, cultures(i) throws, and the catch
             ' keeps the current language.
-            Dim langName As String = cbIdiomes.SelectedText
+            Dim langName As String = cbIdiomes.Text
             Dim cultures As List(Of System.Globalization.CultureInfo) = Idioma.GetDisponibles()
             Dim i As Integer
             For i = 0 To cultures.Count - 1

@@ -327,7 +327,6 @@ Public Class AdminJobsTests
                 ProgramHarness.Field(Of ImageComboBoxEdit)(frm, "cboBaremoSancionador").SelectedIndex = baremo
                 Dim idiomas As ComboBoxEdit = ProgramHarness.Field(Of ComboBoxEdit)(frm, "cbIdiomes")
                 idiomas.SelectedIndex = 3
-                idiomas.SelectAll()
                 Dim count As Integer = Dialogs.Texts.Count
                 ProgramHarness.Raise(frm, "btnAcceptar_Click")
                 Assert.Equal(Res.resParametrosGenerales.msgLanguageChanged, Dialogs.Texts.Last)
