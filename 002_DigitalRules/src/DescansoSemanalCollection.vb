@@ -423,9 +423,10 @@ Public Class DescansoSemanalCollection
         ' The following period's first longest rest must start no later than its start plus
         ' DescansoSemanalTiempoMaximoInicio minus the whole shortfall. For example, with 8640
         ' minutes and a shortfall of 1200 minutes, it must start within 7440 minutes. It must also
-        ' not already be claimed by a period outside the affected group.
+        ' not already be claimed by a period outside the affected group. A following period
+        ' without any rest recovers nothing.
         Dim _MaxFechaInicio As Date = FechaFinPeriodoPosterior.AddMinutes(Rules.getInstancia.DescansoSemanalTiempoMaximoInicio).Add(-_TiempoPorRecuperar)
-        If _PeriodOnShaDeRecuperar.actPrimerDescansoMaximo.DateStart <= _MaxFechaInicio AndAlso Not pIsPeriodeJaRecuperat(_PeriodOnShaDeRecuperar.actPrimerDescansoMaximo.DateStart, _PeriodesDescansSetmanalReduitsAfectats) Then
+        If Not _PeriodOnShaDeRecuperar.actPrimerDescansoMaximo Is Nothing AndAlso _PeriodOnShaDeRecuperar.actPrimerDescansoMaximo.DateStart <= _MaxFechaInicio AndAlso Not pIsPeriodeJaRecuperat(_PeriodOnShaDeRecuperar.actPrimerDescansoMaximo.DateStart, _PeriodesDescansSetmanalReduitsAfectats) Then
             'si tenemos cronotacografo en extranjero como el primer periodo puede ocurrir que podamos casteigar otros periodos
             'con los descansos diarios ordenarios
 
