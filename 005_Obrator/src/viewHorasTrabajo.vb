@@ -185,9 +185,9 @@ Public Class viewHorasTrabajo
         Dim LlistaTimeActivities As New List(Of TimeActivityCollection)
         Dim llSpecificcondition As New List(Of List(Of DigitalTacho.FileTGD.Dictionary.SpecificConditionPeriod))
 
-        Dim conductor As Integer = 0
-        ' With no driver selected, conductor stays 0 and every driver is reported.
-        If iConductor.EditValue IsNot Nothing Then conductor = iConductor.EditValue
+        ' The driver getParametersFromUser took, from a typed external code or else the combo; with
+        ' no driver selected it is 0 and every driver is reported.
+        Dim conductor As Integer = m_Conductor
 
 
         Dim RangeBegin As Integer = 0

@@ -122,6 +122,21 @@ Public Class AnalysisJobsTests
     End Sub
 
     <Fact>
+    Public Sub HorasTrabajoPrintsTheDriverOfTheTypedExternalCodeAlone()
+        ContinuousCard()
+        Scalar("UPDATE DTXOF SET ExternalCode=@p0 WHERE Id=@p1", "HORAS-TRABAJO", IdXof)
+        Using frm As Obrator.viewHorasTrabajo = Open(New Obrator.viewHorasTrabajo)
+            SetValue(frm, "iDataInicial", First)
+            SetValue(frm, "iDataFinal", Last)
+            ' The code resets the driver combo to all drivers; the report is of the coded one alone.
+            SetValue(frm, "iExternalCodeD", "HORAS-TRABAJO")
+            Dim rows As String = Previews.Take(Sub() F.Raise(frm, "btnPrint_Click")).Single().Rows
+            Assert.Contains(Surname, rows)
+            Assert.DoesNotContain("GIL PRIETO", rows)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ProximasDescargasColoursTheDueDownloadsByTheSettingsFiltersAndPrintsThem()
         Dim s As Obrator.My.MySettings = Obrator.My.MySettings.Default
         Dim keepVeh As Integer = s.Option_ShowInfoVEH, keepXof As Integer = s.Option_ShowInfoXOF
