@@ -184,6 +184,26 @@ Public Class FileTests
         Dim kinds = Enumerable.Range(0, 2).Select(Function(i) CInt(analysis.FaultEvents(i).FaultEvent) & ":" & analysis.FaultEvents(i).Type).ToList()
         Assert.Contains(CInt(eAnalizeCategoryEvent.Event) & ":5", kinds)
         Assert.Contains(CInt(eAnalizeCategoryEvent.Fault) & ":53", kinds)
+
+        ' No fault recorded; on the first day the card is in the codriver slot with no driving, and it
+        ' is withdrawn in team mode, so the rest entered by hand is carried into the next day.
+        Dim full As Byte() = T.DriverCard(1)
+        Dim at As Integer = 0
+        Do Until full(at) = &H5 AndAlso full(at + 1) = &H3 AndAlso full(at + 2) = 0 AndAlso full(at + 3) * 256 + full(at + 4) = 576
+            at += 1
+        Loop
+        Array.Clear(full, at + 5, 24)
+        Do Until full(at) = &H5 AndAlso full(at + 1) = &H4 AndAlso full(at + 2) = 0 AndAlso full(at + 3) * 256 + full(at + 4) = 5548
+            at += 1
+        Loop
+        For k As Integer = 1 To T.DayChanges.GetLength(0) - 1
+            Dim p As Integer = at + 21 + 2 * k
+            full(p) = CByte(If(k < T.DayChanges.GetLength(0) - 1, &H90 Or (full(p) And &H7), full(p) Or &H40))
+        Next
+        analysis = AnalizeFileDC.DoAnalize(New FileCard(T.Save(CardName, full), False))
+        Assert.Equal(1, analysis.FaultEvents.Count)
+        Assert.Equal(eCardSlotNumber.Codriver, analysis.FaultEvents(0).CardSlotNumber)
+        Assert.Equal(T.BeginMinute, analysis.Discos(1).Subdiscos(0).Activities(0).Durada)
     End Sub
 
     <Fact>

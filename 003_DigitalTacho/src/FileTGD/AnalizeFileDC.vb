@@ -1124,7 +1124,7 @@ Public Class AnalizeFileDC
                         pMoureActivitatsManuals(oSubDisc, oSubDiscAnterior)
                     Else
                         oSubDisc.f_EndDate = oSubDiscAnterior.BeginDate.AddSeconds(-1)
-                        act.Durada = CInt((oSubDisc.BeginDate - DiskSegunet.BeginDate.Date).TotalMinutes)
+                        act.Durada = CInt((oSubDiscAnterior.BeginDate - oSubDisc.BeginDate).TotalMinutes)
                         oSubDisc.Activities.Add(act)
                     End If
                 Else
