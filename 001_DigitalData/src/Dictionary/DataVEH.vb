@@ -917,9 +917,15 @@ executeLastUpdate:
                 .m_IsDigital = fd.GetBoolean(row, VEH_ISDIGITAL)
                 .m_modeloId = fd.GetInt32(row, VEH_MODELO)
                 .m_SendAvisosWithJokerPhoneYN = fd.GetBoolean(row, VEH_AVISOS_JOKER_PHONE_YN)
-                ' Only a loaded record starts as unchanged. LastKm, UpdateLastKm,
-                ' UseFlotaContactYN, the phone, e-mail, ModelRId and Comments are not read here
-                ' and keep their defaults.
+                .m_lastKm = fd.GetInt32(row, "LastKm")
+                .m_updateLastKm = fd.GetDate(row, "UpdateLastKm")
+                .m_useFlotaContactYN = fd.GetBoolean(row, "UseFlotaContactYN")
+                .m_countryPhone = Country.FindByCode(fd.GetInt32(row, "CountryPhoneId"))
+                .m_phoneNumber = fd.GetString(row, "PhoneNumber")
+                .m_eMail = fd.GetString(row, "EMail")
+                .m_modelRId = fd.GetInt32(row, "ModelRId")
+                .m_comments = fd.GetString(row, "Comments")
+                ' Only a loaded record starts as unchanged.
                 .m_Changed = False
             End With
         End If
