@@ -114,13 +114,15 @@ Public Class MaintenanceTests
         found.LastKm = 120000
         repo.Save(found)
         Assert.Equal("Camión frigorífico", Vehiculo.FindById(v1.Id).Comments)
-        ' Loaded and saved again through DataVEH, it keeps its kilometres.
+        ' Loaded and saved again through DataVEH with only its comment changed, it keeps its
+        ' kilometres and stores the comment.
         Dim veh As DataVEH = DataVEH.Find(db.User, v1.Id)
-        veh.ExternalCode = "V1"
+        veh.Comments = "Frigorífico"
         db.User.WorksDB.TransBegin()
         Assert.True(DataVEH.DoSave(db.User, veh, False))
         db.User.WorksDB.TransEnd(True)
         Assert.Equal(120000, CInt(db.Scalar("SELECT LastKm FROM DTVEH WHERE Id=@p", v1.Id)))
+        Assert.Equal("Frigorífico", CStr(db.Scalar("SELECT Comments FROM DTVEH WHERE Id=@p", v1.Id)))
 
         ' A plate already in use is refused.
         Assert.False(Vehiculo.CheckMatricula(-1, "1234ABC"))

@@ -130,8 +130,8 @@ Namespace Dictionary
             Return m_lastKm
         End Get
         Set(ByVal Value As Integer)
-            ' Does not set m_Changed, so DoSave skips the record if only this value changed.
             m_lastKm = Value
+            m_Changed = True
         End Set
     End Property
     Public Property UpdateLastKm() As Date
@@ -193,8 +193,8 @@ Namespace Dictionary
             Return m_comments
         End Get
         Set(ByVal Value As String)
-            ' Does not set m_Changed, so DoSave skips the record if only this value changed.
             m_comments = Value
+            m_Changed = True
         End Set
     End Property
     Public Property ModelRId() As Integer
