@@ -67,6 +67,10 @@ Public Class MaintenanceTests
         found.EMail = "juan@example.com"
         SaveDriver(db, found, False)
         Assert.Equal("LÓPEZ", DataXOF.Find(db.User, a.Id).Surname)
+        Dim commented As DataXOF = DataXOF.Find(db.User, a.Id)
+        commented.Comments = "Turno de noche"
+        SaveDriver(db, commented, False)
+        Assert.Equal("Turno de noche", DataXOF.Find(db.User, a.Id).Comments)
 
         Dim b As DataXOF = NewDriver("E0000000000002", "López")
         SaveDriver(db, b, True)

@@ -86,7 +86,10 @@ Public Class DataXOF
             Return m_Comments
         End Get
         Set(ByVal value As String)
-            m_Comments = value
+            If m_Comments <> value Then
+                m_Comments = value
+                m_Changed = True
+            End If
         End Set
     End Property
 
@@ -107,7 +110,10 @@ Public Class DataXOF
             Return Me.m_AffiliationNumber
         End Get
         Set(ByVal value As String)
-            Me.m_AffiliationNumber = value
+            If Me.m_AffiliationNumber <> value Then
+                Me.m_AffiliationNumber = value
+                m_Changed = True
+            End If
         End Set
     End Property
 
@@ -183,7 +189,10 @@ Public Class DataXOF
             Return m_DigitalYN
         End Get
         Set(ByVal value As Boolean)
-            m_DigitalYN = value
+            If m_DigitalYN <> value Then
+                m_DigitalYN = value
+                m_Changed = True
+            End If
         End Set
     End Property
     Public Property IdORG() As Integer
@@ -799,8 +808,8 @@ Public Class DataXOF
 
 #Region "Save"
     Public Shared Sub DoSave(ByVal userInfo As UserInfo, ByVal xof As DataXOF, ByVal isInsert As Boolean)
-        ' Nothing is written unless m_Changed is set. The setters of Comments, AffiliationNumber,
-        ' DigitalYN and CardNumber14 do not set it, so a change to only those fields is not saved.
+        ' Nothing is written unless m_Changed is set. The setter of CardNumber14 does not set it,
+        ' as it only takes a value on a record not yet stored, which starts changed.
         If Not xof.m_Changed Then Exit Sub
 
         ' CheckDades throws ApplicationException on the first invalid field, before any write
