@@ -104,6 +104,13 @@ Public Class MaintenanceTests
         badPhone.PhoneNumber = "1234"
         Assert.Throws(Of ApplicationException)(Sub() DataXOF.CheckDades(db.User, badPhone))
         Assert.Equal(1, db.Count("DTXOF"))
+        ' A workshop card may carry a driver card's number, but not another workshop card's.
+        Dim workshop As DataXOF = NewDriver("E0000000000001", "Taller")
+        workshop.EquipmentType = eEquipmentType.WorkshopCard
+        SaveDriver(db, workshop, True)
+        Dim sameWorkshop As DataXOF = NewDriver("E0000000000001", "Taller")
+        sameWorkshop.EquipmentType = eEquipmentType.WorkshopCard
+        Assert.Throws(Of ApplicationException)(Sub() DataXOF.CheckDades(db.User, sameWorkshop))
     End Sub
 
     <Fact>

@@ -613,9 +613,8 @@ Public Class DataXOF
         oWhere.String &= " and Id<>@pId"
         oWhere.AddParam("pIdORG", xof.IdORG)
         oWhere.AddParam("pCountryCode", xof.CountryCode)
-        ' The duplicate search always uses Driver rows, whatever EquipmentType the record itself
-        ' has.
-        oWhere.AddParam("pEquipmentType", eEquipmentType.Driver)
+        ' Only cards of the record's own type count as duplicates.
+        oWhere.AddParam("pEquipmentType", xof.EquipmentType)
         ' The comparison uses CardNumber14 as entered, while DoSave stores it upper-cased.
         oWhere.AddParam("pCardNumber14", xof.CardNumber14)
         oWhere.AddParam("pId", xof.Id)
