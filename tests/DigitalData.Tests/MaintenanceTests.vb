@@ -225,6 +225,10 @@ Public Class MaintenanceTests
         types.Save(t)
         Assert.True(t.Id > 0)
         Assert.Equal("ITV", types.RetrieveByNombre("ITV").Nombre)
+        ' A collection taken from the cache still answers after the cache is cleared.
+        Dim held As TipoRevision.Collection = TipoRevision.Cache.All(True)
+        TipoRevision.Cache.Clear()
+        Assert.Equal("ITV", held.FindById(t.Id).Nombre)
         Dim bad As New TipoRevision()
         bad.ActivarRevisionPorDistancia = True
         bad.KmProximaRevision = 500

@@ -432,9 +432,7 @@ Namespace Dominio
             End Sub
 
             Public Shared Sub Clear()
-                If m_collection IsNot Nothing Then
-                    m_collection.Dispose()
-                End If
+                ' Let go, not disposed: a caller may still hold the collection All returned.
                 m_collection = Nothing
             End Sub
 
