@@ -305,8 +305,9 @@ Public Class frmActividadesDesconocidas
                 '   de la actividad desconocida inicial
                 If _actividades(i).ActividadDesconocida.DateDisk = _actividades(i - 1).ActividadDesconocida.DateDisk.AddDays(1) Then
                     _actividades(i - 1).ActividadDesconocida.SetEndSeconds(_actividades(i).ActividadDesconocida.EndSeconds)
-                    ' The merged entry ends on the absorbed entry's disk date.
-                    _actividades(i - 1).ActividadDesconocidaEndDate = _actividades(i).ActividadDesconocida.DateDisk
+                    ' The merged entry ends where the absorbed entry ends, which is a later day when
+                    ' that entry has already absorbed the one after it.
+                    _actividades(i - 1).ActividadDesconocidaEndDate = _actividades(i).ActividadDesconocidaEndDate
                     _actividades.RemoveAt(i)
                 End If
             End If

@@ -87,6 +87,20 @@ Public Class AnalysisJobsTests
             SetValue(frm, "iDataFinal", analogDay)
             F.Raise(frm, "btnOk_Click")
             Assert.Equal({work, "07:00", "08:00"}, after(Rows(frm, "GridActividadesDesconocidas").Cast(Of Obrator.ActividadConDisco).Single()))
+            ' Unknown from 10:00 of one day, all the next day, until 07:00 of the third: one row to that end.
+            Dim longDay As New Date(2024, 9, 2)
+            For d As Integer = 0 To 2
+                Dim acts As New DigitalTacho.FileTGD.Dictionary.Analize_ActivityRecordCollection
+                If d = 0 Then acts.Add(New DigitalTacho.FileTGD.Dictionary.Analize_ActivityRecord(longDay.AddHours(6), DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Trabajo, DigitalTacho.FileTGD.Dictionary.eDrivingMode.Solitario, DigitalTacho.FileTGD.Dictionary.eCardState.Insertada, DigitalTacho.FileTGD.Dictionary.eCardSlotNumber.Driver, False))
+                acts.Add(New DigitalTacho.FileTGD.Dictionary.Analize_ActivityRecord(longDay.AddDays(d).AddHours(If(d = 0, 10, 0)), DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Desconocida, DigitalTacho.FileTGD.Dictionary.eDrivingMode.Solitario, DigitalTacho.FileTGD.Dictionary.eCardState.Insertada, DigitalTacho.FileTGD.Dictionary.eCardSlotNumber.Driver, False))
+                DigitalData.ImportFileTGD.ImportAnalogDisc(Obrator.App.GetInstance.User, Obrator.App.GetInstance.User.IdOrg, longDay.AddDays(d), IdVeh, IdXof, DigitalTacho.FileTGD.Dictionary.eCardSlotNumber.Driver,
+                                                           If(d = 0, 6 * 3600, 0), If(d = 2, 7 * 3600, 86399), 200000, 200000, 14, 0, 14, 0, 0, 0, 0, 0, acts)
+            Next
+            SetValue(frm, "iDataInicial", longDay)
+            SetValue(frm, "iDataFinal", longDay)
+            F.Raise(frm, "btnOk_Click")
+            Dim night As Obrator.ActividadConDisco = Rows(frm, "GridActividadesDesconocidas").Cast(Of Obrator.ActividadConDisco).Single()
+            Assert.Equal({longDay.AddDays(2).ToString("d"), "45:00"}, {night.ActividadDesconocidaEndDate.ToString("d"), night.DuracionActividadDesconocida})
             ' A range that ends before it starts: nothing to show, printing off.
             SetValue(frm, "iDataInicial", Last)
             SetValue(frm, "iDataFinal", First.AddDays(-30))
