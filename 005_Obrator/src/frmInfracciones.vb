@@ -254,7 +254,7 @@ Public Class frmInfracciones
         If timeCol.Count <= 0 Then Return
 
         Dim activityIni As DigitalTacho.Dictionary.TimeActivity = timeCol.Item(0)
-        Dim activitytFi As DigitalTacho.Dictionary.TimeActivity = Nothing
+        Dim activitytFi As DigitalTacho.Dictionary.TimeActivity = activityIni
         Dim horesInterval() As Double
 
         For index As Int32 = 1 To timeCol.Count - 1

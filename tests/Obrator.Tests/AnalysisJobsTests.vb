@@ -426,6 +426,11 @@ Public Class AnalysisJobsTests
             Dim series As DevExpress.XtraCharts.SeriesCollection = F.Field(Of DevExpress.XtraCharts.ChartControl)(frm, "GraficHores").Series
             Assert.Equal({"10 23.25-24", "11 0-0.5"}, From p In series(3).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint)() Select CDate(p.Argument).ToString("dd") & " " & p.Values(0).ToString(Globalization.CultureInfo.InvariantCulture) & "-" & p.Values(1).ToString(Globalization.CultureInfo.InvariantCulture))
             Assert.Empty(series(2).Points)
+            ' A query that gives one activity only: it is drawn, at its start.
+            Dim one As New DigitalTacho.Dictionary.TimeActivityCollection
+            one.Add(at(New Date(2025, 3, 13, 8, 0, 0), DigitalTacho.FileTGD.Dictionary.eActivitatInfo.Treball))
+            frm.GetType().GetMethod("DrawActivities", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm, {one})
+            Assert.Equal(New Date(2025, 3, 13), CDate(series(2).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint)().Single().Argument))
         End Using
     End Sub
 
