@@ -434,12 +434,14 @@ Public Class ImportFileTGD
 
     Public Shared Sub DeleteAnalogDisc(user As UserInfo, idDisco As Integer)
         If idDisco > -1 Then
+            ' Inside a caller's transaction, the caller commits or rolls back.
+            Dim ownTrans As Boolean = Not user.WorksDB.IsTransOpen
             Try
-                user.WorksDB.TransBegin()
+                If ownTrans Then user.WorksDB.TransBegin()
                 Dim tmpBoolean As Boolean = DataDSK_Day.DeleteDisk(user, idDisco)
-                user.WorksDB.TransEnd(tmpBoolean)
+                If ownTrans Then user.WorksDB.TransEnd(tmpBoolean)
             Catch ex As Exception
-                user.WorksDB.TransEnd(False)
+                If ownTrans Then user.WorksDB.TransEnd(False)
                 Throw
             End Try
         End If
@@ -481,8 +483,10 @@ Public Class ImportFileTGD
         diskCollection = New DataDSK_Global
         diskCollection.AddItem(idORG, idVeh, idXof, cardSlotNumber, dateDisk, newDisk)
 
+        ' Inside a caller's transaction, the caller commits or rolls back.
+        Dim ownTrans As Boolean = Not user.WorksDB.IsTransOpen
         Try
-            user.WorksDB.TransBegin()
+            If ownTrans Then user.WorksDB.TransBegin()
             Dim esitOK As Boolean = diskCollection.SaveDisk(user, False)
 
             'Una vegada s'ha gravat correctament, s'ha de verificar si en la mateixa estona hi ha un 
@@ -501,9 +505,9 @@ Public Class ImportFileTGD
             End If
 
             If Not esitOK Then Throw New System.ApplicationException("Error during SaveDisk operation")
-            user.WorksDB.TransEnd(esitOK)
+            If ownTrans Then user.WorksDB.TransEnd(esitOK)
         Catch ex As Exception
-            user.WorksDB.TransEnd(False)
+            If ownTrans Then user.WorksDB.TransEnd(False)
             Throw
         End Try
     End Sub

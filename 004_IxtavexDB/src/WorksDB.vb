@@ -278,6 +278,14 @@ Public Class WorksDB
 	End Sub
 #Region " Transaction "
 	''' <summary>
+	''' True from TransBegin until TransEnd.
+	''' </summary>
+	Public ReadOnly Property IsTransOpen() As Boolean
+		Get
+			Return m_TransOpen
+		End Get
+	End Property
+	''' <summary>
 	''' Starts a transaction only on connections that are open at this moment. Connections
 	''' opened later join it in wf_OpenDB.
 	''' </summary>

@@ -208,47 +208,56 @@ Public Class AnalogDiskController
     Public Sub GrabarDisco(ByVal dsk As Obrator.AnalogDisk.Disk)
         Me.disco = dsk
 
-        ' Any stored record with this IdDisco is removed first, so saving an edited disc
-        ' replaces it instead of adding a second record.
-        DigitalData.ImportFileTGD.DeleteAnalogDisc(App.GetInstance().User, disco.IdDisco)
+        ' The delete and the imports share one transaction, so a failed import leaves the stored
+        ' disc as it was.
+        App.GetInstance().User.WorksDB.TransBegin()
+        Try
+            ' Any stored record with this IdDisco is removed first, so saving an edited disc
+            ' replaces it instead of adding a second record.
+            DigitalData.ImportFileTGD.DeleteAnalogDisc(App.GetInstance().User, disco.IdDisco)
 
-        ' Analog discs are imported with card slot 0.
-        Dim NumCardsSlot As DigitalTacho.FileTGD.Dictionary.eCardSlotNumber = CType(0, DigitalTacho.FileTGD.Dictionary.eCardSlotNumber)
+            ' Analog discs are imported with card slot 0.
+            Dim NumCardsSlot As DigitalTacho.FileTGD.Dictionary.eCardSlotNumber = CType(0, DigitalTacho.FileTGD.Dictionary.eCardSlotNumber)
 
-        'Solo hay un día con actividades: ordinario 
-        If disco.getDiasConActividades = 1 Then
-            DigitalData.ImportFileTGD.ImportAnalogDisc(App.GetInstance().User, App.GetInstance().User.IdOrg, _
-                            disco.FechaInicial, disco.IdVehiculo, disco.IdConductor, NumCardsSlot, _
-                            disco.getSegundosIniciales(), disco.getSegundosFinales(), _
-                            disco.KmsIniciales, disco.KmsFinales, CByte(disco.PaisInicial), CByte(disco.RegionInicial), CByte(disco.PaisFinal), CByte(disco.RegionFinal), _
-                            disco.getMinutosDisponibilidad(), disco.getMinutosTrabajo(), disco.getMinutosPausa(), disco.getMinutosConduccion(), _
-                            disco.ActivityRecordCollection)
-
-            'Disco con mas de un día con actividades: este caso se da con discos especiales.
-        Else
-            'Disco primer día. Guardar el disco
-            Dim promedio As Integer = getPromedioKmsFinalesPrimerDia()
-            ' Day one ends at 86399 and ends with the pro-rated kilometres. Day two starts at
-            ' second 0 of FechaInicial + 1 from that same value, so the two distances chain.
-            DigitalData.ImportFileTGD.ImportAnalogDisc(App.GetInstance().User, App.GetInstance().User.IdOrg, _
-                            disco.FechaInicial, disco.IdVehiculo, disco.IdConductor, NumCardsSlot, _
-                            disco.getSegundosIniciales(), ULTIMO_SEGUNDO_DEL_DIA, _
-                            disco.KmsIniciales, promedio, CByte(disco.PaisInicial), CByte(disco.RegionInicial), CByte(disco.PaisFinal), CByte(disco.RegionFinal), _
-                            disco.getMinutosDisponibilidad(), disco.getMinutosTrabajo(), disco.getMinutosPausa(), disco.getMinutosConduccion(), _
-                            disco.ActivityRecordCollection)
-
-            ' The second-day record is written only when getSegundosFinales is positive.
-            If disco.getSegundosFinales > 0 Then
-                Dim FechaSegundoDia As DateTime = disco.FechaInicial.AddDays(1)
+            'Solo hay un día con actividades: ordinario 
+            If disco.getDiasConActividades = 1 Then
                 DigitalData.ImportFileTGD.ImportAnalogDisc(App.GetInstance().User, App.GetInstance().User.IdOrg, _
-                                FechaSegundoDia, disco.IdVehiculo, disco.IdConductor, NumCardsSlot, _
-                                    PRIMER_SEGUNDO_DEL_DIA, disco.getSegundosFinales(), _
-                                    promedio, disco.KmsFinales, CByte(disco.PaisInicial), CByte(disco.RegionInicial), CByte(disco.PaisFinal), CByte(disco.RegionFinal), _
-                                    disco.getMinutosDisponibilidad(FechaSegundoDia), disco.getMinutosTrabajo(FechaSegundoDia), disco.getMinutosPausa(FechaSegundoDia), disco.getMinutosConduccion(FechaSegundoDia), _
-                                    disco.ActivityRecordCollection)
-            End If
+                                disco.FechaInicial, disco.IdVehiculo, disco.IdConductor, NumCardsSlot, _
+                                disco.getSegundosIniciales(), disco.getSegundosFinales(), _
+                                disco.KmsIniciales, disco.KmsFinales, CByte(disco.PaisInicial), CByte(disco.RegionInicial), CByte(disco.PaisFinal), CByte(disco.RegionFinal), _
+                                disco.getMinutosDisponibilidad(), disco.getMinutosTrabajo(), disco.getMinutosPausa(), disco.getMinutosConduccion(), _
+                                disco.ActivityRecordCollection)
 
-        End If
+                'Disco con mas de un día con actividades: este caso se da con discos especiales.
+            Else
+                'Disco primer día. Guardar el disco
+                Dim promedio As Integer = getPromedioKmsFinalesPrimerDia()
+                ' Day one ends at 86399 and ends with the pro-rated kilometres. Day two starts at
+                ' second 0 of FechaInicial + 1 from that same value, so the two distances chain.
+                DigitalData.ImportFileTGD.ImportAnalogDisc(App.GetInstance().User, App.GetInstance().User.IdOrg, _
+                                disco.FechaInicial, disco.IdVehiculo, disco.IdConductor, NumCardsSlot, _
+                                disco.getSegundosIniciales(), ULTIMO_SEGUNDO_DEL_DIA, _
+                                disco.KmsIniciales, promedio, CByte(disco.PaisInicial), CByte(disco.RegionInicial), CByte(disco.PaisFinal), CByte(disco.RegionFinal), _
+                                disco.getMinutosDisponibilidad(), disco.getMinutosTrabajo(), disco.getMinutosPausa(), disco.getMinutosConduccion(), _
+                                disco.ActivityRecordCollection)
+
+                ' The second-day record is written only when getSegundosFinales is positive.
+                If disco.getSegundosFinales > 0 Then
+                    Dim FechaSegundoDia As DateTime = disco.FechaInicial.AddDays(1)
+                    DigitalData.ImportFileTGD.ImportAnalogDisc(App.GetInstance().User, App.GetInstance().User.IdOrg, _
+                                    FechaSegundoDia, disco.IdVehiculo, disco.IdConductor, NumCardsSlot, _
+                                        PRIMER_SEGUNDO_DEL_DIA, disco.getSegundosFinales(), _
+                                        promedio, disco.KmsFinales, CByte(disco.PaisInicial), CByte(disco.RegionInicial), CByte(disco.PaisFinal), CByte(disco.RegionFinal), _
+                                        disco.getMinutosDisponibilidad(FechaSegundoDia), disco.getMinutosTrabajo(FechaSegundoDia), disco.getMinutosPausa(FechaSegundoDia), disco.getMinutosConduccion(FechaSegundoDia), _
+                                        disco.ActivityRecordCollection)
+                End If
+
+            End If
+            App.GetInstance().User.WorksDB.TransEnd(True)
+        Catch ex As Exception
+            App.GetInstance().User.WorksDB.TransEnd(False)
+            Throw
+        End Try
 
     End Sub
 

@@ -501,97 +501,106 @@ Partial Public Class mantDiscosAnalogicos
             If MsgBox(My.Resources.resDiscosAnalogicos.Question_GrabarDisco, _
                       MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
 
-            'Borramos el disco analógico y sus actividades
-            DigitalData.ImportFileTGD.DeleteAnalogDisc(App.GetInstance().User, m_idDisco)
+            ' The delete and the imports share one transaction, so a failed import leaves the stored
+            ' disc as it was.
+            App.GetInstance().User.WorksDB.TransBegin()
+            Try
+                'Borramos el disco analógico y sus actividades
+                DigitalData.ImportFileTGD.DeleteAnalogDisc(App.GetInstance().User, m_idDisco)
 
-            'Grabamos el disco analógico y sus actividades
-            'Importar a la BBDD las actividades analógicas.
+                'Grabamos el disco analógico y sus actividades
+                'Importar a la BBDD las actividades analógicas.
 
-            'Obtener las actividades analógicas reales
-            Dim actividades As DigitalTacho.FileTGD.Dictionary.Analize_ActivityRecordCollection
+                'Obtener las actividades analógicas reales
+                Dim actividades As DigitalTacho.FileTGD.Dictionary.Analize_ActivityRecordCollection
 
-            Dim segIni As Integer = getSegundosIniciales(ds)
-            Dim segFin As Integer = getSegundosFinales(ds)
+                Dim segIni As Integer = getSegundosIniciales(ds)
+                Dim segFin As Integer = getSegundosFinales(ds)
 
-            ' Read only after IsValidToSave, which can move iFechaDisco back one day; the totals,
-            ' the activities and the split below must all use the shifted date.
-            Dim fechaDisco As Date = Convert.ToDateTime(iFechaDisco.EditValue)
+                ' Read only after IsValidToSave, which can move iFechaDisco back one day; the totals,
+                ' the activities and the split below must all use the shifted date.
+                Dim fechaDisco As Date = Convert.ToDateTime(iFechaDisco.EditValue)
 
-            Dim dipos As Integer = getMinutosDisponibilidad(ds, fechaDisco)
-            Dim trabajo As Integer = getMinutosTrabajo(ds, fechaDisco)
-            Dim conduccion As Integer = getMinutosConduccion(ds, fechaDisco)
-            Dim pausa As Integer = getMinutosPausa(ds, fechaDisco)
+                Dim dipos As Integer = getMinutosDisponibilidad(ds, fechaDisco)
+                Dim trabajo As Integer = getMinutosTrabajo(ds, fechaDisco)
+                Dim conduccion As Integer = getMinutosConduccion(ds, fechaDisco)
+                Dim pausa As Integer = getMinutosPausa(ds, fechaDisco)
 
-            actividades = getActividades(ds, fechaDisco)
-
-            'Esta variable solo se usa para comprobar el intento de solape.
-            Dim cardSlot As DigitalTacho.FileTGD.Dictionary.eCardSlotNumber = DigitalTacho.FileTGD.Dictionary.eCardSlotNumber.DriverSlot
-
-            ' IsValidToSave keeps every start within 24 hours of the first, so there are at most
-            ' two calendar dates. The first record ends at 86399 and at kmsPrimerDia. The second
-            ' record starts at second 0 and at kmsPrimerDia.
-            If getDiasConActividades(ds) = 1 Then
-                DigitalData.ImportFileTGD.ImportAnalogDisc( _
-                    App.GetInstance().User, _
-                    App.GetInstance().User.IdOrg, _
-                    CDate(iFechaDisco.EditValue), _
-                    CInt(iVehiculo.EditValue), _
-                    CInt(iXofer.EditValue), _
-                    cardSlot, _
-                    segIni, segFin, _
-                    CInt(iKmsIniciales.EditValue), CInt(iKmsFinales.EditValue), _
-                    CByte(iPaisInicial.EditValue), CByte(iRegionInicial.EditValue), _
-                    CByte(iPaisFinal.EditValue), CByte(iRegionFinal.EditValue), _
-                    dipos, trabajo, pausa, conduccion, actividades)
-
-            Else
-                'Gestión del paso de días
-
-                'Primer día
-                fechaDisco = Convert.ToDateTime(iFechaDisco.EditValue)
-                dipos = getMinutosDisponibilidad(ds, fechaDisco)
-                trabajo = getMinutosTrabajo(ds, fechaDisco)
-                conduccion = getMinutosConduccion(ds, fechaDisco)
-                pausa = getMinutosPausa(ds, fechaDisco)
                 actividades = getActividades(ds, fechaDisco)
-                Dim kmsPrimerDia As Integer = getPromedioKmsFinalesPrimerDia()
 
-                DigitalData.ImportFileTGD.ImportAnalogDisc( _
-                    App.GetInstance().User, _
-                    App.GetInstance().User.IdOrg, _
-                    CDate(iFechaDisco.EditValue), _
-                    CInt(iVehiculo.EditValue), _
-                    CInt(iXofer.EditValue), _
-                    cardSlot, _
-                    segIni, ULTIMO_SEGUNDO_DEL_DIA, _
-                    CInt(iKmsIniciales.EditValue), kmsPrimerDia, _
-                    CByte(iPaisInicial.EditValue), CByte(iRegionInicial.EditValue), _
-                    CByte(iPaisFinal.EditValue), CByte(iRegionFinal.EditValue), _
-                    dipos, trabajo, pausa, conduccion, actividades)
+                'Esta variable solo se usa para comprobar el intento de solape.
+                Dim cardSlot As DigitalTacho.FileTGD.Dictionary.eCardSlotNumber = DigitalTacho.FileTGD.Dictionary.eCardSlotNumber.DriverSlot
 
-                'Segundo día
-                If segFin > 0 Then
+                ' IsValidToSave keeps every start within 24 hours of the first, so there are at most
+                ' two calendar dates. The first record ends at 86399 and at kmsPrimerDia. The second
+                ' record starts at second 0 and at kmsPrimerDia.
+                If getDiasConActividades(ds) = 1 Then
+                    DigitalData.ImportFileTGD.ImportAnalogDisc( _
+                        App.GetInstance().User, _
+                        App.GetInstance().User.IdOrg, _
+                        CDate(iFechaDisco.EditValue), _
+                        CInt(iVehiculo.EditValue), _
+                        CInt(iXofer.EditValue), _
+                        cardSlot, _
+                        segIni, segFin, _
+                        CInt(iKmsIniciales.EditValue), CInt(iKmsFinales.EditValue), _
+                        CByte(iPaisInicial.EditValue), CByte(iRegionInicial.EditValue), _
+                        CByte(iPaisFinal.EditValue), CByte(iRegionFinal.EditValue), _
+                        dipos, trabajo, pausa, conduccion, actividades)
 
-                    fechaDisco = Convert.ToDateTime(iFechaDisco.EditValue).AddDays(1)
+                Else
+                    'Gestión del paso de días
+
+                    'Primer día
+                    fechaDisco = Convert.ToDateTime(iFechaDisco.EditValue)
                     dipos = getMinutosDisponibilidad(ds, fechaDisco)
                     trabajo = getMinutosTrabajo(ds, fechaDisco)
                     conduccion = getMinutosConduccion(ds, fechaDisco)
                     pausa = getMinutosPausa(ds, fechaDisco)
                     actividades = getActividades(ds, fechaDisco)
+                    Dim kmsPrimerDia As Integer = getPromedioKmsFinalesPrimerDia()
 
                     DigitalData.ImportFileTGD.ImportAnalogDisc( _
                         App.GetInstance().User, _
                         App.GetInstance().User.IdOrg, _
-                        Convert.ToDateTime(iFechaDisco.EditValue).AddDays(1), _
+                        CDate(iFechaDisco.EditValue), _
                         CInt(iVehiculo.EditValue), _
                         CInt(iXofer.EditValue), _
                         cardSlot, _
-                        0, segFin, kmsPrimerDia, CInt(iKmsFinales.EditValue), _
-                         CByte(iPaisInicial.EditValue), CByte(iRegionInicial.EditValue), _
-                         CByte(iPaisFinal.EditValue), CByte(iRegionFinal.EditValue), _
-                         dipos, trabajo, pausa, conduccion, actividades)
+                        segIni, ULTIMO_SEGUNDO_DEL_DIA, _
+                        CInt(iKmsIniciales.EditValue), kmsPrimerDia, _
+                        CByte(iPaisInicial.EditValue), CByte(iRegionInicial.EditValue), _
+                        CByte(iPaisFinal.EditValue), CByte(iRegionFinal.EditValue), _
+                        dipos, trabajo, pausa, conduccion, actividades)
+
+                    'Segundo día
+                    If segFin > 0 Then
+
+                        fechaDisco = Convert.ToDateTime(iFechaDisco.EditValue).AddDays(1)
+                        dipos = getMinutosDisponibilidad(ds, fechaDisco)
+                        trabajo = getMinutosTrabajo(ds, fechaDisco)
+                        conduccion = getMinutosConduccion(ds, fechaDisco)
+                        pausa = getMinutosPausa(ds, fechaDisco)
+                        actividades = getActividades(ds, fechaDisco)
+
+                        DigitalData.ImportFileTGD.ImportAnalogDisc( _
+                            App.GetInstance().User, _
+                            App.GetInstance().User.IdOrg, _
+                            Convert.ToDateTime(iFechaDisco.EditValue).AddDays(1), _
+                            CInt(iVehiculo.EditValue), _
+                            CInt(iXofer.EditValue), _
+                            cardSlot, _
+                            0, segFin, kmsPrimerDia, CInt(iKmsFinales.EditValue), _
+                             CByte(iPaisInicial.EditValue), CByte(iRegionInicial.EditValue), _
+                             CByte(iPaisFinal.EditValue), CByte(iRegionFinal.EditValue), _
+                             dipos, trabajo, pausa, conduccion, actividades)
+                    End If
                 End If
-            End If
+                App.GetInstance().User.WorksDB.TransEnd(True)
+            Catch ex As Exception
+                App.GetInstance().User.WorksDB.TransEnd(False)
+                Throw
+            End Try
             ' Set only after every import call has returned.
             m_isDataSaved = True
             MsgBox(My.Resources.resDiscosAnalogicos.Message_DiscoGrabado, MsgBoxStyle.Information)
